@@ -1,0 +1,67 @@
+Friend Class clsDictEntryInput
+
+    ''' <summary>
+    ''' Slots 1 and 2 hold the two languages; slot 0 stays unused.
+    ''' </summary>
+    Private mstrLang(2) As String
+
+    Friend Sub New(ByVal vstrLang1 As String, ByVal vstrLang2 As String)
+
+        mstrLang(1) = vstrLang1
+        mstrLang(2) = vstrLang2
+
+    End Sub
+    Friend Sub EnterToVoc(ByVal vDictOpt As clsDictOpt, ByVal vNewEntry As clsDictNewEntry, _
+            ByVal vActDest As clsAct, ByVal vUser As clsUser)
+
+        Dim vLang As Int32
+        Dim vBuild As clsEntryBuilder
+        Dim vblnFirstRow As Boolean
+        Dim vstrLin As String
+        Dim vstrGrenz1() As String
+
+        ' Exceptions are swallowed, and a failure leaves the entry unwritten without notice.
+        Try
+
+            vBuild = New clsEntryBuilder( _
+                vNewEntry, vActDest.mVF, vActDest, vUser)
+            vBuild.CreateNewEntry()
+
+            For vLang = 1 To 2
+                ' Only CR LF pairs split lines, so a bare LF stays inside a line.
+                vstrGrenz1 = Split(mstrLang(vLang), vbCrLf)
+                If vstrGrenz1 Is Nothing Then GoTo NextLang
+                If vstrGrenz1.Length = 0 Then GoTo NextLang
+
+                vblnFirstRow = True
+                For Each vstrLin In vstrGrenz1
+
+                    If String.IsNullOrEmpty(vstrLin) Then GoTo NextRow
+
+                    If vblnFirstRow Then
+                        vBuild.AddLin(vLang, _
+                            clsAbf.menuBlock.Wrd, clsVLin.menuType.Normal, _
+                            "", Trim(vstrLin))
+                    Else
+                        vBuild.AddLin(vLang, _
+                            clsAbf.menuBlock.Phr, clsVLin.menuType.Normal, _
+                            "[par]", Trim(vstrLin))
+                    End If
+' Blank lines also clear vblnFirstRow, so after a leading blank line every later line becomes a
+' phrase.
+NextRow:
+                    vblnFirstRow = False
+
+                Next vstrLin
+NextLang:
+            Next vLang
+
+            vBuild.WriteEntry(vDictOpt)
+            vBuild.Dispose()
+
+        Catch ex As Exception
+        End Try
+
+    End Sub
+
+End Class

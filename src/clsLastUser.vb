@@ -1,0 +1,82 @@
+Option Strict On
+Option Explicit On
+Option Infer Off
+
+''' <summary>
+''' Remembers the shortcut of the last user who logged in, so the login form can preselect that
+''' user.
+''' </summary>
+Friend Class clsLastUser
+	
+	Friend mstrShortcut As String
+
+	Friend Sub Save(ByVal vInstallInfo As clsInstallInfo)
+        Save(vInstallInfo.File(clsFile.menuLocation.Common, clsFile.menuType.LastUser, CType(Nothing, clsUser), False).PathFile)
+    End Sub
+	Friend Sub Load(ByVal vInstallInfo As clsInstallInfo, ByVal vblnSetPrefsIfNotFound As Boolean)
+        Load(vInstallInfo.meintVersion, vblnSetPrefsIfNotFound, vInstallInfo.File(clsFile.menuType.LastUser, CType(Nothing, clsUser)))
+    End Sub
+
+    ''' <summary>
+    ''' Writes three lines: the file version, then the revision, then the shortcut. Load reads the
+    ''' lines in that order.
+    ''' </summary>
+    Private Sub Save(ByVal vstrPathFile As String)
+        Dim efilVocFile As System.IO.FileStream = Nothing
+        Dim ewrPrefs As System.IO.StreamWriter = Nothing
+        Try
+            CreateDirTree(vstrPathFile, True)
+            efilVocFile = New System.IO.FileStream(vstrPathFile, System.IO.FileMode.Create, System.IO.FileAccess.Write, System.IO.FileShare.None)
+            ewrPrefs = New System.IO.StreamWriter(efilVocFile, gencIO)
+            ewrPrefs.WriteLine(DataStr(30000))
+            ewrPrefs.WriteLine(DataStr(40050))
+            ewrPrefs.WriteLine(IOText(mstrShortcut))
+        Catch enumError As Exception
+            ' A write failure is reported and not rethrown.
+            ErrorMsg(genuErrorLevel.OnlyForDeveloper, enumError, vstrPathFile, "")
+        Finally
+            SecureClose(ewrPrefs, efilVocFile)
+        End Try
+    End Sub
+
+    Private Sub Load(ByVal veintVersion As genuVersion, ByVal vblnSetPrefsIfNotFound As Boolean, ByVal vFile As clsFile)
+        Dim vintFileVersion As Integer
+        Dim vintFileRevision As Integer
+        Dim vrdPrefs As System.IO.StreamReader = Nothing
+        Dim vfilVocFile As System.IO.FileStream = Nothing
+        Select Case veintVersion
+            Case genuVersion.V1, genuVersion.V2
+                UnexpectedCase("")
+            Case Else
+                ' If the file is missing and the flag is not set, opening it fails inside the Try.
+                ' That error is swallowed and mstrShortcut keeps its previous value.
+                If vblnSetPrefsIfNotFound And vFile.Found = False Then
+                    SetPrefs()
+                    Exit Sub
+                End If
+                Try
+                    vfilVocFile = New System.IO.FileStream(vFile.PathFile, System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.Read)
+                    vrdPrefs = New System.IO.StreamReader(vfilVocFile, gencIO)
+                    vintFileVersion = DataInt(vrdPrefs.ReadLine, 0)
+                    vintFileRevision = DataInt(vrdPrefs.ReadLine, 0)
+                    ' A file written by a newer version is rejected, and the shortcut is reset.
+                    If 40050 < vintFileVersion Then VersionError(vFile.PathFile, vintFileVersion) : SetPrefs() : Exit Try
+                    mstrShortcut = IOTextRestore(vrdPrefs.ReadLine)
+                Catch enumError As Exception
+                Finally
+                    SecureClose(vrdPrefs, vfilVocFile)
+                End Try
+        End Select
+    End Sub
+
+	Friend Sub SetPrefs()
+		mstrShortcut = ""
+	End Sub
+
+	Friend Sub GetFromFrm(ByVal frm As frmLogin)
+		mstrShortcut = frm.cboUser.Text
+	End Sub
+	Friend Sub SetToFrm(ByVal frm As frmLogin)
+		SetCbo(frm.cboUser, mstrShortcut, True)
+    End Sub
+End Class

@@ -1,0 +1,350 @@
+Imports Vokabeltrainer.modCommonVar
+
+Partial Friend Class uctDBEdit
+    Inherits UserControl
+#Region "Variablen UI"
+#Region "Menu"
+#End Region ' Menu
+#End Region ' Variablen UI
+#Region "Variablen"
+#Region "Selection"
+    Private ReadOnly Property CurVocCount As Integer
+        Get
+            Return mSelection.Count
+        End Get
+    End Property
+    Private Property CurVocID As Integer
+        Get
+            ' -1 means no vocabulary: an empty grid or no current row.
+            If dgvVoc.RowCount <= 0 Then Return -1
+            If dgvVoc.CurrentRow Is Nothing Then Return -1
+            ' A current row with no matching selection entry reads as no vocabulary (-1) rather
+            ' than failing on mItem.
+            If dgvVoc.CurrentRow.Index >= mSelection.Count Then Return -1
+            ' The grid row index is 0-based but mSelection is 1-based, so row 0 maps to mItem(1).
+            Return mSelection.mItem(dgvVoc.CurrentRow.Index + 1).mintVocID
+        End Get
+        Set(ByVal Value As Integer)
+            Dim lngColIX As Integer
+            Dim lngPos As Integer
+            Dim col As Integer
+            Try
+                ' With an empty selection there is no row to select, so the setter does nothing.
+                If CurVocCount <= 0 Then Exit Property
+                If dgvVoc.CurrentCell IsNot Nothing Then
+                    lngColIX = dgvVoc.CurrentCell.ColumnIndex
+                Else
+                    lngColIX = 0
+                    ' Without a current cell, the first visible column is used because the grid
+                    ' refuses a hidden cell as CurrentCell.
+                    For col = 0 To dgvVoc.ColumnCount - 1
+                        If dgvVoc.Columns(col).Visible Then
+                            lngColIX = col
+                            Exit For
+                        End If
+                    Next col
+                End If
+                ' IndexOfVocID gives a 1-based position; subtracting 1 yields the grid row, and
+                ' any result outside the rows falls back to the first row.
+                lngPos = mSelection.IndexOfVocID(Value) - 1
+                If lngPos >= 0 And lngPos < dgvVoc.RowCount Then
+                    dgvVoc.CurrentCell = dgvVoc.Rows(lngPos).Cells(lngColIX)
+                Else
+                    dgvVoc.CurrentCell = dgvVoc.Rows(0).Cells(lngColIX)
+                End If
+            Catch ex As Exception
+            End Try
+        End Set
+    End Property
+    Private Property CurVocPos As Integer
+        Get
+            If dgvVoc.CurrentRow IsNot Nothing Then Return dgvVoc.CurrentRow.Index
+            Return -1
+        End Get
+        Set(ByVal Value As Integer)
+            Try
+                If CurVocCount <= 0 Then Exit Property
+                Dim lngColIndex As Integer
+                If dgvVoc.CurrentCell IsNot Nothing Then
+                    lngColIndex = dgvVoc.CurrentCell.ColumnIndex
+                Else
+                    lngColIndex = 0
+                End If
+                modCommonControl.DgvSet(dgvVoc, Value, lngColIndex, True)
+            Catch ex As Exception
+            End Try
+        End Set
+    End Property
+    Private ReadOnly Property CurVocIsInEditMode As Boolean
+        Get
+            If dgvVoc.CurrentCell Is Nothing Then Return False
+            Return dgvVoc.CurrentCell.IsInEditMode
+        End Get
+    End Property
+#End Region ' Selection
+#End Region ' Variablen
+#Region "Propagierte Methoden"
+    Friend Sub CallShow(ByVal vAct As clsAct)
+        Dim intPart As Integer
+        mAct = vAct
+        mVF = vAct.mVF
+        ' Parts 1 and 2 match the file's two languages, Lang(1) and Lang(2).
+        For intPart = 1 To 2
+            mCurEntry(intPart) = New clsCurEntry(mVF, intPart, mPanelWrd(intPart), mPanelPhr(intPart), mPanelAdd(intPart), mPanelMed(intPart))
+        Next intPart
+        gfrmFrame.ShowWithCmdGen(Me, genuForm.DBEdit)
+    End Sub
+#Region "Overriding"
+    ''' <summary>
+    ''' Shadows only applies when the control is accessed as uctDBEdit; calls through a Control
+    ''' reference go straight to the base Size.
+    ''' </summary>
+    Public Shadows Property Size As System.Drawing.Size
+        Get
+            Return MyBase.Size
+        End Get
+        Set(ByVal value As System.Drawing.Size)
+            ' The auto-scale mode is adjusted before the new size is applied.
+            modForms.SetAutoScaleModeOfSize(Me, value, mblnInitializeDone, genuForm.DBEdit)
+            MyBase.Size = value
+        End Set
+    End Property
+    Public Shadows Property ClientSize As System.Drawing.Size
+        Get
+            Return MyBase.ClientSize
+        End Get
+        Set(ByVal value As System.Drawing.Size)
+            modForms.SetAutoScaleModeOfClientSize(Me, value, mblnInitializeDone, genuForm.DBEdit)
+            MyBase.ClientSize = value
+        End Set
+    End Property
+#End Region ' Overriding
+    Private Sub SetColor(ByVal vctrControl As Control, ByVal vcolBackColor As Color, ByVal vcolForeColor As Color)
+        vctrControl.BackColor = vcolBackColor
+        vctrControl.ForeColor = vcolForeColor
+    End Sub
+    Private Sub InitializeVP()
+        Dim intPart As Integer
+        For intPart = 1 To 2
+            mVPView(intPart).Initialize(mVF, Nothing, gOptionsOpt, gColors, gSpellWrong, gUser, clsPicStyle.menuType.Edit)
+        Next intPart
+    End Sub
+    Friend Sub ActivateForm(Optional ByVal vblnMayDeactivateFilter As Boolean = True)
+        Dim intSty As Integer
+        Dim lngVocID As Integer
+        Dim strHelp As String
+        Dim strPath As String
+        Dim fs As clsFilterSort
+        Dim intPart As Integer
+        gfrmFrame.HelpOnFileRefresh()
+        SetCmdSortToolTip()
+        ' Only the font family changes; size, style and unit are kept.
+        dgvVoc.Font = modCommonVar.NewSecureFont("Arial", dgvVoc.Font.Size, dgvVoc.Font.Style, dgvVoc.Font.Unit, 0)
+        ' cboStyle holds only the styles, in style order, so its index is the style number used by
+        ' cboStyle_SelectedIndexChanged.
+        cboStyle.Items.Clear()
+        modCommonControl.CboFill(cboSearchFont, Ty("({{Schrift-}}Stil beliebig)§00704§"), -2)
+        modCommonControl.CboFill(cboReplaceFont, Ty("({{Schrift-}}Stil beliebig)§00705§"), -2)
+        For intSty = 0 To mVF.Stys.mintStyAdd1 - 1
+            strHelp = gUserInterface.Translate(mVF.Stys.mSty(intSty).mstrStyleName, clsUserInterface.menuTranslationType.clsSty_mstrStyleName)
+            cboStyle.Items.Add(strHelp)
+            cboSearchFont.Items.Add(strHelp)
+            cboReplaceFont.Items.Add(strHelp)
+        Next intSty
+        modCommonControl.SetCbo(cboSearchFont, 0)
+        modCommonControl.SetCbo(cboReplaceFont, 0)
+        cboSearchFont.Refresh()
+        cboReplaceFont.Refresh()
+        OptionsSet(False)
+        cmdShow.Visible = Not gWinOpt.mblnEditShowImmediately
+        mCurEntry(1).Lang = mVF.Lang(1)
+        mCurEntry(2).Lang = mVF.Lang(2)
+        ' An empty vocabulary file gets a first entry, and it becomes the last edited one so it is
+        ' selected further down.
+        If mVF.mintNVoc = 0 Then
+            lngVocID = AddEntry(False, False)
+            mAct.mOpt.mintEditLastVocId = lngVocID
+        End If
+        ' Filtering is switched off when the last edited vocabulary is unknown or filtered out, so
+        ' that entry stays reachable in the grid.
+        If vblnMayDeactivateFilter And mAct.mOpt.mblnApplyFilter Then
+            fs = mAct.mFilterSorts.ItemOfVocID(mAct.mOpt.mintEditLastVocId, False)
+            If fs Is Nothing OrElse Not fs.Filter Then
+                mAct.mOpt.mblnApplyFilter = False
+            End If
+        End If
+        ' The grid must be refilled before CurVocID is set, since the setter searches the rows it
+        ' now holds.
+        RefreshDgvVoc()
+        RefreshDgvVocCols()
+        SetVsbNumMinMaxLarge()
+        If mAct.mOpt.mintEditLastVocId > 0 Then
+            CurVocID = mAct.mOpt.mintEditLastVocId
+            For intPart = 1 To 2
+                mVPView(intPart).ClearPrin()
+                mViewCache(intPart).ClearText()
+                picView(intPart).Invalidate()
+            Next intPart
+        End If
+        chkSearchLang_1.Text = mVF.Lang(1).Caption
+        chkSearchLang_2.Text = mVF.Lang(2).Caption
+        ' Style menu items are only ever added, never removed; existing ones are reused and
+        ' relabelled.
+        For intSty = 0 To mVF.Stys.mintStyAdd1 - 1
+            If intSty >= mintNMmuStyle Then
+                mintNMmuStyle = intSty + 1
+                ReDim Preserve mmuStyle(intSty)
+                mmuStyle(intSty) = New ToolStripMenuItem
+                mmuStyle(intSty).Name = "mmuStyle_" & modCommonVar.DataStr(intSty)
+                mmuSelStyle.DropDownItems.Add(mmuStyle(intSty))
+                AddHandler mmuStyle(intSty).Click, AddressOf mmuStyle_Click
+            End If
+            ' The ampersand makes the style's shortcut character the menu mnemonic.
+            strHelp = modCommonVar.Tx("&~1 = ~2", mVF.Stys.mSty(intSty).mstrShortcut, gUserInterface.Translate(mVF.Stys.mSty(intSty).mstrStyleName, clsUserInterface.menuTranslationType.clsSty_mstrStyleName))
+            mmuStyle(intSty).Text = strHelp
+            mmuStyle(intSty).Visible = True
+        Next intSty
+        ' Items beyond the current style count are hidden, e.g. after 5 styles and now 3, items 3
+        ' and 4 are hidden.
+        If mintNMmuStyle > mVF.Stys.mintStyAdd1 Then
+            For intSty = mVF.Stys.mintStyAdd1 To mintNMmuStyle - 1
+                mmuStyle(intSty).Visible = False
+            Next intSty
+        End If
+        picView_1.Cursor = Cursors.Default
+        picView_2.Cursor = Cursors.Default
+        strPath = gInstallInfo.AbsolutePath(genuVersion.V5, mVF.mMediaSources(1)(genuMT.Aud).FirstFolder(), True, mAct, gUser)
+        If strPath <> "" Then modCommonFile.AddDirSep(strPath)
+        ' The flag marks this direct handler call as not coming from a user tab change.
+        mblnChangingTabEdit = True
+        tabEdit_SelectedIndexChanged(tabEdit, New EventArgs)
+        mblnChangingTabEdit = False
+        modCommonControl.MousePointerDefault()
+    End Sub
+#End Region ' Propagierte Methoden
+#Region "Control Event Handlers"
+    Private Sub cboCatTable_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboCatTable_1.SelectedIndexChanged, cboCatTable_2.SelectedIndexChanged, cboCatTable_3.SelectedIndexChanged
+        If Not mblnInitializeDone Then Exit Sub
+        If mintChanging Then Exit Sub
+        CboCatTableEvaluate()
+    End Sub
+    Private Sub cboSpecialChar_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboSpecialChar.SelectedIndexChanged
+        If Not mblnInitializeDone Then Exit Sub
+        ' Entry 0 is the prompt; resetting to it at the end fires this handler again, and that
+        ' call returns here.
+        If cboSpecialChar.SelectedIndex = 0 Then Exit Sub
+        Dim start As Integer
+        Dim strHelp As String
+        Select Case cboSpecialChar.SelectedIndex
+            Case 1 : strHelp = "^a"
+            Case 2 : strHelp = "^t"
+            Case 3 : strHelp = "^?"
+            Case 4 : strHelp = "^#"
+            Case 5 : strHelp = "^$"
+            Case 6 : strHelp = "^_"
+            Case 7 : strHelp = "^^"
+            Case Else : strHelp = ""
+        End Select
+        If Not String.IsNullOrEmpty(strHelp) And txtLastSearchFocus IsNot Nothing Then
+            ' The caret position is taken before the replacement so it can be put right after the
+            ' inserted placeholder.
+            start = txtLastSearchFocus.SelectionStart
+            txtLastSearchFocus.SelectedText = strHelp
+            modCommonControl.SecureSetFocus(txtLastSearchFocus)
+            With txtLastSearchFocus
+                .SelectionStart = start + strHelp.Length
+                .SelectionLength = 0
+            End With
+        End If
+        ' Going back to entry 0 lets the same placeholder be picked twice in a row.
+        modCommonControl.SetCbo(cboSpecialChar, 0)
+    End Sub
+    Private Sub cboStyle_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboStyle.SelectedIndexChanged
+        Dim cur As clsCurEntry
+        ' The flag keeps code-driven selection changes from restyling the text.
+        If Not mblnInitializeDone Or mblnChangingCboStyle Then Exit Sub
+        cur = clsCurEntry.mFocEntry
+        ' Without a focused entry line there is nothing to style, so only an error sound is given.
+        If cur Is Nothing OrElse cur.Focus.CurLin Is Nothing Then
+            clsAudio.PlayErrorSound()
+            Exit Sub
+        End If
+        cur.SetStyleToSelection(cboStyle.SelectedIndex)
+        Select Case cur.Focus.Type
+            ' The panel's key handler is run again so the styled text is handled like a typed
+            ' change.
+            Case clsCurFocus.menuType.Wrd : mPanelWrd(cur.Part).RtfVokKeyPressOrUp(cur.FocusedRtf)
+            Case clsCurFocus.menuType.Phr : mPanelPhr(cur.Part).RtfVokKeyPressOrUp(cur.FocusedRtf)
+            Case clsCurFocus.menuType.Add : mPanelAdd(cur.Part).RtfAddKeyPressOrUp(cur.FocusedRtf)
+        End Select
+    End Sub
+    Private Sub cmdMed0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdMed0.Click
+        ' The focused part is clamped to 1..2 so an import always targets one of the two parts.
+        MediaImport(modCommonVar.MinMaxInt(clsCurEntry.mintFocPart, 1, 2))
+    End Sub
+    Friend Sub mmuCatEdit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mmuCatEdit.Click
+        Dim strText As String
+        FocusSetAway()
+        Dim Cats As New clsCats
+        Cats.Calc(mVF)
+        If Cats.Count = 0 Then
+            strText = Ty("Diese V+datei enthält noch keine Zusatzkategorien!§00706§")
+            strText &= vbNewLine & Ty("Bitte verwenden Sie zunächst das Menü 'Zusatzkategorien / Erstellen', um eine neue Zusatzkategorie für diese V+datei zu erstellen!§00707§")
+            modMain.MsgBoxWithProgramTitle(strText, MsgBoxStyle.OkOnly)
+            Exit Sub
+        End If
+        ' Cats only served the count check above.
+        Cats.Dispose()
+        mintCurVocID = -1
+        ' User data, running media and options are saved or stopped before the category dialog
+        ' takes over.
+        modMain.SaveUser(modMain.gUser)
+        clsMedia.StopAudio()
+        clsMedia.StopVideo()
+        OptionsGet()
+        mAct.SaveVFOpt(False, True)
+        ResetVirtualDgvs()
+        frmDBCat.CallShow(mAct)
+        ' After the dialog closes, this view is shown again and reloaded, as categories may have
+        ' changed.
+        gfrmFrame.ShowWithCmdGen(Me, genuForm.DBEdit)
+        ActivateForm(True)
+    End Sub
+    Friend Sub mmuChange_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mmuChange.Click
+        FocusSetAway()
+        OptionsGet()
+        With modForms.frmFilterModal(True)
+            ' On Cancel the view is left as it was and not reactivated.
+            If .CallShow(mAct, uctFilter.menuClient.VokFilterSort, True, clsChapDirs.menuPreSelect.FirstSelected, "") = DialogResult.Cancel Then Exit Sub
+        End With
+        ActivateForm(True)
+    End Sub
+    Friend Sub mmuEditCopy_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mmuEditCopy.Click
+        Select Case modCommonControl.NameWithoutIndex(ActiveControl.Name)
+            Case "rtfWrd_1", "rtfWrd_2", "rtfPhr_1", "rtfPhr_2", "rtfAdd_1", "rtfAdd_2"
+                ' Rich text boxes are copied as RTF so styles survive; plain text boxes are copied
+                ' as Unicode text.
+                Clipboard.SetText(CType(ActiveControl, RichTextBox).SelectedRtf, TextDataFormat.Rtf)
+            Case "txtWrdSep_1", "txtWrdSep_2", "txtPhrSep_1", "txtPhrSep_2", "txtAddSep_1", "txtAddSep_2", "txtMed_1", "txtMed_2", "txtSearch", "txtReplace"
+                Clipboard.SetText(CType(ActiveControl, TextBox).SelectedText, TextDataFormat.UnicodeText)
+        End Select
+    End Sub
+    Friend Sub mmuEditCut_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mmuEditCut.Click
+        Select Case modCommonControl.NameWithoutIndex(ActiveControl.Name)
+            Case "rtfWrd_1", "rtfWrd_2", "rtfPhr_1", "rtfPhr_2", "rtfAdd_1", "rtfAdd_2"
+                With CType(ActiveControl, RichTextBox)
+                    Clipboard.SetText(.SelectedRtf, TextDataFormat.Rtf)
+                    clsMonoProblem.RTF_SelectedRtf_set(CType(ActiveControl, RichTextBox), "")
+                End With
+                ' The follow-up runs after the selection is removed so it sees the changed text.
+                CutOrPastePerformed(CType(ActiveControl, RichTextBox))
+            Case "txtWrdSep_1", "txtWrdSep_2", "txtPhrSep_1", "txtPhrSep_2", "txtAddSep_1", "txtAddSep_2", "txtMed_1", "txtMed_2", "txtSearch", "txtReplace"
+                With CType(ActiveControl, TextBox)
+                    Clipboard.SetText(.SelectedText, TextDataFormat.UnicodeText)
+                    .SelectedText = ""
+                End With
+                CutOrPastePerformed(CType(ActiveControl, TextBox))
+        End Select
+    End Sub
+#End Region ' Control Event Handlers
+End Class

@@ -1,0 +1,81 @@
+Partial Class frmMediaEdit
+    Inherits System.Windows.Forms.Form
+
+#Region "Vom Windows Form-Designer generierter Code "
+
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Public WithEvents cmdCancel As System.Windows.Forms.Button
+    Public WithEvents cmdOK As System.Windows.Forms.Button
+    Friend WithEvents lvwKey As System.Windows.Forms.ListView
+    Friend WithEvents cboSort_1 As System.Windows.Forms.ComboBox
+    Public WithEvents lblSort As System.Windows.Forms.Label
+    Friend WithEvents cboFilterStatus As System.Windows.Forms.ComboBox
+    Public WithEvents lblFilterStatus As System.Windows.Forms.Label
+    Friend WithEvents cmdDelete As System.Windows.Forms.Button
+    Friend WithEvents cmdPlay As System.Windows.Forms.Button
+    Public WithEvents lblCurEntry As System.Windows.Forms.Label
+    Friend WithEvents txtKey As System.Windows.Forms.TextBox
+    Friend WithEvents chkBookmark As System.Windows.Forms.CheckBox
+    Friend WithEvents chkChecked As System.Windows.Forms.CheckBox
+    Friend WithEvents cboFilterBookmark As System.Windows.Forms.ComboBox
+    Public WithEvents lblSettings As System.Windows.Forms.Label
+    Friend WithEvents chkAutoPlay As System.Windows.Forms.CheckBox
+    Friend WithEvents chkAutoCheck As System.Windows.Forms.CheckBox
+    Friend WithEvents pnlEntry As System.Windows.Forms.Panel
+    Friend WithEvents lstMediaColls As System.Windows.Forms.CheckedListBox
+    Public WithEvents lblMediaColls As System.Windows.Forms.Label
+    Public WithEvents lblLvwTitle As System.Windows.Forms.Label
+    Public WithEvents cmdMediaCollNone As System.Windows.Forms.Button
+    Public WithEvents cmdMediaCollAll As System.Windows.Forms.Button
+    Friend WithEvents cboSort_3 As System.Windows.Forms.ComboBox
+    Friend WithEvents cboSort_2 As System.Windows.Forms.ComboBox
+    Public WithEvents lblSort_1 As System.Windows.Forms.Label
+    Public WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents pnlStats As System.Windows.Forms.Panel
+    Public WithEvents lblStatNoBookmarkCapt As System.Windows.Forms.Label
+    Public WithEvents lblStatBookmarkCapt As System.Windows.Forms.Label
+    Public WithEvents lblStatDeletedCapt As System.Windows.Forms.Label
+    Public WithEvents lblStatCheckedCapt As System.Windows.Forms.Label
+    Public WithEvents lblStatNewCapt As System.Windows.Forms.Label
+    Public WithEvents lblStatAllCapt As System.Windows.Forms.Label
+    Public WithEvents lblStatNoBookmark As System.Windows.Forms.Label
+    Public WithEvents lblStatBookmark As System.Windows.Forms.Label
+    Public WithEvents lblStatDeleted As System.Windows.Forms.Label
+    Public WithEvents lblStatChecked As System.Windows.Forms.Label
+    Public WithEvents lblStatNew As System.Windows.Forms.Label
+    Public WithEvents lblStatAll As System.Windows.Forms.Label
+    Public WithEvents lblStat As System.Windows.Forms.Label
+    Public WithEvents lblStatItemsChangedCapt As System.Windows.Forms.Label
+    Public WithEvents lblStatItemsChanged As System.Windows.Forms.Label
+    Friend WithEvents cmdSortAndFilterAgain As System.Windows.Forms.Button
+    Public WithEvents lblCurDate As System.Windows.Forms.Label
+    Public WithEvents lblCurMediaColl As System.Windows.Forms.Label
+    Public WithEvents lblCurDateCapt As System.Windows.Forms.Label
+    Public WithEvents lblCurMediaCollCapt As System.Windows.Forms.Label
+    Friend WithEvents picMTPic As System.Windows.Forms.PictureBox
+    Friend WithEvents chkFocusRename As System.Windows.Forms.CheckBox
+    Friend WithEvents txtSearch As System.Windows.Forms.TextBox
+    Public WithEvents lblSearch As System.Windows.Forms.Label
+    Friend WithEvents cmdListToClipboard As System.Windows.Forms.Button
+    Friend WithEvents cmdExtractFiles As System.Windows.Forms.Button
+    Friend WithEvents cboLang As System.Windows.Forms.ComboBox
+    Friend WithEvents cboMedType As System.Windows.Forms.ComboBox
+    Public WithEvents lblMedType As System.Windows.Forms.Label
+    Friend WithEvents rtfMTTxt As System.Windows.Forms.RichTextBox
+    Public WithEvents picMTVid As System.Windows.Forms.PictureBox
+    Friend WithEvents txtMTPho As System.Windows.Forms.TextBox
+    Public WithEvents lblFormat As System.Windows.Forms.Label
+    Public WithEvents lblFormatCapt As System.Windows.Forms.Label
+    Public WithEvents lblNoMedCollsFound As System.Windows.Forms.Label
+    Friend WithEvents pnlSelection As System.Windows.Forms.Panel
+    Friend WithEvents cmdSelectionSetTested As System.Windows.Forms.Button
+    Public WithEvents lblSelectionBook As System.Windows.Forms.Label
+    Friend WithEvents cmdSelectionSetNew As System.Windows.Forms.Button
+    Public WithEvents lblSelectionTitle As System.Windows.Forms.Label
+    Friend WithEvents cmdSelectionReplace As System.Windows.Forms.Button
+    Friend WithEvents txtSelectionReplace As System.Windows.Forms.TextBox
+    Public WithEvents lblSelectionReplace As System.Windows.Forms.Label
+    Friend WithEvents txtSelectionFind As System.Windows.Forms.TextBox
+    Public WithEvents lblSelectionFind As System.Windows.Forms.Label
+#End Region
+End Class

@@ -1,0 +1,680 @@
+Partial Class frmOptions
+    Inherits System.Windows.Forms.Form
+
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponentPart4()
+        Me.lblMisc3.Size = New System.Drawing.Size(178, 16)
+        Me.lblMisc3.TabIndex = 19
+        Me.lblMisc3.Text = "Schaltflächenblock§02518§"
+        Me.lblInput.AutoSize = True
+        Me.lblInput.BackColor = System.Drawing.SystemColors.Highlight
+        Me.lblInput.Cursor = System.Windows.Forms.Cursors.Default
+        Me.lblInput.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblInput.ForeColor = System.Drawing.SystemColors.HighlightText
+        Me.lblInput.Location = New System.Drawing.Point(16, 16)
+        Me.lblInput.Name = "lblInput"
+        Me.lblInput.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.lblInput.Size = New System.Drawing.Size(167, 16)
+        Me.lblInput.TabIndex = 0
+        Me.lblInput.Text = "Lösung eintippen§02519§"
+        Me.lblInfoShEnter.BackColor = System.Drawing.SystemColors.Highlight
+        Me.lblInfoShEnter.Cursor = System.Windows.Forms.Cursors.Default
+        Me.lblInfoShEnter.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblInfoShEnter.ForeColor = System.Drawing.SystemColors.HighlightText
+        Me.lblInfoShEnter.Location = New System.Drawing.Point(16, 304)
+        Me.lblInfoShEnter.Name = "lblInfoShEnter"
+        Me.lblInfoShEnter.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.lblInfoShEnter.Size = New System.Drawing.Size(312, 40)
+        Me.lblInfoShEnter.TabIndex = 16
+        Me.lblInfoShEnter.Text = "Tipp: Mit der Tastenkombination Shift + Enter erhalten Sie eine vorläufige Bewert" & _
+            "ung§02520§"
+        Me.lblRateStyle.AutoSize = True
+        Me.lblRateStyle.BackColor = System.Drawing.SystemColors.Highlight
+        Me.lblRateStyle.Cursor = System.Windows.Forms.Cursors.Default
+        Me.lblRateStyle.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblRateStyle.ForeColor = System.Drawing.SystemColors.HighlightText
+        Me.lblRateStyle.Location = New System.Drawing.Point(16, 168)
+        Me.lblRateStyle.Name = "lblRateStyle"
+        Me.lblRateStyle.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.lblRateStyle.Size = New System.Drawing.Size(137, 14)
+        Me.lblRateStyle.TabIndex = 7
+        Me.lblRateStyle.Text = "&Wertung anzeigen§02521§"
+        Me.tpgOpt_3.BackColor = System.Drawing.SystemColors.Highlight
+        Me.tpgOpt_3.Controls.Add(Me.lblAlwaysDecodeMP3)
+        Me.tpgOpt_3.Controls.Add(Me.chkUseDirectXForWav)
+        Me.tpgOpt_3.Controls.Add(Me.chkViewPlayAll)
+        Me.tpgOpt_3.Controls.Add(Me.chkPlayMx2Too)
+        Me.tpgOpt_3.Controls.Add(Me.cboAudioPlayMode_12)
+        Me.tpgOpt_3.Controls.Add(Me.lblAudioPlayMode_12)
+        Me.tpgOpt_3.Controls.Add(Me.chkSuperDelayWhilePlaying)
+        Me.tpgOpt_3.Controls.Add(Me.txtPlayAudioDelayBetween)
+        Me.tpgOpt_3.Controls.Add(Me.lblPlayAudioDelayBetween)
+        Me.tpgOpt_3.Controls.Add(Me.lblPlayAudioDelayBetweenCapt)
+        Me.tpgOpt_3.Controls.Add(Me.lblPlayAudioDelayClick)
+        Me.tpgOpt_3.Controls.Add(Me.lblPlayAudioDelay)
+        Me.tpgOpt_3.Controls.Add(Me.txtPlayAudioDelayClick)
+        Me.tpgOpt_3.Controls.Add(Me.txtPlayAudioDelay)
+        Me.tpgOpt_3.Controls.Add(Me.cboPlayMode_3)
+        Me.tpgOpt_3.Controls.Add(Me.cboPlayMode_2)
+        Me.tpgOpt_3.Controls.Add(Me.cboPlayMode_1)
+        Me.tpgOpt_3.Controls.Add(Me.cboAudioPlayMode_0)
+        Me.tpgOpt_3.Controls.Add(Me.cboAudioPlayMode_1)
+        Me.tpgOpt_3.Controls.Add(Me.cboAudioPlayMode_2)
+        Me.tpgOpt_3.Controls.Add(Me.cboAudioPlayMode_3)
+        Me.tpgOpt_3.Controls.Add(Me.cboAudioPlayMode_4)
+        Me.tpgOpt_3.Controls.Add(Me.cboAudioPlayMode_5)
+        Me.tpgOpt_3.Controls.Add(Me.cboAudioPlayMode_6)
+        Me.tpgOpt_3.Controls.Add(Me.cboAudioPlayMode_7)
+        Me.tpgOpt_3.Controls.Add(Me.cboAudioPlayMode_9)
+        Me.tpgOpt_3.Controls.Add(Me.cboAudioPlayMode_10)
+        Me.tpgOpt_3.Controls.Add(Me.cboAudioPlayMode_11)
+        Me.tpgOpt_3.Controls.Add(Me.cboAudioPlayMode_8)
+        Me.tpgOpt_3.Controls.Add(Me.chkAlwaysDecodeMP3)
+        Me.tpgOpt_3.Controls.Add(Me.lblDecodeMP3)
+        Me.tpgOpt_3.Controls.Add(Me.txtSuppressAudioLang)
+        Me.tpgOpt_3.Controls.Add(Me.lblSuppressAudioLang)
+        Me.tpgOpt_3.Controls.Add(Me.lblPlayAudioDelayClickCapt)
+        Me.tpgOpt_3.Controls.Add(Me.lblPlayModeRTF)
+        Me.tpgOpt_3.Controls.Add(Me.lblPlayModeVideo)
+        Me.tpgOpt_3.Controls.Add(Me.lblPlayModePic)
+        Me.tpgOpt_3.Controls.Add(Me.lblMedia)
+        Me.tpgOpt_3.Controls.Add(Me.lblAudioPlayMode_0)
+        Me.tpgOpt_3.Controls.Add(Me.lblMedia2)
+        Me.tpgOpt_3.Controls.Add(Me.lblPlayAudioDelayCapt)
+        Me.tpgOpt_3.Controls.Add(Me.lblAudioPlayMode_1)
+        Me.tpgOpt_3.Controls.Add(Me.lblAudioPlayMode_2)
+        Me.tpgOpt_3.Controls.Add(Me.lblAudioPlayMode_3)
+        Me.tpgOpt_3.Controls.Add(Me.lblAudioPlayMode_4)
+        Me.tpgOpt_3.Controls.Add(Me.lblAudioPlayMode_5)
+        Me.tpgOpt_3.Controls.Add(Me.lblAudioPlayMode_6)
+        Me.tpgOpt_3.Controls.Add(Me.lblAudioPlayMode_7)
+        Me.tpgOpt_3.Controls.Add(Me.lblAudioPlayMode_9)
+        Me.tpgOpt_3.Controls.Add(Me.lblAudioPlayMode_10)
+        Me.tpgOpt_3.Controls.Add(Me.lblAudioPlayMode_11)
+        Me.tpgOpt_3.Controls.Add(Me.lblDelay)
+        Me.tpgOpt_3.Controls.Add(Me.lblAudioPlayMode_8)
+        Me.tpgOpt_3.Controls.Add(Me.lblFrmMedShowSize)
+        Me.tpgOpt_3.Controls.Add(Me.chkPlayPicStretch)
+        Me.tpgOpt_3.Controls.Add(Me.chkFrmMedShowMove)
+        Me.tpgOpt_3.Controls.Add(Me.txtFrmMedShowSize)
+        Me.tpgOpt_3.Controls.Add(Me.cboFrmMedShowPos)
+        Me.tpgOpt_3.ForeColor = System.Drawing.SystemColors.HighlightText
+        Me.tpgOpt_3.Location = New System.Drawing.Point(4, 22)
+        Me.tpgOpt_3.Name = "tpgOpt_3"
+        Me.tpgOpt_3.Size = New System.Drawing.Size(696, 470)
+        Me.tpgOpt_3.TabIndex = 3
+        Me.tpgOpt_3.Text = "Media§02522§"
+        Me.tpgOpt_3.UseVisualStyleBackColor = True
+        Me.lblAlwaysDecodeMP3.BackColor = System.Drawing.SystemColors.Highlight
+        Me.lblAlwaysDecodeMP3.Cursor = System.Windows.Forms.Cursors.Default
+        Me.lblAlwaysDecodeMP3.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblAlwaysDecodeMP3.ForeColor = System.Drawing.SystemColors.HighlightText
+        Me.lblAlwaysDecodeMP3.Location = New System.Drawing.Point(376, 403)
+        Me.lblAlwaysDecodeMP3.Name = "lblAlwaysDecodeMP3"
+        Me.lblAlwaysDecodeMP3.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.lblAlwaysDecodeMP3.Size = New System.Drawing.Size(312, 65)
+        Me.lblAlwaysDecodeMP3.TabIndex = 56
+        Me.lblAlwaysDecodeMP3.Text = "#"
+        Me.chkUseDirectXForWav.AutoSize = True
+        Me.chkUseDirectXForWav.BackColor = System.Drawing.SystemColors.Highlight
+        Me.chkUseDirectXForWav.Cursor = System.Windows.Forms.Cursors.Default
+        Me.chkUseDirectXForWav.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.chkUseDirectXForWav.ForeColor = System.Drawing.SystemColors.HighlightText
+        Me.chkUseDirectXForWav.Location = New System.Drawing.Point(376, 380)
+        Me.chkUseDirectXForWav.Name = "chkUseDirectXForWav"
+        Me.chkUseDirectXForWav.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.chkUseDirectXForWav.Size = New System.Drawing.Size(259, 18)
+        Me.chkUseDirectXForWav.TabIndex = 55
+        Me.chkUseDirectXForWav.Text = "Alle Audio-Dateien mit DirectX abspielen§09854§"
+        Me.chkUseDirectXForWav.UseVisualStyleBackColor = False
+        Me.chkViewPlayAll.AutoSize = True
+        Me.chkViewPlayAll.BackColor = System.Drawing.SystemColors.Highlight
+        Me.chkViewPlayAll.Cursor = System.Windows.Forms.Cursors.Default
+        Me.chkViewPlayAll.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.chkViewPlayAll.ForeColor = System.Drawing.SystemColors.HighlightText
+        Me.chkViewPlayAll.Location = New System.Drawing.Point(16, 408)
+        Me.chkViewPlayAll.Name = "chkViewPlayAll"
+        Me.chkViewPlayAll.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.chkViewPlayAll.Size = New System.Drawing.Size(382, 18)
+        Me.chkViewPlayAll.TabIndex = 29
+        Me.chkViewPlayAll.Text = "Ansehen: Alles vorsprechen, wenn beide Seiten aufgedeckt sind§09646§"
+        Me.chkViewPlayAll.UseVisualStyleBackColor = False
+        Me.chkPlayMx2Too.AutoSize = True
+        Me.chkPlayMx2Too.BackColor = System.Drawing.SystemColors.Highlight
+        Me.chkPlayMx2Too.Cursor = System.Windows.Forms.Cursors.Default
+        Me.chkPlayMx2Too.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.chkPlayMx2Too.ForeColor = System.Drawing.SystemColors.HighlightText
+        Me.chkPlayMx2Too.Location = New System.Drawing.Point(16, 448)
+        Me.chkPlayMx2Too.Name = "chkPlayMx2Too"
+        Me.chkPlayMx2Too.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.chkPlayMx2Too.Size = New System.Drawing.Size(383, 18)
+        Me.chkPlayMx2Too.TabIndex = 31
+        Me.chkPlayMx2Too.Text = "Sätze auch vorsprechen, wenn V+n{{keywords}} Lerninhalt sind§09489§"
+        Me.chkPlayMx2Too.UseVisualStyleBackColor = False
+        Me.cboAudioPlayMode_12.BackColor = System.Drawing.SystemColors.Window
+        Me.cboAudioPlayMode_12.Cursor = System.Windows.Forms.Cursors.Default
+        Me.cboAudioPlayMode_12.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cboAudioPlayMode_12.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.cboAudioPlayMode_12.ForeColor = System.Drawing.SystemColors.WindowText
+        Me.cboAudioPlayMode_12.FormattingEnabled = True
+        Me.cboAudioPlayMode_12.Location = New System.Drawing.Point(168, 216)
+        Me.cboAudioPlayMode_12.Name = "cboAudioPlayMode_12"
+        Me.cboAudioPlayMode_12.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.cboAudioPlayMode_12.Size = New System.Drawing.Size(184, 22)
+        Me.cboAudioPlayMode_12.TabIndex = 16
+        Me.lblAudioPlayMode_12.AutoSize = True
+        Me.lblAudioPlayMode_12.BackColor = System.Drawing.SystemColors.Highlight
+        Me.lblAudioPlayMode_12.Cursor = System.Windows.Forms.Cursors.Default
+        Me.lblAudioPlayMode_12.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblAudioPlayMode_12.ForeColor = System.Drawing.SystemColors.HighlightText
+        Me.lblAudioPlayMode_12.Location = New System.Drawing.Point(16, 220)
+        Me.lblAudioPlayMode_12.Name = "lblAudioPlayMode_12"
+        Me.lblAudioPlayMode_12.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.lblAudioPlayMode_12.Size = New System.Drawing.Size(141, 14)
+        Me.lblAudioPlayMode_12.TabIndex = 15
+        Me.lblAudioPlayMode_12.Text = "Hören && Sprechen:§09101§"
+        Me.chkSuperDelayWhilePlaying.AutoSize = True
+        Me.chkSuperDelayWhilePlaying.BackColor = System.Drawing.SystemColors.Highlight
+        Me.chkSuperDelayWhilePlaying.Cursor = System.Windows.Forms.Cursors.Default
+        Me.chkSuperDelayWhilePlaying.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.chkSuperDelayWhilePlaying.ForeColor = System.Drawing.SystemColors.HighlightText
+        Me.chkSuperDelayWhilePlaying.Location = New System.Drawing.Point(16, 428)
+        Me.chkSuperDelayWhilePlaying.Name = "chkSuperDelayWhilePlaying"
+        Me.chkSuperDelayWhilePlaying.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.chkSuperDelayWhilePlaying.Size = New System.Drawing.Size(327, 18)
+        Me.chkSuperDelayWhilePlaying.TabIndex = 30
+        Me.chkSuperDelayWhilePlaying.Text = "Superlearning: Audio-Dateien immer zuende abspielen§08828§"
+        Me.chkSuperDelayWhilePlaying.UseVisualStyleBackColor = False
+        Me.txtPlayAudioDelayBetween.AcceptsReturn = True
+        Me.txtPlayAudioDelayBetween.BackColor = System.Drawing.SystemColors.Window
+        Me.txtPlayAudioDelayBetween.Cursor = System.Windows.Forms.Cursors.IBeam
+        Me.txtPlayAudioDelayBetween.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtPlayAudioDelayBetween.ForeColor = System.Drawing.SystemColors.WindowText
+        Me.txtPlayAudioDelayBetween.Location = New System.Drawing.Point(600, 285)
+        Me.txtPlayAudioDelayBetween.MaxLength = 0
+        Me.txtPlayAudioDelayBetween.Name = "txtPlayAudioDelayBetween"
+        Me.txtPlayAudioDelayBetween.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.txtPlayAudioDelayBetween.Size = New System.Drawing.Size(33, 20)
+        Me.txtPlayAudioDelayBetween.TabIndex = 51
+        Me.lblPlayAudioDelayBetween.AutoSize = True
+        Me.lblPlayAudioDelayBetween.BackColor = System.Drawing.SystemColors.Highlight
+        Me.lblPlayAudioDelayBetween.Cursor = System.Windows.Forms.Cursors.Default
+        Me.lblPlayAudioDelayBetween.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblPlayAudioDelayBetween.ForeColor = System.Drawing.SystemColors.HighlightText
+        Me.lblPlayAudioDelayBetween.Location = New System.Drawing.Point(635, 288)
+        Me.lblPlayAudioDelayBetween.Name = "lblPlayAudioDelayBetween"
+        Me.lblPlayAudioDelayBetween.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.lblPlayAudioDelayBetween.Size = New System.Drawing.Size(17, 14)
+        Me.lblPlayAudioDelayBetween.TabIndex = 52
+        Me.lblPlayAudioDelayBetween.Text = "%"
+        Me.lblPlayAudioDelayBetween.TextAlign = System.Drawing.ContentAlignment.TopCenter
+        Me.lblPlayAudioDelayBetweenCapt.AutoSize = True
+        Me.lblPlayAudioDelayBetweenCapt.BackColor = System.Drawing.SystemColors.Highlight
+        Me.lblPlayAudioDelayBetweenCapt.Cursor = System.Windows.Forms.Cursors.Default
+        Me.lblPlayAudioDelayBetweenCapt.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblPlayAudioDelayBetweenCapt.ForeColor = System.Drawing.SystemColors.HighlightText
+        Me.lblPlayAudioDelayBetweenCapt.Location = New System.Drawing.Point(376, 288)
+        Me.lblPlayAudioDelayBetweenCapt.Name = "lblPlayAudioDelayBetweenCapt"
+        Me.lblPlayAudioDelayBetweenCapt.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.lblPlayAudioDelayBetweenCapt.Size = New System.Drawing.Size(249, 14)
+        Me.lblPlayAudioDelayBetweenCapt.TabIndex = 50
+        Me.lblPlayAudioDelayBetweenCapt.Text = "Zwischen aufeinanderfolgenden Dateien:§02523§"
+        Me.lblPlayAudioDelayClick.AutoSize = True
+        Me.lblPlayAudioDelayClick.BackColor = System.Drawing.SystemColors.Highlight
+        Me.lblPlayAudioDelayClick.Cursor = System.Windows.Forms.Cursors.Default
+        Me.lblPlayAudioDelayClick.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblPlayAudioDelayClick.ForeColor = System.Drawing.SystemColors.HighlightText
+        Me.lblPlayAudioDelayClick.Location = New System.Drawing.Point(635, 264)
+        Me.lblPlayAudioDelayClick.Name = "lblPlayAudioDelayClick"
+        Me.lblPlayAudioDelayClick.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.lblPlayAudioDelayClick.Size = New System.Drawing.Size(70, 14)
+        Me.lblPlayAudioDelayClick.TabIndex = 49
+        Me.lblPlayAudioDelayClick.Text = "Sek.§02524§"
+        Me.lblPlayAudioDelayClick.TextAlign = System.Drawing.ContentAlignment.TopCenter
+        Me.lblPlayAudioDelay.AutoSize = True
+        Me.lblPlayAudioDelay.BackColor = System.Drawing.SystemColors.Highlight
+        Me.lblPlayAudioDelay.Cursor = System.Windows.Forms.Cursors.Default
+        Me.lblPlayAudioDelay.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblPlayAudioDelay.ForeColor = System.Drawing.SystemColors.HighlightText
+        Me.lblPlayAudioDelay.Location = New System.Drawing.Point(635, 240)
+        Me.lblPlayAudioDelay.Name = "lblPlayAudioDelay"
+        Me.lblPlayAudioDelay.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.lblPlayAudioDelay.Size = New System.Drawing.Size(70, 14)
+        Me.lblPlayAudioDelay.TabIndex = 46
+        Me.lblPlayAudioDelay.Text = "Sek.§02525§"
+        Me.lblPlayAudioDelay.TextAlign = System.Drawing.ContentAlignment.TopCenter
+        Me.txtPlayAudioDelayClick.AcceptsReturn = True
+        Me.txtPlayAudioDelayClick.BackColor = System.Drawing.SystemColors.Window
+        Me.txtPlayAudioDelayClick.Cursor = System.Windows.Forms.Cursors.IBeam
+        Me.txtPlayAudioDelayClick.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtPlayAudioDelayClick.ForeColor = System.Drawing.SystemColors.WindowText
+        Me.txtPlayAudioDelayClick.Location = New System.Drawing.Point(600, 261)
+        Me.txtPlayAudioDelayClick.MaxLength = 0
+        Me.txtPlayAudioDelayClick.Name = "txtPlayAudioDelayClick"
+        Me.txtPlayAudioDelayClick.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.txtPlayAudioDelayClick.Size = New System.Drawing.Size(33, 20)
+        Me.txtPlayAudioDelayClick.TabIndex = 48
+        Me.txtPlayAudioDelay.AcceptsReturn = True
+        Me.txtPlayAudioDelay.BackColor = System.Drawing.SystemColors.Window
+        Me.txtPlayAudioDelay.Cursor = System.Windows.Forms.Cursors.IBeam
+        Me.txtPlayAudioDelay.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtPlayAudioDelay.ForeColor = System.Drawing.SystemColors.WindowText
+        Me.txtPlayAudioDelay.Location = New System.Drawing.Point(600, 237)
+        Me.txtPlayAudioDelay.MaxLength = 0
+        Me.txtPlayAudioDelay.Name = "txtPlayAudioDelay"
+        Me.txtPlayAudioDelay.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.txtPlayAudioDelay.Size = New System.Drawing.Size(33, 20)
+        Me.txtPlayAudioDelay.TabIndex = 45
+        Me.cboPlayMode_3.BackColor = System.Drawing.SystemColors.Window
+        Me.cboPlayMode_3.Cursor = System.Windows.Forms.Cursors.Default
+        Me.cboPlayMode_3.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cboPlayMode_3.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.cboPlayMode_3.ForeColor = System.Drawing.SystemColors.WindowText
+        Me.cboPlayMode_3.FormattingEnabled = True
+        Me.cboPlayMode_3.Location = New System.Drawing.Point(448, 96)
+        Me.cboPlayMode_3.Name = "cboPlayMode_3"
+        Me.cboPlayMode_3.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.cboPlayMode_3.Size = New System.Drawing.Size(200, 22)
+        Me.cboPlayMode_3.TabIndex = 37
+        Me.cboPlayMode_2.BackColor = System.Drawing.SystemColors.Window
+        Me.cboPlayMode_2.Cursor = System.Windows.Forms.Cursors.Default
+        Me.cboPlayMode_2.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cboPlayMode_2.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.cboPlayMode_2.ForeColor = System.Drawing.SystemColors.WindowText
+        Me.cboPlayMode_2.FormattingEnabled = True
+        Me.cboPlayMode_2.Location = New System.Drawing.Point(448, 72)
+        Me.cboPlayMode_2.Name = "cboPlayMode_2"
+        Me.cboPlayMode_2.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.cboPlayMode_2.Size = New System.Drawing.Size(200, 22)
+        Me.cboPlayMode_2.TabIndex = 35
+        Me.cboPlayMode_1.BackColor = System.Drawing.SystemColors.Window
+        Me.cboPlayMode_1.Cursor = System.Windows.Forms.Cursors.Default
+        Me.cboPlayMode_1.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cboPlayMode_1.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.cboPlayMode_1.ForeColor = System.Drawing.SystemColors.WindowText
+        Me.cboPlayMode_1.FormattingEnabled = True
+        Me.cboPlayMode_1.Location = New System.Drawing.Point(448, 48)
+        Me.cboPlayMode_1.Name = "cboPlayMode_1"
+        Me.cboPlayMode_1.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.cboPlayMode_1.Size = New System.Drawing.Size(200, 22)
+        Me.cboPlayMode_1.TabIndex = 33
+        Me.cboAudioPlayMode_0.BackColor = System.Drawing.SystemColors.Window
+        Me.cboAudioPlayMode_0.Cursor = System.Windows.Forms.Cursors.Default
+        Me.cboAudioPlayMode_0.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cboAudioPlayMode_0.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.cboAudioPlayMode_0.ForeColor = System.Drawing.SystemColors.WindowText
+        Me.cboAudioPlayMode_0.FormattingEnabled = True
+        Me.cboAudioPlayMode_0.Location = New System.Drawing.Point(168, 48)
+        Me.cboAudioPlayMode_0.Name = "cboAudioPlayMode_0"
+        Me.cboAudioPlayMode_0.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.cboAudioPlayMode_0.Size = New System.Drawing.Size(184, 22)
+        Me.cboAudioPlayMode_0.TabIndex = 2
+        Me.cboAudioPlayMode_1.BackColor = System.Drawing.SystemColors.Window
+        Me.cboAudioPlayMode_1.Cursor = System.Windows.Forms.Cursors.Default
+        Me.cboAudioPlayMode_1.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cboAudioPlayMode_1.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.cboAudioPlayMode_1.ForeColor = System.Drawing.SystemColors.WindowText
+        Me.cboAudioPlayMode_1.FormattingEnabled = True
+        Me.cboAudioPlayMode_1.Location = New System.Drawing.Point(168, 72)
+        Me.cboAudioPlayMode_1.Name = "cboAudioPlayMode_1"
+        Me.cboAudioPlayMode_1.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.cboAudioPlayMode_1.Size = New System.Drawing.Size(184, 22)
+        Me.cboAudioPlayMode_1.TabIndex = 4
+        Me.cboAudioPlayMode_2.BackColor = System.Drawing.SystemColors.Window
+        Me.cboAudioPlayMode_2.Cursor = System.Windows.Forms.Cursors.Default
+        Me.cboAudioPlayMode_2.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cboAudioPlayMode_2.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.cboAudioPlayMode_2.ForeColor = System.Drawing.SystemColors.WindowText
+        Me.cboAudioPlayMode_2.FormattingEnabled = True
+        Me.cboAudioPlayMode_2.Location = New System.Drawing.Point(168, 96)
+        Me.cboAudioPlayMode_2.Name = "cboAudioPlayMode_2"
+        Me.cboAudioPlayMode_2.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.cboAudioPlayMode_2.Size = New System.Drawing.Size(184, 22)
+        Me.cboAudioPlayMode_2.TabIndex = 6
+        Me.cboAudioPlayMode_3.BackColor = System.Drawing.SystemColors.Window
+        Me.cboAudioPlayMode_3.Cursor = System.Windows.Forms.Cursors.Default
+        Me.cboAudioPlayMode_3.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cboAudioPlayMode_3.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.cboAudioPlayMode_3.ForeColor = System.Drawing.SystemColors.WindowText
+        Me.cboAudioPlayMode_3.FormattingEnabled = True
+        Me.cboAudioPlayMode_3.Location = New System.Drawing.Point(168, 120)
+        Me.cboAudioPlayMode_3.Name = "cboAudioPlayMode_3"
+        Me.cboAudioPlayMode_3.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.cboAudioPlayMode_3.Size = New System.Drawing.Size(184, 22)
+        Me.cboAudioPlayMode_3.TabIndex = 8
+        Me.cboAudioPlayMode_4.BackColor = System.Drawing.SystemColors.Window
+        Me.cboAudioPlayMode_4.Cursor = System.Windows.Forms.Cursors.Default
+        Me.cboAudioPlayMode_4.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cboAudioPlayMode_4.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.cboAudioPlayMode_4.ForeColor = System.Drawing.SystemColors.WindowText
+        Me.cboAudioPlayMode_4.FormattingEnabled = True
+        Me.cboAudioPlayMode_4.Location = New System.Drawing.Point(168, 144)
+        Me.cboAudioPlayMode_4.Name = "cboAudioPlayMode_4"
+        Me.cboAudioPlayMode_4.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.cboAudioPlayMode_4.Size = New System.Drawing.Size(184, 22)
+        Me.cboAudioPlayMode_4.TabIndex = 10
+        Me.cboAudioPlayMode_5.BackColor = System.Drawing.SystemColors.Window
+        Me.cboAudioPlayMode_5.Cursor = System.Windows.Forms.Cursors.Default
+        Me.cboAudioPlayMode_5.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cboAudioPlayMode_5.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.cboAudioPlayMode_5.ForeColor = System.Drawing.SystemColors.WindowText
+        Me.cboAudioPlayMode_5.FormattingEnabled = True
+        Me.cboAudioPlayMode_5.Location = New System.Drawing.Point(168, 168)
+        Me.cboAudioPlayMode_5.Name = "cboAudioPlayMode_5"
+        Me.cboAudioPlayMode_5.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.cboAudioPlayMode_5.Size = New System.Drawing.Size(184, 22)
+        Me.cboAudioPlayMode_5.TabIndex = 12
+        Me.cboAudioPlayMode_6.BackColor = System.Drawing.SystemColors.Window
+        Me.cboAudioPlayMode_6.Cursor = System.Windows.Forms.Cursors.Default
+        Me.cboAudioPlayMode_6.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cboAudioPlayMode_6.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.cboAudioPlayMode_6.ForeColor = System.Drawing.SystemColors.WindowText
+        Me.cboAudioPlayMode_6.FormattingEnabled = True
+        Me.cboAudioPlayMode_6.Location = New System.Drawing.Point(168, 192)
+        Me.cboAudioPlayMode_6.Name = "cboAudioPlayMode_6"
+        Me.cboAudioPlayMode_6.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.cboAudioPlayMode_6.Size = New System.Drawing.Size(184, 22)
+        Me.cboAudioPlayMode_6.TabIndex = 14
+        Me.cboAudioPlayMode_7.BackColor = System.Drawing.SystemColors.Window
+        Me.cboAudioPlayMode_7.Cursor = System.Windows.Forms.Cursors.Default
+        Me.cboAudioPlayMode_7.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cboAudioPlayMode_7.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.cboAudioPlayMode_7.ForeColor = System.Drawing.SystemColors.WindowText
+        Me.cboAudioPlayMode_7.FormattingEnabled = True
+        Me.cboAudioPlayMode_7.Location = New System.Drawing.Point(168, 240)
+        Me.cboAudioPlayMode_7.Name = "cboAudioPlayMode_7"
+        Me.cboAudioPlayMode_7.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.cboAudioPlayMode_7.Size = New System.Drawing.Size(184, 22)
+        Me.cboAudioPlayMode_7.TabIndex = 18
+        Me.cboAudioPlayMode_9.BackColor = System.Drawing.SystemColors.Window
+        Me.cboAudioPlayMode_9.Cursor = System.Windows.Forms.Cursors.Default
+        Me.cboAudioPlayMode_9.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cboAudioPlayMode_9.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.cboAudioPlayMode_9.ForeColor = System.Drawing.SystemColors.WindowText
+        Me.cboAudioPlayMode_9.FormattingEnabled = True
+        Me.cboAudioPlayMode_9.Location = New System.Drawing.Point(168, 288)
+        Me.cboAudioPlayMode_9.Name = "cboAudioPlayMode_9"
+        Me.cboAudioPlayMode_9.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.cboAudioPlayMode_9.Size = New System.Drawing.Size(184, 22)
+        Me.cboAudioPlayMode_9.TabIndex = 22
+        Me.cboAudioPlayMode_10.BackColor = System.Drawing.SystemColors.Window
+        Me.cboAudioPlayMode_10.Cursor = System.Windows.Forms.Cursors.Default
+        Me.cboAudioPlayMode_10.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cboAudioPlayMode_10.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.cboAudioPlayMode_10.ForeColor = System.Drawing.SystemColors.WindowText
+        Me.cboAudioPlayMode_10.FormattingEnabled = True
+        Me.cboAudioPlayMode_10.Location = New System.Drawing.Point(168, 312)
+        Me.cboAudioPlayMode_10.Name = "cboAudioPlayMode_10"
+        Me.cboAudioPlayMode_10.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.cboAudioPlayMode_10.Size = New System.Drawing.Size(184, 22)
+        Me.cboAudioPlayMode_10.TabIndex = 24
+        Me.cboAudioPlayMode_11.BackColor = System.Drawing.SystemColors.Window
+        Me.cboAudioPlayMode_11.Cursor = System.Windows.Forms.Cursors.Default
+        Me.cboAudioPlayMode_11.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cboAudioPlayMode_11.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.cboAudioPlayMode_11.ForeColor = System.Drawing.SystemColors.WindowText
+        Me.cboAudioPlayMode_11.FormattingEnabled = True
+        Me.cboAudioPlayMode_11.Location = New System.Drawing.Point(168, 336)
+        Me.cboAudioPlayMode_11.Name = "cboAudioPlayMode_11"
+        Me.cboAudioPlayMode_11.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.cboAudioPlayMode_11.Size = New System.Drawing.Size(184, 22)
+        Me.cboAudioPlayMode_11.TabIndex = 26
+        Me.cboAudioPlayMode_8.BackColor = System.Drawing.SystemColors.Window
+        Me.cboAudioPlayMode_8.Cursor = System.Windows.Forms.Cursors.Default
+        Me.cboAudioPlayMode_8.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cboAudioPlayMode_8.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.cboAudioPlayMode_8.ForeColor = System.Drawing.SystemColors.WindowText
+        Me.cboAudioPlayMode_8.FormattingEnabled = True
+        Me.cboAudioPlayMode_8.Location = New System.Drawing.Point(168, 264)
+        Me.cboAudioPlayMode_8.Name = "cboAudioPlayMode_8"
+        Me.cboAudioPlayMode_8.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.cboAudioPlayMode_8.Size = New System.Drawing.Size(184, 22)
+        Me.cboAudioPlayMode_8.TabIndex = 20
+        Me.chkAlwaysDecodeMP3.AutoSize = True
+        Me.chkAlwaysDecodeMP3.BackColor = System.Drawing.SystemColors.Highlight
+        Me.chkAlwaysDecodeMP3.Cursor = System.Windows.Forms.Cursors.Default
+        Me.chkAlwaysDecodeMP3.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.chkAlwaysDecodeMP3.ForeColor = System.Drawing.SystemColors.HighlightText
+        Me.chkAlwaysDecodeMP3.Location = New System.Drawing.Point(376, 360)
+        Me.chkAlwaysDecodeMP3.Name = "chkAlwaysDecodeMP3"
+        Me.chkAlwaysDecodeMP3.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.chkAlwaysDecodeMP3.Size = New System.Drawing.Size(277, 18)
+        Me.chkAlwaysDecodeMP3.TabIndex = 54
+        Me.chkAlwaysDecodeMP3.Text = "MP3-Dateien vor dem Abspielen decodieren§02526§"
+        Me.chkAlwaysDecodeMP3.UseVisualStyleBackColor = False
+        Me.lblDecodeMP3.AutoSize = True
+        Me.lblDecodeMP3.BackColor = System.Drawing.SystemColors.Highlight
+        Me.lblDecodeMP3.Cursor = System.Windows.Forms.Cursors.Default
+        Me.lblDecodeMP3.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblDecodeMP3.ForeColor = System.Drawing.SystemColors.HighlightText
+        Me.lblDecodeMP3.Location = New System.Drawing.Point(376, 332)
+        Me.lblDecodeMP3.Name = "lblDecodeMP3"
+        Me.lblDecodeMP3.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.lblDecodeMP3.Size = New System.Drawing.Size(209, 16)
+        Me.lblDecodeMP3.TabIndex = 53
+        Me.lblDecodeMP3.Text = "Abspielmethode (Audio)§09853§"
+        Me.lblSuppressAudioLang.AutoSize = True
+        Me.lblSuppressAudioLang.BackColor = System.Drawing.SystemColors.Highlight
+        Me.lblSuppressAudioLang.Cursor = System.Windows.Forms.Cursors.Default
+        Me.lblSuppressAudioLang.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblSuppressAudioLang.ForeColor = System.Drawing.SystemColors.HighlightText
+        Me.lblSuppressAudioLang.Location = New System.Drawing.Point(16, 366)
+        Me.lblSuppressAudioLang.Name = "lblSuppressAudioLang"
+        Me.lblSuppressAudioLang.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.lblSuppressAudioLang.Size = New System.Drawing.Size(353, 14)
+        Me.lblSuppressAudioLang.TabIndex = 27
+        Me.lblSuppressAudioLang.Text = "Automatisches Abspielen unterdrücken für folgende Sprachen:§02528§"
+        Me.lblPlayAudioDelayClickCapt.AutoSize = True
+        Me.lblPlayAudioDelayClickCapt.BackColor = System.Drawing.SystemColors.Highlight
+        Me.lblPlayAudioDelayClickCapt.Cursor = System.Windows.Forms.Cursors.Default
+        Me.lblPlayAudioDelayClickCapt.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblPlayAudioDelayClickCapt.ForeColor = System.Drawing.SystemColors.HighlightText
+        Me.lblPlayAudioDelayClickCapt.Location = New System.Drawing.Point(376, 264)
+        Me.lblPlayAudioDelayClickCapt.Name = "lblPlayAudioDelayClickCapt"
+        Me.lblPlayAudioDelayClickCapt.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.lblPlayAudioDelayClickCapt.Size = New System.Drawing.Size(221, 14)
+        Me.lblPlayAudioDelayClickCapt.TabIndex = 47
+        Me.lblPlayAudioDelayClickCapt.Text = "Zwischen Mausklick und Abspielen:§02529§"
+        Me.lblPlayModeRTF.AutoSize = True
+        Me.lblPlayModeRTF.BackColor = System.Drawing.SystemColors.Highlight
+        Me.lblPlayModeRTF.Cursor = System.Windows.Forms.Cursors.Default
+        Me.lblPlayModeRTF.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblPlayModeRTF.ForeColor = System.Drawing.SystemColors.HighlightText
+        Me.lblPlayModeRTF.Location = New System.Drawing.Point(376, 100)
+        Me.lblPlayModeRTF.Name = "lblPlayModeRTF"
+        Me.lblPlayModeRTF.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.lblPlayModeRTF.Size = New System.Drawing.Size(69, 14)
+        Me.lblPlayModeRTF.TabIndex = 36
+        Me.lblPlayModeRTF.Text = "Te&xt§02530§"
+        Me.lblPlayModeVideo.AutoSize = True
+        Me.lblPlayModeVideo.BackColor = System.Drawing.SystemColors.Highlight
+        Me.lblPlayModeVideo.Cursor = System.Windows.Forms.Cursors.Default
+        Me.lblPlayModeVideo.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblPlayModeVideo.ForeColor = System.Drawing.SystemColors.HighlightText
+        Me.lblPlayModeVideo.Location = New System.Drawing.Point(376, 77)
+        Me.lblPlayModeVideo.Name = "lblPlayModeVideo"
+        Me.lblPlayModeVideo.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.lblPlayModeVideo.Size = New System.Drawing.Size(77, 14)
+        Me.lblPlayModeVideo.TabIndex = 34
+        Me.lblPlayModeVideo.Text = "&Video§02531§"
+        Me.lblPlayModePic.AutoSize = True
+        Me.lblPlayModePic.BackColor = System.Drawing.SystemColors.Highlight
+        Me.lblPlayModePic.Cursor = System.Windows.Forms.Cursors.Default
+        Me.lblPlayModePic.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblPlayModePic.ForeColor = System.Drawing.SystemColors.HighlightText
+        Me.lblPlayModePic.Location = New System.Drawing.Point(376, 52)
+        Me.lblPlayModePic.Name = "lblPlayModePic"
+        Me.lblPlayModePic.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.lblPlayModePic.Size = New System.Drawing.Size(66, 14)
+        Me.lblPlayModePic.TabIndex = 32
+        Me.lblPlayModePic.Text = "Bil&d§02532§"
+        Me.lblMedia.AutoSize = True
+        Me.lblMedia.BackColor = System.Drawing.SystemColors.Highlight
+        Me.lblMedia.Cursor = System.Windows.Forms.Cursors.Default
+        Me.lblMedia.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblMedia.ForeColor = System.Drawing.SystemColors.HighlightText
+        Me.lblMedia.Location = New System.Drawing.Point(16, 16)
+        Me.lblMedia.Name = "lblMedia"
+        Me.lblMedia.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.lblMedia.Size = New System.Drawing.Size(213, 16)
+        Me.lblMedia.TabIndex = 0
+        Me.lblMedia.Text = "Audio-Dateien abspielen§02533§"
+        Me.lblAudioPlayMode_0.AutoSize = True
+        Me.lblAudioPlayMode_0.BackColor = System.Drawing.SystemColors.Highlight
+        Me.lblAudioPlayMode_0.Cursor = System.Windows.Forms.Cursors.Default
+        Me.lblAudioPlayMode_0.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblAudioPlayMode_0.ForeColor = System.Drawing.SystemColors.HighlightText
+        Me.lblAudioPlayMode_0.Location = New System.Drawing.Point(16, 52)
+        Me.lblAudioPlayMode_0.Name = "lblAudioPlayMode_0"
+        Me.lblAudioPlayMode_0.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.lblAudioPlayMode_0.Size = New System.Drawing.Size(96, 14)
+        Me.lblAudioPlayMode_0.TabIndex = 1
+        Me.lblAudioPlayMode_0.Text = "Ansehen:§02534§"
+        Me.lblMedia2.AutoSize = True
+        Me.lblMedia2.BackColor = System.Drawing.SystemColors.Highlight
+        Me.lblMedia2.Cursor = System.Windows.Forms.Cursors.Default
+        Me.lblMedia2.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblMedia2.ForeColor = System.Drawing.SystemColors.HighlightText
+        Me.lblMedia2.Location = New System.Drawing.Point(376, 16)
+        Me.lblMedia2.Name = "lblMedia2"
+        Me.lblMedia2.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.lblMedia2.Size = New System.Drawing.Size(249, 16)
+        Me.lblMedia2.TabIndex = 56
+        Me.lblMedia2.Text = "Bild, Video und Text anzeigen§02535§"
+        Me.lblPlayAudioDelayCapt.AutoSize = True
+        Me.lblPlayAudioDelayCapt.BackColor = System.Drawing.SystemColors.Highlight
+        Me.lblPlayAudioDelayCapt.Cursor = System.Windows.Forms.Cursors.Default
+        Me.lblPlayAudioDelayCapt.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblPlayAudioDelayCapt.ForeColor = System.Drawing.SystemColors.HighlightText
+        Me.lblPlayAudioDelayCapt.Location = New System.Drawing.Point(376, 240)
+        Me.lblPlayAudioDelayCapt.Name = "lblPlayAudioDelayCapt"
+        Me.lblPlayAudioDelayCapt.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.lblPlayAudioDelayCapt.Size = New System.Drawing.Size(214, 14)
+        Me.lblPlayAudioDelayCapt.TabIndex = 44
+        Me.lblPlayAudioDelayCapt.Text = "Zwischen Anzeige und Abspielen:§02536§"
+        Me.lblAudioPlayMode_1.AutoSize = True
+        Me.lblAudioPlayMode_1.BackColor = System.Drawing.SystemColors.Highlight
+        Me.lblAudioPlayMode_1.Cursor = System.Windows.Forms.Cursors.Default
+        Me.lblAudioPlayMode_1.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblAudioPlayMode_1.ForeColor = System.Drawing.SystemColors.HighlightText
+        Me.lblAudioPlayMode_1.Location = New System.Drawing.Point(16, 76)
+        Me.lblAudioPlayMode_1.Name = "lblAudioPlayMode_1"
+        Me.lblAudioPlayMode_1.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.lblAudioPlayMode_1.Size = New System.Drawing.Size(119, 14)
+        Me.lblAudioPlayMode_1.TabIndex = 3
+        Me.lblAudioPlayMode_1.Text = "Superlearning:§02537§"
+        Me.lblAudioPlayMode_2.AutoSize = True
+        Me.lblAudioPlayMode_2.BackColor = System.Drawing.SystemColors.Highlight
+        Me.lblAudioPlayMode_2.Cursor = System.Windows.Forms.Cursors.Default
+        Me.lblAudioPlayMode_2.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblAudioPlayMode_2.ForeColor = System.Drawing.SystemColors.HighlightText
+        Me.lblAudioPlayMode_2.Location = New System.Drawing.Point(16, 100)
+        Me.lblAudioPlayMode_2.Name = "lblAudioPlayMode_2"
+        Me.lblAudioPlayMode_2.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.lblAudioPlayMode_2.Size = New System.Drawing.Size(100, 14)
+        Me.lblAudioPlayMode_2.TabIndex = 5
+        Me.lblAudioPlayMode_2.Text = "Trainieren:§02538§"
+        Me.lblAudioPlayMode_3.AutoSize = True
+        Me.lblAudioPlayMode_3.BackColor = System.Drawing.SystemColors.Highlight
+        Me.lblAudioPlayMode_3.Cursor = System.Windows.Forms.Cursors.Default
+        Me.lblAudioPlayMode_3.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblAudioPlayMode_3.ForeColor = System.Drawing.SystemColors.HighlightText
+        Me.lblAudioPlayMode_3.Location = New System.Drawing.Point(16, 124)
+        Me.lblAudioPlayMode_3.Name = "lblAudioPlayMode_3"
+        Me.lblAudioPlayMode_3.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.lblAudioPlayMode_3.Size = New System.Drawing.Size(99, 14)
+        Me.lblAudioPlayMode_3.TabIndex = 7
+        Me.lblAudioPlayMode_3.Text = "Zuordnen:§02539§"
+        Me.lblAudioPlayMode_4.AutoSize = True
+        Me.lblAudioPlayMode_4.BackColor = System.Drawing.SystemColors.Highlight
+        Me.lblAudioPlayMode_4.Cursor = System.Windows.Forms.Cursors.Default
+        Me.lblAudioPlayMode_4.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblAudioPlayMode_4.ForeColor = System.Drawing.SystemColors.HighlightText
+        Me.lblAudioPlayMode_4.Location = New System.Drawing.Point(16, 148)
+        Me.lblAudioPlayMode_4.Name = "lblAudioPlayMode_4"
+        Me.lblAudioPlayMode_4.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.lblAudioPlayMode_4.Size = New System.Drawing.Size(78, 14)
+        Me.lblAudioPlayMode_4.TabIndex = 9
+        Me.lblAudioPlayMode_4.Text = "Diktat:§02540§"
+        Me.lblAudioPlayMode_5.AutoSize = True
+        Me.lblAudioPlayMode_5.BackColor = System.Drawing.SystemColors.Highlight
+        Me.lblAudioPlayMode_5.Cursor = System.Windows.Forms.Cursors.Default
+        Me.lblAudioPlayMode_5.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblAudioPlayMode_5.ForeColor = System.Drawing.SystemColors.HighlightText
+        Me.lblAudioPlayMode_5.Location = New System.Drawing.Point(16, 172)
+        Me.lblAudioPlayMode_5.Name = "lblAudioPlayMode_5"
+        Me.lblAudioPlayMode_5.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.lblAudioPlayMode_5.Size = New System.Drawing.Size(155, 14)
+        Me.lblAudioPlayMode_5.TabIndex = 11
+        Me.lblAudioPlayMode_5.Text = "Multiple Choice-Frage:§02541§"
+        Me.lblAudioPlayMode_6.AutoSize = True
+        Me.lblAudioPlayMode_6.BackColor = System.Drawing.SystemColors.Highlight
+        Me.lblAudioPlayMode_6.Cursor = System.Windows.Forms.Cursors.Default
+        Me.lblAudioPlayMode_6.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblAudioPlayMode_6.ForeColor = System.Drawing.SystemColors.HighlightText
+        Me.lblAudioPlayMode_6.Location = New System.Drawing.Point(16, 196)
+        Me.lblAudioPlayMode_6.Name = "lblAudioPlayMode_6"
+        Me.lblAudioPlayMode_6.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.lblAudioPlayMode_6.Size = New System.Drawing.Size(167, 14)
+        Me.lblAudioPlayMode_6.TabIndex = 13
+        Me.lblAudioPlayMode_6.Text = "Multiple Choice-Antwort:§02542§"
+        Me.lblAudioPlayMode_7.AutoSize = True
+        Me.lblAudioPlayMode_7.BackColor = System.Drawing.SystemColors.Highlight
+        Me.lblAudioPlayMode_7.Cursor = System.Windows.Forms.Cursors.Default
+        Me.lblAudioPlayMode_7.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblAudioPlayMode_7.ForeColor = System.Drawing.SystemColors.HighlightText
+        Me.lblAudioPlayMode_7.Location = New System.Drawing.Point(16, 244)
+        Me.lblAudioPlayMode_7.Name = "lblAudioPlayMode_7"
+        Me.lblAudioPlayMode_7.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.lblAudioPlayMode_7.Size = New System.Drawing.Size(80, 14)
+        Me.lblAudioPlayMode_7.TabIndex = 17
+        Me.lblAudioPlayMode_7.Text = "Memo:§02543§"
+        Me.lblAudioPlayMode_9.AutoSize = True
+        Me.lblAudioPlayMode_9.BackColor = System.Drawing.SystemColors.Highlight
+        Me.lblAudioPlayMode_9.Cursor = System.Windows.Forms.Cursors.Default
+        Me.lblAudioPlayMode_9.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblAudioPlayMode_9.ForeColor = System.Drawing.SystemColors.HighlightText
+        Me.lblAudioPlayMode_9.Location = New System.Drawing.Point(16, 292)
+        Me.lblAudioPlayMode_9.Name = "lblAudioPlayMode_9"
+        Me.lblAudioPlayMode_9.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.lblAudioPlayMode_9.Size = New System.Drawing.Size(161, 14)
+        Me.lblAudioPlayMode_9.TabIndex = 21
+        Me.lblAudioPlayMode_9.Text = "Suchrätsel-Markierung:§02544§"
+        Me.lblAudioPlayMode_10.AutoSize = True
+        Me.lblAudioPlayMode_10.BackColor = System.Drawing.SystemColors.Highlight
+        Me.lblAudioPlayMode_10.Cursor = System.Windows.Forms.Cursors.Default
+        Me.lblAudioPlayMode_10.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblAudioPlayMode_10.ForeColor = System.Drawing.SystemColors.HighlightText
+        Me.lblAudioPlayMode_10.Location = New System.Drawing.Point(16, 316)
+        Me.lblAudioPlayMode_10.Name = "lblAudioPlayMode_10"
+        Me.lblAudioPlayMode_10.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.lblAudioPlayMode_10.Size = New System.Drawing.Size(163, 14)
+        Me.lblAudioPlayMode_10.TabIndex = 23
+        Me.lblAudioPlayMode_10.Text = "Kreuzworträtsel-Frage:§02545§"
+        Me.lblAudioPlayMode_11.AutoSize = True
+        Me.lblAudioPlayMode_11.BackColor = System.Drawing.SystemColors.Highlight
+        Me.lblAudioPlayMode_11.Cursor = System.Windows.Forms.Cursors.Default
+        Me.lblAudioPlayMode_11.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblAudioPlayMode_11.ForeColor = System.Drawing.SystemColors.HighlightText
+        Me.lblAudioPlayMode_11.Location = New System.Drawing.Point(16, 340)
+        Me.lblAudioPlayMode_11.Name = "lblAudioPlayMode_11"
+        Me.lblAudioPlayMode_11.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.lblAudioPlayMode_11.Size = New System.Drawing.Size(168, 14)
+        Me.lblAudioPlayMode_11.TabIndex = 25
+        Me.lblAudioPlayMode_11.Text = "Kreuzworträtsel-Eintrag:§02546§"
+        Me.lblDelay.AutoSize = True
+        Me.lblDelay.BackColor = System.Drawing.SystemColors.Highlight
+        Me.lblDelay.Cursor = System.Windows.Forms.Cursors.Default
+        Me.lblDelay.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblDelay.ForeColor = System.Drawing.SystemColors.HighlightText
+        Me.lblDelay.Location = New System.Drawing.Point(376, 212)
+        Me.lblDelay.Name = "lblDelay"
+        Me.lblDelay.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.lblDelay.Size = New System.Drawing.Size(290, 16)
+        Me.lblDelay.TabIndex = 43
+        Me.lblDelay.Text = "Verzögerung beim Abspielen (Audio)§02547§"
+        Me.lblAudioPlayMode_8.AutoSize = True
+        Me.lblAudioPlayMode_8.BackColor = System.Drawing.SystemColors.Highlight
+    End Sub
+
+End Class

@@ -1,0 +1,3 @@
+Partial Class frmZMerge
+	Inherits System.Windows.Forms.Form
+End Class

@@ -1,0 +1,56 @@
+Partial Class uctDBEdit
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents dgvCat_2 As System.Windows.Forms.DataGridView
+    Friend WithEvents dgvCat_3 As System.Windows.Forms.DataGridView
+    Friend WithEvents mnsMain As System.Windows.Forms.MenuStrip
+    Friend WithEvents mmuStructure As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mmuEditEntry As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mmuCat As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mmuSelStyle As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mmuBook As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mmuView As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mmuSort As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mmuFilter As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mmuSepChange As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mmuChange As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mmuTwins As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mmuSepOK As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mmuOK As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mmuSepZHebrew As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mmuZWav As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mmuSepZKeyInfo As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mmuZKeyInfoRead As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mmuZKeyInfoWrite As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mmuZFreq As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mmuSepZWords As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mmuZWordsRead As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mmuZWordsWrite As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mmuSepZRigPuz As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mmuZInsertEntry As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mmuZReplace As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mmuEditCut As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mmuEditCopy As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mmuEditPaste As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mmuEditPasteNoFormat As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mmuSepEditEntry As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mmuEditAddEntry As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mmuEditDeleteEntry As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mmuSepEditLine As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mmuEditAddLine As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mmuEditRemoveLine As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mmuSepEditGap As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mmuEditAddGap As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mmuEditRemoveGap As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mmuCatCreate As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mmuCatEdit As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mmuStyleEdit As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mmuSepStyleEdit As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mmuStyle_0 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mmuBookSet As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mmuBookClear As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mmuSepBook As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mmuBookPrev As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mmuBookNext As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents rtfAdd_2_1 As System.Windows.Forms.RichTextBox
+End Class

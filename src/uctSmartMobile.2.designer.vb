@@ -1,0 +1,87 @@
+Partial Class uctSmartMobile
+    Inherits System.Windows.Forms.UserControl
+#Region " Vom Windows Form-Designer generierter Code "
+
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents tabSmartMobile As System.Windows.Forms.TabControl
+    Friend WithEvents tpgContent As System.Windows.Forms.TabPage
+    Friend WithEvents tpgSys As System.Windows.Forms.TabPage
+    Friend WithEvents tpgFormat As System.Windows.Forms.TabPage
+    Friend WithEvents tpgFolder As System.Windows.Forms.TabPage
+    Public WithEvents lblFolderNameExample As System.Windows.Forms.Label
+    Public WithEvents lblFolderNumInfo As System.Windows.Forms.Label
+    Friend WithEvents txtFolderNum As System.Windows.Forms.TextBox
+    Public WithEvents lblFolderNum As System.Windows.Forms.Label
+    Public WithEvents lblFolderName As System.Windows.Forms.Label
+    Public WithEvents lblFolderSize As System.Windows.Forms.Label
+    Friend WithEvents txtFolderName As System.Windows.Forms.TextBox
+    Friend WithEvents txtFolderSize As System.Windows.Forms.TextBox
+    Friend WithEvents cboFolderElement As System.Windows.Forms.ComboBox
+    Friend WithEvents optFolderSize As System.Windows.Forms.RadioButton
+    Friend WithEvents optOneFolder As System.Windows.Forms.RadioButton
+    Friend WithEvents txtPathPIC As System.Windows.Forms.TextBox
+    Public WithEvents cmdPathPIC As System.Windows.Forms.Button
+    Public WithEvents lblFormat As System.Windows.Forms.Label
+    Public WithEvents lblRepetition As System.Windows.Forms.Label
+    Friend WithEvents optUseSort As System.Windows.Forms.RadioButton
+    Friend WithEvents optUseSys As System.Windows.Forms.RadioButton
+    Friend WithEvents pnlSys As System.Windows.Forms.Panel
+    Public WithEvents lblLearnSysInfo As System.Windows.Forms.Label
+    Friend WithEvents cboLearnSys As System.Windows.Forms.ComboBox
+    Friend WithEvents chkRepeatIfNew As System.Windows.Forms.CheckBox
+    Friend WithEvents chkRepeatIfLowValue As System.Windows.Forms.CheckBox
+    Friend WithEvents picLearnSys As System.Windows.Forms.PictureBox
+    Public WithEvents lblLearnSys As System.Windows.Forms.Label
+    Friend WithEvents pnlSort As System.Windows.Forms.Panel
+    Public WithEvents lblSortInfo As System.Windows.Forms.Label
+    Public WithEvents lblFolderElementInfo As System.Windows.Forms.Label
+    Public WithEvents lblSplitToFolders As System.Windows.Forms.Label
+    Friend WithEvents tpgSimple As System.Windows.Forms.TabPage
+    Public WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents lblContentInfo As System.Windows.Forms.Label
+    Public WithEvents chkSimpleUseSys As System.Windows.Forms.CheckBox
+    Public WithEvents cboSimpleContMaster As System.Windows.Forms.ComboBox
+    Public WithEvents lblSimpleFormat As System.Windows.Forms.Label
+    Public WithEvents cmdSimpleOpenFolder As System.Windows.Forms.Button
+    Public WithEvents lblInfo As System.Windows.Forms.Label
+    Public WithEvents lblSimpleRepeat As System.Windows.Forms.Label
+    Public WithEvents cboSimpleFormat As System.Windows.Forms.ComboBox
+    Friend WithEvents cboFormat As System.Windows.Forms.ComboBox
+    Friend WithEvents chkPic_1 As System.Windows.Forms.CheckBox
+    Public WithEvents cboCont_2 As System.Windows.Forms.ComboBox
+    Public WithEvents lblOutSimple_2 As System.Windows.Forms.Label
+    Public WithEvents lblOutSimpleCapt_2 As System.Windows.Forms.Label
+    Public WithEvents cmdOutSimple_2 As System.Windows.Forms.Button
+    Public WithEvents cboCont_1 As System.Windows.Forms.ComboBox
+    Public WithEvents lblOutSimple_1 As System.Windows.Forms.Label
+    Public WithEvents lblOutSimpleCapt_1 As System.Windows.Forms.Label
+    Public WithEvents cmdOutSimple_1 As System.Windows.Forms.Button
+    Friend WithEvents chkPic_2 As System.Windows.Forms.CheckBox
+    Friend WithEvents chkPic_3 As System.Windows.Forms.CheckBox
+    Public WithEvents cboCont_3 As System.Windows.Forms.ComboBox
+    Public WithEvents lblOutSimple_3 As System.Windows.Forms.Label
+    Public WithEvents lblOutSimpleCapt_3 As System.Windows.Forms.Label
+    Public WithEvents cmdOutSimple_3 As System.Windows.Forms.Button
+    Public WithEvents lblPicFormat As System.Windows.Forms.Label
+    Public WithEvents lblPicSize As System.Windows.Forms.Label
+    Public WithEvents cboYAlign As System.Windows.Forms.ComboBox
+    Public WithEvents cboXAlign As System.Windows.Forms.ComboBox
+    Public WithEvents lblXAlign As System.Windows.Forms.Label
+    Public WithEvents lblYAlign As System.Windows.Forms.Label
+    Friend WithEvents dudExpMax As System.Windows.Forms.DomainUpDown
+    Friend WithEvents dudExpMin As System.Windows.Forms.DomainUpDown
+    Public WithEvents lblExpMax As System.Windows.Forms.Label
+    Public WithEvents lblExpMin As System.Windows.Forms.Label
+    Public WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents chkPic_4 As System.Windows.Forms.CheckBox
+    Public WithEvents cboCont_4 As System.Windows.Forms.ComboBox
+    Public WithEvents lblOutSimple_4 As System.Windows.Forms.Label
+    Public WithEvents lblOutSimpleCapt_4 As System.Windows.Forms.Label
+    Public WithEvents cmdOutSimple_4 As System.Windows.Forms.Button
+    Public WithEvents lblPicSizeUnit As System.Windows.Forms.Label
+    Public WithEvents txtPicSizeY As System.Windows.Forms.TextBox
+    Public WithEvents txtPicSizeX As System.Windows.Forms.TextBox
+    Public WithEvents lblPicSizeTimes As System.Windows.Forms.Label
+#End Region
+
+End Class

@@ -1,0 +1,4 @@
+Partial Class uctTraining
+    Inherits System.Windows.Forms.UserControl
+
+End Class
