@@ -440,12 +440,6 @@ Partial Friend Class clsVF
 		End Get
 	End Property
     
-    Private Enum menuAccessType
-        Empty = 0
-        Read = 1
-        Write = 2
-    End Enum
-
     Friend Enum menuAuthorType
         ''' <summary>
         ''' No member has the value 0, so a freshly declared variable of this type holds an unnamed

@@ -131,7 +131,7 @@ Friend Class clsLimits
 		
 	End Sub
 	
-	Private Default ReadOnly Property Limit(ByVal veintVersion As genuVersion, ByVal veintProduct As menuProduct) As clsLimit
+	Private ReadOnly Property Limit(ByVal veintVersion As genuVersion, ByVal veintProduct As menuProduct) As clsLimit
 		Get
 			
 			If veintProduct = menuProduct.None Then

@@ -2,7 +2,6 @@ Imports System.Drawing.Drawing2D
 
 Partial Friend Class clsVP
 
-    Private Const msngMED_ICON_HEIGHT_FAC As Single = 0.8
     Private Const msngMED_ICON_WIDTH_FAC_AUD As Single = 1.4
     Private Const msngMED_ICON_WIDTH_FAC_PHO As Single = 1.4
 

@@ -56,6 +56,9 @@ Partial Friend Class uctDBEdit
             End Try
         End Set
     End Property
+    ''' <summary>
+    ''' Zero-based index into the current selection; dialogs show it plus one.
+    ''' </summary>
     Private Property CurVocPos As Integer
         Get
             If dgvVoc.CurrentRow IsNot Nothing Then Return dgvVoc.CurrentRow.Index

@@ -47,6 +47,7 @@ Partial Class frmFrame
     Friend WithEvents mmuOnlineOrderDemoDeveloper As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mmuOnlineOrderDemoPublisher As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mmuOnlineOrderCoBi As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mmuOnlineOrderLanveNex As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mmuOnlineOrderTest As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mmuSepUserAccount As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents mmuUserLevel As System.Windows.Forms.ToolStripMenuItem

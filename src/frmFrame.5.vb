@@ -13,8 +13,6 @@ Partial Class frmFrame
     ' 29.07.06 KVP(003144): Liste zuletzt geöffnete Dateien
     ' 24.05.07 KVP(004387): Installieren verzögern, so dass der Startbildschirm zuerst disabled erscheint
 
-    Friend Property FullScreen As Boolean
-
 #End Region
 
 #Region "frmFrame.cmuClicks"

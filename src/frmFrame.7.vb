@@ -572,7 +572,7 @@ ByVal vintNewL_Px As Integer, ByVal vintNewT_Px As Integer, ByVal vintNewW_Px As
         Me.HideTextQU(vUnitOpt) = vUnitOpt.mblnHideTextQU
         Me.HideTextAN(vUnitOpt) = vUnitOpt.mblnHideTextAN
     End Sub
-    Default Private Property ShowIPAQU(ByVal vUnitOpt As clsUnitOpt) As Boolean
+    Default Friend Property ShowIPAQU(ByVal vUnitOpt As clsUnitOpt) As Boolean
         Get
             Return vUnitOpt.mblnShowIPAQU
         End Get

@@ -6,7 +6,6 @@ Partial Friend Class frmMedia
     ''' Sentinel for an unset selection bound. A set bound is a fraction of the oscillograph width,
     ''' which paint multiplies by the pixel width and the cut multiplies by the file duration.
     ''' </summary>
-    Private Const mdblNO_SELECTION As Double = Double.MinValue
 
 
     Private Function AudioFileRemoveMid(Optional ByVal vstrDestPathFile As String = "") As String

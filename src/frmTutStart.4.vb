@@ -47,11 +47,6 @@ Partial Friend Class frmTutStart
         NewUnit
     End Enum
 
-    Enum menuResult
-        frmTutUnit
-        MenuStep_1_4
-    End Enum
-
     Sub New()
 
         MyBase.New()

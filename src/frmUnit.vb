@@ -108,9 +108,7 @@ Partial Friend Class frmUnit
 	
 	Private mblnLblMisGenWarnVis As Boolean
 	
-	Private mblnChkGapMisGenUseVis As Boolean
 	Private mblnChkAltIfNecVis As Boolean
-	Private mblnPnlHAPIVis As Boolean
 
 	Private mblnTabUnitVis As Boolean
 	Private mblnPnlContVis As Boolean

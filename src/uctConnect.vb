@@ -221,24 +221,13 @@ Friend Partial Class uctConnect
 
 #Region " Menu Types "
 
-  'Connect_01,02
-  Friend Enum menuView
-    ' both screens in standartview on left border
-    eLeft
-    ''' <summary>
-    ''' The members carry implicit values: eLeft = 0, eBoth = 1, eRight = 2. Inserting or reordering
-    ''' members shifts any number that was stored or used as an index.
-    ''' </summary>
-    eBoth
-    eRight
-  End Enum
 
 #End Region ' Menu declarations
 
 #Region " Control - Type Declarations "
 
   ''' <summary>
-  ''' Starts as eLeft (value 0) until it is set.
+  ''' Starts as Right (value 0) until it is set.
   ''' </summary>
   Private meintView As menuView
 #End Region ' Control - Type Declarations

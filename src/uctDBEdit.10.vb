@@ -14,11 +14,6 @@ Partial Friend Class uctDBEdit
 #End Region
 
 #Region "Druckvariablen, mnuEdit"
-    Private Property CurVocID As Integer
-    ''' <summary>
-    ''' Zero-based index into the current selection; dialogs show it plus one.
-    ''' </summary>
-    Private Property CurVocPos As Integer
 #End Region
 
    Private Sub lblStudio2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblStudio2.Click

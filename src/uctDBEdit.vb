@@ -53,7 +53,6 @@ Partial Friend Class uctDBEdit
     ''' Both factor ranges share the upper bound of 5.0 and the step of 1.2. Only the lower bound
     ''' differs: 0.2 here against 0.5 for the RTF height.
     ''' </summary>
-    Private Const msngDISPLAY_SIZE_FAC_MIN As Single = 0.2F
     Private Const msngDISPLAY_SIZE_FAC_MAX As Single = 5.0F
     Private Const msngDISPLAY_SIZE_FAC_STEP As Single = 1.2F
     Private Const msngRTF_HEIGHT_FAC_MIN As Single = 0.5F

@@ -16,17 +16,6 @@ Partial Friend Class uctTextFile
 
     Private mFields As New clsTextFileFields
 
-    Friend Enum menuImportResult
-        MenuStep_1_2
-        MenuStep_3_4
-    End Enum
-
-    Friend Enum menuMarkType
-        Gap
-        Med
-        Add
-    End Enum
-
     Public Sub New()
 
         InitializeComponent()
