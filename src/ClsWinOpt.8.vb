@@ -744,7 +744,7 @@ Partial Friend Class clsWinOpt
 		
 		mintMCCoMedType = 0
 		mstrMCCoLang = ""
-		mintMCCoSource = clsMediaCompose.menuSource.Database1 'Datenbank abarbeiten ...
+		mintMCCoSource = frmMediaCompose.menuSource.Database_MP3 'Datenbank abarbeiten ...
 		mstrMCCoSourceVF = "" 'Kennung der zuletzt verwendeten Vokabelkartei
 		
 		mblnMCCoWrdLinNormal = True

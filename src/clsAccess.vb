@@ -142,6 +142,16 @@ Friend Class clsAccess
         L0_Sp_EnVivo_A1
         L0_Sp_EnVivo_A2
         L0_PremGruWo
+        ' Further names of the editions above, as some windows name them.
+        SoftwareloadTest10Days = SoldezoTest10Days
+        SoftwareloadTest30Days = SoldezoTest30Days
+        SoftwareloadTest15Days = SoldezoTest15Days
+        BablaTest30Days = WelretraTest30Days
+        BraveZa = InMind
+        BraveZaDemo = InMindDemo
+        BraveZaProDemo = InMindProDemo
+        CoBiPR = LanveNexPR
+        RallaTra = LanveNexPR
     End Enum
 
     Friend Enum menuTitle As Int32
@@ -399,7 +409,7 @@ Friend Class clsAccess
                 mblnOrderMore = True
                 mblnSuggestUpdateAtFirstStart = True
                 mblnOfferConvertAtFirstStart = True
-                mblnCreateStandardURLConfig = (meintPublisher = genuPublisher.WELRONOR)
+                mblnCreateStandardURLConfig = (meintPublisher = genuPublisher.LKG)
             Case menuType.InMindDemo, menuType.InMindProDemo, menuType.Demo
                 ' The demo limits are 50 entries, 3 own files, 80 styles, 40 learning systems, 40
                 ' tutor systems and 3 users. The Allows* checks apply each limit only when it is
@@ -434,7 +444,7 @@ Friend Class clsAccess
                 mblnWikiDownload_AllowOwn = False
                 mblnWikiUpload_AllowOfficial = False
                 mblnWikiUpload_AllowOwn = False
-                mblnCreateStandardURLConfig = (meintPublisher = genuPublisher.WELRONOR)
+                mblnCreateStandardURLConfig = (meintPublisher = genuPublisher.LKG)
                 Select Case meintType
                     Case menuType.InMindDemo, menuType.InMindProDemo
                         If meintType = menuType.InMindDemo Then
@@ -1217,6 +1227,15 @@ Friend Class clsAccess
     End Property
 
     Friend ReadOnly Property PrgInfo_CopyrightYearBrVR() As String
+        Get
+            Return mstrPrgInfo_CopyrightYearBrVR
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Further name of PrgInfo_CopyrightYearBrVR, as frmPrgInfo names that publisher.
+    ''' </summary>
+    Friend ReadOnly Property PrgInfo_CopyrightYearFenraRel() As String
         Get
             Return mstrPrgInfo_CopyrightYearBrVR
         End Get

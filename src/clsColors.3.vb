@@ -65,7 +65,7 @@ Partial Friend Class clsColors
         Return meintCategory(vintIndex)
     End Function
 
-    Default Friend Property Col(ByVal veintType As menuType) As Color
+    Default Friend Property Item(ByVal veintType As menuType) As Color
         Get
             Return mcolColor(CInt(veintType))
         End Get
@@ -73,7 +73,7 @@ Partial Friend Class clsColors
             mcolColor(CInt(veintType)) = value
         End Set
     End Property
-    Default Friend ReadOnly Property Col(ByVal vintIndex As Integer) As Color
+    Default Friend ReadOnly Property Item(ByVal vintIndex As Integer) As Color
         Get
             ' Outside 1..mintN_COLOR this returns the default (empty) Color instead of throwing.
             If (vintIndex < 1) Or (vintIndex > mintN_COLOR) Then
@@ -82,40 +82,73 @@ Partial Friend Class clsColors
             Return mcolColor(vintIndex)
         End Get
     End Property
+    ''' <summary>
+    ''' Color, ByType, Type, Get and ColorOf are further names of Item, used by callers in
+    ''' several windows. The parameter of Color is optional only so that Color.FromArgb and the
+    ''' like still name the Color structure inside this class.
+    ''' </summary>
+    Friend Property Color(Optional ByVal veintType As menuType = menuType.None) As Color
+        Get
+            Return Item(veintType)
+        End Get
+        Set(ByVal value As Color)
+            Item(veintType) = value
+        End Set
+    End Property
+    Friend ReadOnly Property ByType(ByVal veintType As menuType) As Color
+        Get
+            Return Item(veintType)
+        End Get
+    End Property
+    Friend ReadOnly Property [Type](ByVal veintType As menuType) As Color
+        Get
+            Return Item(veintType)
+        End Get
+    End Property
+    Friend ReadOnly Property [Get](ByVal veintType As menuType) As Color
+        Get
+            Return Item(veintType)
+        End Get
+    End Property
+    Friend ReadOnly Property ColorOf(ByVal veintType As menuType) As Color
+        Get
+            Return Item(veintType)
+        End Get
+    End Property
     Friend ReadOnly Property ColSty(ByVal veintStyColorType As clsSty.menuColorType) As Color
         Get
             Select Case veintStyColorType
                 ' Absolute is not a scheme colour. It is reported and a clear colour is returned.
                 Case clsSty.menuColorType.Absolute : UnexpectedCase("") : Return ClearColor()
-                Case clsSty.menuColorType.TextNormal : Return mcolColor(menuType.TextNormal) ' 83
-                Case clsSty.menuColorType.TextBold : Return mcolColor(menuType.TextBold)
-                Case clsSty.menuColorType.TextItalic : Return mcolColor(menuType.TextItalic)
-                Case clsSty.menuColorType.TextUnderline : Return mcolColor(menuType.TextUnderline)
-                Case clsSty.menuColorType.GrammarNormal : Return mcolColor(menuType.GrammarNormal)
-                Case clsSty.menuColorType.GrammarBold : Return mcolColor(menuType.GrammarBold)
-                Case clsSty.menuColorType.GrammarUnderline : Return mcolColor(menuType.GrammarUnderline)
+                Case clsSty.menuColorType.TextNormal : Return mcolColor(menuType.StyTextNormal) ' 83
+                Case clsSty.menuColorType.TextBold : Return mcolColor(menuType.StyTextBold)
+                Case clsSty.menuColorType.TextItalic : Return mcolColor(menuType.StyTextItalic)
+                Case clsSty.menuColorType.TextUnderline : Return mcolColor(menuType.StyTextUnderline)
+                Case clsSty.menuColorType.GrammarNormal : Return mcolColor(menuType.StyGrammarNormal)
+                Case clsSty.menuColorType.GrammarBold : Return mcolColor(menuType.StyGrammarBold)
+                Case clsSty.menuColorType.GrammarUnderline : Return mcolColor(menuType.StyGrammarUnderline)
 
-                Case clsSty.menuColorType.TextRed : Return mcolColor(menuType.TextRed)
-                Case clsSty.menuColorType.TextOrange : Return mcolColor(menuType.TextOrange)
-                Case clsSty.menuColorType.TextYellow : Return mcolColor(menuType.TextYellow)
-                Case clsSty.menuColorType.TextGreen : Return mcolColor(menuType.TextGreen)
-                Case clsSty.menuColorType.TextBlue : Return mcolColor(menuType.TextBlue)
-                Case clsSty.menuColorType.TextDarkRed : Return mcolColor(menuType.TextDarkRed)
-                Case clsSty.menuColorType.TextDarkOrange : Return mcolColor(menuType.TextDarkOrange)
-                Case clsSty.menuColorType.TextDarkYellow : Return mcolColor(menuType.TextDarkYellow)
-                Case clsSty.menuColorType.TextDarkGreen : Return mcolColor(menuType.TextDarkGreen)
-                Case clsSty.menuColorType.TextDarkBlue : Return mcolColor(menuType.TextDarkBlue)
-                Case clsSty.menuColorType.AddWrd : Return mcolColor(menuType.AddWrd)
-                Case clsSty.menuColorType.AddPhr : Return mcolColor(menuType.AddPhr)
-                Case clsSty.menuColorType.AddGap : Return mcolColor(menuType.AddGap)
-                Case clsSty.menuColorType.AddGiv : Return mcolColor(menuType.AddGiv)
-                Case clsSty.menuColorType.AddRig : Return mcolColor(menuType.AddRig)
-                Case clsSty.menuColorType.AddWro : Return mcolColor(menuType.AddWro)
-                Case clsSty.menuColorType.AddInf : Return mcolColor(menuType.AddInf)
-                Case clsSty.menuColorType.AddPuz : Return mcolColor(menuType.AddPuz)
-                Case clsSty.menuColorType.AddSep : Return mcolColor(menuType.AddSep)
-                Case clsSty.menuColorType.AddMed : Return mcolColor(menuType.AddMed)
-                Case clsSty.menuColorType.AddIpa : Return mcolColor(menuType.AddIpa)
+                Case clsSty.menuColorType.TextRed : Return mcolColor(menuType.StyTextRed)
+                Case clsSty.menuColorType.TextOrange : Return mcolColor(menuType.StyTextOrange)
+                Case clsSty.menuColorType.TextYellow : Return mcolColor(menuType.StyTextYellow)
+                Case clsSty.menuColorType.TextGreen : Return mcolColor(menuType.StyTextGreen)
+                Case clsSty.menuColorType.TextBlue : Return mcolColor(menuType.StyTextBlue)
+                Case clsSty.menuColorType.TextDarkRed : Return mcolColor(menuType.StyTextDarkRed)
+                Case clsSty.menuColorType.TextDarkOrange : Return mcolColor(menuType.StyTextDarkOrange)
+                Case clsSty.menuColorType.TextDarkYellow : Return mcolColor(menuType.StyTextDarkYellow)
+                Case clsSty.menuColorType.TextDarkGreen : Return mcolColor(menuType.StyTextDarkGreen)
+                Case clsSty.menuColorType.TextDarkBlue : Return mcolColor(menuType.StyTextDarkBlue)
+                Case clsSty.menuColorType.AddWrd : Return mcolColor(menuType.StyAddWrd)
+                Case clsSty.menuColorType.AddPhr : Return mcolColor(menuType.StyAddPhr)
+                Case clsSty.menuColorType.AddGap : Return mcolColor(menuType.StyAddGap)
+                Case clsSty.menuColorType.AddGiv : Return mcolColor(menuType.StyAddGiv)
+                Case clsSty.menuColorType.AddRig : Return mcolColor(menuType.StyAddRig)
+                Case clsSty.menuColorType.AddWro : Return mcolColor(menuType.StyAddWro)
+                Case clsSty.menuColorType.AddInf : Return mcolColor(menuType.StyAddInf)
+                Case clsSty.menuColorType.AddPuz : Return mcolColor(menuType.StyAddPuz)
+                Case clsSty.menuColorType.AddSep : Return mcolColor(menuType.StyAddSep)
+                Case clsSty.menuColorType.AddMed : Return mcolColor(menuType.StyAddMed)
+                Case clsSty.menuColorType.AddIpa : Return mcolColor(menuType.StyAddIpa)
                 ' Unlisted types are reported and the default Color value is returned.
                 Case Else : UnexpectedCase("")
             End Select
@@ -150,14 +183,14 @@ Partial Friend Class clsColors
     Friend ReadOnly Property ColConnectLin(ByVal vintIndex As Integer) As Color
         Get
             Select Case vintIndex
-                Case 1 : Return mcolColor(menuType.ConnectLin9_001)
-                Case 2 : Return mcolColor(menuType.ConnectLin9_002)
-                Case 3 : Return mcolColor(menuType.ConnectLin9_003)
-                Case 4 : Return mcolColor(menuType.ConnectLin9_004)
-                Case 5 : Return mcolColor(menuType.ConnectLin9_005)
-                Case 6 : Return mcolColor(menuType.ConnectLin9_006)
-                Case 7 : Return mcolColor(menuType.ConnectLin9_007)
-                Case 8 : Return mcolColor(menuType.ConnectLin9_008)
+                Case 1 : Return mcolColor(menuType.ConnectLin_1)
+                Case 2 : Return mcolColor(menuType.ConnectLin_2)
+                Case 3 : Return mcolColor(menuType.ConnectLin_3)
+                Case 4 : Return mcolColor(menuType.ConnectLin_4)
+                Case 5 : Return mcolColor(menuType.ConnectLin_5)
+                Case 6 : Return mcolColor(menuType.ConnectLin_6)
+                Case 7 : Return mcolColor(menuType.ConnectLin_7)
+                Case 8 : Return mcolColor(menuType.ConnectLin_8)
                 Case Else : UnexpectedCase("")
             End Select
         End Get
@@ -165,9 +198,9 @@ Partial Friend Class clsColors
     Friend ReadOnly Property ColInfoSierpinski(ByVal vintIndex As Integer) As Color
         Get
             Select Case vintIndex
-                Case 1 : Return mcolColor(menuType.InfoSierpinski1)
-                Case 2 : Return mcolColor(menuType.InfoSierpinski2)
-                Case 3 : Return mcolColor(menuType.InfoSierpinski3)
+                Case 1 : Return mcolColor(menuType.InfoSierpinski_1)
+                Case 2 : Return mcolColor(menuType.InfoSierpinski_2)
+                Case 3 : Return mcolColor(menuType.InfoSierpinski_3)
                 Case Else : UnexpectedCase("")
             End Select
         End Get
@@ -175,9 +208,9 @@ Partial Friend Class clsColors
     Friend ReadOnly Property ColInfoMenger(ByVal vintIndex As Integer) As Color
         Get
             Select Case vintIndex
-                Case 1 : Return mcolColor(menuType.InfoMenger1)
-                Case 2 : Return mcolColor(menuType.InfoMenger2)
-                Case 3 : Return mcolColor(menuType.InfoMenger3)
+                Case 1 : Return mcolColor(menuType.InfoMenger_1)
+                Case 2 : Return mcolColor(menuType.InfoMenger_2)
+                Case 3 : Return mcolColor(menuType.InfoMenger_3)
                 Case Else : UnexpectedCase("")
             End Select
         End Get
@@ -306,7 +339,7 @@ Partial Friend Class clsColors
                     ' For these older versions GapCurRTF is copied from GapCur so that the two
                     ' match instead of GapCurRTF keeping its default.
                     If intVersion < 30016 Then
-                        Col(menuType.GapCurRTF) = Col(menuType.GapCur)
+                        Item(menuType.GapCurRTF) = Item(menuType.GapCur)
                     End If
 
                 Catch e As Exception
@@ -391,7 +424,7 @@ Partial Friend Class clsColors
             Case "auswertung: skalierung" : eintType = menuType.DiaLineAvg
         End Select
         If eintType <> menuType.None Then
-            Col(eintType) = vcolColor
+            Item(eintType) = vcolColor
         End If
     End Sub
 
@@ -438,20 +471,20 @@ Partial Friend Class clsColors
             If vblnForCmd Then
                 ' Equals also compares the known-colour identity, so only real SystemColors values
                 ' are remapped. A plain RGB colour with the same values is returned unchanged.
-                If vcolOldCol.Equals(SystemColors.Highlight) Then Return Col(menuType.SystemHighlightCmd)
-                If vcolOldCol.Equals(SystemColors.HighlightText) Then Return Col(menuType.SystemHighlightTextCmd)
-                If vcolOldCol.Equals(SystemColors.Control) Then Return Col(menuType.SystemControlCmd)
-                If vcolOldCol.Equals(SystemColors.ControlText) Then Return Col(menuType.SystemControlTextCmd)
+                If vcolOldCol.Equals(SystemColors.Highlight) Then Return Item(menuType.SystemHighlightCmd)
+                If vcolOldCol.Equals(SystemColors.HighlightText) Then Return Item(menuType.SystemHighlightTextCmd)
+                If vcolOldCol.Equals(SystemColors.Control) Then Return Item(menuType.SystemControlCmd)
+                If vcolOldCol.Equals(SystemColors.ControlText) Then Return Item(menuType.SystemControlTextCmd)
                 Return vcolOldCol
             End If
-            If vcolOldCol.Equals(SystemColors.Window) Then Return Col(menuType.SystemWindow)
-            If vcolOldCol.Equals(SystemColors.WindowText) Then Return Col(menuType.SystemWindowText)
-            If vcolOldCol.Equals(SystemColors.Highlight) Then Return Col(menuType.SystemHighlight)
-            If vcolOldCol.Equals(SystemColors.HighlightText) Then Return Col(menuType.SystemHighlightText)
-            If vcolOldCol.Equals(SystemColors.Control) Then Return Col(menuType.SystemControl)
-            If vcolOldCol.Equals(SystemColors.ControlDark) Then Return Col(menuType.SystemControlDark)
-            If vcolOldCol.Equals(SystemColors.ControlDarkDark) Then Return Col(menuType.SystemControlDarkDark)
-            If vcolOldCol.Equals(SystemColors.ControlText) Then Return Col(menuType.SystemControlText)
+            If vcolOldCol.Equals(SystemColors.Window) Then Return Item(menuType.SystemWindow)
+            If vcolOldCol.Equals(SystemColors.WindowText) Then Return Item(menuType.SystemWindowText)
+            If vcolOldCol.Equals(SystemColors.Highlight) Then Return Item(menuType.SystemHighlight)
+            If vcolOldCol.Equals(SystemColors.HighlightText) Then Return Item(menuType.SystemHighlightText)
+            If vcolOldCol.Equals(SystemColors.Control) Then Return Item(menuType.SystemControl)
+            If vcolOldCol.Equals(SystemColors.ControlDark) Then Return Item(menuType.SystemControlDark)
+            If vcolOldCol.Equals(SystemColors.ControlDarkDark) Then Return Item(menuType.SystemControlDarkDark)
+            If vcolOldCol.Equals(SystemColors.ControlText) Then Return Item(menuType.SystemControlText)
             Return vcolOldCol
         Catch e As Exception
             Return vcolOldCol

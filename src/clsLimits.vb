@@ -38,6 +38,19 @@ Friend Class clsLimits
         Welretra_En = 18
         Logisch_A1 = 19
         Logisch_USA_A1 = 20
+        ' Further names of the products above, as some windows name them.
+        Softwareload_En = Soldezo_En
+        Softwareload_Fr = Soldezo_Fr
+        Softwareload_It = Soldezo_It
+        Softwareload_Sp = Soldezo_Sp
+        PCWelt_En = BriteTro_En
+        PCWelt_Fr = BriteTro_Fr
+        PCWelt_It = BriteTro_It
+        PCWelt_Sp = BriteTro_Sp
+        PCWelt_Bu = BriteTro_Bu
+        FAZ_Bu = DALMEBEX_Bu
+        Babla_En = Welretra_En
+        Babla_Bu = Welretra_Bu
     End Enum
 
     ''' <summary>

@@ -339,6 +339,22 @@ Friend Class clsSty
 			FontStyle = estyp
 		End Get
 	End Property
+
+	''' <summary>
+	''' The text colour of the style: its own colour when the colour type is Absolute, else the
+	''' scheme colour of its colour type in vColors.
+	''' </summary>
+	Friend Function StyleColor(ByVal vColors As clsColors) As System.Drawing.Color
+		If meintColorType = menuColorType.Absolute Then Return mcolColor
+		Return vColors.ColSty(meintColorType)
+	End Function
+	
+	''' <summary>
+	''' Further name of StyleColor.
+	''' </summary>
+	Friend Function mColor(ByVal vColors As clsColors) As System.Drawing.Color
+		Return StyleColor(vColors)
+	End Function
 	
 	''' <summary>
 	''' Writes one character per fix-style flag in enum order. For example, Name and Color fixed

@@ -796,7 +796,7 @@ Friend Class clsStyString
           chrCurSty = mstrSty.Chars(intP)
           ' A plain-text source gets no style tags, only escaped brackets.
           If Not vblnSourceWasPlainText Then
-            objSfSty = vStys.ValidSty(chrCurSty)
+            objSfSty = vStys.ValidSty(AscW(chrCurSty))
             strBuild.Append(objSfSty.Tag)
           End If
         End If

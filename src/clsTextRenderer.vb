@@ -25,6 +25,17 @@ Friend Class clsTextRenderer
     Private mintExtraSpace As Integer
     Private Shared tffSingleLine As TextFormatFlags = TextFormatFlags.SingleLine
 
+    ''' <summary>
+    ''' With both factors 1 the normal font is used; otherwise an enlarged one as well. The font
+    ''' starts as the default control font.
+    ''' </summary>
+    Friend Sub New(ByVal vsngDpiFacX As Single, ByVal vsngDpiFacY As Single)
+        msngDpiFacX = vsngDpiFacX
+        msngDpiFacY = vsngDpiFacY
+        mblnUseDpiFact = (vsngDpiFacX <> 1 OrElse vsngDpiFacY <> 1)
+        Font = Control.DefaultFont
+        Text = ""
+    End Sub
 
     Friend Sub Dispose()
         mfntNormal.Dispose()
@@ -237,6 +248,12 @@ Friend Class clsTextRendererMultiLine
         Centre
         Right
     End Enum
+
+    Friend Sub New(ByVal vsngDpiFacX As Single, ByVal vsngDpiFacY As Single)
+        mTextRenderer = New clsTextRenderer(vsngDpiFacX, vsngDpiFacY)
+        mstrText = ""
+        mblnFontOrWidthChanged = True
+    End Sub
 
 
     Friend Sub Dispose()

@@ -544,9 +544,9 @@ ExitHere:
         If frm.rtfInput.SelectionFont.Italic <> mblnMediItalic Then frm.cmdItalic_Click(frm.cmdItalic, New System.EventArgs())
         If frm.rtfInput.SelectionFont.Underline <> mblnMediUnderline Then frm.cmdUnderline_Click(frm.cmdUnderline, New System.EventArgs())
         If frm.rtfInput.SelectionFont.Strikeout <> mblnMediStrikeThru Then frm.cmdStrikethru_Click(frm.cmdStrikethru, New System.EventArgs())
-        If RTF_SelectionBullet_get(frm.rtfInput) <> mblnMediBullet Then frm.cmdBullet_Click(frm.cmdBullet, New System.EventArgs())
+        If clsMonoProblem.RTF_SelectionBullet_get(frm.rtfInput) <> mblnMediBullet Then frm.cmdBullet_Click(frm.cmdBullet, New System.EventArgs())
 
-        RTF_SelectionColor_set(frm.rtfInput, mcolMediColor)
+        clsMonoProblem.RTF_SelectionColor_set(frm.rtfInput, mcolMediColor)
 
         frm.txtSize.Text = CultStr(msngMediSize)
         ' Rebuilds the selection font at the stored size, keeping its name and style.
@@ -598,7 +598,7 @@ ExitHere:
         mblnMediItalic = frm.rtfInput.SelectionFont.Italic
         mblnMediUnderline = frm.rtfInput.SelectionFont.Underline
         mblnMediStrikeThru = frm.rtfInput.SelectionFont.Strikeout
-        mblnMediBullet = RTF_SelectionBullet_get(frm.rtfInput)
+        mblnMediBullet = clsMonoProblem.RTF_SelectionBullet_get(frm.rtfInput)
 
       Catch ex As Exception
         mblnMediBold = False

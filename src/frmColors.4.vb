@@ -504,9 +504,9 @@ Partial Friend Class frmColors
 		Dim iColors As clsColors
         If blnVoreinstellung Then
             Select Case gAccess.Publisher
-                Case genuPublisher.WELRONOR
+                Case genuPublisher.LKG
                     iColors = New clsColors(False, False)
-                Case genuPublisher.FenraRel, genuPublisher.VR
+                Case genuPublisher.BrVR, genuPublisher.VR
                     iColors = New clsColors(True, False)
                 Case Else
                     UnexpectedCase("")
@@ -788,9 +788,9 @@ Partial Friend Class frmColors
 		Dim iColors As clsColors
         If blnVoreinstellungUse Then
             Select Case gAccess.Publisher
-                Case genuPublisher.WELRONOR
+                Case genuPublisher.LKG
                     iColors = New clsColors(False, False)
-                Case genuPublisher.FenraRel, genuPublisher.VR
+                Case genuPublisher.BrVR, genuPublisher.VR
                     iColors = New clsColors(True, False)
                 Case Else
                     UnexpectedCase("")

@@ -468,17 +468,17 @@ Friend Class frmFullVersion
   Private Sub lblFullVersion_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles lblFullVersion.Click
     Select Case gAccess.Type
       Case clsAccess.menuType.SoldezoTest10Days, clsAccess.menuType.SoldezoTest30Days, clsAccess.menuType.SoldezoTest15Days
-        clsURL.Show(clsURL.SoldeZoFullVersion(genuVersion.V5))
+        clsURL.Show(clsURL.SoftwareLoadFullVersion(genuVersion.V5))
       Case clsAccess.menuType.COMTest30Days
         clsURL.Show(clsURL.COMFullVersion(genuVersion.V5))
       Case clsAccess.menuType.DALMEBEXTest30Days
-        clsURL.Show(clsURL.DALMEBEXFullVersion(genuVersion.V5))
+        clsURL.Show(clsURL.FAZFullVersion(genuVersion.V5))
       Case clsAccess.menuType.BriteTroTest30Days
-        clsURL.Show(clsURL.BriteTroFullVersion(genuVersion.V5))
+        clsURL.Show(clsURL.PCWeltFullVersion(genuVersion.V5))
       Case clsAccess.menuType.Full
         clsURL.Show(clsURL.DownloadProfessional(genuVersion.V5))
       Case clsAccess.menuType.WelretraTest30Days
-        clsURL.Show(clsURL.WelretraFullVersion(genuVersion.V5))
+        clsURL.Show(clsURL.BablaFullVersion(genuVersion.V5))
       Case clsAccess.menuType.LogischTest10Days, clsAccess.menuType.LogischUSATest10Days
         clsURL.Show(clsURL.LogischFullVersion(genuVersion.V5))
       Case Else
@@ -489,16 +489,16 @@ Friend Class frmFullVersion
   Private Sub lblWellerel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles lblWellerel.Click
     Select Case gAccess.Type
       Case clsAccess.menuType.SoldezoTest10Days, clsAccess.menuType.SoldezoTest30Days, clsAccess.menuType.SoldezoTest15Days
-        clsURL.Show(clsURL.SoldeZoWellerel(genuVersion.V5))
+        clsURL.Show(clsURL.SoftwareLoadWellerel(genuVersion.V5))
       ' For COM and DALMEBEX nothing is opened and nothing is reported.
       Case clsAccess.menuType.COMTest30Days
       Case clsAccess.menuType.DALMEBEXTest30Days
       Case clsAccess.menuType.BriteTroTest30Days
-        clsURL.Show(clsURL.BriteTroWellerel(genuVersion.V5))
+        clsURL.Show(clsURL.PCWeltWellerel(genuVersion.V5))
       Case clsAccess.menuType.Full
         clsURL.Show(clsURL.DownloadContent(genuVersion.V5))
       Case clsAccess.menuType.WelretraTest30Days
-        clsURL.Show(clsURL.WelretraWellerel(genuVersion.V5))
+        clsURL.Show(clsURL.BablaWellerel(genuVersion.V5))
       Case Else
         UnexpectedCase("")
     End Select

@@ -19,16 +19,16 @@ Partial Friend Class frmOptions
 	''' The first dimension has two entries, like txtHAPIGarbage and txtHAPILimit. The second has
 	''' six, like meintHAPILangOfCboLI.
 	''' </summary>
-	Private mshoTmpHAPIGarbage(1, 5) As Short
-	Private mshoTmpHAPILimit(1, 5) As Short
-	Private meintHAPILangOfCboLI(5) As clsHAPI.menuLang
+	Friend mshoTmpHAPIGarbage(1, 5) As Short
+	Friend mshoTmpHAPILimit(1, 5) As Short
+	Friend meintHAPILangOfCboLI(5) As clsHAPI.menuLang
 	''' <summary>
 	''' Slot 0 stays Nothing, because only indices 1 to 3 get a control below. The fill loop further
 	''' down skips slot 0.
 	''' </summary>
-	Private cboPlayMode(3) As System.Windows.Forms.ComboBox
-	Private cboAudioPlayMode(12) As System.Windows.Forms.ComboBox
-	Private lstMusic(1) As System.Windows.Forms.CheckedListBox
+	Friend cboPlayMode(3) As System.Windows.Forms.ComboBox
+	Friend cboAudioPlayMode(12) As System.Windows.Forms.ComboBox
+	Friend lstMusic(1) As System.Windows.Forms.CheckedListBox
 	
 	Public Sub New()
 		

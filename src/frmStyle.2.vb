@@ -292,7 +292,7 @@ Partial Friend Class frmStyle
     Private Sub cmdColor_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdColor.Click
         Dim colTemp As System.Drawing.Color
         Try
-            gfrmFrame.dlgColor.Color = mCurSty.colColor(gColors)
+            gfrmFrame.dlgColor.Color = mCurSty.StyleColor(gColors)
             If gfrmFrame.dlgColor.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 colTemp = gfrmFrame.dlgColor.Color
                 lblColorSample.BackColor = colTemp
@@ -680,11 +680,11 @@ Partial Friend Class frmStyle
         mTxtParaFactEdit.Validating(sender, e)
         ' The paragraph factor belongs to the whole style set, not to the selected style, and is
         ' read only after the text has been validated.
-        mCurStys.msngParaFact(clsStys.menuParaFactType.Edit) = mTxtParaFactEdit.ToSng
+        mCurStys(clsStys.menuParaFactType.Edit) = mTxtParaFactEdit.ToSng
     End Sub
     Private Sub txtParaFactAbf_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtParaFactAbf.Validating
         mTxtParaFactAbf.Validating(sender, e)
-        mCurStys.msngParaFact(clsStys.menuParaFactType.Training) = mTxtParaFactAbf.ToSng
+        mCurStys(clsStys.menuParaFactType.Training) = mTxtParaFactAbf.ToSng
     End Sub
 
 End Class
