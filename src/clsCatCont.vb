@@ -141,7 +141,7 @@ Friend Class clsCatCont
 						GoTo NextCatRow
 					End If
 					If Not mItem(i) Is Nothing Then
-						vLog.AppendLineCat(clsToolsLog.menuType.Warn1, mCat.mstrTableName, j, vCatColumns.mdcolCatID, _
+						vLog.AppendLineCat(clsToolsLog.menuType.Warning, mCat.mstrTableName, j, vCatColumns.mdcolCatID, _
 							Tx(Ty("Der Wert ~1 kommt in dieser Spalte mehrfach vor! Nur die erste Zeile mit diesem Wert konnte eingelesen werden.§04248§"), CultStr(i)))
 						GoTo NextCatRow
 					End If
@@ -255,7 +255,7 @@ NextCatRow:
 							' Existing Ref with ID
 							' Name muss identisch sein, sonst ID-Konflikt
 							If mItem(iRefID).mstrCaption <> strVoc Then
-								vLog.AppendLineVoc(clsToolsLog.menuType.Warn1, rowno, vCatColumns.mdcolVocRefID, _
+								vLog.AppendLineVoc(clsToolsLog.menuType.Warning, rowno, vCatColumns.mdcolVocRefID, _
 									Tx(Ty("Unter der Nummer ~1 wurde aus einer früheren Zeile bereits ein anderer Wert (Spalte '~2') in die Zusatztabelle gespeichert!§04250§"), _
 										CultStr(iRefID), vCatColumns.mdcolVoc.Caption))
 							End If
@@ -436,7 +436,7 @@ NextVocRow:
 					GoTo NextCatRow
 				End If
 				If Not mItem(i) Is Nothing Then
-					vLog.AppendLineCat(clsWikiLog.menuType.Warn1, mCat.mstrTableName, row, col, _
+					vLog.AppendLineCat(clsWikiLog.menuType.Warning, mCat.mstrTableName, row, col, _
 						Tx(Ty("Der Wert ~1 kommt in dieser Spalte mehrfach vor! Nur die erste Zeile mit diesem Wert konnte eingelesen werden.§07230§"), CultStr(i)))
 					GoTo NextCatRow
 				End If

@@ -118,7 +118,7 @@ Friend Function DownloadFile( _
             SecureClose(mobjBinaryWriter, mobjFileStream)
         End If
         If mblnOpenBinaryReader Then
-            SecureClose(mobjBinaryReader, Nothing)
+            SecureClose(mobjBinaryReader)
         End If
         If mblnOpenResponse Then
             SecureClose(mobjWebResponse)
@@ -199,7 +199,7 @@ Friend Function DownloadMemoryStream(
         Return Nothing
     Finally
         SecureClose(mobjFileStream)
-        SecureClose(mobjBinaryReader, Nothing)
+        SecureClose(mobjBinaryReader)
         SecureClose(mobjWebResponse)
         MousePointerDefault()
     End Try

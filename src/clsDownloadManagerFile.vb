@@ -269,7 +269,7 @@ Friend Class clsDownloadManagerFile
             If FileExists(mstrTempPathFile) Then SecureKill(mstrTempPathFile)
             'Start download
             mDownload = New clsDownload()
-            mlngFileLen = mDownload.DownloadFile(WithHttp(mstrURL), mstrTempPathFile, Nothing, Me)
+            mlngFileLen = mDownload.DownloadFile(clsURL.WithHttp(mstrURL), mstrTempPathFile, Nothing, Me)
             mDownload.Dispose()
             If mblnCancel Then
                 If FileExists(mstrTempPathFile) Then SecureKill(mstrTempPathFile)
@@ -315,7 +315,7 @@ Friend Class clsDownloadManagerFile
             If FileExists(mstrTempPathFile) Then SecureKill(mstrTempPathFile)
             'Start download
             mDownload = New clsDownload()
-            mlngFileLen = mDownload.DownloadFile(WithHttp(mstrURL), mstrTempPathFile, Nothing, Me)
+            mlngFileLen = mDownload.DownloadFile(clsURL.WithHttp(mstrURL), mstrTempPathFile, Nothing, Me)
             mDownload.Dispose()
             If mblnCancel Then
                 If FileExists(mstrTempPathFile) Then SecureKill(mstrTempPathFile)

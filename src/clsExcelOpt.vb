@@ -40,7 +40,7 @@ Friend Class clsExcelOpt
             ' An unknown value logs an error for this row and column and falls back to False. The
             ' import goes on.
             Case Else
-                vLog.AppendLineInfo(clsToolsLog.menuType.Error, vintIRow, vdcol, Tx(Ty("Unbekannter Wert! Bitte verwenden Sie als Wert entweder '~1' oder '~2'.§04426§"), {"YES", "NO"}))
+                vLog.AppendLineInfo(clsToolsLog.menuType.Err, vintIRow, vdcol, Tx(Ty("Unbekannter Wert! Bitte verwenden Sie als Wert entweder '~1' oder '~2'.§04426§"), {"YES", "NO"}))
                 Return False
         End Select
     End Function
@@ -58,12 +58,12 @@ Friend Class clsExcelOpt
         ' Each "/"-separated part of the bracketed placeholder must be an element number.
         strTmpCol = Split(TagCont(1, vstrValue, "[", "]", False, "/"), "/")
         ' A template with no placeholder part is rejected and never added.
-        If strTmpCol Is Nothing OrElse strTmpCol.Length = 0 Then vLog.AppendLineInfo(clsToolsLog.menuType.Error, vintIRow, vdcolInfoValue, Tx(Ty("Jede Vorlage muss mindestens einen Platzhalter mit der Nummer eines Elements enthalten, z.B. '~1'!§06844§"), {"[" & DataStr(1) & "]"})) : Exit Sub
+        If strTmpCol Is Nothing OrElse strTmpCol.Length = 0 Then vLog.AppendLineInfo(clsToolsLog.menuType.Err, vintIRow, vdcolInfoValue, Tx(Ty("Jede Vorlage muss mindestens einen Platzhalter mit der Nummer eines Elements enthalten, z.B. '~1'!§06844§"), {"[" & DataStr(1) & "]"})) : Exit Sub
         For Each strIdxCol In strTmpCol
             intIdxCol = DataInt(strIdxCol, 0)
             ' Each bad part gets its own error, for example "0" or a negative number. The template
             ' is still added after the loop.
-            If intIdxCol <= 0 OrElse String.IsNullOrEmpty(strIdxCol) Then vLog.AppendLineInfo(clsToolsLog.menuType.Error, vintIRow, vdcolInfoValue, Tx(Ty("Alle Platzhalter müssen eine positive Ganzzahl enthalten, z.B. '~1'!§06845§"), {"[" & DataStr(1) & "]"}))
+            If intIdxCol <= 0 OrElse String.IsNullOrEmpty(strIdxCol) Then vLog.AppendLineInfo(clsToolsLog.menuType.Err, vintIRow, vdcolInfoValue, Tx(Ty("Alle Platzhalter müssen eine positive Ganzzahl enthalten, z.B. '~1'!§06845§"), {"[" & DataStr(1) & "]"}))
         Next
         ' Dictionary.Add throws ArgumentException if the key already exists, so each key may be
         ' added only once.

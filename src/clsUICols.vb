@@ -111,12 +111,12 @@ Friend Class clsUICols
         End If
 
         'Check Pflichtfelder
-        If mintIndexID < 0 Then vLog.AppendLineUI(clsToolsLog.menuType.Fehler, 0, Tx(Ty("Die Spalte '~1' konnte nicht identifiziert werden! Ohne diese Spalte kann die Tabelle nicht eingelesen werden.§06017§"), mstrCOL_ID), False)
+        If mintIndexID < 0 Then vLog.AppendLineUI(clsToolsLog.menuType.Err, 0, Tx(Ty("Die Spalte '~1' konnte nicht identifiziert werden! Ohne diese Spalte kann die Tabelle nicht eingelesen werden.§06017§"), mstrCOL_ID), False)
         ' These checks match Valid. Missing mandatory columns are logged as errors, but the
         ' object is still built.
-        If mintIndexCapitals < 0 Then vLog.AppendLineUI(clsToolsLog.menuType.Fehler, 0, Tx(Ty("Die Spalte '~1' konnte nicht identifiziert werden! Ohne diese Spalte kann die Tabelle nicht eingelesen werden.§06018§"), mstrCOL_CAPITALS), False)
+        If mintIndexCapitals < 0 Then vLog.AppendLineUI(clsToolsLog.menuType.Err, 0, Tx(Ty("Die Spalte '~1' konnte nicht identifiziert werden! Ohne diese Spalte kann die Tabelle nicht eingelesen werden.§06018§"), mstrCOL_CAPITALS), False)
         If Not ContainsISOLang(clsISOLang.German_Formal) Then
-            vLog.AppendLineUI(clsToolsLog.menuType.Fehler, 0, Tx(Ty("Die Spalte '~1' konnte nicht identifiziert werden! Ohne diese Spalte kann die Tabelle nicht eingelesen werden.§06019§"), clsUICols.ColTitle(clsISOLang.German_Formal)), False)
+            vLog.AppendLineUI(clsToolsLog.menuType.Err, 0, Tx(Ty("Die Spalte '~1' konnte nicht identifiziert werden! Ohne diese Spalte kann die Tabelle nicht eingelesen werden.§06019§"), clsUICols.ColTitle(clsISOLang.German_Formal)), False)
         ElseIf Me.ForeignLangCount = 0 Then
             vLog.AppendLineUI(clsToolsLog.menuType.Info, 0, Tx(Ty("Es wurde lediglich die Sprach-Spalte '~1' gefunden; Übersetzungs-Spalten wurden nicht identifiziert.§06020§"), clsUICols.ColTitle(clsISOLang.German_Formal)), False)
         End If

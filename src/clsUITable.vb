@@ -72,7 +72,7 @@ Friend Class clsUITable
       ' The first row with this ID is kept; the later one is rejected and logged under its source
       ' line vintRow.
       vLog.AppendLineUI( _
-        clsToolsLog.menuType.ermLogfile, vintRow, "ID", _
+        clsToolsLog.menuType.Err, vintRow, "ID", _
         Tx(Ty("Der Eintrag ~1 ist doppelt vorhanden; " & _
           "die Einträge in dieser Spalte müssen aber eindeutig sein!§06034§"), _
           clsUIRow.StringID(i)), False)
@@ -120,7 +120,7 @@ Friend Class clsUITable
 
       ' Row 0 is passed because a missing ID has no source line.
       If Me.mRow(i) Is Nothing Then _
-        vLog.AppendLineUI(clsToolsLog.menuType.ermLogfile, 0, "ID", _
+        vLog.AppendLineUI(clsToolsLog.menuType.Err, 0, "ID", _
         Tx(Ty("Der Eintrag '~1' fehlt!§06036§"), clsUIRow.StringID(i)), False)
 
     Next

@@ -628,6 +628,78 @@ Friend Class clsURL
         End Get
     End Property
 
+    Friend Shared ReadOnly Property SoldeZoFullVersion(ByVal veintVersion As genuVersion) As String
+        Get
+            Select Case veintVersion
+                Case genuVersion.V1, genuVersion.V2, genuVersion.V3, genuVersion.V4 : UnexpectedCase("") : Return ""
+                Case Else : Return "http://www.soldezo.example/vokabeltrainer/bestellung"
+            End Select
+        End Get
+    End Property
+
+    Friend Shared ReadOnly Property SoldeZoWellerel(ByVal veintVersion As genuVersion) As String
+        Get
+            Select Case veintVersion
+                Case genuVersion.V1, genuVersion.V2, genuVersion.V3, genuVersion.V4 : UnexpectedCase("") : Return ""
+                Case Else : Return "http://www.soldezo.example/vokabeltrainer/inhalte"
+            End Select
+        End Get
+    End Property
+
+    Friend Shared ReadOnly Property LanveNexFullVersion(ByVal veintVersion As genuVersion) As String
+        Get
+            Select Case veintVersion
+                Case genuVersion.V1, genuVersion.V2, genuVersion.V3, genuVersion.V4 : UnexpectedCase("") : Return ""
+                Case Else : Return "http://www.lanvenex.example/vokabeltrainer/bestellung"
+            End Select
+        End Get
+    End Property
+
+    Friend Shared ReadOnly Property DALMEBEXFullVersion(ByVal veintVersion As genuVersion) As String
+        Get
+            Select Case veintVersion
+                Case genuVersion.V1, genuVersion.V2, genuVersion.V3, genuVersion.V4 : UnexpectedCase("") : Return ""
+                Case Else : Return "http://www.dalmebex.example/vokabeltrainer/bestellung"
+            End Select
+        End Get
+    End Property
+
+    Friend Shared ReadOnly Property BriteTroFullVersion(ByVal veintVersion As genuVersion) As String
+        Get
+            Select Case veintVersion
+                Case genuVersion.V1, genuVersion.V2, genuVersion.V3, genuVersion.V4 : UnexpectedCase("") : Return ""
+                Case Else : Return "http://www.britetro.example/vokabeltrainer/bestellung"
+            End Select
+        End Get
+    End Property
+
+    Friend Shared ReadOnly Property BriteTroWellerel(ByVal veintVersion As genuVersion) As String
+        Get
+            Select Case veintVersion
+                Case genuVersion.V1, genuVersion.V2, genuVersion.V3, genuVersion.V4 : UnexpectedCase("") : Return ""
+                Case Else : Return "http://www.britetro.example/vokabeltrainer/inhalte"
+            End Select
+        End Get
+    End Property
+
+    Friend Shared ReadOnly Property WelretraFullVersion(ByVal veintVersion As genuVersion) As String
+        Get
+            Select Case veintVersion
+                Case genuVersion.V1, genuVersion.V2, genuVersion.V3, genuVersion.V4 : UnexpectedCase("") : Return ""
+                Case Else : Return "http://www.welretra.example/vokabeltrainer/bestellung"
+            End Select
+        End Get
+    End Property
+
+    Friend Shared ReadOnly Property WelretraWellerel(ByVal veintVersion As genuVersion) As String
+        Get
+            Select Case veintVersion
+                Case genuVersion.V1, genuVersion.V2, genuVersion.V3, genuVersion.V4 : UnexpectedCase("") : Return ""
+                Case Else : Return "http://www.welretra.example/vokabeltrainer/inhalte"
+            End Select
+        End Get
+    End Property
+
     Friend Shared ReadOnly Property SupportEMail(ByVal veintVersion As genuVersion) As String
         Get
             Select Case gAccess.Publisher

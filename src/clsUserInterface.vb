@@ -1289,7 +1289,7 @@ Friend Class clsUserInterface
           If Not msoaKeywords.ItemOfSortValue(LCase(Left$(strKeyGood, 1)) & Mid$(strKeyGood, 2), False) Is Nothing Then
             'identical value by other key exists
           Else
-            vTestLog.AppendLineUIKeywords(clsToolsLog.menuType.Wng, "KEYWORD", _
+            vTestLog.AppendLineUIKeywords(clsToolsLog.menuType.Warning, "KEYWORD", _
                 Tx(Ty("Sprache '~1': Schlüsselwort '~2' wird gegenwärtig nicht (mehr) verwendet.§08360§"), _
                                     UIColName(False), kw.ToString), False)
           End If

@@ -595,7 +595,7 @@ Friend Class clsWikiRef
     Return strURL
   End Function
   '
-  Friend ReadOnly Property PageURL(
+  Default Friend ReadOnly Property PageURL(
               ByVal vstrPageName As String) As String
     Get
       ' "index.php" is appended directly, so mstrBaseURL must end in "/", as CorrectURL ensures.

@@ -242,7 +242,7 @@ Friend Class clsWikiApiPageInfo
     End Property
 
     '--------------------------------------------------------------------------------
-    Friend ReadOnly Property DtmOfTouched(ByVal vdtmErrorVal As Date) As Date
+    Default Friend ReadOnly Property DtmOfTouched(ByVal vdtmErrorVal As Date) As Date
         Get
             Return clsWiki.DtmOfTimeStamp(mstrTouched, vdtmErrorVal)
         End Get

@@ -419,7 +419,7 @@ Friend Class clsWikiApi
                 strPostResult, _
                 clsWebRequest.menuContentType.Multi, _
                 False)
-        RememberPostRequestTime(mstrWikiBaseURL)
+        clsWikiRefs.RememberPostRequestTime(mstrWikiBaseURL)
 
         If vblnReturnPageInfo = False Then
             Return Nothing

@@ -529,7 +529,7 @@ NextLoop:
 
                                 '... und eventuell warnen:
                                 If strFile <> strInfoValue Then
-                                    vLog.AppendLineInfo(clsWikiLog.menuType.Hin, udtRow, udtCol2, _
+                                    vLog.AppendLineInfo(clsWikiLog.menuType.Info, udtRow, udtCol2, _
                                                         Tx(Ty("Der Dateiname wurde von '~1' zu '~2' abgewandelt.§07289§"), _
                                                            New String() {strInfoValue, strFile}))
                                 End If
@@ -539,7 +539,7 @@ NextLoop:
 
                                 '... und eventuell warnen:
                                 If strFolder <> strInfoValue Then
-                                    vLog.AppendLineInfo(clsWikiLog.menuType.Hin, udtRow, udtCol2, _
+                                    vLog.AppendLineInfo(clsWikiLog.menuType.Info, udtRow, udtCol2, _
                                                         Tx(Ty("Der Name des S+ordners wurde von '~1' zu '~2' abgewandelt.§07290§"), _
                                                            New String() {strInfoValue, strFolder}))
                                 End If
@@ -571,7 +571,7 @@ NextLoop:
 
                                 '... und eventuell warnen:
                                 If strLangName1 <> strInfoValue Then
-                                    vLog.AppendLineInfo(clsWikiLog.menuType.Hin, udtRow, udtCol2, _
+                                    vLog.AppendLineInfo(clsWikiLog.menuType.Info, udtRow, udtCol2, _
                                                         Tx(Ty("Der Name von Sprache 1 wurde von '~1' zu '~2' abgewandelt.§07291§"), _
                                                            New String() {strInfoValue, strLangName1}))
                                 End If
@@ -587,7 +587,7 @@ NextLoop:
 
                                 '... und eventuell warnen:
                                 If strLangName2 <> strInfoValue Then
-                                    vLog.AppendLineInfo(clsWikiLog.menuType.Hin, udtRow, udtCol2, _
+                                    vLog.AppendLineInfo(clsWikiLog.menuType.Info, udtRow, udtCol2, _
                                                         Tx(Ty("Der Name von Sprache 2 wurde von '~1' zu '~2' abgewandelt.§07292§"), _
                                                            New String() {strInfoValue, strLangName2}))
                                 End If

@@ -523,7 +523,7 @@ Partial Friend Class frmFrame
                 '! Alle Zeilennummern der unvollständigen Einträge anzeigen
                 oAllLogs.AppendLog(oLogsPartial)
             Else
-                oAllLogs.AppendLineUI(clsToolsLog.menuType.Information, 0, _
+                oAllLogs.AppendLineUI(clsToolsLog.menuType.Info, 0, _
                                       Tx(Ty("~1 Einträge wurden noch nicht übersetzt.§06040§"), _
                                          CultStr(oLogsPartial.LineCount, True)), False)
             End If

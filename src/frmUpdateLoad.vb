@@ -114,7 +114,7 @@ Friend Class frmUpdateLoad
 
         MousePointerDefault()
 
-        gHelp.SetTopic(Me, gUser, gWinOpt, vbNullString, genuVersion.V1, clsSystems.menuType.Learn)
+        gHelp.SetTopic(Me, gUser, gWinOpt, Nothing, genuVersion.V1, clsSystems.menuType.Learn)
 
         If cmdLoadUpdate.Visible Then
             SecureSetFocus(cmdLoadUpdate)

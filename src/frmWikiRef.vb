@@ -37,7 +37,7 @@ Friend Class frmWikiRef
       ' until New finishes.
       mblnInitializeDone = EarlyInitializeDone
 
-      Ty(Me, ToolTip1, meintForm)
+      Ty(Me, ToolTip1, meintForm, Me.Text)
       gColors.NewColors(Me, meintForm)
 
       ' This keeps typing limited to the same maximum that CurCaption applies.

@@ -48,7 +48,7 @@ Friend Class frmWikiUpload
         mChapDirCbos = New clsChapDirCbos(cboChapter_0, cboChapter_1, cboChapter_2, cboChapter_3)
 
         ' mblnInitializeDone muss gleich richtig gesetzt sein, da die Textbox-Breite automatisch neu berechnet wird
-        Ty(Me, ToolTip1, genuForm.WikiUpload)
+        Ty(Me, ToolTip1, genuForm.WikiUpload, Me.Text)
 
         gColors.NewColors(Me, genuForm.WikiUpload)
 
@@ -186,8 +186,8 @@ Friend Class frmWikiUpload
             ' one used at the last fill. The instance survives between shows, so the lists
             ' normally stay loaded.
             If mLastISOLang Is Nothing OrElse Not mLastISOLang.IsEqual(gUserInterface.CurISOLang(), True) Then
-                gLangInfos.LangNamesToCbo(cboStandardFolder, clsLangInfo.menuDisplayLang.Current, False)
-                gLangInfos.LangNamesToCbo(cboTargetGroup, clsLangInfo.menuDisplayLang.Current, True, True)
+                gLangInfos.LangNamesToCbo(cboStandardFolder, clsLangInfo.menuDisplayLang.Current, False, False, False)
+                gLangInfos.LangNamesToCbo(cboTargetGroup, clsLangInfo.menuDisplayLang.Current, True, True, False)
                 mLastISOLang = gUserInterface.CurISOLang
             End If
 
