@@ -288,7 +288,7 @@ Friend Class clsDictEntryVF
 
         lstrSourceCapt = ""
         oAutoText = vDestVF.mAutoTexts(vintILang).AutoText(vVMeds.ParentLin.IsPhr, veintIMT)
-        frmDict.DictResultCurAuthorType()
+        frmDict.DictResultCurVocAuthorType()
         If Not oAutoText Is Nothing Then
             Dim lstrText As String
             ' The caption source text is taken from the gap first, then the addition, then the
@@ -393,6 +393,121 @@ Friend Class clsDictEntryVF
         Loop Until laBeginObj(1) = 0 And laBeginObj(2) = 0
 
     End Sub
+
+    ''' <summary>
+    ''' Enters the lines checked in lstChoice, whose items GetFromVEntry built from the same texts
+    ''' vstrEntry(1) and vstrEntry(2): word item c of a language is the c-th word line of that side
+    ''' that is no comment, phrase item c the c-th such phrase line of both sides. With
+    ''' mblnPhraseSingle each checked phrase pair becomes an entry of its own.
+    ''' </summary>
+    Friend Sub EnterToVoc(ByVal vstrEntry() As String, ByVal lstChoice As CheckedListBox, ByVal vDictOpt As clsDictOpt, ByVal vNewEntry As clsDictNewEntry, ByVal vActDest As clsAct, ByVal vUser As clsUser)
+
+        Dim lVEntry(2) As clsVEntry
+        Dim lstrWrd(2) As String, lstrPhr(2) As String
+        Dim lshoILang As Short
+        Dim lintItem As Integer
+
+        For lshoILang = 1 To 2
+            lVEntry(lshoILang) = New clsVEntry(lshoILang, vstrEntry(lshoILang))
+            lstrWrd(lshoILang) = ""
+            lstrPhr(lshoILang) = ""
+        Next lshoILang
+
+        vNewEntry.ClearMed()
+        For lintItem = 1 To mintNDictVocLin
+            If Not IsChosen(lstChoice, lintItem) Then Continue For
+            With mDictVocLin(lintItem)
+                If Not .mblnIsPhr Then
+                    lstrWrd(.mshoLang) &= EnterToVocLin(lVEntry(.mshoLang), False, .mintLinCount, lstrWrd(.mshoLang) = "", vDictOpt, vNewEntry, vActDest.mVF)
+                ElseIf Not vDictOpt.mblnPhraseSingle Then
+                    For lshoILang = 1 To 2
+                        lstrPhr(lshoILang) &= EnterToVocLin(lVEntry(lshoILang), True, .mintLinCount, lstrPhr(lshoILang) = "", vDictOpt, vNewEntry, vActDest.mVF)
+                    Next lshoILang
+                End If
+            End With
+        Next lintItem
+        For lshoILang = 1 To 2
+            vNewEntry.PartClear(lshoILang)
+            vNewEntry.PartAddWrd(lshoILang, lstrWrd(lshoILang))
+            vNewEntry.PartAddPhr(lshoILang, lstrPhr(lshoILang))
+        Next lshoILang
+        vNewEntry.EnterToVoc(vActDest, vDictOpt, vUser)
+
+        If vDictOpt.mblnPhraseSingle Then
+            For lintItem = 1 To mintNDictVocLin
+                If Not IsChosen(lstChoice, lintItem) OrElse Not mDictVocLin(lintItem).mblnIsPhr Then Continue For
+                vNewEntry.ClearMed()
+                For lshoILang = 1 To 2
+                    vNewEntry.PartClear(lshoILang)
+                    vNewEntry.PartAddWrd(lshoILang, EnterToVocLin(lVEntry(lshoILang), True, mDictVocLin(lintItem).mintLinCount, True, vDictOpt, vNewEntry, vActDest.mVF))
+                Next lshoILang
+                vNewEntry.EnterToVoc(vActDest, vDictOpt, vUser)
+            Next lintItem
+        End If
+
+        lVEntry(1).Dispose()
+        lVEntry(2).Dispose()
+
+    End Sub
+
+    ''' <summary>
+    ''' Separator items (line count 0) are never chosen.
+    ''' </summary>
+    Private Function IsChosen(ByVal lstChoice As CheckedListBox, ByVal vintItem As Integer) As Boolean
+        If mDictVocLin(vintItem).mintLinCount = 0 Or vintItem > lstChoice.Items.Count Then Return False
+        Return lstChoice.GetItemChecked(vintItem - 1)
+    End Function
+
+    ''' <summary>
+    ''' The [lin] text of the vintCount-th line of the block, or "" when that side has none. The
+    ''' first line of a block loses its separator. Additions stay only with mblnEnterAdd, media only
+    ''' with mblnEnterMedRef; with mblnEnterMedFile as well, each kept media file is queued in
+    ''' vNewEntry for copying and stands as its [mc-n] tag.
+    ''' </summary>
+    Private Function EnterToVocLin(ByVal vVEntry As clsVEntry, ByVal vblnIsPhr As Boolean, ByVal vintCount As Integer, ByVal vblnFirstInBlock As Boolean, ByVal vDictOpt As clsDictOpt, ByVal vNewEntry As clsDictNewEntry, ByVal vDestVF As clsVF) As String
+
+        Dim lVLin As clsVLin = Nothing
+        Dim lVMeds As clsVMeds
+        Dim lMedsList As clsVMedsList
+        Dim lintLin As Integer, lintMT As Integer, lintMed As Integer
+        Dim lstrLin As String
+
+        For lintLin = IIfInt(vblnIsPhr, vVEntry.mintNWrd, 0) To IIfInt(vblnIsPhr, vVEntry.mintNVLin, vVEntry.mintNWrd) - 1
+            If Not vVEntry.mVLin(lintLin).IsCommentOrGeneralComment Then
+                vintCount -= 1
+                If vintCount = 0 Then
+                    lVLin = vVEntry.mVLin(lintLin)
+                    Exit For
+                End If
+            End If
+        Next lintLin
+        If lVLin Is Nothing Then Return ""
+
+        If vblnFirstInBlock Then lVLin.mstrSepText = ""
+        If vDictOpt.mblnEnterMedRef And vDictOpt.mblnEnterMedFile Then
+            lMedsList = New clsVMedsList(vVEntry)
+            For lintMed = 1 To lMedsList.Count
+                lVMeds = lMedsList.Item(lintMed)
+                If lVMeds.ParentLin Is lVLin And (vDictOpt.mblnEnterAdd Or Not lVMeds.BelongsToAddElem) Then
+                    ' Phonetics (type 4) is text, not a file.
+                    For lintMT = 0 To 3
+                        With lVMeds.mType(lintMT)
+                            For lintElem As Integer = 0 To .mintNElem - 1
+                                .mElem(lintElem).mstrText = EnterToVocTreatMedElem(vVEntry.mintILang, CType(lintMT, modMain.genuMT), lVMeds, .mElem(lintElem), vNewEntry, vDestVF)
+                            Next lintElem
+                        End With
+                    Next lintMT
+                End If
+            Next lintMed
+            lMedsList.Dispose()
+        End If
+
+        lstrLin = lVLin.ToStringV(False)
+        If Not vDictOpt.mblnEnterAdd Then lstrLin = NoAddCont(lstrLin)
+        If Not vDictOpt.mblnEnterMedRef Then lstrLin = NoMedCont(lstrLin)
+        Return lstrLin
+
+    End Function
 
     Private Sub ReDimDictVocLin(ByVal vintNewDim As Integer)
 

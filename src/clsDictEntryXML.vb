@@ -187,7 +187,7 @@ Friend Class clsDictEntryXML
         Dim curText As String
 
         curStyle = vTag.Style
-        curText = curStyle.Text(vTag(True, vFirstLinTag, False, True, mEDict, mDict))
+        curText = curStyle.Text(vTag.UnicodeText(True, vFirstLinTag, False, True, mEDict, mDict))
         If vTag.IsTextTag Then
             ' Layout comes from the parent tag. A separator gives a blank line, "num.1" a new
             ' line, and "num.a" two spaces after a "br" sibling, otherwise one.

@@ -119,7 +119,7 @@ Friend Class clsDictEntryXMLLin
       vobjTag = mStartTag
       While Not (vobjTag Is Nothing)
         If vblnIncludeAllSeps Or vstbCapt.Length > 0 Or vobjTag.mstrName <> "sep" Then
-          vstbCapt.Append(vobjTag.TextAt(True, mStartTag, True, True, EDict, Dict))
+          vstbCapt.Append(vobjTag.UnicodeText(True, mStartTag, True, True, EDict, Dict))
         End If
         If vobjTag Is mLastTag Then Exit While
         If Not vblnIncludeAllSeps And vstbCapt.Length = 0 And vobjTag.mstrName = "sep" Then
@@ -258,7 +258,7 @@ Friend Class clsDictEntryXMLLin
         Loop
       Else
 
-        str1 = vobjTag.TextAt(True, mStartTag, True, True, EDict, Dict)
+        str1 = vobjTag.UnicodeText(True, mStartTag, True, True, EDict, Dict)
 
         If Len(str1) = 0 Then
           If vobjTag Is mLastTag Then Exit While
@@ -269,7 +269,7 @@ Friend Class clsDictEntryXMLLin
             Dim vintStyTextCaptn As Integer = -1
             Dim vStyle As clsDictEntryXMLStyle = vobjTag.Style
             If Not (vStyle Is Nothing) Then
-              strPOS = vStyle.Caption(mParentBlock.LangInDict = 2)
+              strPOS = vStyle.StyleShortcut(mParentBlock.LangInDict = 2)
               vintStyTextCaptn = vStys.StyIndOfShortcut(strPOS, -1)
             End If
             If vintStyTextCaptn < 0 Then

@@ -2333,6 +2333,20 @@ Friend Class clsDictEntryXMLTag
     End Property
 
     ''' <summary>
+    ''' True when the semicolon at vintPos (1-based) closes an ISO code "&amp;name;", as in
+    ''' "caf&amp;eacute;". The name is 1 to clsISO.mintLONGEST_NAME letters, digits or "#".
+    ''' </summary>
+    Private Shared Function SemicolonIsEndOfISOChar(ByVal vstrLine As String, ByVal vintPos As Integer) As Boolean
+        If vintPos <= 2 Then Return False
+        Dim intAmp As Integer = InStrRev(vstrLine, "&", vintPos - 1)
+        If intAmp = 0 OrElse intAmp = vintPos - 1 OrElse vintPos - intAmp - 1 > clsISO.mintLONGEST_NAME Then Return False
+        For Each chrC As Char In Mid(vstrLine, intAmp + 1, vintPos - intAmp - 1)
+            If Not Char.IsLetterOrDigit(chrC) AndAlso chrC <> "#"c Then Return False
+        Next
+        Return True
+    End Function
+
+    ''' <summary>
     ''' Sets the block on this tag and, when asked, on its whole subtree. A block given to a
     ''' container thus reaches every nested text tag that the numbering passes visit.
     ''' </summary>

@@ -18,6 +18,12 @@ Friend Class clsDictNewEntry
     Private mCatChapter As clsCat
     Private mCatItem As clsCatItem
     Friend mblnEntryAddedToVF As Boolean
+    ''' <summary>
+    ''' Info maxim passed to clsVEntry; Invalid (-1) records none.
+    ''' </summary>
+    Private Enum menuTextParamValues
+        Invalid = -1
+    End Enum
 
     Private Sub New()
     End Sub
@@ -448,7 +454,7 @@ CatEnter:
                                 ' the collection language equals the target language of that
                                 ' media.
                                 If .mblnBelongsToVLin And (vVoc1Main IsNot Nothing AndAlso vVoc1Main.IsEqual(VF.Lang(.mintLang).ISOLang, True)) Then
-                                    strVocSource = NULLSTR 'Don't identify the record since it refers to the source language
+                                    strVocSource = vbNullString 'Don't identify the record since it refers to the source language
                                 End If
 
                             Else
@@ -492,7 +498,7 @@ CatEnter:
                             s &= Ty("Soll der Media-Verweis im neuen V+eintrag entfernt werden?§09500§")
                             Select Case MsgBoxNormal(s, vbYesNoCancel, Ty("Media-Datei kopieren§09501§"))
                                 Case vbYes
-                                    strVocSource = NULLSTR
+                                    strVocSource = vbNullString
                                     blnLeaveOutNoTwins = True
                                 Case vbNo
 
@@ -529,7 +535,7 @@ CatEnter:
                             Select Case MsgBoxNormal(strMedFile, MsgBoxStyle.OkCancel Or MsgBoxStyle.AbortRetryIgnore Or MsgBoxStyle.DefaultButton2, Ty("Media-Datei kopieren§04360§"))
                                 Case vbYes
                                     blnLeaveOutNoTwins = True
-                                    strVocSource = NULLSTR
+                                    strVocSource = vbNullString
 
                                 ' No aborts and deletes the files already copied for earlier media
                                 ' items, except those with kept names. Cancel aborts but keeps
@@ -662,7 +668,7 @@ Cancel:
 
     Friend Sub PartClear(ByVal vintIPart As Integer)
 
-        Me.mstrPart(vintIPart) = NULLSTR
+        Me.mstrPart(vintIPart) = vbNullString
 
     End Sub
 
@@ -685,7 +691,7 @@ Cancel:
         'Zeichenkette an Teil anhängen:
         mstrPart(vintIPart) &= vbCrLf & "  [lin]" & vstrLin
 
-        If vstrAdd <> NULLSTR Then mstrPart(vintIPart) &= "[add]" & vstrAdd & "[/add]"
+        If vstrAdd <> vbNullString Then mstrPart(vintIPart) &= "[add]" & vstrAdd & "[/add]"
 
         mstrPart(vintIPart) &= "[/lin]"
 
@@ -703,14 +709,14 @@ Cancel:
     ''' </summary>
     Friend Sub PartFinishWrd(ByVal vintIPart As Integer)
 
-        If mstrPart(vintIPart) = NULLSTR Then Exit Sub
+        If mstrPart(vintIPart) = vbNullString Then Exit Sub
         mstrPart(vintIPart) = vbCrLf & " [wrd]" & mstrPart(vintIPart) & vbCrLf & " [/wrd]"
 
     End Sub
 
     Friend Sub PartFinishPhr(ByVal vintIPart As Integer)
 
-        If mstrPart(vintIPart) = NULLSTR Then Exit Sub
+        If mstrPart(vintIPart) = vbNullString Then Exit Sub
         mstrPart(vintIPart) = vbCrLf & " [phr]" & mstrPart(vintIPart) & vbCrLf & " [/phr]"
 
     End Sub
@@ -724,7 +730,7 @@ Cancel:
         'vstrWrd= Wrd-Zeichenfolge (0 bis x vstrLins)
 
         'vstrWrdLins vorn anhängen:
-        If vstrWrdLins <> NULLSTR Then mstrPart(vintIPart) = vbCrLf & " [wrd]" & vstrWrdLins & vbCrLf & " [/wrd]" & mstrPart(vintIPart)
+        If vstrWrdLins <> vbNullString Then mstrPart(vintIPart) = vbCrLf & " [wrd]" & vstrWrdLins & vbCrLf & " [/wrd]" & mstrPart(vintIPart)
 
     End Sub
 
@@ -733,7 +739,7 @@ Cancel:
         'vstrPhr= Phr-Zeichenfolge (0 bis x vstrLins)
 
         'vstrPhr hinten anhängen:
-        If vstrPhrLins <> NULLSTR Then
+        If vstrPhrLins <> vbNullString Then
             mstrPart(vintIPart) &= vbCrLf & " [phr]" & vstrPhrLins & vbCrLf & " [/phr]"
         End If
 

@@ -48,7 +48,7 @@ Friend Class clsDictNewEntryMed
         mstrSourceKey = vstrSourceKey
         ' This is set only when a copy into a folder is attempted. It is used to delete that copy
         ' if a later media item fails.
-        mstrDestPathFile = NULLSTR
+        mstrDestPathFile = vbNullString
         ' This is a character code passed to ChrW. It gives the seventh file name character, after
         ' the six digits of the Nr.
         mbytChar = vbytChar

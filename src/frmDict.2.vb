@@ -50,7 +50,7 @@ Partial Friend Class frmDict
     ''' Holds the same 14 sizes in the same order as msngRtfFontSize. Change both together, or a
     ''' position in one list will no longer match the other.
     ''' </summary>
-    Private mstrRTF_FONT_SIZE As String = "8#9#10#11#12#14#16#18#20#22#24#26#28#36"
+    Friend Shared mstrRTF_FONT_SIZE As String = "8#9#10#11#12#14#16#18#20#22#24#26#28#36"
     Private msngRtfFontSize() As Single = {8, 9, 10, 11, 12, 14, 16, 18, 20, 22, 24, 26, 28, 36}
     Private mDicts As New clsDicts
     Private mRTF As New clsRTF

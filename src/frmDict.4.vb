@@ -684,7 +684,7 @@ Partial Friend Class frmDict
 
                 Style1Set()
                 Dim strTag As String
-                strTag = clsSty.Tag(mStysSearch.mSty(clsDict.eukText).mstrShortcut)
+                strTag = clsSty.Tag(mStysSearch.mSty(clsStys.StyIndOfStandardSty).mstrShortcut)
                 ' The character is wrapped in the text style's tag and inserted as RTF, so it
                 ' takes that style.
                 mRTF.FromVocFormat( _

@@ -83,6 +83,9 @@ Partial Friend Class frmDict
 	''' Fixed at compile time, so this form always reports itself as genuForm.Dict.
 	''' </summary>
 	Private Const meintForm As modForms.genuForm = modForms.genuForm.Dict
+	' Indexes of the two languages in the per-language arrays (rtfText, mstrLastTextRTF, ...).
+	Private Const ciLng1 As Integer = 1
+	Private Const ciLng2 As Integer = 2
 #End Region
 #Region "... Member variables ..."
 	''' <summary>

@@ -4,6 +4,11 @@ Option Explicit On
 Friend Class frmDictOpt
     Inherits System.Windows.Forms.Form
     Const meintForm As genuForm = genuForm.DictOpt
+    ' List indexes of the entries that CboFill selects first.
+    Private Enum CboEntryOf
+        Second = 1
+        ThirdDict = 2
+    End Enum
 
     Private mblnInitializeDone As Boolean
 
