@@ -566,7 +566,7 @@ Friend Class clsVFFieldTypes
     ''' <summary>Checks if there exists info for the column
     ''' and returns the content of meintFieldType if yes,
     ''' extends the object if no.</summary>
-    Default Friend Property FieldType(ByVal vstrColumnName As String) As genuFT
+    Default Friend Property Item(ByVal vstrColumnName As String) As genuFT
         Get
             Dim intIField As Integer
 

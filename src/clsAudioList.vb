@@ -501,7 +501,7 @@ Friend Class clsAudioList
         rowVoc = vVF.mdtabVoc.Rows.Find(intVocID)
         If rowVoc IsNot Nothing Then
           strVEntryShort = vstrVFShort & "." & DataStrDigits(ObjInt(rowVoc("Nr"), 0, 0), 4, True)
-          objEntry = New clsVEntry(vintILang, vVF.mAllLang.Item(vintILang).mVDef(rowVoc), False, True, False, False, vVF)
+          objEntry = New clsVEntry(vintILang, vVF.VEntry(vintILang, rowVoc), False, True, False, False, vVF)
           intN = intN + AddVEntry(vblnOnlyMissingAudio, objEntry, vVF, strVEntryShort, vintILang, vInstanceModel, vLinType, vAudSources)
           objEntry.Dispose()
         End If
@@ -532,7 +532,7 @@ Friend Class clsAudioList
         strVEntryShort = vstrVFShort & "." & DataStrDigits(intVocID, 4, True)
 
         vInstanceModel.mintVocID = intVocID
-        objEntry = New clsVEntry(vintILang, vVF.mAllLang.Item(vintILang).mVDef(rowVoc), False, True, False, False, vVF)
+        objEntry = New clsVEntry(vintILang, vVF.VEntry(vintILang, rowVoc), False, True, False, False, vVF)
         intN = intN + AddVEntry(vblnOnlyMissingAudio, objEntry, vVF, strVEntryShort, vintILang, vInstanceModel, vLinType, vAudSources)
         objEntry.Dispose()
       Next

@@ -637,7 +637,7 @@ Friend Class clsAutoText
             ' at I = 5 and becomes a bit at 3 with length 3.
             For I = 0 To mRTF.mstrSty.Length - 1
 
-                intHlp = mRTF.mstrSty(I)
+                intHlp = AscW(mRTF.mstrSty(I))
 
                 If vStys.IsValidStyInd(intHlp) Then
 

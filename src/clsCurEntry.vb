@@ -682,7 +682,7 @@ Friend Class clsCurEntry
 
         SetVsbAdd()
         If Not Me.mFocus.CurAdds Is Nothing Then
-            mPanelAdd.mlblTitle.Text = Me.mFocus.CurAdds(LangCaptPrefix())
+            mPanelAdd.mlblTitle.Text = Me.mFocus.CurAdds.Caption(LangCaptPrefix())
         Else
             mPanelAdd.mlblTitle.Text = modMain.Ty("Zusatz§04330§")
         End If

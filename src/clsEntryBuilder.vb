@@ -109,7 +109,7 @@ Friend Class clsEntryBuilder
 		Select Case veintBlock
 			Case clsAbf.menuBlock.Wrd
                 ' Prefers the Normal word line and falls back to the last word line of any type.
-                LastLinN = mVEntry(vintLangInDict).mVWrd.mType(clsVLin.menuType.Normal)
+                LastLinN = mVEntry(vintLangInDict).LastVLinOfWrd(clsVLin.menuType.Normal)
                 If LastLinN Is Nothing Then
                     LastLinN = mVEntry(vintLangInDict).LastVLinOfWrd
                 End If
@@ -148,7 +148,7 @@ Friend Class clsEntryBuilder
 				UnexpectedCase("")
                 Exit Sub
         End Select
-        objLastVLin.mVAdds.mType(clsVArray.meintAdds.Inf).AddElem(StyleSimplify(clsSty.TagOfStandardStyle & vstrText), True)
+        objLastVLin.mVAdds.mType(genuAT.Inf).AddElem(StyleSimplify(clsSty.TagOfStandardStyle & vstrText), True)
     End Sub
 	
 	Friend Sub WriteEntry(ByVal vDictOpt As clsDictOpt)

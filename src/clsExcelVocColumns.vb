@@ -695,7 +695,7 @@ Friend Class clsExcelVocColumns
 
     vstrText = ImportTreatBlockReplaceQuotMarks(vstrText, "‘", "’", "'", vintIRow, vdcolText, vLog)
     vstrText = ImportTreatBlockReplaceQuotMarks(vstrText, "‚", "‛", "'", vintIRow, vdcolText, vLog)
-    vstrText = ImportTreatBlockReplaceQuotMarks(vstrText, "“", "”", """", vintIRow, vdcolText, vLog)
+    vstrText = ImportTreatBlockReplaceQuotMarks(vstrText, ChrW(&H201C), ChrW(&H201D), """", vintIRow, vdcolText, vLog)
     vstrText = ImportTreatBlockReplaceQuotMarks(vstrText, "„", "‟", """", vintIRow, vdcolText, vLog)
     ' The spaced guillemet pair must run before the bare one so that the inner spaces go with the
     ' marks: '« Bonjour »' becomes '"Bonjour"', while the other order would leave '" Bonjour "'.

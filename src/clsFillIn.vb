@@ -336,11 +336,11 @@ Friend Class clsFillIn
         mintChoiceMax = 0
         If meintType = menuType.MultipleChoice Then
             intAddElemCount = 0
-            If vblnHasAdd And (vIVAdds.mType(CInt(clsAdd.menuAddKind.MisChoice)).mintNElem > 0) And vComposeOpts.mblnUnAltWrong Then
+            If vblnHasAdd And (vIVAdds.mType(CInt(genuAT.Wro)).mintNElem > 0) And vComposeOpts.mblnUnAltWrong Then
                 ' The range starts after the choices already in vFillIns, so Min..Max are indices
                 ' into the shared list, not counts.
                 mintChoiceMin = vFillIns.mintNFillChoice + 1
-                intNMisChoice = vIVAdds.mType(CInt(clsAdd.menuAddKind.MisChoice)).mintNElem
+                intNMisChoice = vIVAdds.mType(CInt(genuAT.Wro)).mintNElem
                 If vComposeOpts.mblnUnGapFixAltNumUse Then
                     ' With a fixed number of alternatives, the stored wrong ones are bounded by
                     ' that number minus one, which keeps a slot for the right answer.
@@ -348,8 +348,8 @@ Friend Class clsFillIn
                 End If
                 For intAddElem = 1 To intNMisChoice
                     vFillIns.AddFillChoice _
-                            (New clsFillChoice(vIVAdds.mType(CInt(clsAdd.menuAddKind.MisChoice)).mElem(intAddElem - 1).mstrText, _
-                            vIVAdds.mType(CInt(clsAdd.menuAddKind.MisChoice)).mElem(intAddElem - 1).mVMeds.Signature))
+                            (New clsFillChoice(vIVAdds.mType(CInt(genuAT.Wro)).mElem(intAddElem - 1).mstrText, _
+                            vIVAdds.mType(CInt(genuAT.Wro)).mElem(intAddElem - 1).mVMeds.Signature))
                 Next intAddElem
                 mintChoiceMax = vFillIns.mintNFillChoice
                 mblnUseMisGen = False
@@ -413,8 +413,8 @@ Friend Class clsFillIn
         End If
         If (meintType = menuType.LargeChoice) _
                AndAlso (vComposeOpts.mblnUnGapAddWrongUse And vComposeOpts.mshoUnGapAddWrong > 0 And vComposeOpts.mblnUnAltWrong) _
-               AndAlso (vblnHasAdd And (vIVAdds.mType(CInt(clsAdd.menuAddKind.MisChoice)).mintNElem > 0)) Then
-            vComposeFillIn.AddWrong(vIVAdds.mType(CInt(clsAdd.menuAddKind.MisChoice)))
+               AndAlso (vblnHasAdd And (vIVAdds.mType(CInt(genuAT.Wro)).mintNElem > 0)) Then
+            vComposeFillIn.AddWrong(vIVAdds.mType(CInt(genuAT.Wro)))
         End If
         ' The solution is the first accepted answer of this gap. Synonyms from the entry are added
         ' after it.
@@ -425,10 +425,10 @@ Friend Class clsFillIn
         mshoPerc = -1
         mblnPercByHAPI = False
         mintLang = vintILang
-        If vblnHasAdd And (vIVAdds.mType(CInt(clsAdd.menuAddKind.SynRight)).mintNElem > 0) Then
-            For intAddElem = 1 To vIVAdds.mType(CInt(clsAdd.menuAddKind.SynRight)).mintNElem
-                vFillIns.AddFillRight(New clsFillRight(vIVAdds.mType(CInt(clsAdd.menuAddKind.SynRight)).mElem(intAddElem - 1).mstrText, _
-                        vIVAdds.mType(CInt(clsAdd.menuAddKind.SynRight)).mElem(intAddElem - 1).mVMeds.Signature, 0, False), True, mintRightMin)
+        If vblnHasAdd And (vIVAdds.mType(CInt(genuAT.Rig)).mintNElem > 0) Then
+            For intAddElem = 1 To vIVAdds.mType(CInt(genuAT.Rig)).mintNElem
+                vFillIns.AddFillRight(New clsFillRight(vIVAdds.mType(CInt(genuAT.Rig)).mElem(intAddElem - 1).mstrText, _
+                        vIVAdds.mType(CInt(genuAT.Rig)).mElem(intAddElem - 1).mVMeds.Signature, 0, False), True, mintRightMin)
             Next intAddElem
             mintRightMax = vFillIns.mintNFillRight
         End If

@@ -82,7 +82,7 @@ NextPath:
         strE = SuffixOfFile(strFile, False)
 
         ' The suffix decides picture or text view; a suffix in neither category shows nothing.
-        If gMedType(clsMedType.genuCategory.Bildtyp).ContainsSuffix(strE) Then
+        If gMedType(genuMTView.Pic).ContainsSuffix(strE) Then
             ' Picture.
             Call SetFrmTitle(frm, genuForm.MedShow, _
                 Ty("Tastaturbelegung§04518§"))
@@ -107,7 +107,7 @@ NextPath:
                 frm.msngRatio = 0
             End If
             frm.CallShow()
-        ElseIf gMedType(clsMedType.genuCategory.Textdokument).ContainsSuffix(strE) Then
+        ElseIf gMedType(genuMTView.Txt).ContainsSuffix(strE) Then
             ' Text file.
             Call SetFrmTitle(frm, genuForm.MedShow, _
                 Ty("Tastaturbelegung§04519§"))

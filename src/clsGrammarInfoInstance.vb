@@ -56,7 +56,7 @@ Friend Class clsGrammarInfoInstance
       Dim sbldAbbrev As New StringBuilder
       Dim intLastStyNonAudio As TriState = TriState.UseDefault
       For n = 0 To vRTF.Length - 1
-        Dim clsTempSty As clsSty = vStys.ValidSty(vRTF.mstrSty(n))
+        Dim clsTempSty As clsSty = vStys.ValidSty(AscW(vRTF.mstrSty(n)))
         If clsTempSty.mblnAutoAudDel Then
           If intLastStyNonAudio = TriState.True Then sbldAbbrev.Append("}}")
           intLastStyNonAudio = TriState.False

@@ -294,7 +294,7 @@ Friend Class clsGrammarInfos
 		i = 0
 		rstrText1 = ""
 		Do While (i < vRTF.Length)
-			If vStys.ValidSty(vRTF.mstrSty(i)).mblnAutoAudDel Then
+			If vStys.ValidSty(AscW(vRTF.mstrSty(i))).mblnAutoAudDel Then
 				i += 1
 			Else
 				If (i > 0) Then
@@ -309,7 +309,7 @@ Friend Class clsGrammarInfos
 		' The loop stops at i so the trailing run never overlaps the leading one, and a line made
 		' only of such styles gives only leading text.
 		Do While (j > i)
-			If vStys.ValidSty(vRTF.mstrSty(j)).mblnAutoAudDel Then
+			If vStys.ValidSty(AscW(vRTF.mstrSty(j))).mblnAutoAudDel Then
 				j -= 1
 			Else
 				If (j < vRTF.Length - 1) Then

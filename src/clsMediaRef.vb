@@ -110,7 +110,7 @@ Friend Class clsMediaRef
                 mOldSource = vSources.GetSource(vstrOldKey)
 
                 If vMedElem IsNot Nothing Then
-                    mstrOldPathFileReal = DirectCast(vMedElem, clsVPhon).PathFile(False, False)
+                    mstrOldPathFileReal = DirectCast(vMedElem, clsVPhon).IPAPhonSequence(True, False)
                 Else
                     mstrOldPathFileReal = vSources.GetPhon(vstrOldKey, True)
                 End If

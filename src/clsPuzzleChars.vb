@@ -167,7 +167,7 @@ Friend Class clsPuzzleChars
         If mintNPuzzleChar > 0 Then
             i = 1
             Do While i <= Len(rstrIStyle)
-                intISty = vStys.ValidStyInd(rstrIStyle.Chars(i - 1))
+                intISty = vStys.ValidStyInd(AscW(rstrIStyle.Chars(i - 1)))
                 strTheo = vStys.mSty(intISty).mstrName.ToLower
                 For k = 1 To mintNPuzzleChar
                     If strTheo = mPuzzleChar(k).mstrFont.ToLower Then

@@ -281,7 +281,7 @@ NextItem:
         Dim lintDynInteger(), lintCompOfVocID() As Int32
         Dim mousePointer As System.Windows.Forms.Cursor = System.Windows.Forms.Cursors.Default
         Dim lsngSngVi, lsngStrV1, lsngMinVi, lsngMaxVi As Single
-        Dim lstrIsoLang As String
+        Dim lstrIsoLang As clsISOLang
         Dim objTrainResult As clsTrainResult
         Dim objTutResult As clsTutResult
         Dim objSortFields As New clsSortFields

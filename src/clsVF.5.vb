@@ -262,7 +262,7 @@ Partial Friend Class clsVF
                 mdtabVoc.Columns.Add(mstrCOL_INT_HASH, Type.GetType("System.Int32"))
                 Dim drVoc As DataRow
                 For Each drVoc In mdtabVoc.Rows
-                    VEntrySetBoth(drVoc, VEntry(drVoc), VEntry2(drVoc))
+                    VEntrySetBoth(drVoc, VEntry1(drVoc), VEntry2(drVoc))
                 Next
             End If
         End If
@@ -352,7 +352,7 @@ Partial Friend Class clsVF
 
                 If Not vVLin.mVAdds Is Nothing Then
                     If vVLin.mVAdds.HasInf Then
-                        vVAddType = vVLin.mVAdds.mType(clsVAdds.genuType.Inf)
+                        vVAddType = vVLin.mVAdds.mType(genuAT.Inf)
 
                         For vintElem = 0 To vVAddType.mintNElem - 1
                             vVMeds = vVAddType.mElem(vintElem).mVMeds
@@ -388,7 +388,7 @@ Partial Friend Class clsVF
 
         End If
 
-        vVMedType = vVMeds.mType(clsVMeds.genuType.Aud)
+        vVMedType = vVMeds.mType(genuMT.Aud)
         For i = 0 To vVMedType.mintNElem - 1
             vVMedElem = vVMedType.mElem(i)
             If String.IsNullOrEmpty(vVMedElem.mstrText) Then Continue For

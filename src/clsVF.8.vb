@@ -429,7 +429,7 @@ Partial Friend Class clsVF
 
             ' The entry of this language is parsed from the row so its lines and media elements
             ' can be edited.
-            vEntry = New clsVEntry(intLangLoop, VEntry(intLangLoop, vdrow), False, False, False, False, Nothing, -1, False, "")
+            vEntry = New clsVEntry(intLangLoop, Me.VEntry(intLangLoop, vdrow), False, False, False, False, Nothing, -1, False, "")
 
             Dim intLine As Int32
             For intLine = 0 To vEntry.mintNVLin - 1
@@ -444,7 +444,7 @@ Partial Friend Class clsVF
 
             If vblnEntryChanged Then
                 ' The entry is written back only when some element was replaced.
-                VEntry(intLangLoop, vdrow) = vEntry.ToStringV(False)
+                Me.VEntry(intLangLoop, vdrow) = vEntry.ToStringV(False)
             End If
 
 ExitForVMedTypeTreatLang:

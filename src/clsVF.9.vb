@@ -455,7 +455,7 @@ Partial Friend Class clsVF
                         blnIsGap = False
                     Case Else
                         ' sty
-                        intISty = StysCommon.ValidStyInd(objRTFAud.mstrSty.Chars(intCh))
+                        intISty = StysCommon.ValidStyInd(AscW(objRTFAud.mstrSty.Chars(intCh)))
                         objSty = StysCommon.mSty(intISty)
                         If objSty.mblnAutoRigDel Then
                             strCurrElement = mstrXML_ELEM_ITALIC

@@ -95,6 +95,7 @@ Partial Class clsVF
     Friend Const mstrTRAIN_FILE_SUFFIX_LKG_DEMO As String = "-LKG-Demo"
     Friend Const mstrTRAIN_FILE_SUFFIX_VR As String = "-VR"
     Friend Const mstrTRAIN_FILE_SUFFIX_VR_DEMO As String = "-VR-Demo"
+    Friend Const mstrTRAIN_FILE_SUFFIX_WELRONOR As String = "-WELRONOR"
 
     Friend Const mstrTUT_BOX_NEW_CAPT As String = "*"
     Friend Const mstrTUT_BOX_SUPPLY_CAPT As String = "V"

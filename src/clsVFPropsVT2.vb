@@ -308,15 +308,15 @@ Friend Class clsVFPropsVT2
 
                             strTableName = ""
                             Select Case intFieldType
-                                Case genuFT.Reference
+                                Case genuFT.SelRef
                                     ' Reference columns name their table through the field
                                     ' name. User-defined fields use a table with the field's
                                     ' own name.
                                     strTableName = clsVF.TableOfIDRefColumn(strFieldName)
 
-                                Case genuFT.UserDefined, _
-                                genuFT.UserDefined1, _
-                                genuFT.UserDefined2
+                                Case genuFT.SelNum, _
+                                genuFT.SelText, _
+                                genuFT.SelAttr
                                     strTableName = strFieldName
 
                                 Case Else

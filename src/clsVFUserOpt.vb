@@ -1345,7 +1345,7 @@ Friend Class clsVFUserOpt
   ''' Each filter client keeps its own tab. Only the Frame tab is also packed into msho(1), together
   ''' with SelectionForm.
   ''' </summary>
-  Default Friend Property SelectionTab( _
+  Default Friend Property Item( _
         ByVal veintCallClient As uctFilter.menuClient) As menuSelectionTab
     Get
       Select Case veintCallClient

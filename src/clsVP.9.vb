@@ -19,19 +19,19 @@ Partial Class clsVP
             With .mVAdds
                 '
                 'GivStr:
-                If .mType(clsVAdds.menuIntAdd.AddGiv).mintNElem > 0 And mFillIns.mintNFillRight = 1 Then
+                If .mType(genuAT.Giv).mintNElem > 0 And mFillIns.mintNFillRight = 1 Then
                     ' The given text is taken only while exactly one right answer is stored,
                     ' so only the first line of the exercise supplies it; later lines leave
                     ' rstrGiven as it is.
-                    rstrGiven = .mType(clsVAdds.menuIntAdd.AddGiv).mElem(0).SepTextAndText
+                    rstrGiven = .mType(genuAT.Giv).mElem(0).SepTextAndText
                 End If
                 '
                 'RigStr:
                 If .HasRig Then
                     ' Right alternatives share rintNGroup with the main string, so they count
                     ' as further correct answers for the same gap.
-                    For I = 0 To .mType(clsVAdds.menuIntAdd.AddRig).mintNElem - 1
-                        With .mType(clsVAdds.menuIntAdd.AddRig).mElem(I)
+                    For I = 0 To .mType(genuAT.Rig).mintNElem - 1
+                        With .mType(genuAT.Rig).mElem(I)
                             mFillIns.AddFillRight(New clsFillRight(.SepTextAndText, .mVMeds.Signature, rintNGroup, vblnFromExternalEntry), vblnAvoidTwins, 1)
                         End With
                     Next I
@@ -41,8 +41,8 @@ Partial Class clsVP
                 If .HasWro Then
                     ' Wrong alternatives carry no group number; they only serve as choices to
                     ' pick from.
-                    For I = 0 To .mType(clsVAdds.menuIntAdd.AddWro).mintNElem - 1
-                        With .mType(clsVAdds.menuIntAdd.AddWro).mElem(I)
+                    For I = 0 To .mType(genuAT.Wro).mintNElem - 1
+                        With .mType(genuAT.Wro).mElem(I)
                             mFillIns.AddFillChoice(New clsFillChoice(.SepTextAndText, .mVMeds.Signature))
                         End With
                     Next I

@@ -70,7 +70,7 @@ Friend Class clsVPhon
         If StrBeginsWith(vstrExistingPhon.ToUpper, "HAPI:".ToUpper, True) Then
 
             ' FromHAPI only records the constructor kind and builds no words, so mintNWord stays 0
-            ' and IPACaption returns "".
+            ' and IPAPhonSequence returns "".
             FromHAPI(vstrText, veintHAPILang, Mid(vstrExistingPhon, ("HAPI:".Length + 1)))
 
         ElseIf StrBeginsWith(vstrExistingPhon.ToUpper, "IPA:".ToUpper, True) Then
@@ -237,7 +237,7 @@ Friend Class clsVPhon
                         mintNWord = mintNWord + 1
                         If mintNWord > mintMWord Then ReDimWord(mintNWord + 5)
                         ' Positions here refer to the phonetic string, not to mstrVokText.
-                        ' IPACaption never maps them, because it returns early for FromPhon.
+                        ' IPAPhonSequence never maps them, because it returns early for FromPhon.
                         mWord(mintNWord) = New clsVPhonWord(veintHAPILang, strPhonPart, lPosBeginI_iAutoText, (lPosEndAutoText - lPosBeginI_iAutoText), lngWord2LinkWithNext, lngInParenthesis, True)
                         blnWordDone = True
                     End If
@@ -523,7 +523,7 @@ Friend Class clsVPhon
         ' Nur für Automatiktexte:
         mintNBrack = lngInParenthesis
         ' Not binds tighter than And and And tighter than Or, so this holds exactly when no word's
-        ' pronunciation was found. Then every word is disposed and the count reset, and IPACaption
+        ' pronunciation was found. Then every word is disposed and the count reset, and IPAPhonSequence
         ' returns "".
         If Not blnWordInIPAFormFound Or Not blnIgnoreHAPITexts And False Then
             Dim m As Integer
@@ -539,7 +539,7 @@ Friend Class clsVPhon
     ''' has no effect. Otherwise the gaps between words are copied from mstrVokText and each word is
     ''' replaced by its caption.
     ''' </summary>
-    Default Friend ReadOnly Property IPACaption(ByVal vblnIncludePunctuation As Boolean,
+    Default Friend ReadOnly Property IPAPhonSequence(ByVal vblnIncludePunctuation As Boolean,
                                         Optional ByVal vblnLSPhonetic As Boolean = False) As String
         Get
             Dim i_i As Integer

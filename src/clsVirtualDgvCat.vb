@@ -72,7 +72,7 @@ Friend Class clsVirtualDgvCat
     ''' Unknown names read as Nothing, and writes to them are ignored. Any write marks the entry
     ''' changed, even if the value is equal.
     ''' </summary>
-    Default Friend Property ColumnValueInEdit(ByVal vstrColumnName As String, ByVal dgv As DataGridView) As Object
+    Default Friend Property Item(ByVal vstrColumnName As String, ByVal dgv As DataGridView) As Object
         Get
             Dim column As clsVirtualDgvCatColumn
 

@@ -58,14 +58,14 @@ Friend Class clsVirtualDgvVoc
     ''' <summary>
     ''' Callers must not rely on a read of an unknown name: it returns Nothing rather than failing.
     ''' </summary>
-    Default Friend Property ColumnValueInEdit(ByVal vstrColumnName As String, ByVal dgv As DataGridView) As Object
+    Default Friend Property Item(ByVal vstrColumnName As String, ByVal dgv As DataGridView) As Object
         Get
             Dim objColumn As clsVirtualDgvVocColumn
             objColumn = ColumnOfName(vstrColumnName)
             If objColumn Is Nothing Then
-                ColumnValueInEdit = Nothing
+                Item = Nothing
             Else
-                ColumnValueInEdit = objColumn.EditValue
+                Item = objColumn.EditValue
             End If
         End Get
         Set(ByVal value As Object)

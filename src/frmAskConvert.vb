@@ -25,7 +25,7 @@ Friend Class frmAskConvert
         ' Abstürze wegen automatischer controls verhindern:
         InitializeComponent()
 
-        InitializeComponent2(Me)
+        clsMonoProblem.InitializeComponent2(Me)
 
         ' Controls initialisieren (toolTips, Texte in aktueller Sprache)
         mblnInitializeDone = EarlyInitializeDone()

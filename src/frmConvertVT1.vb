@@ -108,8 +108,8 @@ Friend Class frmConvertVT1
         txtFolderDest(0) = txtFolderDest_0
         txtFolderDest(1) = txtFolderDest_1
 
-        mFilMain = New clsFileListBox(txtMainPath, cmdMainPath, , "", False)
-        mFilVoc = New clsFileListBox(txtVocPath, cmdVocPath, , "", True)
+        mFilMain = New clsFileListBox(txtMainPath, cmdMainPath, Nothing, "", False)
+        mFilVoc = New clsFileListBox(txtVocPath, cmdVocPath, Nothing, "", True)
 
 
         mProgress = New clsProgress(picStatus, True, ToolTip1, gColors(clsColors.menuType.SystemControlText), True)
@@ -1436,7 +1436,7 @@ jmpEndError:
             If VF IsNot Nothing Then VF.Clear()
             If act IsNot Nothing Then act.Dispose()
 
-            Call ErrorMsg(genuErrorLevel.Normal, ex, Tx(Ty("~1 oder ~2§00328§"), PathAndFile(vstrPath, WithSuffix(vstrFile, gstrSUFFIX_VT(genuVersion.V1))), strNewFile), "")
+            Call ErrorMsg(genuErrorLevel.Medium, ex, Tx(Ty("~1 oder ~2§00328§"), PathAndFile(vstrPath, WithSuffix(vstrFile, gstrSUFFIX_VT(genuVersion.V1))), strNewFile), "")
             Return genuVFOpenError.Other
         End Try
     End Function

@@ -707,6 +707,9 @@ NextVF:
         None = 0
         Step1 = 1
         Step2 = 2
+        frmNewUser = 3
+        MenuStep_0 = 4
+        MenuStep_0_2 = 5
     End Enum
 
 End Class

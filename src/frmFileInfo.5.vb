@@ -43,7 +43,7 @@ Partial Friend Class frmFileInfo
       If mblnStopSuggestion Then
         Exit For
       Else
-        objTrainCont.Calc(mVF.LL(drwVoc), mVF.VEntry2(drwVoc))
+        objTrainCont.Calc(mVF.VEntry1(drwVoc), mVF.VEntry2(drwVoc))
         lngCount = lngCount + 1
         ' Floating division, truncated: entry 250 of 1000 shows 25; 100 is reached only on the
         ' last entry.

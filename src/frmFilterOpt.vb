@@ -117,7 +117,7 @@ Friend Class frmFilterOpt
                 ' Backspace
             Case ControlChars.Tab
                 ' Tab
-            Case ControlChars.Esc
+            Case ChrW(27)
                 ' Escape
                 cmdCancel_Click(Nothing, Nothing)
                 ' Marked handled so Escape goes no further. KeyPreview lets the form see it before

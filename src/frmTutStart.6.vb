@@ -485,7 +485,7 @@ Partial Friend Class frmTutStart
         End If
 
         If frmFilterModal(True).CallShow( _
-                    mAct, uctFilter.menuClient.Selection, False, presel, "") = Windows.Forms.DialogResult.Cancel Then
+                    mAct, uctFilter.menuClient.TutStart, False, presel, "") = Windows.Forms.DialogResult.Cancel Then
             Exit Sub
         End If
 

@@ -431,6 +431,20 @@ Partial Friend Class uctDBEdit
         Next
     End Sub
 
+    ''' <summary>
+    ''' The entry panels fill the space between the visibility bar pnlVis on the left and the entry
+    ''' scroll bar vsbNum on the right; cmdShow_Click stacks them inside mrecEntryControls.
+    ''' </summary>
+    Private Sub tpgEntry_Layout(ByVal sender As Object, ByVal e As System.Windows.Forms.LayoutEventArgs) Handles tpgEntry.Layout
+        If ExitLayout() Then Exit Sub
+        If Not LayoutAffectsControl(e, tpgEntry) Then Exit Sub
+
+        pnlVis.SetBounds(Pix(0), Pix(0), pnlVis.Width, tpgEntry.ClientSize.Height)
+        vsbNum.SetBounds(tpgEntry.ClientSize.Width - vsbNum.Width, Pix(0), vsbNum.Width, tpgEntry.ClientSize.Height)
+        mrecEntryControls = New Rectangle(pnlVis.Right, Pix(0), vsbNum.Left - pnlVis.Right, tpgEntry.ClientSize.Height)
+        cmdShow_Click(cmdShow, New System.EventArgs)
+    End Sub
+
     Private Sub tpgTable_Layout(ByVal sender As Object, ByVal e As System.Windows.Forms.LayoutEventArgs) Handles tpgTable.Layout
         Dim intHTable As Int32, intT As Int32, intLastVisible As Int32
 

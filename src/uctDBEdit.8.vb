@@ -745,7 +745,7 @@ Partial Friend Class uctDBEdit
             End If
 
             If mAct.mOpt.mblnEditSortByUserOrder Then
-                mSelection.SortByUserOrder(mAct)
+                mSelection.SortByUserOrder(mAct, False)
             Else
                 mSelection.Sort(mVF, mAct, gUser.mTrainResults, mAct.mOpt.mstrSetSort, True)
             End If

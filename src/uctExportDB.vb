@@ -32,7 +32,7 @@ Friend Class uctExportDB
         MyBase.New()
 
         InitializeComponent()
-        InitializeComponent2(Me)
+        clsMonoProblem.InitializeComponent2(Me)
         mblnInitializeDone = EarlyInitializeDone()
 
         mUctInfo = New clsUctInfo(Me, genuForm.ExportDB, clsUctInfo.menuParentForm.OutputFrame, Ty("V+einträge in andere V+datei exportieren§07085§"), Nothing)

@@ -101,13 +101,13 @@ Friend Class uctExportSwap
 
     'Set source names
 
-    chkF1Create.Text = TextF("Variante A erstellen: ~1: Lernhilfen mit Wörtern/Sätzen tauschen§08487§", mVF.Lang(1).Caption)
-    chkF2Create.Text = TextF("Variante B erstellen: ~1 als Lernhilfe§08488§", mVF.Lang(2).Caption)
+    chkF1Create.Text = Tx(Ty("Variante A erstellen: ~1: Lernhilfen mit Wörtern/Sätzen tauschen§08487§"), mVF.Lang(1).Caption)
+    chkF2Create.Text = Tx(Ty("Variante B erstellen: ~1 als Lernhilfe§08488§"), mVF.Lang(2).Caption)
 
     lblF2Lang2Dest.Text = mVF.Lang(2).Caption
     ' This list is filled here rather than in New because its items contain the language captions
     ' of the current file.
-    modCommonControl.CboFill(cboF2Lang2Dest, modMain.Ty("Entfernen#Als Lernhilfe in '~1' {{verwenden}}#Als Lernhilfe in '~2' {{verwenden}}#Als Lernhilfe in beiden Sprachen§08489§", mVF.Lang(1).Caption, mVF.Lang(2).Caption))
+    modCommonControl.CboFill(cboF2Lang2Dest, Tx(modMain.Ty("Entfernen#Als Lernhilfe in '~1' {{verwenden}}#Als Lernhilfe in '~2' {{verwenden}}#Als Lernhilfe in beiden Sprachen§08489§"), mVF.Lang(1).Caption, mVF.Lang(2).Caption))
 
     ' The flag is cleared before loading, so the standard settings are applied once per request;
     ' OptionsSet runs after and lets saved options override them.

@@ -6,8 +6,8 @@ Imports VB = Microsoft.VisualBasic
 Partial Friend Class uctTextFile
     Inherits System.Windows.Forms.UserControl
 
-    Private mTxtNum As clsTxtNum
-    Private mTxtPreviewChar As clsTxtNum
+    Friend mTxtNum As clsTxtNum
+    Friend mTxtPreviewChar As clsTxtNum
 
     Private mUctInfo As clsUctInfo
 

@@ -199,10 +199,10 @@ LoadNewVoc:
                 mHalfAN.mstrText = NoMatchText()
                 mHalfTR.mstrText = NoMatchText()
             Else
-                mHalfQU.mstrText = mVF.get_VEntry(mHalfQU.mshoLang, drwVocID)
-                mHalfAN.mstrText = mVF.get_VEntry(mHalfAN.mshoLang, drwVocID)
+                mHalfQU.mstrText = mVF.VEntry(mHalfQU.mshoLang, drwVocID)
+                mHalfAN.mstrText = mVF.VEntry(mHalfAN.mshoLang, drwVocID)
                 ' The translation always uses the language not shown in the question.
-                mHalfTR.mstrText = mVF.get_VEntry(IIfInt(mHalfQU.mshoLang = 1, 2, 1), drwVocID)
+                mHalfTR.mstrText = mVF.VEntry(IIfInt(mHalfQU.mshoLang = 1, 2, 1), drwVocID)
             End If
             mHalfQU.mstrVocMx = mAbfCur.mstrQVocMx
             mHalfQU.mstrSentMx = mAbfCur.mstrQSentMx
@@ -359,7 +359,7 @@ NoNextVoc:  mActiveFillIn = Nothing
             ' language, and other modes clear it.
             If meintExactTrainType <> menuExactTrainType.Dictation Then
                 If meintExactTrainType = menuExactTrainType.Speak Then
-                    mSpeech = New clsSpeech(mVF.get_Lang(mHalfQU.mshoLang).ISOLang, mVF.meintHAPILang(mHalfQU.mshoLang))
+                    mSpeech = New clsSpeech(mVF.Lang(mHalfQU.mshoLang).ISOLang, mVF.meintHAPILang(mHalfQU.mshoLang))
                 Else
                     mSpeech = Nothing
                 End If

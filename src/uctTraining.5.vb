@@ -373,9 +373,9 @@ Partial Friend Class uctTraining
             End If
 
             Select Case mFillIn.meintType
-                Case clsFillIn.menuType.Open, clsFillIn.menuType.Classified, _
-                clsFillIn.menuType.AutoOpen, clsFillIn.menuType.AutoCorrect, clsFillIn.menuType.AutoOpenView
-                    'Autoopen and autocorrect have no choices
+                Case clsFillIn.menuType.Input, clsFillIn.menuType.Translation, _
+                clsFillIn.menuType.ViewFull, clsFillIn.menuType.ViewEmpty
+                    'Input, translation and view fill-ins have no choices
                     Exit Sub
                 Case clsFillIn.menuType.MultipleChoice, clsFillIn.menuType.LargeChoice
                     ' Choices of one fill-in are numbered from mintChoiceMin. With a minimum of 5
