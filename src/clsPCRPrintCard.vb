@@ -366,7 +366,7 @@ Friend Class clsPrintCardHeaderElement
                     If lTutResult Is Nothing Then
                         Value = clsTutResult.TutBoxDefaultCaption
                     Else
-                        Value = lTutResult.TutBox(gGraphStyleTut)
+                        Value = lTutResult.TutBoxCaption(gGraphStyleTut)
                     End If
 
                 Case menuType.RefCont

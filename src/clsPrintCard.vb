@@ -115,10 +115,10 @@ Friend Class clsPrintCard
             ' tables, and PrintPage skips it.
             If vOpt.mHeaders.IsEmpty(leintSide) Then Continue For
             lDoc = Me.HeaderDoc(leintSide)
-            ' lHeaderRow and lFooterRow keep their value from the previous side. The Item and
+            ' lHeaderRow and lFooterRow keep their value from the previous side. The HasHeader and
             ' HasFooter checks in the inner loop are what stop cells from being added to the other
             ' side's row.
-            If vOpt.mHeaders.Item(leintSide) Then
+            If vOpt.mHeaders.HasHeader(leintSide) Then
                 lHeaderTable = New clsPrintDocTable(lDoc, clsPrintDocTable.menuType.Header, 1)
                 lHeaderRow = New clsPrintDocRow(lHeaderTable)
             End If
@@ -136,7 +136,7 @@ Friend Class clsPrintCard
                     Case clsPrintCardHeader.menuPosition.TopLeft, _
                                     clsPrintCardHeader.menuPosition.TopCentre, _
                                     clsPrintCardHeader.menuPosition.TopRight
-                        If Not vOpt.mHeaders.Item(leintSide) Then Continue For
+                        If Not vOpt.mHeaders.HasHeader(leintSide) Then Continue For
                         lStyle = New clsPrintDocStyle(lHeader.mfntFont)
                         lCell = New clsPrintDocCell(lHeaderRow, "", lStyle, 1)
                     Case clsPrintCardHeader.menuPosition.BottomLeft, _

@@ -377,7 +377,7 @@ Partial Friend Class clsVP
         If Not vblnElemCanBeReduced Then
             ' Full Visibility needed
             Select Case vArgs.meintOutOfCanvasAction
-                Case clsVPPaintArgs.menuOutOfCanvasAction.PrintIfPartlyVisible
+                Case clsVPPaintArgs.menuOutOfCanvasAction.PrintIfPartlyVisible, clsVPPaintArgs.menuOutOfCanvasAction.StopAtSBottom
                     vbln = (lngOldYFrom < vArgs.mintClientHeight And lngOldYTo >= 0) ' no LetterSpace ; Clipping happens for baked Images
                 Case clsVPPaintArgs.menuOutOfCanvasAction.PrintIfClipable, clsVPPaintArgs.menuOutOfCanvasAction.PrintIfFullyVisible
                     vbln = (lngOldYFrom >= 0 And lngOldYTo < vArgs.mintClientHeight)
@@ -389,7 +389,8 @@ Partial Friend Class clsVP
             Select Case vArgs.meintOutOfCanvasAction
                 ' Reducible elements accept partial overlap under PrintIfClipable as well. Only
                 ' PrintIfFullyVisible still needs the whole range.
-                Case clsVPPaintArgs.menuOutOfCanvasAction.PrintIfPartlyVisible, clsVPPaintArgs.menuOutOfCanvasAction.PrintIfClipable
+                Case clsVPPaintArgs.menuOutOfCanvasAction.PrintIfPartlyVisible, clsVPPaintArgs.menuOutOfCanvasAction.PrintIfClipable, _
+                     clsVPPaintArgs.menuOutOfCanvasAction.StopAtSBottom
                     vbln = (lngOldYFrom < vArgs.mintClientHeight And lngOldYTo >= 0) ' no LetterSpace ; Clipping happens for baked Images
                 Case clsVPPaintArgs.menuOutOfCanvasAction.PrintIfFullyVisible
                     vbln = (lngOldYFrom >= 0 And lngOldYTo < vArgs.mintClientHeight)

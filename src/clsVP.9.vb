@@ -19,19 +19,19 @@ Partial Class clsVP
             With .mVAdds
                 '
                 'GivStr:
-                If .mType(clsVAdds.menuIntAdd.AddGiv).mintNElem > 0 And mFillIns.mintNFillRight = 1 Then
+                If .mType(genuAT.Giv).mintNElem > 0 And mFillIns.mintNFillRight = 1 Then
                     ' The given text is taken only while exactly one right answer is stored,
                     ' so only the first line of the exercise supplies it; later lines leave
                     ' rstrGiven as it is.
-                    rstrGiven = .mType(clsVAdds.menuIntAdd.AddGiv).mElem(0).SepTextAndText
+                    rstrGiven = .mType(genuAT.Giv).mElem(0).SepTextAndText
                 End If
                 '
                 'RigStr:
                 If .HasRig Then
                     ' Right alternatives share rintNGroup with the main string, so they count
                     ' as further correct answers for the same gap.
-                    For I = 0 To .mType(clsVAdds.menuIntAdd.AddRig).mintNElem - 1
-                        With .mType(clsVAdds.menuIntAdd.AddRig).mElem(I)
+                    For I = 0 To .mType(genuAT.Rig).mintNElem - 1
+                        With .mType(genuAT.Rig).mElem(I)
                             mFillIns.AddFillRight(New clsFillRight(.SepTextAndText, .mVMeds.Signature, rintNGroup, vblnFromExternalEntry), vblnAvoidTwins, 1)
                         End With
                     Next I
@@ -41,8 +41,8 @@ Partial Class clsVP
                 If .HasWro Then
                     ' Wrong alternatives carry no group number; they only serve as choices to
                     ' pick from.
-                    For I = 0 To .mType(clsVAdds.menuIntAdd.AddWro).mintNElem - 1
-                        With .mType(clsVAdds.menuIntAdd.AddWro).mElem(I)
+                    For I = 0 To .mType(genuAT.Wro).mintNElem - 1
+                        With .mType(genuAT.Wro).mElem(I)
                             mFillIns.AddFillChoice(New clsFillChoice(.SepTextAndText, .mVMeds.Signature))
                         End With
                     Next I
@@ -500,6 +500,7 @@ Partial Class clsVP
         Main = 0
         Add = 1
         Gap = 2
+        FileName = 3
     End Enum
     '
     Friend Enum menuCont
@@ -532,6 +533,18 @@ Partial Class clsVP
         Sep = 8
         MedFile = 9
         IPA = 10
+        VocInf = genuAT.Inf ' Index of the info slot in clsVAdds.mType, not a + style
+    End Enum
+    '
+    ''' <summary>
+    ''' How an info element is shown, one digit of clsVAdds.mstrInfoMx each. Showing an info turns
+    ''' its digit into ShowGiven (clsVEntry.DisplayInfo).
+    ''' </summary>
+    Friend Enum ecintAdd As Short
+        DoNotShow = 0
+        ConstructNew = 1
+        LeaveEmpty = 2
+        ShowGiven = 3
     End Enum
     '
     Friend Enum menuSortStyle

@@ -37,6 +37,7 @@ Friend Class clsVPPaintArgs
         PrintIfPartlyVisible = 1
         PrintIfClipable = 2
         PrintIfFullyVisible = 3
+        StopAtSBottom = 4 ' On screen with a scroll bar: what reaches into the view is painted
     End Enum
 
     ''' <summary>

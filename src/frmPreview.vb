@@ -547,13 +547,13 @@ Friend Class frmPreview
             Case menuTask.Card
                 mPrintCard.Initialize(mVF, gOptionsOpt, gColors, gUser)
 
-                pdocPreview.DocumentName = mPrintCard.mstrDocumentName(mAct, mCall_Selection)
+                pdocPreview.DocumentName = mPrintCard.DocumentName(mAct, mCall_Selection)
                 mPrintCard.BeginPrint(sender, e, frmPrintCard.mOpt)
 
             Case menuTask.List
                 mPrintList.Initialize(mVF, gOptionsOpt, gColors, gUser)
 
-                pdocPreview.DocumentName = mPrintList.mstrDocumentName(mAct, mCall_Selection)
+                pdocPreview.DocumentName = mPrintList.DocumentName(mAct, mCall_Selection)
                 mPrintList.BeginPrint(sender, e, frmPrintList.mOpt)
 
             Case menuTask.CrossField
@@ -574,7 +574,7 @@ Friend Class frmPreview
                 End If
 
             Case menuTask.PrintDoc_Results
-                pdocPreview.DocumentName = mPrintDoc.mstrDocumentName(mAct, mCall_Selection)
+                pdocPreview.DocumentName = mPrintDoc.DocumentName(mAct, mCall_Selection)
                 mPrintDoc.BeginPrint(sender, e)
 
         End Select

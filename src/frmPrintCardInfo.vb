@@ -404,7 +404,7 @@ Friend Class frmPrintCardInfo
 
     End Sub
     Private Sub pdocCard_BeginPrint(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs) Handles pdocCard.BeginPrint
-        pdocCard.DocumentName = mPrintCard.Key(mAct, mSelection)
+        pdocCard.DocumentName = mPrintCard.DocumentName(mAct, mSelection)
         ' The warning from the previous job is cleared here. SwallowedShow shows it again in
         ' EndPrint if cards did not fit.
         lblSwallowed.Visible = False

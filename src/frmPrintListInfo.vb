@@ -44,8 +44,8 @@ Friend Class frmPrintListInfo
         ' During InitializeComponent this flag is still False, which the Size and ClientSize
         ' setters receive.
         mblnInitializeDone = EarlyInitializeDone() 'have all settings variables been initialized?
-        mProgress = New clsProgress(picStatus, True, ToolTip1, gColors(clsColors.menuType.SystemControlText))
-        Call Ty(Me, ToolTip1, modForms.genuForm.PrintListInfo)
+        mProgress = New clsProgress(picStatus, True, ToolTip1, gColors(clsColors.menuType.SystemControlText), True, False)
+        Call Ty(Me, ToolTip1, modForms.genuForm.PrintListInfo, Ty("V+liste / V+test drucken§07124§"))
         Call gColors.NewColors(Me, modForms.genuForm.PrintListInfo)
         mblnInitializeDone = True       'initialize done
     End Sub
@@ -267,8 +267,8 @@ Friend Class frmPrintListInfo
 
     Private Sub pdocList_BeginPrint(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs) Handles pdocList.BeginPrint
         Select Case meintTask
-            Case menuTask.PrintList : pdocList.DocumentName = mPrintList.PageHead(mAct, mSelection)
-            Case menuTask.PrintDoc : pdocList.DocumentName = mPrintDoc.PageHead(mAct, mSelection)
+            Case menuTask.PrintList : pdocList.DocumentName = mPrintList.DocumentName(mAct, mSelection)
+            Case menuTask.PrintDoc : pdocList.DocumentName = mPrintDoc.DocumentName(mAct, mSelection)
             Case Else : Call UnexpectedCase("")
         End Select
         ' When only counting, the panel and buttons stay unchanged, because the dialog may not be
@@ -406,7 +406,7 @@ Friend Class frmPrintListInfo
             Else
                 strMsg = Tx(Ty("Achtung: ~1 V+einträge konnten nicht oder nur unvollständig gedruckt werden!§03002§"), New String() {CultStr(intNSwallowed)})
             End If
-            Call MsgBoxNormal(strMsg, MsgBoxStyle.Exclamation)
+            Call MsgBoxNormal(strMsg, MsgBoxStyle.Exclamation, Ty("V+liste / V+test drucken§07124§"))
         End If
     End Sub
     Friend Sub EndPrint()

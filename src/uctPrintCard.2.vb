@@ -19,10 +19,10 @@ Partial Friend Class uctPrintCard
     '*
     '*****************************************************************************************
 
-    Private mOpt As New clsPrintCardOpt
+    Friend mOpt As New clsPrintCardOpt
     Private mHeaders As New clsPrintCardHeaders
 
-    Private mVF As clsVersionFrame
+    Friend mVF As clsVF
     Private mInputFile As String
 
     ''' <summary>
@@ -34,15 +34,15 @@ Partial Friend Class uctPrintCard
 
     Friend optShowFront(1) As RadioButton
 
-    Private mNudXBorder As clsTxtNum
-    Private mNudYBorder As clsTxtNum
-    Private mNudXDiv As clsTxtNum
-    Private mNudYDiv As clsTxtNum
-    Private mDudExpMin As clsTxtFontSize
-    Private mDudExpMax As clsTxtFontSize
+    Friend mNudXBorder As clsTxtNum
+    Friend mNudYBorder As clsTxtNum
+    Friend mNudXDiv As clsTxtNum
+    Friend mNudYDiv As clsTxtNum
+    Friend mDudExpMin As clsTxtFontSize
+    Friend mDudExpMax As clsTxtFontSize
 
-    Private mTxtHeaderDist As clsTxtNum
-    Private mTxtHeaderNum As clsTxtNum
+    Friend mTxtHeaderDist As clsTxtNum
+    Friend mTxtHeaderNum As clsTxtNum
 
     Private mUctInfo As clsUctInfo
 

@@ -98,7 +98,7 @@ Friend Class uctPrintList
         mPrintList = New clsPrintList
 
         '
-        mUctInfo = New clsUctInfo(Me, modForms.genuForm.PrintList, clsUctInfo.menuParentForm.OutputFrame, modMain.Ty("V+liste / V+test drucken§07124§"))
+        mUctInfo = New clsUctInfo(Me, modForms.genuForm.PrintList, clsUctInfo.menuParentForm.OutputFrame, modMain.Ty("V+liste / V+test drucken§07124§"), Nothing)
 
         modMain.Ty(Me, ToolTip1, modForms.genuForm.PrintList)
 

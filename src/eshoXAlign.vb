@@ -1,0 +1,10 @@
+''' <summary>
+''' Horizontal alignment, in the order of the alignment combo boxes. The layout starts left
+''' aligned, so Left needs no shift (xNone).
+''' </summary>
+Friend Enum eshoXAlign As Short
+    Left = 0
+    Right = 1
+    Center = 2
+    xNone = Left
+End Enum
