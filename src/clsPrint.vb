@@ -324,7 +324,7 @@ Friend Class clsPrinSty
     Friend Sub CopyFromSty(ByVal vTSty As clsSty, ByVal vColors As clsColors)
         With Me
             .mstrName = vTSty.mstrName
-            .mcolColor = vTSty.mColor(vColors)
+            .mcolColor = vTSty.TextColor(vColors)
             .mblnBold = vTSty.mblnBold
             .mblnItalic = vTSty.mblnItalic
             .mblnUnderline = vTSty.mblnUnderline

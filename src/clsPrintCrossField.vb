@@ -224,7 +224,7 @@ Friend Class clsPrintCrossField
             Next lngI
         End If
 
-        If vblnForPreview Then e.Graphics.Clear(gColors.Color(clsColors.menuType.PreviewBg))
+        If vblnForPreview Then e.Graphics.Clear(gColors.Col(clsColors.menuType.PreviewBg))
 
         lngK = 0
         lngD = 0
@@ -236,7 +236,7 @@ Friend Class clsPrintCrossField
 
                 Select Case vOpt.mintSearchLetters
                     Case 0, 1 : chrTxt = vField.FieldText(intX, intY)
-                    Case 2, 3, 4 : chrTxt = vField.Field(intX, intY)
+                    Case 2, 3, 4 : chrTxt = vField.FieldSolution(intX, intY)
                 End Select
 
             Else
@@ -246,15 +246,15 @@ Friend Class clsPrintCrossField
                 ' the solution.
                 Select Case vOpt.mintContent
                     Case 0 ' solution
-                        chrTxt = vField.Field(intX, intY)
+                        chrTxt = vField.FieldSolution(intX, intY)
                         If chrTxt <> clsCrossField.FieldCharBlock Then chrTxt = clsCrossField.FieldCharSpace
                     Case 1 ' only words
                         chrTxt = vField.FieldText(intX, intY)
-                        If chrTxt <> vField.Field(intX, intY) Then chrTxt = clsCrossField.FieldCharSpace
+                        If chrTxt <> vField.FieldSolution(intX, intY) Then chrTxt = clsCrossField.FieldCharSpace
                     Case 2 ' only wordends
                         chrTxt = vField.FieldText(intX, intY)
                     Case 3 ' Wortbausteinen
-                        chrTxt = vField.Field(intX, intY)
+                        chrTxt = vField.FieldSolution(intX, intY)
                 End Select
 
             End If
@@ -285,12 +285,12 @@ Friend Class clsPrintCrossField
                 If ((ax And 2) > 0) And ((ay And 8) = 0) Then
                     dx = mintOffsetX_px + (intX - vField.mintBrdL) * mintCellDistHorX_px + (intY - vField.mintBrdT) * mintCellDistVertX_px
                     dy = mintOffsetY_px + (intX - vField.mintBrdL) * mintCellDistHorY_px + (intY - vField.mintBrdT) * mintCellDistVertY_px
-                    PrintPagePrintLines(e.Graphics, 14, dx, dy, fhdc_pi, fhdc_pj, gColors.Color(clsColors.menuType.CrossWallPrint), "", vOpt, vPrinter)
+                    PrintPagePrintLines(e.Graphics, 14, dx, dy, fhdc_pi, fhdc_pj, gColors.Col(clsColors.menuType.CrossWallPrint), "", vOpt, vPrinter)
                 End If
                 If ((ax And 2) = 0) And ((ay And 8) > 0) Then
                     dx = mintOffsetX_px + (intX + 1 - vField.mintBrdL) * mintCellDistHorX_px + (intY - vField.mintBrdT) * mintCellDistVertX_px
                     dy = mintOffsetY_px + (intX + 1 - vField.mintBrdL) * mintCellDistHorY_px + (intY - vField.mintBrdT) * mintCellDistVertY_px
-                    PrintPagePrintLines(e.Graphics, 15, dx, dy, fhdc_pi, fhdc_pj, gColors.Color(clsColors.menuType.CrossWallPrint), "", vOpt, vPrinter)
+                    PrintPagePrintLines(e.Graphics, 15, dx, dy, fhdc_pi, fhdc_pj, gColors.Col(clsColors.menuType.CrossWallPrint), "", vOpt, vPrinter)
                 End If
             End If
 
@@ -466,15 +466,15 @@ Friend Class clsPrintCrossField
             msngDrawWidthSoft_cin = 0.1
             msngDrawWidthHatch_cin = 0.1
 
-            e.Graphics.Clear(gColors.Color(clsColors.menuType.PrintListDraftBorder))
+            e.Graphics.Clear(gColors.Col(clsColors.menuType.PrintListDraftBorder))
 
-            Dim myBrush As New Drawing.SolidBrush(gColors.Color(clsColors.menuType.PrintListDraftPaper))
+            Dim myBrush As New Drawing.SolidBrush(gColors.Col(clsColors.menuType.PrintListDraftPaper))
             e.Graphics.FillRectangle(myBrush, mintBrdL_px, mintBrdT_px, MaxInt(mintBrdR_px - mintBrdL_px, 1), MaxInt(mintBrdB_px - mintBrdT_px, 1))
             myBrush.Dispose()
 
             vField.PositionTopLeft(lngPx, lngPy)
             Do
-                If vUnitOpt.meintTrainType = genuTT.Search OrElse vField.Field(lngPx, lngPy) = clsCrossField.FieldCharBlock Then
+                If vUnitOpt.meintTrainType = genuTT.Search OrElse vField.FieldSolution(lngPx, lngPy) = clsCrossField.FieldCharBlock Then
                     ' The block char means no text is drawn, so lngM may stay 0.
                     PrintPagePrintField(e.Graphics, vVF, vField, lngPx, lngPy, sngFac_x, sngFac_y, clsCrossField.FieldCharBlock, vField.FieldStyle(lngPx, lngPy), lngM, False, vOpt, vUnitOpt, True, vPrinter)
                 End If
@@ -963,14 +963,14 @@ Friend Class clsPrintCrossField
             Select Case vOpt.mintSearchLetters
                 Case 0 : If InStr(strBrs, "0") > 0 Then blnPrint = True
                 Case 1, 2, 3 : blnPrint = True
-                Case 4 : If vField.Field(vintPx, vintPy) <> clsCrossField.FieldCharBlock Then blnPrint = True
+                Case 4 : If vField.FieldSolution(vintPx, vintPy) <> clsCrossField.FieldCharBlock Then blnPrint = True
             End Select
         Else
             blnPrint = True
         End If
 
         If blnPrint Then
-            PrintPagePrintLines(g, 1, intDx, intDy, vsngDpiFacX, vsngDpiFacY, gColors.Color(clsColors.menuType.CrossWallPrint), strBrs, vOpt, vPrinter)
+            PrintPagePrintLines(g, 1, intDx, intDy, vsngDpiFacX, vsngDpiFacY, gColors.Col(clsColors.menuType.CrossWallPrint), strBrs, vOpt, vPrinter)
         End If
 
         If vchrText = clsCrossField.FieldCharBlock Then
@@ -1108,7 +1108,7 @@ Friend Class clsPrintCrossField
     Private Shared Function PrintPageTextColor(ByVal vVF As clsVF, ByVal vintICWSty As Integer, ByVal vblnStyleSens As Boolean, ByVal vPrinter As clsPrinter) As Color
 
         If vPrinter.mblnPrintInColor And vblnStyleSens Then
-            Return vVF.Stys.mSty(vVF.Stys.ValidStyInd(vintICWSty)).StyleColor(gColors)
+            Return vVF.Stys.mSty(vVF.Stys.ValidStyInd(vintICWSty)).TextColor(gColors)
         Else
             Return clsColors.PrintColorBlack
         End If

@@ -422,18 +422,18 @@ Friend Class clsPrintListOpt
         With mElem(1)
             .msngTabPos = 0.1
             .mstrContent = mstrELEM_CONT_NUM
-            .mshoAlignment = clsOpt.enuAlignment.Right
+            .mshoAlignment = eshoXAlign.Right
             .mOutSimple.SetPrefs(clsOutSimpleOpt.menuType.PrintList)
         End With
         With mElem(2)
             .msngTabPos = 0.55
             .mstrContent = mstrELEM_CONT_1
-            .mshoAlignment = clsOpt.enuAlignment.Left
+            .mshoAlignment = eshoXAlign.Left
         End With
         With mElem(3)
             .msngTabPos = 1
             .mstrContent = mstrELEM_CONT_2
-            .mshoAlignment = clsOpt.enuAlignment.Left
+            .mshoAlignment = eshoXAlign.Left
         End With
         ' Selection index counts from 1, like the visible elements.
         mintElemSel = 1
@@ -916,13 +916,13 @@ Friend Class clsPrintListOpt
 
                 ' left pos of text depends on textalignment
                 Select Case mElem(lintElem).mshoAlignment
-                    Case clsOpt.enuAlignment.Left
+                    Case eshoXAlign.Left
                         lintLeftJustifyLeft = lintGACol1
-                    Case clsOpt.enuAlignment.Right
+                    Case eshoXAlign.Right
                         ' Right and centred text is placed by the free width beside it; centring
                         ' halves that width with integer division.
                         lintLeftJustifyLeft = lintGACol1 + (lintWidthCaption - tr_Text.Width(lstrCols2))
-                    Case clsOpt.enuAlignment.H_Centered
+                    Case eshoXAlign.Center
                         lintLeftJustifyLeft = lintGACol1 + (lintWidthCaption - tr_Text.Width(lstrCols2)) \ 2
                 End Select
                 ' center text vertical

@@ -439,23 +439,23 @@ Partial Friend Class clsVP
                         ByVal vblnOnPrinter As Boolean, _
                         ByVal g As Drawing.Graphics, _
                         ByVal vsb As VScrollBar, _
-                        ByVal vintOffsetX As Integer, _
-                        ByVal vintOffsetY As Integer, _
-                        ByVal vVPLayoutArgs As clsVPLayoutArgs, _
-                        ByVal veintOutOfCanvasAction As clsVPPaintArgs.menuOutOfCanvasAction, _
-                        ByVal vintClientWidth As Integer, _
-                        ByVal vintClientHeight As Integer, _
-                        ByVal vblnTransTask As Boolean, _
-                        ByVal vstrTransQMx As String, _
-                        ByVal vstrTransAMx As String, _
-                        ByVal vblnNoTextInGaps As Boolean, _
-                        ByVal vblnRtfInputVisible As Boolean, _
-                        ByVal vblnHighlightMx3 As Boolean, _
-                        ByVal vblnAllowClear As Boolean, _
-                        ByVal vsngFadeFac As Single, _
-                        ByVal vcolBackGrdCol As Drawing.Color, _
-                        ByVal vActiveFillIn As clsFillIn, _
-                        ByVal vintActiveMChoice As Integer, _
+                        Optional ByVal vintOffsetX As Integer = 0, _
+                        Optional ByVal vintOffsetY As Integer = 0, _
+                        Optional ByVal vVPLayoutArgs As clsVPLayoutArgs = Nothing, _
+                        Optional ByVal veintOutOfCanvasAction As clsVPPaintArgs.menuOutOfCanvasAction = clsVPPaintArgs.menuOutOfCanvasAction.PrintIfPartlyVisible, _
+                        Optional ByVal vintClientWidth As Integer = 0, _
+                        Optional ByVal vintClientHeight As Integer = 0, _
+                        Optional ByVal vblnTransTask As Boolean = False, _
+                        Optional ByVal vstrTransQMx As String = "", _
+                        Optional ByVal vstrTransAMx As String = "", _
+                        Optional ByVal vblnNoTextInGaps As Boolean = False, _
+                        Optional ByVal vblnRtfInputVisible As Boolean = False, _
+                        Optional ByVal vblnHighlightMx3 As Boolean = False, _
+                        Optional ByVal vblnAllowClear As Boolean = False, _
+                        Optional ByVal vsngFadeFac As Single = 1, _
+                        Optional ByVal vcolBackGrdCol As Drawing.Color = Nothing, _
+                        Optional ByVal vActiveFillIn As clsFillIn = Nothing, _
+                        Optional ByVal vintActiveMChoice As Integer = -1, _
                         Optional ByVal vBorderArgs As clsVPPaintBorderArgs = Nothing, _
                         Optional ByVal vintCurTopIfNoVsb As Integer = 0, _
                         Optional ByVal vsngDpiFacX As Single = 1, _
