@@ -44,7 +44,7 @@ Partial Friend Class uctPrintCard
     Friend mTxtHeaderDist As clsTxtNum
     Friend mTxtHeaderNum As clsTxtNum
 
-    Private mUctInfo As clsUctInfo
+    Friend mUctInfo As clsUctInfo
 
     '------------------------------
     'Shapes
