@@ -500,6 +500,7 @@ Partial Class clsVP
         Main = 0
         Add = 1
         Gap = 2
+        FileName = 3
     End Enum
     '
     Friend Enum menuCont
@@ -532,6 +533,18 @@ Partial Class clsVP
         Sep = 8
         MedFile = 9
         IPA = 10
+        VocInf = genuAT.Inf ' Index of the info slot in clsVAdds.mType, not a + style
+    End Enum
+    '
+    ''' <summary>
+    ''' How an info element is shown, one digit of clsVAdds.mstrInfoMx each. Showing an info turns
+    ''' its digit into ShowGiven (clsVEntry.DisplayInfo).
+    ''' </summary>
+    Friend Enum ecintAdd As Short
+        DoNotShow = 0
+        ConstructNew = 1
+        LeaveEmpty = 2
+        ShowGiven = 3
     End Enum
     '
     Friend Enum menuSortStyle

@@ -98,12 +98,12 @@ Friend Class uctPrintList
         mPrintList = New clsPrintList
 
         '
-        mUctInfo = New clsUctInfo(Me, modForms.genuForm.PrintList, clsUctInfo.menuParentForm.OutputFrame, modMain.Ty("V+liste / V+test drucken§07124§"))
+        mUctInfo = New clsUctInfo(Me, modForms.genuForm.PrintList, clsUctInfo.menuParentForm.OutputFrame, modMain.Ty("V+liste / V+test drucken§07124§"), Nothing)
 
         modMain.Ty(Me, ToolTip1, modForms.genuForm.PrintList)
 
         modMain.gColors.NewColors(Me, modForms.genuForm.PrintList, clsColors.menuResolveMode.FirstTime)
-        pnlElem.BackColor = modMain.gColors.Color(clsColors.menuType.PrintListRowSelElem)
+        pnlElem.BackColor = modMain.gColors.Col(clsColors.menuType.PrintListRowSelElem)
 
         modCommonControl.CboFill(Me.cboAlignment, modMain.Ty("Linksbündig#Rechtsbündig#Zentriert§02981§"), -1)
 
