@@ -370,10 +370,10 @@ Friend Class clsAct
                                 Call mParentUser.mTrainResults.ItemOfHash(lngHash).ImportFromResult(objResult)
                             End If
                             If blnImportFilterSort AndAlso objResult.HasFilterSortBook Then
-                                Call mFilterSorts.ItemOfVocID(vir).ImportFromResult(objResult, lngHash)
+                                Call mFilterSorts.ItemOfVocID(vir, True).ImportFromResult(objResult, lngHash)
                             End If
                             If blnImportTutKeys AndAlso objResult.HasTutResult Then
-                                Call mTutResults.ItemOfVocID(vir).ImportFromResult(objResult, lngHash)
+                                Call mTutResults.ItemOfVocID(vir, True).ImportFromResult(objResult, lngHash)
                             End If
                         End If
                     Next vir
