@@ -120,8 +120,8 @@ Friend Class frmWikiDownload
 
         Call SetFrmTitle(Me, meintForm, _
                             Tx(Ty("V+datei '~1' aktualisieren§08845§"), _
-                                New String() {mCall_Act.Nam(True)}))
-        lblLocalVF.Text = mCall_Act.Nam(False)
+                                New String() {mCall_Act.Name(True)}))
+        lblLocalVF.Text = mCall_Act.Name(False)
         lblWikiPage.Text = mCall_VF.mstrWikiPageName
         lblWikiURL.Text = mCall_VF.mstrWikiPageURL
         lblLocalTimeStamp.Text = clsWiki.CultStrOfTimeStamp(mCall_VF.mstrWikiTimeStamp)
