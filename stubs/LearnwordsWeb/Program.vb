@@ -112,6 +112,11 @@ Friend Class HttpRequest
     End If
     req.Path = Uri.UnescapeDataString(strTarget)
 
+    Dim strExpect As String = ""
+    If req.Headers.TryGetValue("Expect", strExpect) AndAlso strExpect.StartsWith("100") Then
+      Dim byt() As Byte = Encoding.ASCII.GetBytes("HTTP/1.1 100 Continue" & vbCrLf & vbCrLf)
+      stm.Write(byt, 0, byt.Length)
+    End If
     Dim intLen As Integer = 0
     If req.Headers.ContainsKey("Content-Length") Then intLen = CInt(req.Headers("Content-Length"))
     ReDim req.Body(intLen - 1)
