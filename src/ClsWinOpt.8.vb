@@ -744,7 +744,7 @@ Partial Friend Class clsWinOpt
 		
 		mintMCCoMedType = 0
 		mstrMCCoLang = ""
-		mintMCCoSource = frmMediaCompose.menuSource.Database_MP3 'Datenbank abarbeiten ...
+		mintMCCoSource = clsMediaCompose.menuSource.Database1 'Datenbank abarbeiten ...
 		mstrMCCoSourceVF = "" 'Kennung der zuletzt verwendeten Vokabelkartei
 		
 		mblnMCCoWrdLinNormal = True

@@ -500,7 +500,7 @@ Friend Class clsCompareInfo
             Try
 
                 Dim mCultInfo As System.Globalization.CultureInfo =
-                        clsCultureInfos.CultInfoOfISO(vISOLang.ISO639())
+                        clsCultureInfos.CultInfoOfISO(vISOLang.Code(False))
 
                 mintCultureID = mCultInfo.LCID
                 mCompareInfo = mCultInfo.CompareInfo
