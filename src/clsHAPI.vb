@@ -8,6 +8,22 @@ Friend Class clsHAPI
   End Enum
 
     ''' <summary>
+    ''' First index of the garbage and limit settings: training (Abf) or connect (Con).
+    ''' </summary>
+    Friend Enum menuType
+        Abf = 0
+        Con = 1
+    End Enum
+
+    ''' <summary>
+    ''' Kind of recognition passed to Record (vshoIAbfConn): 1 training, 2 single words as in the
+    ''' connect unit, 3 sentences.
+    ''' </summary>
+    Friend Enum menuVocOrSent
+        Voc = 2
+    End Enum
+
+    ''' <summary>
     ''' Values index mstrHAPI_LANG, mblnLangInstalled and the per-language option arrays. The
     ''' language combo box shows them at value + 1. mintN_LANG must equal the number of values other
     ''' than None.
@@ -3311,7 +3327,7 @@ Friend Class clsHAPI
         TestRecordNoise = CDbl(WavFil.MaxAmp(True)) / CDbl(WavFil.MaxPossibleAmp)
         TestRecordNoise = MaxDbl(Int(TestRecordNoise * 1000) / 1000, 0.001)
         If TestRecordNoise > 0.1 Then
-          TestRecordNoise = WavFil(0.3)
+          TestRecordNoise = WavFil.Noise(0.3)
         End If
       End If
       WavFil.Dispose(True)

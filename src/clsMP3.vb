@@ -132,12 +132,12 @@ Friend Class clsMP3
         '2011-12-22: ISO 639-2 code als Teil des MP3-Titles einsetzen  (hier der einzige Function-Code dafür!)
         'damit ist möglich, daß der Library-Loader anhand der MP3's (ohne parallele Vocabulary-Datei)
         'zumindest die richtige Spracheinstellung für das *.wav-Vorlesen treffen kann.
-        If StrBeginsWith(vstrAlternativeTitle, clsISOLang.OldGreek_BWGRK_OLD.CodeUCase & ": ") Then
+        If StrBeginsWith(vstrAlternativeTitle, clsISOLang.OldGreek_BWGRK_OLD.CodeUCase(True) & ": ") Then
             Return vstrAlternativeTitle
-        ElseIf StrBeginsWith(vstrAlternativeTitle, clsISOLang.OldHebrew_BWHEB_OLD.CodeUCase & ": ") Then
+        ElseIf StrBeginsWith(vstrAlternativeTitle, clsISOLang.OldHebrew_BWHEB_OLD.CodeUCase(True) & ": ") Then
             Return vstrAlternativeTitle
         Else
-            Return vISOLang.CodeUCase & ": " & vstrTitle
+            Return vISOLang.CodeUCase(True) & ": " & vstrTitle
         End If
     End Function
 

@@ -1330,6 +1330,13 @@ PlayIt:
     mAudioQueue.AddNotification(veintNotify)
   End Sub                      'AddPauseAndNotification
 
+  ''' <summary>
+  ''' Index of frmMediaCompose.cboConvertAudioFormat.
+  ''' </summary>
+  Friend Enum menuFileAudioFormat
+    PCM_Wav = 0
+  End Enum
+
   Friend Enum menuCheckFor
     Symbol = 34
     Text = 12

@@ -81,7 +81,7 @@ Friend Class clsMediaCollList
   End Sub
 
   ''' <summary>
-  ''' Builds one language entry per collection. Adding with blnOverwriteExisting:=False keeps the
+  ''' Builds one language entry per collection. Adding with vblnEvenIfSortValueExists False keeps the
   ''' first entry when several collections carry the same language, so each language is listed once.
   ''' </summary>
   Private Sub CreateLangList(ByVal vLangInfos As clsLangInfos)
@@ -93,14 +93,14 @@ Friend Class clsMediaCollList
     With Me
       For intItem As Integer = 1 To .mintNItem
         strISOLang = .mItem(intItem).mstrISOLang
-        ISOLang = New clsISOLang(strISOLang:=strISOLang)
-        LangInfo = vLangInfos.LangInfo(ISOLang, blnSilent:=True)
+        ISOLang = New clsISOLang(strISOLang)
+        LangInfo = vLangInfos.LangInfo(ISOLang, True)
         If LangInfo IsNot Nothing Then
-          Me.msoaLang.Add(New clsLanguage(LangInfo(clsLangInfo.menuDisplayLang.Current, blnSilent:=True), ISOLang), blnOverwriteExisting:=False)
+          Me.msoaLang.Add(New clsLanguage(LangInfo(clsLangInfo.menuDisplayLang.Current, False), ISOLang), False)
         Else
           ' A language without LangInfo is shown by its upper-case ISO code instead of a display
           ' name.
-          Me.msoaLang.Add(New clsLanguage(ISOLang.CodeUCase(True), ISOLang), blnOverwriteExisting:=False)
+          Me.msoaLang.Add(New clsLanguage(ISOLang.CodeUCase(True), ISOLang), False)
         End If
       Next
     End With

@@ -63,6 +63,7 @@ Friend Class clsMediaTypeSources
     End Enum
 
     Friend Enum menuAllowSources
+        _NotKnown = -1
         All
         OnlyFolder
         OnlyMediaColl
@@ -218,7 +219,7 @@ Friend Class clsMediaTypeSources
                                         ElseIf vOtherISOLang.IsSpanish Then
                                             blnForOtherISOLang = (objMediaColl.meintProduct = clsInstallInfo.menuProduct.VocSp)
                                         ElseIf vOtherISOLang.IsLatin Then
-                                            blnForOtherISOLang = (objMediaColl.meintProduct = clsInstallInfo.menuProduct.VocLa_LKG)
+                                            blnForOtherISOLang = (objMediaColl.meintProduct = clsInstallInfo.menuProduct.VocLa_WELRONOR)
                                         End If
                                     End If
                                 End If

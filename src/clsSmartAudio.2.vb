@@ -103,7 +103,7 @@ Friend Class clsSmartAudioSeqSystem
                     ' A format number above 40050 is reported, and all four sets revert to
                     ' their defaults instead of being read.
                     If lngFormat > 40050 Then
-                        VersionError(, lngFormat)
+                        VersionError("", lngFormat)
                         Call SetPrefs()
                         Exit Sub
                     End If

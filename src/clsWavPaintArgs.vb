@@ -35,17 +35,17 @@ Friend Class clsWavPaintArgs
   '=========================================================================
   Friend Sub New(pic As PictureBox, vblnBorder As Boolean, vdblTotalDuration_sec As Double, vdblOffset_sec As Double, vWavFile As clsWavFile, vHAPIResult As clsHAPIResult, Optional vsngPicHeightFac As Single = 0)
 
-    ' With a recognition result, the shown range runs from its Min to its FileTimeMax_sec. Without
+    ' With a recognition result, the shown range runs from its FileTimeMin_sec to its FileTimeMax_sec. Without
     ' a sound file, the sample rate is taken as 44100, so FileTimeMax_sec 2.0 gives samples 0 to
     ' 88199. With neither, the duration stays 0 and so does the X range.
     If Not vWavFile Is Nothing And Not vHAPIResult Is Nothing Then
-      Initialize(pic, vblnBorder, vdblTotalDuration_sec, vdblOffset_sec, vWavFile.Duration, vWavFile.mintSampleMax, vWavFile.mintSamplesPerSec, vHAPIResult.Min, vHAPIResult.FileTimeMax_sec, vsngPicHeightFac)
+      Initialize(pic, vblnBorder, vdblTotalDuration_sec, vdblOffset_sec, vWavFile.Duration, vWavFile.mintSampleMax, vWavFile.mintSamplesPerSec, vHAPIResult.FileTimeMin_sec, vHAPIResult.FileTimeMax_sec, vsngPicHeightFac)
     ElseIf Not vWavFile Is Nothing Then
       Initialize(pic, vblnBorder, vdblTotalDuration_sec, vdblOffset_sec, vWavFile.Duration, vWavFile.mintSampleMax, vWavFile.mintSamplesPerSec, -1, -1, vsngPicHeightFac)
     ElseIf Not vHAPIResult Is Nothing AndAlso Not vHAPIResult.NothingRecognized Then
       With vHAPIResult
         Const csngFreq As Single = 44100
-        Initialize(pic, vblnBorder, vdblTotalDuration_sec, vdblOffset_sec, .FileTimeMax_sec, CInt(.FileTimeMax_sec * csngFreq) - 1, CInt(csngFreq), .Min, vHAPIResult.FileTimeMax_sec, vsngPicHeightFac)
+        Initialize(pic, vblnBorder, vdblTotalDuration_sec, vdblOffset_sec, .FileTimeMax_sec, CInt(.FileTimeMax_sec * csngFreq) - 1, CInt(csngFreq), .FileTimeMin_sec, vHAPIResult.FileTimeMax_sec, vsngPicHeightFac)
       End With
     Else
       Initialize(pic, vblnBorder, vdblTotalDuration_sec, vdblOffset_sec, 0, 0, 44100, -1, -1, vsngPicHeightFac)
@@ -144,6 +144,31 @@ Friend Class clsWavPaintArgs
     mpic = Nothing
 
   End Sub
+
+  ''' <summary>
+  ''' This program paints for the screen, never for the cutting device (CDev).
+  ''' </summary>
+  Friend ReadOnly Property CalledForDevice As Boolean
+    Get
+      Return False
+    End Get
+  End Property
+
+  ''' <summary>
+  ''' Amplitude drawn at full height when a picture is not maximized: the full scale of a 16-bit
+  ''' sample, with or without the cutting device's filter.
+  ''' </summary>
+  Friend ReadOnly Property MinFilteredMaxForCutDevice As Integer
+    Get
+      Return Short.MaxValue
+    End Get
+  End Property
+
+  Friend ReadOnly Property MinUnfilteredMaxForCutDevice As Integer
+    Get
+      Return Short.MaxValue
+    End Get
+  End Property
 
   Friend ReadOnly Property PaintingPart As Boolean
     Get

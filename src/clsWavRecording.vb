@@ -167,6 +167,34 @@ Partial Friend Class clsWavRecording
         LogLine("clsWavRecording.New C2", False)
     End Sub
 
+    Private Sub Initialize(ByVal vstrPathFile As String, ByVal vNoiseGate As clsWavNoiseGate, _
+                    ByVal vintSamplesPerSecond As Integer, _
+                    ByVal vshoBitsPerSample As Short, _
+                    ByVal vshoChannels As Short, _
+                    ByVal veintTimerAction As menuTimerAction, _
+                    ByVal veintAutoStopAction As menuAutoStopAction, _
+                    ByVal veintOverflowAction As menuOverflowAction)
+
+        mstrPathFile = vstrPathFile
+        mNoiseGate = vNoiseGate
+        mwavFormat = New Microsoft.DirectX.DirectSound.WaveFormat()
+        With mwavFormat
+            .FormatTag = 1 '   PCM
+            .SamplesPerSecond = vintSamplesPerSecond
+            .BitsPerSample = vshoBitsPerSample
+            .Channels = vshoChannels
+            .BlockAlign = CShort(vshoChannels * (vshoBitsPerSample \ 8))
+            .AverageBytesPerSecond = vintSamplesPerSecond * .BlockAlign
+        End With
+        meintTimerAction = veintTimerAction
+        meintAutoStopAction = veintAutoStopAction
+        meintOverflowAction = veintOverflowAction
+        Call ResetGateSample()
+        mintTrimSample(0) = -1
+        mintTrimSample(1) = -1
+        meintStatus = menuStatus.Created
+    End Sub
+
     Private Sub ResetGateSample()
         mintGateSample(0) = -1
         mintGateSample(1) = -1

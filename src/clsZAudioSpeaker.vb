@@ -23,6 +23,9 @@ Friend Class clsZAudioSpeaker
         Undetermined = 0
         LKG = 1
         JMG = 2
+        ' The same publishers under the names the speaker table and frmAudioDatabase use.
+        WELRONOR = LKG
+        GALVAZO = JMG
     End Enum
 
 End Class

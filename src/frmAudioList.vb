@@ -94,7 +94,7 @@ Friend Class frmAudioList
     mVFList = New clsVFList(gInstallInfo, gLangInfos, gUser, genuVersion.V5, lblStatus)
     mVFList.FillCboLang(cboLang)
     lblStatus.Text = mVFList.Summary
-    SetCbo(cboLang)
+    SetCbo(cboLang, 0)
 
     pnlVFile.Visible = True
     Me.OptionsSet()

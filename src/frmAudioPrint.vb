@@ -84,7 +84,7 @@ Friend Class frmAudioPrint
 	Private Sub Form_Shown(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Shown
 		BTFShown(Me, meintForm)
 		MousePointerDefault()
-        gHelp.SetTopic(Me, gUser, gWinOpt, vbNullString, genuVersion.V1, clsSystems.menuType.Learn)
+        gHelp.SetTopic(Me, gUser, gWinOpt, Nothing, genuVersion.V1, clsSystems.menuType.Learn)
 		SecureSetFocus(cmdPrint)
     End Sub
 
@@ -222,6 +222,6 @@ Friend Class frmAudioPrint
 	End Sub
 
 	Private Sub cmdPreview_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdPreview.Click
-		frmPreview.CallShow(vbNullString, vbNullString, frmPreview.menuTask.AudioList, vbNullString, Nothing)
+		frmPreview.CallShow(Nothing, Nothing, frmPreview.menuTask.AudioList, Nothing, Nothing)
 	End Sub
 End Class

@@ -6,6 +6,7 @@ Option Explicit On
 Partial Friend Class frmCompileMediaInfo
 	Inherits System.Windows.Forms.Form
 	Private Const meintForm As genuForm = genuForm.CompileMediaInfo
+	Private Const ClassName As String = "frmCompileMediaInfo"
 	Private mblnInitializeDone As Boolean
 	Friend Enum menuCallAgent
 		MediaCompose

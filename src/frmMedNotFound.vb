@@ -105,7 +105,7 @@ Friend Class frmMedNotFound
 		Dim strPathAndFile As String = modCommonFile.PathAndFile(vstrPath, vstrFile)
 		
 		Dim eintType As modMain.genuMT
-		For eintType = CType(0, modMain.genuMT) To genuMT.Video
+		For eintType = CType(0, modMain.genuMT) To genuMT.Vid
 			If (eintType = veintType Or veintType = genuMT.Unknown) AndAlso eintType = veintType Then
 				' Reads the first folder from mVF's own sources, not the working copy, so it
 				' reflects the state before any edit in this dialog.

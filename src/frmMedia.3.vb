@@ -647,16 +647,16 @@ Partial Friend Class frmMedia
                     ' gets "" and the first box gets the whole text.
                     lintPos = InStr(vstrPathFile, "//")
                     If lintPos = 0 Then lintPos = Len(vstrPathFile) + 1
-                    txtPho(1).Text = CaptionOfIPA(Mid(vstrPathFile, lintPos + "//".Length))
+                    txtPho(1).Text = clsIPA.CaptionOfIPA(Mid(vstrPathFile, lintPos + "//".Length))
                     ' txtPho(0) is clicked last, so it ends up as the last clicked box.
                     txtPho_Click(txtPho(1), New System.EventArgs)
-                    txtPho(0).Text = CaptionOfIPA(Strings.Left(vstrPathFile, lintPos - 1))
+                    txtPho(0).Text = clsIPA.CaptionOfIPA(Strings.Left(vstrPathFile, lintPos - 1))
                     txtPho_Click(txtPho(0), New System.EventArgs)
                 End If
             Else
                 txtPho(1).Visible = False
                 If Not String.IsNullOrEmpty(vstrPathFile) Then
-                    txtPho(0).Text = CaptionOfIPA(vstrPathFile)
+                    txtPho(0).Text = clsIPA.CaptionOfIPA(vstrPathFile)
                     txtPho_Click(txtPho(0), New System.EventArgs)
                 End If
             End If

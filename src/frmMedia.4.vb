@@ -106,7 +106,7 @@ Partial Friend Class frmMedia
         strTitle = clsMP3.CodeToMP3Title(mVF.Lang(mintCurLang).ISOLang, mMedRef(0).SuggestedKeyText, "")
 
         ' SmallSize writes only the title tag. Artist, album and year are left empty or zero.
-        If gWinOpt.mintMediRecordingFormat = clsUserOpt.menuMediaFormat.SmallSize Then
+        If gWinOpt.mintMediRecordingFormat = 1 Then  ' 1: MP3 with title tag only (frmMediaOpt.cboRecordingFormat)
             strArtist = ""
             strAlbum = ""
             ishoYear = 0
@@ -381,7 +381,8 @@ Partial Friend Class frmMedia
         blnShowTimeAxis = gWinOpt.mblnMediShowDuration
 
         Dim ePaint As New clsWavPaintArgs(picOscillation, False, 0, 0, mWavFile, -1, -1)
-        mWavFile.PaintOscillation(eventArgs.Graphics, ePaint, IIfSho(gWinOpt.mshoMediOscStyle = clsUserOpt.menuOscStyle.Thin, clsWavDataChain.Style.Thin, clsWavDataChain.Style.Thick), gWinOpt.mblnMediShowXAxis, False, blnShowTimeAxis, True, Not blnDrawRectangle, intSelMin, intSelMax, Nothing, Nothing, Nothing, 1, Nothing, Nothing, True)
+        ' Option "line" (0) paints style 1 (a line), option "fill" paints bars.
+        mWavFile.PaintOscillation(eventArgs.Graphics, ePaint, IIfSho(gWinOpt.mshoMediOscStyle = 0, 1, 2), gWinOpt.mblnMediShowXAxis, False, blnShowTimeAxis, True, Not blnDrawRectangle, intSelMin, intSelMax, Nothing, Nothing, Nothing, 1, Nothing, Nothing, True)
         ' The paint arguments are disposed after each paint.
         ePaint.Dispose()
     End Sub

@@ -1,6 +1,8 @@
 Partial Friend Class frmMedia
 	Inherits System.Windows.Forms.Form
 
+	Private Const vstrEmpty As String = ""
+
 
 	Private Sub MoveMark(ByVal vblnAllowMoveEntry As Boolean, ByVal vblnDescending As Boolean, _
 	Optional ByVal vblnCountOnly As Boolean = False)

@@ -305,7 +305,7 @@ Partial Friend Class frmMediaCompose
         Case 4
             Product = clsInstallInfo.menuProduct.VocSp
         Case 5
-            Product = clsInstallInfo.menuProduct.VocLa_LKG
+            Product = clsInstallInfo.menuProduct.VocLa_WELRONOR
         Case 6
             Product = clsInstallInfo.menuProduct.VocTh
         Case 7

@@ -8,7 +8,7 @@ Friend Class frmMediaOpt
 
 #Region "Initialisieren und Beenden"
 
-Private Const meintForm = modForms.genuForm.MediaOpt
+Private Const meintForm As modForms.genuForm = modForms.genuForm.MediaOpt
 
 Public Sub New()
 

@@ -49,7 +49,7 @@ Friend Class frmSmartMobilePreview
 
         Icon = gfrmFrame.Icon
 
-        SetHintImg(Me, picHint)
+        clsHelp.SetHintImg(Me, picHint)
 
         mblnInitializeDone = True
     End Sub

@@ -25,17 +25,17 @@ Partial Friend Class uctSmartAudio
 
 #Region "Menu-specific variables"
 
-    Private mOpt As clsSmartAudioOpt
+    Friend mOpt As clsSmartAudioOpt
     Private mGraphState As New clsGraphState
     Private mGraphData As clsGraphData
     Private mUctInfo As clsUctInfo
 
-    Private mTxtFileDuration As clsTxtNum
-    Private mTxtFileNum As clsTxtNum
+    Friend mTxtFileDuration As clsTxtNum
+    Friend mTxtFileNum As clsTxtNum
 
-    Private mTxtBackgroundMusicVolume As clsTxtNum
-    Private mTxtBackgroundTalkVolume As clsTxtNum
-    Private mTxtBackgroundTalkCount As clsTxtNum
+    Friend mTxtBackgroundMusicVolume As clsTxtNum
+    Friend mTxtBackgroundTalkVolume As clsTxtNum
+    Friend mTxtBackgroundTalkCount As clsTxtNum
 #End Region
 
 #End Region

@@ -10,30 +10,30 @@ Partial Friend Class uctSmartMobile
     '================================================================================
     '================================================================================
     'Numeric text boxes
-    Private WithEvents mTxtSimplePicSizeX As clsTxtNum
-    Private WithEvents mTxtSimplePicSizeY As clsTxtNum
-    Private WithEvents mTxtPicSizeX As clsTxtNum '(Width)
-    Private WithEvents mTxtPicSizeY As clsTxtNum '(Height)
-    Private WithEvents mTxtFolderNum As clsTxtNum
-    Private WithEvents mTxtFolderSize As clsTxtNum '(Width)
-    Private WithEvents mTxtVideoDuration_min As clsTxtNum
-    Private WithEvents mDudExpMin As clsTxtFontSize
-    Private WithEvents mDudExpMax As clsTxtFontSize
+    Friend WithEvents mTxtSimplePicSizeX As clsTxtNum
+    Friend WithEvents mTxtSimplePicSizeY As clsTxtNum
+    Friend WithEvents mTxtPicSizeX As clsTxtNum '(Width)
+    Friend WithEvents mTxtPicSizeY As clsTxtNum '(Height)
+    Friend WithEvents mTxtFolderNum As clsTxtNum
+    Friend WithEvents mTxtFolderSize As clsTxtNum '(Width)
+    Friend WithEvents mTxtVideoDuration_min As clsTxtNum
+    Friend WithEvents mDudExpMin As clsTxtFontSize
+    Friend WithEvents mDudExpMax As clsTxtFontSize
     ''' <summary>
     ''' These arrays are one larger than they need to be. Index 0 stays Nothing, and only 1 to 4 (or
     ''' 1 to 2 for the per-language arrays) are filled and looped over.
     ''' </summary>
-    Private mTxtDuration() As clsTxtNum = New clsTxtNum(4) {}
-    Private WithEvents mTxtDurationPause As clsTxtNum
-    Private mTxtAddDurationPerChar() As clsTxtNum = New clsTxtNum(2) {}
-    Private WithEvents mTxtVideoFrameRate As clsTxtNum
-    Private WithEvents mTxtBackgroundMusicVolume As clsTxtNum
+    Friend mTxtDuration() As clsTxtNum = New clsTxtNum(4) {}
+    Friend WithEvents mTxtDurationPause As clsTxtNum
+    Friend mTxtAddDurationPerChar() As clsTxtNum = New clsTxtNum(2) {}
+    Friend WithEvents mTxtVideoFrameRate As clsTxtNum
+    Friend WithEvents mTxtBackgroundMusicVolume As clsTxtNum
     '================================================================================
     'Sub-Objects for output frame
-    Private chkPic(4) As System.Windows.Forms.CheckBox
-    Private cboCont(4) As System.Windows.Forms.ComboBox
+    Friend chkPic(4) As System.Windows.Forms.CheckBox
+    Friend cboCont(4) As System.Windows.Forms.ComboBox
     Private lblOutSimpleCapt(4) As System.Windows.Forms.Label
-    Private lblOutSimple(4) As System.Windows.Forms.Label
+    Friend lblOutSimple(4) As System.Windows.Forms.Label
     Private cmdOutSimple(4) As System.Windows.Forms.Button
     Private lblDurationCapt(4) As System.Windows.Forms.Label
     Private txtDuration(4) As System.Windows.Forms.TextBox
@@ -41,12 +41,12 @@ Partial Friend Class uctSmartMobile
     'Audio:
     Private lblAddDurationPerChar(2) As System.Windows.Forms.Label
     Private lblAudioTitle(2) As System.Windows.Forms.Label
-    Private chkAudioWrd(2) As System.Windows.Forms.CheckBox
-    Private chkAudioPhr(2) As System.Windows.Forms.CheckBox
-    Private chkAudioForm(2) As System.Windows.Forms.CheckBox
-    Private chkAudioComment(2) As System.Windows.Forms.CheckBox
+    Friend chkAudioWrd(2) As System.Windows.Forms.CheckBox
+    Friend chkAudioPhr(2) As System.Windows.Forms.CheckBox
+    Friend chkAudioForm(2) As System.Windows.Forms.CheckBox
+    Friend chkAudioComment(2) As System.Windows.Forms.CheckBox
 #Region "Initialize Form incl. mOpt, XML, Types, Resources; uses clsUctInfo"
-    Private mOpt As clsSmartMobileOpt
+    Friend mOpt As clsSmartMobileOpt
     Private mGraphData As clsGraphData
     Private mGraphState As New clsGraphState
     '================================================================================
