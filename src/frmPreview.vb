@@ -160,7 +160,7 @@ Friend Class frmPreview
         modMain.Ty(Me, ToolTip1, genuForm.Preview, modMain.Ty("Vorschau§02727§"), clsUserInterface.menuResolveMode.FirstTime)
         gColors.NewColors(Me, genuForm.Preview, clsColors.menuResolveMode.FirstTime)
 
-        pprePreview.BackColor = gColors.Get(clsColors.menuType.SystemHighlight)
+        pprePreview.BackColor = gColors.Col(clsColors.menuType.SystemHighlight)
 
         Me.Icon = gfrmFrame.Icon
 
@@ -547,13 +547,13 @@ Friend Class frmPreview
             Case menuTask.Card
                 mPrintCard.Initialize(mVF, gOptionsOpt, gColors, gUser)
 
-                pdocPreview.DocumentName = mPrintCard.mstrDocumentName(mAct, mCall_Selection)
+                pdocPreview.DocumentName = mPrintCard.DocumentName(mAct, mCall_Selection)
                 mPrintCard.BeginPrint(sender, e, frmPrintCard.mOpt)
 
             Case menuTask.List
                 mPrintList.Initialize(mVF, gOptionsOpt, gColors, gUser)
 
-                pdocPreview.DocumentName = mPrintList.mstrDocumentName(mAct, mCall_Selection)
+                pdocPreview.DocumentName = mPrintList.DocumentName(mAct, mCall_Selection)
                 mPrintList.BeginPrint(sender, e, frmPrintList.mOpt)
 
             Case menuTask.CrossField
@@ -574,7 +574,7 @@ Friend Class frmPreview
                 End If
 
             Case menuTask.PrintDoc_Results
-                pdocPreview.DocumentName = mPrintDoc.mstrDocumentName(mAct, mCall_Selection)
+                pdocPreview.DocumentName = mPrintDoc.DocumentName(mAct, mCall_Selection)
                 mPrintDoc.BeginPrint(sender, e)
 
         End Select
@@ -620,7 +620,7 @@ Friend Class frmPreview
             ' Clear paints the whole page in the preview background colour and ends after one
             ' page.
             Case menuTask.Clear
-                e.Graphics.Clear(gColors.Get(clsColors.menuType.PreviewBg))
+                e.Graphics.Clear(gColors.Col(clsColors.menuType.PreviewBg))
                 e.HasMorePages = False
 
             Case menuTask.Card
