@@ -1222,7 +1222,7 @@ PlayIt:
       ' .txt files load as plain text after the box is emptied, and .rtf files load as rich text.
       ' Any other suffix is also loaded as rich text.
       If FileHasSuffix(vstrPathFile, ".txt") Then
-        RTF_Rtf_set(rtfIDisplay, "")
+        clsMonoProblem.RTF_Rtf_set(rtfIDisplay, "")
         rtfIDisplay.LoadFile(vstrPathFile, System.Windows.Forms.RichTextBoxStreamType.PlainText)
       ElseIf FileHasSuffix(vstrPathFile, ".rtf") Then
         rtfIDisplay.LoadFile(vstrPathFile, System.Windows.Forms.RichTextBoxStreamType.RichText)

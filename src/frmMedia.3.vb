@@ -285,7 +285,7 @@ Partial Friend Class frmMedia
         Try
             gfrmFrame.dlgColor.ShowDialog()
             lblColor.BackColor = gfrmFrame.dlgColor.Color
-            RTF_SelectionColor_set(rtfInput, gfrmFrame.dlgColor.Color)
+            clsMonoProblem.RTF_SelectionColor_set(rtfInput, gfrmFrame.dlgColor.Color)
             SetFocusToRtfInput(True)
             RtfInputChanged()
         Catch ex As Exception
@@ -341,7 +341,7 @@ Partial Friend Class frmMedia
     End Sub
     Friend Sub cmdBullet_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdBullet.Click
         SetRTFCmd(Not mblnBullet, cmdBullet, mblnBullet)
-        RTF_SelectionBullet_set(rtfInput, mblnBullet)
+        clsMonoProblem.RTF_SelectionBullet_set(rtfInput, mblnBullet)
         SetFocusToRtfInput(True)
         RtfInputChanged()
     End Sub
@@ -509,11 +509,11 @@ Partial Friend Class frmMedia
                 Case genuMT.Pic : picDisplay.Visible = False
                 Case genuMT.Vid : picVideo.Invalidate()
                 Case genuMT.Txt
-                    RTF_Rtf_set(rtfInput, "")
+                    clsMonoProblem.RTF_Rtf_set(rtfInput, "")
                     ' An empty text is reset to style 0, without bullets.
                     rtfInput.SelectionFont = mVF.Stys.StyToFontForControl(0, 0, True, 0)
-                    RTF_SelectionColor_set(rtfInput, mVF.Stys.mSty(0)(gColors))
-                    RTF_SelectionBullet_set(rtfInput, False)
+                    clsMonoProblem.RTF_SelectionColor_set(rtfInput, mVF.Stys.mSty(0)(gColors))
+                    clsMonoProblem.RTF_SelectionBullet_set(rtfInput, False)
                 Case genuMT.Pho : DisplayMedPho("", False)
             End Select
             Exit Sub
@@ -615,7 +615,7 @@ Partial Friend Class frmMedia
             ' Plain text is loaded into an emptied box after style 0 is selected. Files with other
             ' extensions are not loaded.
             If FileHasSuffix(vstrPathFile, ".txt") Then
-                RTF_Rtf_set(rtfInput, "")
+                clsMonoProblem.RTF_Rtf_set(rtfInput, "")
                 rtfInput.SelectionAlignment = System.Windows.Forms.HorizontalAlignment.Left
                 If cboStyle.Items.Count > 0 Then SetCbo(cboStyle, 0)
                 cboStyle_SelectedIndexChanged(cboStyle, New System.EventArgs)
