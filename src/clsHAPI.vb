@@ -1872,6 +1872,15 @@ Friend Class clsHAPI
   End Property
 
   ''' <summary>
+  ''' gHAPI(lang): the recogniser for the language is installed (HasLang).
+  ''' </summary>
+  Default Friend ReadOnly Property LangInstalled(ByVal veintLang As menuLang) As Boolean
+    Get
+      Return HasLang(veintLang)
+    End Get
+  End Property
+
+  ''' <summary>
   ''' Returns the phoneme of the cell at the point, using the positions from the last PaintPhonEx.
   ''' Returns "" outside every cell or before the first paint.
   ''' </summary>

@@ -15,6 +15,13 @@ Friend Class clsVMeds
   Private mblnBelongsToAddElem As Boolean
   Friend mType(4) As clsVMedType
 
+  ''' <summary>
+  ''' Index of mType: the media type (genuMT).
+  ''' </summary>
+  Friend Enum genuType
+    Aud = genuMT.Aud
+  End Enum
+
   Private Sub New()
   End Sub
 

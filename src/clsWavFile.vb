@@ -2138,7 +2138,7 @@ Friend Class clsWavFile
             Return -1
         End Try
     End Function
-    Friend Sub Trim(ByVal vGate As clsWavNoiseGate, ByVal vblnMustLeaveSomeSound As Boolean)
+    Friend Sub Trim(ByVal vGate As clsWavNoiseGate, Optional ByVal vblnMustLeaveSomeSound As Boolean = True)
         Dim dblOpen As Double
         Dim lngNSample As Integer
         Dim lngNOpenSample As Integer

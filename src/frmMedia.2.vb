@@ -74,11 +74,11 @@ Partial Friend Class frmMedia
     Public WithEvents cmdPasteImage As System.Windows.Forms.Button
 
 
-    Private mTxtSize As clsTxtFontSize
+    Friend mTxtSize As clsTxtFontSize
     '  ... für Entgegennahme der vom Benutzer eingetragenen Schriftgröße bzw. Verkleinern/Vergrößern per Button
     '  ... grafisch abgestuzte Liste mit Media-Dateien
 
-    Private mMedRef(4) As clsMediaRef
+    Friend mMedRef(4) As clsMediaRef
     '  ... enthält zu jedem Media-Typ alle notwendigen Informationen für Anzeigen und Editieren einer einzelnen Gruppe
 
     Private mControlBlock As New clsControlBlock
@@ -97,7 +97,7 @@ Partial Friend Class frmMedia
 
     Private mintStartMedia As Integer
 
-    Private mstrImportPath(4) As String
+    Friend mstrImportPath(4) As String
     Private mintMedImportAct As Integer
 
     Private mAt As ArrayList

@@ -28,7 +28,7 @@ Partial Friend Class uctSmartAudio
     Friend mOpt As clsSmartAudioOpt
     Private mGraphState As New clsGraphState
     Private mGraphData As clsGraphData
-    Private mUctInfo As clsUctInfo
+    Friend mUctInfo As clsUctInfo
 
     Friend mTxtFileDuration As clsTxtNum
     Friend mTxtFileNum As clsTxtNum

@@ -50,7 +50,7 @@ Partial Friend Class uctSmartMobile
     Private mGraphData As clsGraphData
     Private mGraphState As New clsGraphState
     '================================================================================
-    Private mUctInfo As clsUctInfo
+    Friend mUctInfo As clsUctInfo
     '================================================================================
     '================================================================================
     Friend Sub New()
