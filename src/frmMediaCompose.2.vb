@@ -74,7 +74,7 @@ Partial Friend Class frmMediaCompose
             ' indices 4 and 5. For other Tools users the single database entry maps to
             ' Database_MP3 in CurSource.
             If gAccess.Tools Then
-                If gAccess.ToolsLevel >= genuToolsLevel.Developer Then
+                If gAccess.ToolsLevel >= clsAccessConstructor.menuToolsLevel.Developer Then
                     .cboSource.Items.Add(Ty("Vertonungs-Datenbank (fertige MP3-Dateien)§09917§"))
                     .cboSource.Items.Add(Ty("Vertonungs-Datenbank (normalisierte WAV-Dateien)§09918§"))
                     .cboSource.Items.Add(Ty("Vertonungs-Datenbank (rohe WAV-Dateien)§09919§"))

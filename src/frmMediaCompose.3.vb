@@ -44,7 +44,7 @@ Partial Friend Class frmMediaCompose
             mMediaCollList.RefreshLstMediaColl(lstIgnore, CurMedType, cboLang, True, False, vblnKeepCheckedEntries)
             ' Expert level and lower levels pass the last two flags in opposite order for both the
             ' source list and the append combo.
-            If gAccess.ToolsLevel >= menuToolsLevel.Expert Then
+            If gAccess.ToolsLevel >= clsAccessConstructor.menuToolsLevel.Expert Then
                 mMediaCollList.RefreshLstMediaColl(lstSourceMedColl, CurMedType, cboLang, True, False, vblnKeepCheckedEntries)
                 mMediaCollList.RefreshCboMediaColl(cboDestFileAppend, CurMedType, cboLang, False, False, vblnKeepCheckedEntries)
             Else
