@@ -35,7 +35,7 @@ Friend Class clsMediaCollInfo
     Friend meintVersion As genuVersion
     Friend mstrPath As String
     Friend mstrFileBase As String
-    Friend mstrPathFile As String          'path and file base, without suffix
+    Friend mstrPathFile As String          'path and file of the index (.mi4)
     Friend meintLocation As clsFile.menuLocation
     Friend meintMedType As genuMT
     Friend mISOLang As clsISOLang
@@ -106,7 +106,7 @@ Friend Class clsMediaCollInfo
         meintVersion = veintVersion
         mstrPath = vstrPath
         mstrFileBase = vstrFileBase
-        mstrPathFile = PathAndFile(vstrPath, vstrFileBase)
+        mstrPathFile = PathAndFile(vstrPath, vstrFileBase & gstrSUFFIX_MI(veintVersion))
         meintLocation = veintLocation
     End Sub
 

@@ -177,7 +177,7 @@ Friend Class clsMediaComposeOpt
         If mblnDestFileNew Then
             Return PathAndFile(vInstallInfo.Path(meintDestFileNewLocation, clsFile.menuFolder.Media, vUser), mstrDestFileNew)
         ElseIf mDestFileAppend IsNot Nothing Then
-            Return mDestFileAppend.mstrPathFile
+            Return NoSuffix(mDestFileAppend.mstrPathFile, gstrSUFFIX_MI(genuVersion.V5), False)
         Else
             Return ""
         End If
@@ -371,7 +371,7 @@ Friend Class clsMediaComposeOpt
         For intI As Integer = 0 To mSourceMedColl.Length - 1
             vStat.mintSourceFilePos = intI + 1
             vStat.mstrSourceFileBase = mSourceMedColl(intI).mstrFileBase
-            If mSourceMedColl(intI).mstrPathFile = NoSuffix(mMedCollDest.IndexPathFile, gstrSUFFIX_MI(genuVersion.V5), False) Then Continue For
+            If String.Equals(mSourceMedColl(intI).mstrPathFile, mMedCollDest.IndexPathFile, StringComparison.OrdinalIgnoreCase) Then Continue For
             MedColl = gMediaCollManager.MediaColl(mSourceMedColl(intI).mstrPathFile)
             If MedColl Is Nothing Then Continue For
             vStat.mintSelectionCount = MedColl.KeyRefCount
