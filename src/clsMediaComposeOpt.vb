@@ -316,12 +316,10 @@ Friend Class clsMediaComposeOpt
             .mblnAudioCompress = mblnConvertAudio And mblnAudioCompress
             .mblnVFNewSuffix = mblnVFNewSuffix
             .mstrVFNewSuffix = mstrVFNewSuffix
-            .mstrIgnorePathFile = mstrIgnorePathFile
-            .mintNIgnorePathFile = mstrIgnorePathFile.Length
             ' clsCompileMediaOpt counts its ignore files from 1.
-            If mstrIgnorePathFile.Length > 0 Then
-                .mstrIgnorePathFile = New String() {""}.Concat(mstrIgnorePathFile).ToArray()
-            End If
+            .mintNIgnorePathFile = mstrIgnorePathFile.Length
+            ReDim .mstrIgnorePathFile(mstrIgnorePathFile.Length)
+            Array.Copy(mstrIgnorePathFile, 0, .mstrIgnorePathFile, 1, mstrIgnorePathFile.Length)
             .mMedCollDest = mMedCollDest
         End With
         vStat.mintSourceFileCount = mSourceVF.Length
@@ -431,9 +429,9 @@ Friend Class clsMediaComposeOpt
                 vStat.mintSourceFileCount = mSourceVF.Length
                 For intI As Integer = 0 To mSourceVF.Length - 1
                     Dim VF As New clsVF
+                    Dim intLang As Integer = mSourceVF(intI).LangIndex(mISOLang)
                     vStat.mintSourceFilePos = intI + 1
-                    If VF.LoadFile(mSourceVF(intI).mstrPathFile, False, False, vUser) = genuVFOpenError.None Then
-                        Dim intLang As Integer = mSourceVF(intI).LangIndex(mISOLang)
+                    If intLang > 0 AndAlso VF.LoadFile(mSourceVF(intI).mstrPathFile, False, False, vUser) = genuVFOpenError.None Then
                         Dim Instance As New clsAudioListInstance()
                         Instance.mintFile = AudioList.AddSourceVF(mSourceVF(intI))
                         Instance.mintLang = intLang
