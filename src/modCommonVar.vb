@@ -1011,6 +1011,18 @@ Friend Module modCommonVar
 
 #End Region
 
+#Region "Geräte"
+
+    ''' <summary>
+    ''' Ob ein Bild für das Schneidegerät gezeichnet wird: nur dann übergeht das Maximieren der
+    ''' Amplitude die Einschwingzeit der Aufnahme.
+    ''' </summary>
+    Friend Function DeviceAllowsMaximization(ByVal vblnCalledForDevice As Boolean) As Boolean
+        Return vblnCalledForDevice
+    End Function
+
+#End Region
+
 #Region "Bilder"
 
     ''' <summary>
