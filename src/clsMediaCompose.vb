@@ -1,51 +1,39 @@
-Option Strict On
-Option Explicit On
-
 ''' <summary>
-''' Values of the media compose options of clsWinOpt (mintMCCo*, see SetPrefsMediaCompose); they
-''' are the indexes of the option boxes of frmMediaCompose.
+''' Preset values of the frmMediaCompose and frmMediaEdit settings (clsWinOpt.SetPrefsMediaCompose,
+''' SetPrefsMediaEdit); each is the index of the combo box that shows the setting.
 ''' </summary>
 Friend Class clsMediaCompose
 
-    ''' <summary>
-    ''' cboFilterText: any kind of text.
-    ''' </summary>
+    Friend Enum menuSource
+        Database1 = 3                 'first database entry of cboSource
+    End Enum
+
     Friend Enum menuFilterText
-        Standard = 0
+        Standard = 0                  '(any kind of text)
     End Enum
 
     Friend Enum menuFilterTest
-        Standard = 0
+        Standard = 0                  '(any)
     End Enum
 
     Friend Enum menuFilterDeleted
-        Standard = 0
+        Standard = 0                  '(any)
     End Enum
 
     Friend Enum menuFilterBookmark
-        Standard = 0
+        Standard = 0                  '(any)
     End Enum
 
-    ''' <summary>
-    ''' cboFilter: the fifth entry, recordings for chosen vocabulary files, as frmMediaCompose
-    ''' preselects it.
-    ''' </summary>
     Friend Enum menuDestFilter
-        Standard = 4
+        Standard = 4                  'recordings for certain V+files
     End Enum
 
-    ''' <summary>
-    ''' cboDestEntrySet*: keep the preset of the entries.
-    ''' </summary>
     Friend Enum menuDestEntrySet
-        Unchanged = 0
+        Unchanged = 0                 '(keep the preset)
     End Enum
 
-    ''' <summary>
-    ''' cboMedType of frmMediaEdit: the first media type.
-    ''' </summary>
     Friend Enum menuMedTypeAll
-        all = 0
+        all = -1                      'no media type chosen: all of them
     End Enum
 
 End Class
