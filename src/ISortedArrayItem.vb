@@ -8,4 +8,9 @@ Friend Interface ISortedArrayItem(Of clsSortType)
     Sub Save(ByVal swr As System.IO.StreamWriter)
     Sub Load(ByVal srd As System.IO.StreamReader, vintFileVersion As Integer)
 
+    ''' <summary>
+    ''' The value the items are sorted and found by.
+    ''' </summary>
+    Property SortValue() As clsSortType
+
 End Interface

@@ -190,6 +190,59 @@ Friend Class clsAct
         End Get
     End Property
 
+    ''' <summary>
+    ''' The file name without suffix, as FileWithoutSuffix; True also removes a target language code.
+    ''' The other names below are the same value under the names their callers use.
+    ''' </summary>
+    Default Friend ReadOnly Property Name(ByVal vblnRemoveTargetLangCode As Boolean) As String
+        Get
+            Return FileWithoutSuffix(vblnRemoveTargetLangCode)
+        End Get
+    End Property
+    Friend ReadOnly Property Nam(Optional ByVal vblnRemoveTargetLangCode As Boolean = False) As String
+        Get
+            Return FileWithoutSuffix(vblnRemoveTargetLangCode)
+        End Get
+    End Property
+    Friend ReadOnly Property DisplayText(Optional ByVal vblnRemoveTargetLangCode As Boolean = False) As String
+        Get
+            Return FileWithoutSuffix(vblnRemoveTargetLangCode)
+        End Get
+    End Property
+    Friend ReadOnly Property mstrMenuList(Optional ByVal vblnRemoveTargetLangCode As Boolean = False) As String
+        Get
+            Return FileWithoutSuffix(vblnRemoveTargetLangCode)
+        End Get
+    End Property
+    Friend ReadOnly Property fstrName() As String
+        Get
+            Return FileWithoutSuffix(False)
+        End Get
+    End Property
+    Friend ReadOnly Property mstrName() As String
+        Get
+            Return FileWithoutSuffix(False)
+        End Get
+    End Property
+    Friend ReadOnly Property Title() As String
+        Get
+            Return FileWithoutSuffix(False)
+        End Get
+    End Property
+    Friend ReadOnly Property Toc() As String
+        Get
+            Return FileWithoutSuffix(False)
+        End Get
+    End Property
+    Friend ReadOnly Property CaptionBase() As String
+        Get
+            Return FileWithoutSuffix(False)
+        End Get
+    End Property
+    Friend Function ToStr() As String
+        Return FileWithoutSuffix(False)
+    End Function
+
     Friend Function Reload(ByVal vblnWriteAccess As Boolean, ByVal vWinOpt As clsWinOpt, ByVal vblnAlsoReloadTut As Boolean) As genuVFOpenError
         '------------------------------------------------------------------------------------------------------------------------------------------------
         If Not mVF Is Nothing AndAlso mVF.HasWriteAccess Then mVF.SetReadAccess()
@@ -276,7 +329,7 @@ Friend Class clsAct
                 mVF.StysUser = New clsStys
                 mVF.StysUser.CopyFrom(mVF.StysCommon)
 
-                mVF.StysUser.Load(genuVersion.V5, False, strPathFile_Stys)
+                mVF.StysUser.Load(genuVersion.V5, False, strPathFile_Stys, False)
             Else
                 mVF.StysUser = Nothing
             End If
@@ -335,7 +388,7 @@ Friend Class clsAct
         If FileExists(strPathFile_TR) Then
             objResults = New clsResults_OLD
             ' A negative Load result skips the migration and leaves the TR file in place.
-            If objResults.Load(genuVersion.V5, strPathFile_TR) >= 0 Then
+            If objResults.Load(genuVersion.V5, strPathFile_TR, mVF.mintVocIDMax) >= 0 Then
                 ' calculate hash codes
                 Try
                     ' Filter/sort data is imported only when no TF file exists yet. The same
@@ -367,13 +420,13 @@ Friend Class clsAct
                         If Not objVocRow Is Nothing Then
                             lngHash = clsVF.Hash(objVocRow)
                             If objResult.IsTrained Then
-                                Call mParentUser.mTrainResults.ItemOfHash(lngHash).ImportFromResult(objResult)
+                                Call mParentUser.mTrainResults.ItemOfHash(lngHash, True).ImportFromResult(objResult)
                             End If
                             If blnImportFilterSort AndAlso objResult.HasFilterSortBook Then
-                                Call mFilterSorts.ItemOfVocID(vir).ImportFromResult(objResult, lngHash)
+                                Call mFilterSorts.ItemOfVocID(vir, True).ImportFromResult(objResult, lngHash)
                             End If
                             If blnImportTutKeys AndAlso objResult.HasTutResult Then
-                                Call mTutResults.ItemOfVocID(vir).ImportFromResult(objResult, lngHash)
+                                Call mTutResults.ItemOfVocID(vir, True).ImportFromResult(objResult, lngHash)
                             End If
                         End If
                     Next vir
@@ -564,7 +617,7 @@ Friend Class clsAct
         strPathFileOld = PathFile
         strPathFileNew = PathAndFile(gInstallInfo.PathVoc(veintNewLocation, vstrNewFolder, mParentUser), vstrNewFile)
 
-        CreateDirTree(strPathFileNew)
+        CreateDirTree(strPathFileNew, True)
 
         If FileExists(strPathFileOld) Then
             If FileExists(strPathFileNew) Then

@@ -11,6 +11,14 @@ Friend Class clsChapDir
       Group
    End Enum
 
+   ''' <summary>
+   ''' Index of the chapter opening choice of the tutor unit options (cboChapDirOpen): 3 opens all
+   ''' chapter levels but no entries.
+   ''' </summary>
+   Friend Enum menuOpen
+      GroupMax = 3
+   End Enum
+
    Friend Enum menuSelectionType
       NoEntry = -1
       None

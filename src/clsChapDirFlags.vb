@@ -20,12 +20,12 @@ Friend Class clsChapDirFlags
         
         mintNFlag = 0
         Dim astrPathFiles() As String
-        astrPathFiles = gInstallInfo.Files(veintType, True, True, False, vbNullString, False, False, True, False)
+        astrPathFiles = gInstallInfo.Files(veintType, True, True, False, Nothing, False, False, True, False)
         ' When the second flag set has no files, the first set is used instead.
         If (IsNothing(astrPathFiles) OrElse (astrPathFiles.GetLength(0) = 0)) _
             And (veintType = clsFile.menuType.DirFlag2_) _
             Then
-            astrPathFiles = gInstallInfo.Files(clsFile.menuType.DirFlag_, True, True, False, vbNullString, False, False, True, False)
+            astrPathFiles = gInstallInfo.Files(clsFile.menuType.DirFlag_, True, True, False, Nothing, False, False, True, False)
         End If
         
         If Not IsNothing(astrPathFiles) Then

@@ -35,12 +35,14 @@ Friend Class clsChapDirs
 	Friend Enum menuDirType As Integer
 		ChapDir
 		FileDir
+		ServerDir
 	End Enum
 	
 	Friend Enum menuGroupByTut As Integer
 		None
 		SupplyAndBox
 		InOrOut
+		No = None
 	End Enum
 	
 	Friend Enum menuPreSelect As Integer
@@ -49,6 +51,12 @@ Friend Class clsChapDirs
 		LastOpenNoneSelected
 		LastOpenLastSelected
 		CurTutSelection
+		ActivateUserSelection = CurTutSelection
+		UseOpen = LastOpenNoneSelected
+		ChooseNewCont = LastOpenLastSelected
+		FirstSelected = LastOpenLastSelected
+		AllVok = AllOpenNoneSelected
+		Everything = AllOpenNoneSelected
 	End Enum
 	
 	Friend Enum menuStatColType As Integer
@@ -65,6 +73,7 @@ Friend Class clsChapDirs
 		UnitCount
 		Value
 		Age
+		Mix
 	End Enum
 	
 	Friend Shared intEXTRA_FILE_DIR_LINE_INSET(2) As Integer

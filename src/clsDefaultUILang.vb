@@ -113,7 +113,7 @@ Friend Class clsDefaultUILang
 
         Try
 
-            CreateDirTree(vstrPathFile)
+            CreateDirTree(vstrPathFile, True)
 
             FileStream = New FileStream(SecureSave.SavePathFile, FileMode.Create, FileAccess.Write, FileShare.None)
 

@@ -642,6 +642,14 @@ Friend Class clsFileList
     ''' Returns 0 when the default file was found and loaded, and -1 otherwise, including when no
     ''' default is set.
     ''' </summary>
+    ''' <summary>
+    ''' Results of LoadStandard.
+    ''' </summary>
+    Friend Enum menuWarning
+        Failed = -1
+        OK = 0
+    End Enum
+
     Friend Function LoadStandard() As Integer
 
         Dim strPathFile As String

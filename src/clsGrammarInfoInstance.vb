@@ -24,7 +24,7 @@ Friend Class clsGrammarInfoInstance
     mstrAbbrev = vstrAbbrev
   End Sub
 
-  Public Property SortValue() As String
+  Public Property SortValue() As String Implements ISortedArrayItem(Of String).SortValue
     Get
       Return mstrAbbrev
     End Get

@@ -88,7 +88,7 @@ Friend Class clsISOLangCboItem
     ''' <summary>
     ''' The getter returns the capitalized ToString text, but the setter stores the raw caption.
     ''' </summary>
-    Public Property SortValue() As String
+    Public Property SortValue() As String Implements ISortedArrayItem(Of String).SortValue
         Get
             Return ToString()
         End Get

@@ -1198,7 +1198,7 @@ Friend Class clsInstallInfo
 		ReDim mMediaSources(0)
 		ReDim mMediaSourcesISOLang(0)
 
-		clsstrlst = New clsSortedStringArray()
+		clsstrlst = New clsSortedStringArray(CompareMethod.Binary)
 
 		For intMC = 1 To mintNMediaColl
 			mci = mMediaColl(intMC)
@@ -1540,7 +1540,7 @@ Friend Class clsInstallInfo
 
 		AddDirSep(strOStr)
 		If vblnCreateDirTree Then
-			CreateDirTree(strOStr)
+			CreateDirTree(strOStr, False)
 		End If
 		LoadVT2UserPathTreatStr = strOStr
 	End Function
@@ -1550,12 +1550,12 @@ Friend Class clsInstallInfo
 	''' on mstrPathCommonData having been created just before.
 	''' </summary>
 	Private Sub CreateDirs()
-		CreateDirTree(mstrPathUser)
-		CreateDirTree(mstrPathLicence)
-		CreateDirTree(mstrPathCommon)
-		CreateDirTree(mstrPathCommonData)
-		CreateDirTree(mstrPathCommonMedia)
-		CreateDirTree(mstrPathCommonVoc)
+		CreateDirTree(mstrPathUser, False)
+		CreateDirTree(mstrPathLicence, False)
+		CreateDirTree(mstrPathCommon, False)
+		CreateDirTree(mstrPathCommonData, False)
+		CreateDirTree(mstrPathCommonMedia, False)
+		CreateDirTree(mstrPathCommonVoc, False)
 
 		CreateDir(mstrPathCommonDataCfg)
 		CreateDir(mstrPathCommonDataDef)
@@ -2587,7 +2587,7 @@ Friend Class clsInstallInfo
 			Exit Sub
 		End If
 		If (PathExists(vstrPathNew) = False) Then
-			CreateDirTree(vstrPathNew)
+			CreateDirTree(vstrPathNew, False)
 		End If
 
 		strPathFiles = SecureGetFiles(vstrPathOld, "*" & gstrSUFFIX_SE(genuVersion.V5))
@@ -3713,6 +3713,7 @@ Friend Class clsInstallInfo
 		ConjLa = 13
 		ConjSp = 10
 		VocLa_WELRONOR = 11
+		VocLa_LKG = VocLa_WELRONOR
 		VocL0FrCouleursA1 = 14
 		VocL0FrCouleursA2 = 15
 		VocL0SpEnVivoA1 = 16

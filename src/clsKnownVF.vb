@@ -262,7 +262,7 @@ Friend Class clsKnownVF
     ''' </summary>
     Friend Shared Function ShortName(ByVal vISOLang As clsISOLang, ByVal veintType As clsKnownVF.menuType, ByVal vintILevel As Integer) As String
         'assumes common of the different "Kurse"
-        Dim strTypeAndLang As String = vISOLang.CodeUCase & "_" & veintType.ToString
+        Dim strTypeAndLang As String = vISOLang.CodeUCase(False) & "_" & veintType.ToString
         Dim strLevel As String = LevelNameShort(veintType, vintILevel)
 
         ' Types without a level part get no trailing underscore.

@@ -57,7 +57,7 @@ Friend Class clsLanguage
     ''' <summary>
     ''' Setting SortValue changes the caption, which is also what ToString and Caption return.
     ''' </summary>
-    Public Property SortValue As String
+    Public Property SortValue As String Implements ISortedArrayItem(Of String).SortValue
         Get
             Return mstrCaption
         End Get

@@ -162,7 +162,7 @@ Friend Class clsTextTableRow
 	''' <summary>
 	''' Sorting uses the cell chosen by mintToStringCell, 0 by default.
 	''' </summary>
-	Public Property SortValue() As String
+	Public Property SortValue() As String Implements ISortedArrayItem(Of String).SortValue
 		Get
 			Return ToString()
 		End Get

@@ -32,7 +32,7 @@ Friend Class clsUserInterfaceKeyword
   ''' <summary>
   ''' The sorted array orders and searches keywords by their key.
   ''' </summary>
-  Friend Property SortValue() As String
+  Friend Property SortValue() As String Implements ISortedArrayItem(Of String).SortValue
     Get
       Return mstrKey
     End Get

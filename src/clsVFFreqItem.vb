@@ -36,7 +36,7 @@ Friend Class clsVFFreqItem
     ''' <summary>
     ''' The word is the sort key, so setting SortValue replaces the word itself.
     ''' </summary>
-    Friend Property SortValue() As String
+    Friend Property SortValue() As String Implements ISortedArrayItem(Of String).SortValue
         Get
             Return mstrWord
         End Get

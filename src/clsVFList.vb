@@ -118,7 +118,7 @@ Friend Class clsVFList
                 ' still adds its folder.
                 mssaFolder.Add(mItem(intI).mstrFolder, False)
 
-                objLang = mItem(intI).Lang(intLang)
+                objLang = mItem(intI).mLang(intLang)
                 ' Languages are Nothing when the constructor was called with vblnPeekPropLang
                 ' False; such files add no languages.
                 If objLang Is Nothing Then
@@ -126,10 +126,10 @@ Friend Class clsVFList
                 Else
                     ' A known language is listed under its display name in the current display
                     ' language; otherwise the file's own language object is used.
-                    objLangInfo = vLangInfos.LangInfo(objLang.ISOLang)
+                    objLangInfo = vLangInfos.LangInfo(objLang.ISOLang, False)
 
                     If Not objLangInfo Is Nothing Then
-                        msoaLang.Add(New clsLanguage(objLangInfo(clsLangInfo.menuDisplayLang.Current), objLang.ISOLang), False)
+                        msoaLang.Add(New clsLanguage(objLangInfo(clsLangInfo.menuDisplayLang.Current, True), objLang.ISOLang), False)
                     Else
                         msoaLang.Add(objLang, False)
                     End If

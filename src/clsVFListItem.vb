@@ -102,7 +102,7 @@ Friend Class clsVFListItem
     ''' The sort key is the display caption. Sort order therefore follows the parent list's
     ''' caption style and its current-file mark.
     ''' </summary>
-    Friend Property SortValue() As String
+    Friend Property SortValue() As String Implements ISortedArrayItem(Of String).SortValue
         Get
             Return ToString()
         End Get

@@ -1023,7 +1023,7 @@ Friend Class clsWiki
         lintILevel = 0
         lstrParK = ""
         For lintC = 1 To lChapDirs.intNChapDir
-            lChapDir = lChapDirs.Item(lintC)
+            lChapDir = lChapDirs(lintC)
             lstrName(lChapDir.mintLevel) = lChapDir.mstrName
             ' Only leaves that hold entries produce a section.
             If lChapDir.mblnEndOfTree Then

@@ -23,6 +23,8 @@ Friend Class clsZAudioSpeaker
         Undetermined = 0
         LKG = 1
         JMG = 2
+        WELRONOR = LKG
+        GALVAZO = JMG
     End Enum
 
 End Class

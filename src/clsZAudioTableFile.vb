@@ -999,7 +999,7 @@ Friend Class clsZAudioTableFile
     '###################################################################################################################################
     'Diese Datei nach Prioritaetsliste vergleichen:
     '==============================================
-    Friend ReadOnly Property SpeakerPriority(ByVal vstrSpeakerPriority() As String) As Integer
+    Default Friend ReadOnly Property SpeakerPriority(ByVal vstrSpeakerPriority() As String) As Integer
 
         Get
 

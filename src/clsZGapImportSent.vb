@@ -196,7 +196,7 @@ Friend Class clsZGapImportSent
 #End Region
 
 #Region "ISortedArrayItem"
-   Public Property SortValue As String
+   Public Property SortValue As String Implements ISortedArrayItem(Of String).SortValue
        Get
            Return ToString()
        End Get

@@ -564,7 +564,7 @@ Partial Friend Class frmFrame
 
 #Region "Menu anzeigen, MenuStep-Wechsel"
 
-    Private Sub Form_Activated(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub Form_Activated(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Activated
 
         If mblnJustLoaded Then
 
@@ -607,7 +607,7 @@ Partial Friend Class frmFrame
 
     End Sub
 
-    Private Sub Form_Shown(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub Form_Shown(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Shown
 
         Call ShowSpecialForm()
 

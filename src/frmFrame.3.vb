@@ -561,7 +561,7 @@ Partial Friend Class frmFrame
 
 #Region "Properties frmFrame event procedures"
 
-    Private Sub frmFrame_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub frmFrame_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         'call: Close-Windows-Button oder xyz.Close() (gUnit.Close() retains e.cancel = false)
 
         If UserIsClosing(Me, e) Then
@@ -614,7 +614,7 @@ Partial Friend Class frmFrame
         End If
     End Sub
 
-    Private Sub frmFrame_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub frmFrame_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         ' Key events go only to the active child. For None or other forms the key is not handled
         ' here.
         Select Case ActiveChildForm()
@@ -630,7 +630,7 @@ Partial Friend Class frmFrame
         End Select
     End Sub
 
-    Private Sub frmFrame_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub frmFrame_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
         Select Case ActiveChildForm()
             Case genuForm.Title : frmTitle.frmTitle_KeyPress(sender, e)
             Case genuForm.Filter_MdiChild : frmFilterNormal(True).frmFilter_KeyPress(sender, e)
@@ -643,7 +643,7 @@ Partial Friend Class frmFrame
         End Select
     End Sub
 
-    Private Sub frmFrame_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub frmFrame_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyUp
         Select Case ActiveChildForm()
             Case genuForm.Title : frmTitle.frmTitle_KeyUp(sender, e)
             Case genuForm.Filter_MdiChild : frmFilterNormal(True).frmFilter_KeyUp(sender, e)

@@ -15,10 +15,10 @@ Partial Friend Class frmFrame
 #End Region 'Dim's
 
     ''' <summary>
-    ''' No Handles clause, so this runs only where it is wired up. It does nothing until
-    ''' initialization is done, and any error from ShowCmdGen is swallowed.
+    ''' It does nothing until initialization is done, and any error from ShowCmdGen is
+    ''' swallowed.
     ''' </summary>
-    Private Sub mdiFrame_Layout(ByVal sender As Object, ByVal e As System.Windows.Forms.LayoutEventArgs)
+    Private Sub mdiFrame_Layout(ByVal sender As Object, ByVal e As System.Windows.Forms.LayoutEventArgs) Handles Me.Layout
         'Löst nach Größenänderung Refresh aus
 
         If mblnInitializeDone Then

@@ -114,7 +114,7 @@ Partial Friend Class frmFrame
 			CreateDirTree(strPathCopyDir, False)
 			Dim strPathCopy As String = PathAndFile(strPathCopyDir, WithSuffixVTCur(strFolderCopy))
 			' A negative result means the copy failed.
-			Dim shoResult As Short = SecureFileCopy(strVFDir & WithSuffixVTCur(strFolder), strPathCopy)
+			Dim shoResult As Short = CShort(SecureFileCopy(strVFDir & WithSuffixVTCur(strFolder), strPathCopy))
 			
 			If shoResult < 0 Then
 				ShowMenu(1, 4)
@@ -644,7 +644,7 @@ Partial Friend Class frmFrame
 		End If
 		If gUser IsNot Nothing Then
 			' The symbol state is limited to 0..3.
-			mSymbolsRight.Item(clsImageButton.menuType.FrameUserLevel).State = MinMaxInt(gUser.meintProgramLevel, 0, 3)
+			mSymbolsRight(clsImageButton.menuType.FrameUserLevel).State = MinMaxInt(gUser.meintProgramLevel, 0, 3)
 			If gAccess.UserLevelSymbolAndMenu Then mSymbolsRight.Show(clsImageButton.menuType.FrameUserLevel, False)
 		End If
 		' Right-hand symbols are placed against the client width plus the widths of the visible

@@ -223,7 +223,7 @@ Partial Friend Class frmFrame
     Private Sub PicTrainInit(ByVal veintTrainType As genuTT)
         Dim mTaskFrame As clsTaskFrame
         For i As Integer = 1 To 20
-            mTaskFrame = mTasks.item(CType(i, clsTaskFrame.menuType))
+            mTaskFrame = mTasks(CType(i, clsTaskFrame.menuType))
             If mTaskFrame IsNot Nothing Then
                 With mTaskFrame
                     If .meintTrainType = genuTT.None Then
@@ -505,12 +505,12 @@ ByVal vintNewL_Px As Integer, ByVal vintNewT_Px As Integer, ByVal vintNewW_Px As
     Friend Sub RefreshCmdGenFullScreen()
         ' State 0 means full screen, and the tooltip then offers to shrink.
         If mblnFullScreen Then
-            With mSymbolsRight.item(clsImageButton.menuType.FrameFullScreen)
+            With mSymbolsRight(clsImageButton.menuType.FrameFullScreen)
                 .State = 0
                 .ToolTip = Ty("Arbeitsfläche verkleinern§01887§")
             End With
         Else
-            With mSymbolsRight.item(clsImageButton.menuType.FrameFullScreen)
+            With mSymbolsRight(clsImageButton.menuType.FrameFullScreen)
                 .State = 1
                 .ToolTip = Ty("Arbeitsfläche vergrößern§01888§")
             End With
@@ -519,12 +519,12 @@ ByVal vintNewL_Px As Integer, ByVal vintNewT_Px As Integer, ByVal vintNewW_Px As
 
     Friend Sub RefreshCmdGenTrazFullScreen()
         If gOptionsOpt.mblnTrazMaximize Then
-            With mSymbolsGen.item(clsImageButton.menuType.FrameTrazFullScreen)
+            With mSymbolsGen(clsImageButton.menuType.FrameTrazFullScreen)
                 .State = 0
                 .ToolTip = Ty("Spielfeld neben anderen Steuerelementen anordnen§09310§")
             End With
         Else
-            With mSymbolsGen.item(clsImageButton.menuType.FrameTrazFullScreen)
+            With mSymbolsGen(clsImageButton.menuType.FrameTrazFullScreen)
                 .State = 1
                 .ToolTip = Ty("Spielfeld maximieren§09311§")
             End With
@@ -553,7 +553,7 @@ ByVal vintNewL_Px As Integer, ByVal vintNewT_Px As Integer, ByVal vintNewW_Px As
                 Case Else
                     UnexpectedCase("")
             End Select
-            With mSymbolsRight.item(clsImageButton.menuType.FrameUserLevel)
+            With mSymbolsRight(clsImageButton.menuType.FrameUserLevel)
                 .State = mintLevel
                 .ToolTip = strToolTip
             End With
@@ -578,7 +578,7 @@ ByVal vintNewL_Px As Integer, ByVal vintNewT_Px As Integer, ByVal vintNewW_Px As
         End Get
         Set(ByVal value As Boolean)
             vUnitOpt.mblnShowIPAQU = value
-            mSymbolsGen.item(clsImageButton.menuType.FrameIPAQU).State = IIfInt(value, 1, 0)
+            mSymbolsGen(clsImageButton.menuType.FrameIPAQU).State = IIfInt(value, 1, 0)
         End Set
     End Property
     Private Property ShowIPAAN(ByVal vUnitOpt As clsUnitOpt) As Boolean
@@ -587,7 +587,7 @@ ByVal vintNewL_Px As Integer, ByVal vintNewT_Px As Integer, ByVal vintNewW_Px As
         End Get
         Set(ByVal value As Boolean)
             vUnitOpt.mblnShowIPAAN = value
-            mSymbolsGen.item(clsImageButton.menuType.FrameIPAAN).State = IIfInt(value, 1, 0)
+            mSymbolsGen(clsImageButton.menuType.FrameIPAAN).State = IIfInt(value, 1, 0)
         End Set
     End Property
 
@@ -599,7 +599,7 @@ ByVal vintNewL_Px As Integer, ByVal vintNewT_Px As Integer, ByVal vintNewW_Px As
             vUnitOpt.mblnHideTextQU = value
             ' The Hide states are inverted: 0 means hidden and 1 shown. State 1 therefore always
             ' means visible, as for the IPA symbols.
-            mSymbolsGen.item(clsImageButton.menuType.FrameTextQU).State = IIfInt(value, 0, 1)
+            mSymbolsGen(clsImageButton.menuType.FrameTextQU).State = IIfInt(value, 0, 1)
         End Set
     End Property
 
@@ -609,7 +609,7 @@ ByVal vintNewL_Px As Integer, ByVal vintNewT_Px As Integer, ByVal vintNewW_Px As
         End Get
         Set(ByVal value As Boolean)
             vUnitOpt.mblnHideTextAN = value
-            mSymbolsGen.item(clsImageButton.menuType.FrameTextAN).State = IIfInt(value, 0, 1)
+            mSymbolsGen(clsImageButton.menuType.FrameTextAN).State = IIfInt(value, 0, 1)
         End Set
     End Property
 

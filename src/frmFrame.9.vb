@@ -273,6 +273,21 @@ Partial Friend Class frmFrame
         Dim intTaskHeight_px As Integer = IIfInt(picTutPic.Visible, mintPicTaskHeightWithTutPic, mintPicTaskHeightWithoutTutPic)
         mTasks.SetHeight(intTaskHeight_px)
     End Sub
+
+    ''' <summary>
+    ''' The designer bounds of picTutPic are the frame that pictures are fitted into. As the box is
+    ''' anchored to the bottom of picTrain, the frame follows that edge. The task list ends above
+    ''' the frame, or at the bottom when no picture is shown.
+    ''' </summary>
+    Private Sub TutPicGetBorders()
+        If mrecPicTutPicBounds.IsEmpty Then
+            mrecPicTutPicBounds = picTutPic.Bounds
+            mintTutPicBottomGap_px = picTrain.ClientSize.Height - picTutPic.Bottom
+        End If
+        mrecPicTutPicBounds.Y = picTrain.ClientSize.Height - mintTutPicBottomGap_px - mrecPicTutPicBounds.Height
+        mintPicTaskHeightWithoutTutPic = picTrain.ClientSize.Height - picTask.Top
+        mintPicTaskHeightWithTutPic = mrecPicTutPicBounds.Top - picTask.Top
+    End Sub
 #End Region
 #End Region
 #Region "Internet"

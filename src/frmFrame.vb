@@ -142,7 +142,123 @@ Partial Friend Class frmFrame
     ''' </summary>
     Private mintPicTaskHeightWithTutPic As Integer
     Private mintPicTaskHeightWithoutTutPic As Integer
+    Private mintTutPicBottomGap_px As Integer
     Private mblnInstallPackages As Boolean
     Private mintDelMe As Integer
+
+    ''' <summary>
+    ''' The main window: after the designer's controls it builds the control arrays, the file panel,
+    ''' the symbol bars, the task lists and the texts and colours, and registers itself as gfrmFrame.
+    ''' Form_Shown then runs the trial check and menu step 0 (login).
+    ''' </summary>
+    Public Sub New()
+        MyBase.New()
+
+        InitializeComponent()
+        clsMonoProblem.InitializeComponent2(Me)
+
+        ' Control arrays; the index is the number of the designer name (mmuImportVT_1 is 1).
+        cmdGen = New Button() {cmdGenCont, cmdGenOK, cmdGenStat, cmdGenTipp, cmdGenTipps, cmdGenPrint, _
+            cmdGenSolve, cmdGenInput, cmdGenTranslation, cmdGenPause, cmdGenBack, cmdGenIPAQU, cmdGenIPAAN, _
+            cmdGenTextQU, cmdGenTextAN, cmdGenUpload, cmdGenRefresh, cmdGenTrazFullScreen}
+        mmuGenSymbol = New ToolStripMenuItem() {mmuSymbolCont, mmuSymbolOK, mmuSymbolStat, mmuSymbolTipp, _
+            mmuSymbolTipps, mmuSymbolPrint, mmuSymbolSolve, mmuSymbolInput, mmuSymbolTranslation, mmuSymbolPause, _
+            mmuSymbolBack, mmuSymbolIPAQU, mmuSymbolIPAAN, mmuSymbolTextQU, mmuSymbolTextAN, mmuSymbolUpload, _
+            mmuSymbolRefresh, mmuSymbolTrazFullScreen}
+        mmuImportVT = New ToolStripMenuItem() {Nothing, mmuImportVT_1, mmuImportVT_2, mmuImportVT_3, mmuImportVT_4, mmuImportVT_5}
+        mmuUserLevelL = New ToolStripMenuItem() {mmuUserLevelL_0, mmuUserLevelL_1, mmuUserLevelL_2, mmuUserLevelL_3}
+        intMMmuLoadLast = clsUser.mintM_LOAD_LAST
+        mmuLoadLast = MenuItemArray(mmuLoadLast_1, intMMmuLoadLast, AddressOf mmuLoadLast_Click)
+        mmuInfoFontMap = MenuItemArray(mmuInfoFontMap_1, gintM_FONT_MAP_MENU, AddressOf mmuInfoFontMap_Click)
+        intMMmuURLConfig = 1
+        mmuURLConfig = New ToolStripMenuItem() {Nothing, mmuURLConfig_1}
+
+        mFileDirStyles = New clsDirStyles(clsChapDirs.menuDirType.FileDir, gblnFILE_DIR_IMAGES)
+        mFileDir = New clsChapDirs(clsChapDirs.menuDirType.FileDir, picFileDir, vsbFileDir)
+        mTextRendererMenu = New clsTextRenderer(1.0!, 1.0!)
+        mTextRendererMenu.Font = mnsMain.Font
+
+        ' Left: file symbols; right: bookmark, full screen, user level; centre: the symbols of the
+        ' open child (menuGen). Symbols with several states add one image set per state.
+        mSymbolsLeft = New clsFrameSymbols(pnlBottom, HorizontalAlignment.Left, imlGen, 0)
+        With mSymbolsLeft
+            .Add(clsImageButton.menuType.FrameInfo, cmdInfo, mmuSymbolInfo, ToolTip1, "Info.bmp")
+            .Add(clsImageButton.menuType.FrameDict, cmdDict, mmuSymbolDict, ToolTip1, "Dictionary.bmp")
+            .Add(clsImageButton.menuType.FrameCorrect, cmdCorrect, mmuSymbolCorrect, ToolTip1, "Correct.bmp", True)
+            .Add(clsImageButton.menuType.FrameEdit, cmdEdit, mmuSymbolEdit, ToolTip1, "Edit.bmp", True)
+        End With
+        mSymbolsRight = New clsFrameSymbols(pnlBottom, HorizontalAlignment.Right, imlGen, 0)
+        With mSymbolsRight
+            .Add(clsImageButton.menuType.FrameBookmark, cmdBook, mmuSymbolBook, ToolTip1, "BookmarkOff.bmp")
+            .Symbol(clsImageButton.menuType.FrameBookmark).AddState("BookmarkOn.bmp", False)
+            .Add(clsImageButton.menuType.FrameFullScreen, cmdFullScreen, mmuSymbolFullScreen, ToolTip1, "FullScreenOff.bmp")
+            .Symbol(clsImageButton.menuType.FrameFullScreen).AddState("FullScreenOn.bmp", False)
+            .Add(clsImageButton.menuType.FrameUserLevel, cmdUserLevel, mmuSymbolUserLevel, ToolTip1, "Userlevel0.bmp")
+            .Symbol(clsImageButton.menuType.FrameUserLevel).AddState("UserLevel1.bmp", False)
+            .Symbol(clsImageButton.menuType.FrameUserLevel).AddState("UserLevel2.bmp", False)
+            .Symbol(clsImageButton.menuType.FrameUserLevel).AddState("UserLevel3.bmp", False)
+        End With
+        mSymbolsGen = New clsFrameSymbols(pnlBottom, HorizontalAlignment.Center, imlGen, 0)
+        With mSymbolsGen
+            .Add(clsImageButton.menuType.FrameBack, cmdGenBack, mmuSymbolBack, ToolTip1, "Back.bmp")
+            .Add(clsImageButton.menuType.FramePause, cmdGenPause, mmuSymbolPause, ToolTip1, "Pause.bmp")
+            .Add(clsImageButton.menuType.FrameIPAQU, cmdGenIPAQU, mmuSymbolIPAQU, ToolTip1, "PhonOff.bmp")
+            .Symbol(clsImageButton.menuType.FrameIPAQU).AddState("PhonOn.bmp", False)
+            .Add(clsImageButton.menuType.FrameTextQU, cmdGenTextQU, mmuSymbolTextQU, ToolTip1, "TextOff.bmp")
+            .Symbol(clsImageButton.menuType.FrameTextQU).AddState("TextOn.bmp", False)
+            .Add(clsImageButton.menuType.FrameTextAN, cmdGenTextAN, mmuSymbolTextAN, ToolTip1, "TextOff.bmp")
+            .Symbol(clsImageButton.menuType.FrameTextAN).AddState("TextOn.bmp", False)
+            .Add(clsImageButton.menuType.FrameIPAAN, cmdGenIPAAN, mmuSymbolIPAAN, ToolTip1, "PhonOff.bmp")
+            .Symbol(clsImageButton.menuType.FrameIPAAN).AddState("PhonOn.bmp", False)
+            .Add(clsImageButton.menuType.FrameInput, cmdGenInput, mmuSymbolInput, ToolTip1, "Input.bmp")
+            .Add(clsImageButton.menuType.FrameTranslation, cmdGenTranslation, mmuSymbolTranslation, ToolTip1, "Translation.bmp")
+            .Add(clsImageButton.menuType.FrameStat, cmdGenStat, mmuSymbolStat, ToolTip1, "Stats.bmp")
+            .Add(clsImageButton.menuType.FrameTrazFullScreen, cmdGenTrazFullScreen, mmuSymbolTrazFullScreen, ToolTip1, "GameFullScreenOff.bmp")
+            .Symbol(clsImageButton.menuType.FrameTrazFullScreen).AddState("GameFullScreenOn.bmp", False)
+            .Add(clsImageButton.menuType.FramePrint, cmdGenPrint, mmuSymbolPrint, ToolTip1, "Print.bmp")
+            .Add(clsImageButton.menuType.FrameSolve, cmdGenSolve, mmuSymbolSolve, ToolTip1, "Solve.bmp")
+            .Add(clsImageButton.menuType.FrameTipps, cmdGenTipps, mmuSymbolTipps, ToolTip1, "Hints.bmp")
+            .Add(clsImageButton.menuType.FrameTipp, cmdGenTipp, mmuSymbolTipp, ToolTip1, "Hint.bmp")
+            .Add(clsImageButton.menuType.FrameOK, cmdGenOK, mmuSymbolOK, ToolTip1, "OK.bmp")
+            .Add(clsImageButton.menuType.FrameCont, cmdGenCont, mmuSymbolCont, ToolTip1, "Next.bmp")
+            .Add(clsImageButton.menuType.FrameUpload, cmdGenUpload, mmuSymbolUpload, ToolTip1, "Upload.bmp", True)
+            .Add(clsImageButton.menuType.FrameRefresh, cmdGenRefresh, mmuSymbolRefresh, ToolTip1, "Refresh.bmp", True)
+        End With
+
+        mimgMenuL = gInstallInfo.LoadImage(clsFile.menuType.MenuL, "", "")
+        mimgMenuM = gInstallInfo.LoadImage(clsFile.menuType.MenuM, "", "")
+        Me.Size = New Size(Pix(mintSTART_WIDTH_px), Pix(mintSTART_HEIGHT_px))
+
+        mblnInitializeDone = EarlyInitializeDone()
+        If gfrmFrame Is Nothing Then gfrmFrame = Me
+
+        UIChanged(clsUserInterface.menuResolveMode.FirstTime)
+        ColorsChanged(clsColors.menuResolveMode.FirstTime)
+        LevelChanged()
+        LoadLogo()
+
+        mblnJustLoaded = True
+        mblnInitializeDone = True
+    End Sub
+
+    ''' <summary>
+    ''' Completes a menu control array from its designer item vmmu1 (name ending in "_1"): items 2 to
+    ''' vintCount are created after it, named with their index, and clicked through vehdClick.
+    ''' </summary>
+    Private Shared Function MenuItemArray(ByVal vmmu1 As ToolStripMenuItem, ByVal vintCount As Integer, _
+                                          ByVal vehdClick As EventHandler) As ToolStripMenuItem()
+        Dim mmuArray(vintCount) As ToolStripMenuItem
+        Dim mmuItems As ToolStripItemCollection = CType(vmmu1.OwnerItem, ToolStripMenuItem).DropDownItems
+        mmuArray(1) = vmmu1
+        For i As Integer = 2 To vintCount
+            mmuArray(i) = New ToolStripMenuItem
+            mmuArray(i).Name = NameWithoutIndex(vmmu1.Name) & "_" & CStr(i)
+            mmuArray(i).Visible = vmmu1.Visible
+            mmuItems.Insert(mmuItems.IndexOf(mmuArray(i - 1)) + 1, mmuArray(i))
+            AddHandler mmuArray(i).Click, vehdClick
+        Next
+        Return mmuArray
+    End Function
+
 
 End Class

@@ -12,8 +12,8 @@ Friend Class frmHint
         MyBase.New()
         InitializeComponent() 'This call is required by the Windows Form Designer.
 
-        InitializeComponent2(Me)
-        FRM_SizableToolWindowInit(Me)
+        clsMonoProblem.InitializeComponent2(Me)
+        clsMonoProblem.FRM_SizableToolWindowInit(Me)
         ' Stays at this value while the first-time UI and colour passes run, and becomes True only
         ' after them; the Size and ClientSize setters receive it.
         mblnInitializeDone = EarlyInitializeDone()

@@ -305,32 +305,32 @@ Partial Friend Class frmMedShow
 	End Sub
 	
 	'Delegation
-    Friend ReadOnly Property IPicAvi() As System.Windows.Forms.PictureBox
+    Friend ReadOnly Property IPicAvi() As System.Windows.Forms.PictureBox Implements IMediaForm.IPicAvi
         Get
             IPicAvi = Me.picAvi
         End Get
     End Property
 
-    Friend ReadOnly Property IPicBitmap() As System.Windows.Forms.PictureBox
+    Friend ReadOnly Property IPicBitmap() As System.Windows.Forms.PictureBox Implements IMediaForm.IPicBitmap
         Get
             IPicBitmap = Me.picBitmap
         End Get
     End Property
 
-    Friend ReadOnly Property IPicBox() As System.Windows.Forms.PictureBox
+    Friend ReadOnly Property IPicBox() As System.Windows.Forms.PictureBox Implements IMediaForm.IPicBox
         Get
             ' This form has no separate picture box, so callers receive Nothing.
             IPicBox = Nothing
         End Get
     End Property
 
-    Friend ReadOnly Property IRtfDisplay() As System.Windows.Forms.RichTextBox
+    Friend ReadOnly Property IRtfDisplay() As System.Windows.Forms.RichTextBox Implements IMediaForm.IRtfDisplay
         Get
             IRtfDisplay = Me.rtfDisplay
         End Get
     End Property
 
-    Friend ReadOnly Property IContainerControl() As System.Windows.Forms.ContainerControl
+    Friend ReadOnly Property IContainerControl() As System.Windows.Forms.ContainerControl Implements IMediaForm.IContainerControl
         Get
             IContainerControl = Me
         End Get

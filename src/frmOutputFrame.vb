@@ -765,7 +765,7 @@ Friend Class frmOutputFrame
     ' for anything else never enables import.
     If meintCall_Task = clsTaskOutput.menuType.ImportTextFile Then
       Call mTasks.EnableAll(False)
-      mTasks.Item(clsTaskOutput.menuType.ImportTextFile).mblnEnabled = True
+      mTasks(clsTaskOutput.menuType.ImportTextFile).mblnEnabled = True
     Else
       Call mTasks.EnableAll(True)
       With mTasks(clsTaskOutput.menuType.PrintCross)

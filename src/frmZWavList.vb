@@ -17,7 +17,7 @@ Friend Class frmZWavList
 		InitializeComponent()
 
 
-		InitializeComponent2(Me)
+		clsMonoProblem.InitializeComponent2(Me)
 
 		' Designer code sets ClientSize before this flag is assigned, so the shadowed setters see
 		' False during InitializeComponent.

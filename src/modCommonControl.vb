@@ -55,12 +55,12 @@ Friend Module modCommonControl
   '                          terminated by "#" (nulls, i.e. "##", are ignored)
   '                          example: "" will not add anything
   '                                   "one#two#three#" will add three items to combo
-  '            vintListInd = Listindex of new active list item
+  '            vintListInd = Listindex of new active list item (without it, none is selected)
   '----------------------------------------------------------------------------------------------
   '
   Friend Sub CboFill(ByVal cbo As ComboBox, _
                      ByVal vstrTextSum As String, _
-                     ByVal vintListInd As Integer)
+                     Optional ByVal vintListInd As Integer = -2)
 
     Dim strNextText As String
     Dim strSum As String

@@ -1534,6 +1534,101 @@ Module modCommonFile
 
   End Function
 
+  ''' <summary>
+  ''' Copies (vblnCopy) or moves the files of vstrSourcePath to vstrDestPath, with the subfolders when
+  ''' vblnRecursive. veintOverwriteMode decides about files already in the destination; the file list
+  ''' mode filters the file names as in PerformActionOnFile. Each file is shown in vlblStatus after
+  ''' vstrStatusText. Returns the number of files that could not be copied or moved.
+  ''' </summary>
+  Friend Function FolderCopy(ByVal vstrSourcePath As String, ByVal vstrDestPath As String, _
+                             ByVal vblnRecursive As Boolean, ByVal vblnCopy As Boolean, _
+                             ByVal veintOverwriteMode As genuOverwriteMode, _
+                             ByVal vlblStatus As System.Windows.Forms.Label, ByVal vstrStatusText As String, _
+                             ByVal vblnDoEvents As Boolean, _
+                             Optional ByVal veintFileListMode As genuFileListMode = genuFileListMode.None, _
+                             Optional ByVal vstrList() As String = Nothing) As Integer
+    Dim intErrors As Integer = 0
+    Dim blnWrite As Boolean
+
+    If Not PathExists(vstrSourcePath) Then Return 0
+    CreateDirTree(vstrDestPath, False)
+
+    For Each strSourcePathFile As String In Directory.GetFiles(vstrSourcePath)
+      Dim strFile As String = Path.GetFileName(strSourcePathFile)
+      If Not PerformActionOnFile(strFile, veintFileListMode, vstrList) Then Continue For
+      Dim strDestPathFile As String = Path.Combine(vstrDestPath, strFile)
+
+      If vlblStatus IsNot Nothing Then
+        vlblStatus.Text = vstrStatusText & strFile
+        vlblStatus.Refresh()
+      End If
+      If vblnDoEvents Then System.Windows.Forms.Application.DoEvents()
+
+      blnWrite = True
+      If File.Exists(strDestPathFile) Then
+        Select Case veintOverwriteMode
+          Case genuOverwriteMode.NeverOverwrite
+            blnWrite = False
+          Case genuOverwriteMode.AlwaysConfirm
+            blnWrite = (MsgBoxWithProgramTitle(strDestPathFile, MsgBoxStyle.YesNo Or MsgBoxStyle.Question) = MsgBoxResult.Yes)
+          Case genuOverwriteMode.OnlyIfNewer
+            blnWrite = (File.GetLastWriteTime(strSourcePathFile) > File.GetLastWriteTime(strDestPathFile))
+          Case genuOverwriteMode.ConfirmIfOlder
+            If File.GetLastWriteTime(strSourcePathFile) < File.GetLastWriteTime(strDestPathFile) Then
+              blnWrite = (MsgBoxWithProgramTitle(strDestPathFile, MsgBoxStyle.YesNo Or MsgBoxStyle.Question) = MsgBoxResult.Yes)
+            End If
+          Case genuOverwriteMode.AlwaysOverwrite
+            blnWrite = True
+        End Select
+      End If
+
+      Try
+        If blnWrite Then
+          If vblnCopy Then
+            File.Copy(strSourcePathFile, strDestPathFile, True)
+          Else
+            If File.Exists(strDestPathFile) Then File.Delete(strDestPathFile)
+            File.Move(strSourcePathFile, strDestPathFile)
+          End If
+        End If
+      Catch Exception As Exception
+        intErrors += 1
+      End Try
+    Next
+
+    If vblnRecursive Then
+      For Each strSourceSubPath As String In Directory.GetDirectories(vstrSourcePath)
+        intErrors += FolderCopy(strSourceSubPath, Path.Combine(vstrDestPath, Path.GetFileName(strSourceSubPath)), _
+                                True, vblnCopy, veintOverwriteMode, vlblStatus, vstrStatusText, vblnDoEvents, _
+                                veintFileListMode, vstrList)
+      Next
+    End If
+
+    Return intErrors
+  End Function
+
+  ''' <summary>
+  ''' Adds the size of all files in vstrPath and its subfolders to rlngPartSize and rlngTotalSize
+  ''' and shows both sums in their labels. A missing folder adds nothing.
+  ''' </summary>
+  Friend Sub FolderSize(ByVal vstrPath As String, ByRef rlngPartSize As Long, ByVal vlblPartSize As System.Windows.Forms.Label, _
+                        ByRef rlngTotalSize As Long, ByVal vlblTotalSize As System.Windows.Forms.Label)
+    Dim lngSize As Long = 0
+
+    Try
+      If PathExists(vstrPath) Then
+        For Each strPathFile As String In Directory.GetFiles(vstrPath, "*", SearchOption.AllDirectories)
+          lngSize += SecureFileSize(strPathFile)
+        Next
+      End If
+    Catch Exception As Exception
+    End Try
+
+    rlngPartSize += lngSize
+    rlngTotalSize += lngSize
+    FolderSizeStatusShow(rlngPartSize, vlblPartSize, rlngTotalSize, vlblTotalSize)
+  End Sub
+
 #End Region ' Public Functions
 
 #Region "Friend Functions OriginModul"

@@ -62,6 +62,10 @@ Friend Module modMain
     Friend gVFHashTables As clsVFHashTables
     Friend gWikiRefs As clsWikiRefs
     Friend gWinOpt As clsWinOpt
+    ''' <summary>
+    ''' Set by a form while its constructor adds controls (frmWikiDownload); restored afterwards.
+    ''' </summary>
+    Friend busyLabelAddControl As Boolean
 
     Friend Const gblnALLOW_NETWORK_APP_PATH As Boolean = True
     Friend Const gblnALLOW_NET_LICENCE As Boolean = True
@@ -216,6 +220,7 @@ Friend Module modMain
     Friend Const mciSuccessful As Short = 1
 
     Friend Const gstrCR1 As String = vbCrLf
+    Friend Const gstrLf As String = vbLf
     ''' <summary>
     ''' Two line breaks, which give an empty line between paragraphs.
     ''' </summary>
@@ -339,6 +344,9 @@ Friend Module modMain
             gPicColls.Load(gInstallInfo)
             ' Runs last, since it loads into objects that are all constructed above.
             LoadPrefSettings()
+            ' The main window registers itself as gfrmFrame; its Form_Shown runs the trial check
+            ' (ShowSpecialForm) and the login.
+            Application.Run(New frmFrame())
         Catch ex As Exception
             ErrorMsg(genuErrorLevel.High, ex)
         End Try
@@ -683,7 +691,7 @@ Friend Module modMain
         gUserInterface.Resolve(cms, ttp, veintMode)
     End Sub
 
-    Friend Sub Ty(ByVal frm As Form, ByVal ttp As ToolTip, ByVal veintForm As modForms.genuForm, ByVal vstrTitle As String, Optional ByVal veintMode As clsUserInterface.menuResolveMode = clsUserInterface.menuResolveMode.FirstTime)
+    Friend Sub Ty(ByVal frm As Form, ByVal ttp As ToolTip, ByVal veintForm As modForms.genuForm, Optional ByVal vstrTitle As String = "", Optional ByVal veintMode As clsUserInterface.menuResolveMode = clsUserInterface.menuResolveMode.FirstTime)
         ' The form title is set before the form's controls are resolved.
         clsMonoProblem.FRM_Text_set(frm, vstrTitle)
         gUserInterface.Resolve(frm, ttp, veintForm, veintMode)
@@ -1018,7 +1026,7 @@ Friend Module modMain
         Return True
     End Function
 
-    Friend Function MsgBoxNormal(ByVal vstrPrompt As String, ByVal vmbsButtons As MsgBoxStyle, ByVal vstrTitle As String) As MsgBoxResult
+    Friend Function MsgBoxNormal(ByVal vstrPrompt As String, Optional ByVal vmbsButtons As MsgBoxStyle = MsgBoxStyle.OkOnly, Optional ByVal vstrTitle As String = "") As MsgBoxResult
         Return MsgBox(vstrPrompt, vmbsButtons, clsMonoProblem.FRM_Text(vstrTitle))
     End Function
 
@@ -1082,6 +1090,8 @@ Friend Module modMain
         High = 0
         Medium = 1
         OnlyForDeveloper = 2
+        Inadmissible = High
+        Normal = Medium
     End Enum
 
     Friend Enum genuFT As Integer
@@ -1117,6 +1127,16 @@ Friend Module modMain
         Units = -14
         TutNextDate = -15
         Unknown = -100
+        V_char = 8
+        V_vab = 9
+        V_idf = 10
+        ''' <summary>
+        ''' Field types read from V2 files: a reference column is a SelRef column.
+        ''' </summary>
+        Reference = SelRef
+        UserDefined = 15
+        UserDefined1 = 16
+        UserDefined2 = 17
     End Enum
 
     Friend Enum genuLearnMode As Integer
@@ -1132,6 +1152,7 @@ Friend Module modMain
         Vid = 2
         Txt = 3
         Pho = 4
+        Video = Vid
     End Enum
 
     ''' <summary>
@@ -1151,6 +1172,35 @@ Friend Module modMain
         LKG = 0
         BrVR = 1
         VR = 2
+        WELRONOR = LKG
+        FenraRel = BrVR
+    End Enum
+
+    ''' <summary>
+    ''' Indices of frmOptions' cboPosControl and cboPosQA (top, bottom, left, right).
+    ''' </summary>
+    Friend Enum genuPosControl As Integer
+        Up = 0
+        Down = 1
+        Left = 2
+        Right = 3
+    End Enum
+
+    Friend Enum genuPosQA As Integer
+        Up = 0
+        Down = 1
+        Left = 2
+        Right = 3
+    End Enum
+
+    ''' <summary>
+    ''' Indices of cboPosBox: 0 before the controls, 3 after them, in either list.
+    ''' </summary>
+    Friend Enum genuPosBox As Integer
+        Up = 0
+        Left = 0
+        Down = 3
+        Right = 3
     End Enum
 
     ''' <summary>

@@ -335,32 +335,32 @@ Partial Friend Class uctConnect
         End Get
     End Property
 
-    Friend ReadOnly Property IPicBitmap() As System.Windows.Forms.PictureBox
+    Friend ReadOnly Property IPicBitmap() As System.Windows.Forms.PictureBox Implements IMediaForm.IPicBitmap
         Get
             Return picBitmap
         End Get
     End Property
 
-    Friend ReadOnly Property IPicAvi() As System.Windows.Forms.PictureBox
+    Friend ReadOnly Property IPicAvi() As System.Windows.Forms.PictureBox Implements IMediaForm.IPicAvi
         Get
             Return picAvi
         End Get
     End Property
 
-    Friend ReadOnly Property IPicBox() As System.Windows.Forms.PictureBox
+    Friend ReadOnly Property IPicBox() As System.Windows.Forms.PictureBox Implements IMediaForm.IPicBox
         Get
             Return picBox
         End Get
     End Property
 
-    Friend ReadOnly Property IRtfDisplay() As System.Windows.Forms.RichTextBox
+    Friend ReadOnly Property IRtfDisplay() As System.Windows.Forms.RichTextBox Implements IMediaForm.IRtfDisplay
         Get
             Return rtfDisplay
         End Get
     End Property
 
 
-    Friend ReadOnly Property IContainerControl() As System.Windows.Forms.ContainerControl
+    Friend ReadOnly Property IContainerControl() As System.Windows.Forms.ContainerControl Implements IMediaForm.IContainerControl
         Get
             Return Me
         End Get

@@ -917,31 +917,31 @@ Partial Friend Class uctTraining
         mVP(genuCT.MC).Clear()
     End Sub
 
-    Friend ReadOnly Property IPicBitmap() As PictureBox
+    Friend ReadOnly Property IPicBitmap() As PictureBox Implements IMediaForm.IPicBitmap
         Get
             Return picBitmap
         End Get
     End Property
 
-    Friend ReadOnly Property IPicAvi() As PictureBox
+    Friend ReadOnly Property IPicAvi() As PictureBox Implements IMediaForm.IPicAvi
         Get
             Return picAvi
         End Get
     End Property
 
-    Friend ReadOnly Property IPicBox() As PictureBox
+    Friend ReadOnly Property IPicBox() As PictureBox Implements IMediaForm.IPicBox
         Get
             Return picBox
         End Get
     End Property
 
-    Friend ReadOnly Property IRtfDisplay() As RichTextBox
+    Friend ReadOnly Property IRtfDisplay() As RichTextBox Implements IMediaForm.IRtfDisplay
         Get
             Return rtfDisplay
         End Get
     End Property
 
-    Friend ReadOnly Property IContainerControl() As ContainerControl
+    Friend ReadOnly Property IContainerControl() As ContainerControl Implements IMediaForm.IContainerControl
         Get
             Return Me
         End Get
