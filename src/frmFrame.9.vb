@@ -265,6 +265,7 @@ Partial Friend Class frmFrame
     ''' layout of the training area.
     ''' </summary>
     Private Sub picTrain_Layout(ByVal sender As Object, ByVal e As System.Windows.Forms.LayoutEventArgs) Handles picTrain.Layout
+        If Not mblnInitializeDone Then Exit Sub
         TutPicGetBorders()
         SetPicTaskHeight()
     End Sub
@@ -707,6 +708,11 @@ Partial Friend Class frmFrame
     Private Sub mmuOnlineOrderLanveNex_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mmuOnlineOrderLanveNex.Click
         SuperPause()
         clsURL.Show(clsURL.LanveNexFullVersion(genuVersion.V5))
+    End Sub
+
+    Private Sub mmuOnlineOrderCoBi_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mmuOnlineOrderCoBi.Click
+        SuperPause()
+        clsURL.Show(clsURL.CoBiFullVersion(genuVersion.V5))
     End Sub
 
     ''' <summary>

@@ -236,6 +236,8 @@ Partial Friend Class frmFrame
         ColorsChanged(clsColors.menuResolveMode.FirstTime)
         LevelChanged()
         LoadLogo()
+        TutPicGetBorders()
+        SetPicTaskHeight()
 
         mblnJustLoaded = True
         mblnInitializeDone = True
