@@ -29,8 +29,8 @@ Friend Class clsUctInfo
     Friend Sub New(ByVal vParentUct As UserControl,
                    ByVal veintForm As modForms.genuForm,
                    ByVal veintParentForm As menuParentForm,
-                   ByVal vstrTitle As String,
-                   ByVal vmnsMain As MenuStrip)
+                   Optional ByVal vstrTitle As String = "",
+                   Optional ByVal vmnsMain As MenuStrip = Nothing)
         mParentUct = vParentUct
         meintForm = veintForm
         meintParentForm = veintParentForm

@@ -165,18 +165,18 @@ Friend Class clsZGapImportSent
    Friend Shared Function ReplaceStyTags1(ByVal vstrText As String) As String
       ' Skips the replacements when no style tag is present.
       If InStr(vstrText, "[sty ") > 0 Then
-         vstrText = SReplace(vstrText, clsSty.Tag("0", False), mstrTEMP_STY_0)
-         vstrText = SReplace(vstrText, clsSty.Tag("f", False), mstrTEMP_STY_F)
-         vstrText = SReplace(vstrText, clsSty.Tag("k", False), mstrTEMP_STY_K)
+         vstrText = SReplace(vstrText, clsSty.Tag("0"), mstrTEMP_STY_0)
+         vstrText = SReplace(vstrText, clsSty.Tag("f"), mstrTEMP_STY_F)
+         vstrText = SReplace(vstrText, clsSty.Tag("k"), mstrTEMP_STY_K)
       End If
 
       ReplaceStyTags1 = vstrText
    End Function
 
    Friend Shared Function ReplaceStyTags2(ByVal vstrText As String) As String
-      vstrText = SReplace(vstrText, mstrTEMP_STY_0, clsSty.Tag("0", False))
-      vstrText = SReplace(vstrText, mstrTEMP_STY_F, clsSty.Tag("f", False))
-      vstrText = SReplace(vstrText, mstrTEMP_STY_K, clsSty.Tag("k", False))
+      vstrText = SReplace(vstrText, mstrTEMP_STY_0, clsSty.Tag("0"))
+      vstrText = SReplace(vstrText, mstrTEMP_STY_F, clsSty.Tag("f"))
+      vstrText = SReplace(vstrText, mstrTEMP_STY_K, clsSty.Tag("k"))
 
       ReplaceStyTags2 = vstrText
    End Function
