@@ -265,6 +265,7 @@ Partial Friend Class frmFrame
     ''' layout of the training area.
     ''' </summary>
     Private Sub picTrain_Layout(ByVal sender As Object, ByVal e As System.Windows.Forms.LayoutEventArgs) Handles picTrain.Layout
+        If Not mblnInitializeDone Then Exit Sub
         TutPicGetBorders()
         SetPicTaskHeight()
     End Sub
@@ -272,6 +273,21 @@ Partial Friend Class frmFrame
     Private Sub SetPicTaskHeight()
         Dim intTaskHeight_px As Integer = IIfInt(picTutPic.Visible, mintPicTaskHeightWithTutPic, mintPicTaskHeightWithoutTutPic)
         mTasks.SetHeight(intTaskHeight_px)
+    End Sub
+
+    ''' <summary>
+    ''' The designer bounds of picTutPic are the frame that pictures are fitted into. As the box is
+    ''' anchored to the bottom of picTrain, the frame follows that edge. The task list ends above
+    ''' the frame, or at the bottom when no picture is shown.
+    ''' </summary>
+    Private Sub TutPicGetBorders()
+        If mrecPicTutPicBounds.IsEmpty Then
+            mrecPicTutPicBounds = picTutPic.Bounds
+            mintTutPicBottomGap_px = picTrain.ClientSize.Height - picTutPic.Bottom
+        End If
+        mrecPicTutPicBounds.Y = picTrain.ClientSize.Height - mintTutPicBottomGap_px - mrecPicTutPicBounds.Height
+        mintPicTaskHeightWithoutTutPic = picTrain.ClientSize.Height - picTask.Top
+        mintPicTaskHeightWithTutPic = mrecPicTutPicBounds.Top - picTask.Top
     End Sub
 #End Region
 #End Region
@@ -692,6 +708,11 @@ Partial Friend Class frmFrame
     Private Sub mmuOnlineOrderLanveNex_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mmuOnlineOrderLanveNex.Click
         SuperPause()
         clsURL.Show(clsURL.LanveNexFullVersion(genuVersion.V5))
+    End Sub
+
+    Private Sub mmuOnlineOrderCoBi_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mmuOnlineOrderCoBi.Click
+        SuperPause()
+        clsURL.Show(clsURL.CoBiFullVersion(genuVersion.V5))
     End Sub
 
     ''' <summary>
