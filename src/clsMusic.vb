@@ -520,7 +520,7 @@ Friend Class clsMusic
 
         ' A missing or empty current track gives an empty string.
         If mCurFile Is Nothing OrElse mCurFile.IsEmpty Then Return ""
-        Return mCurFile(vUser)
+        Return mCurFile.Info(vUser)
 
     End Function
 

@@ -8,6 +8,10 @@ Friend Class clsSystems
     Friend Enum menuType
         Learn = 0
         Tut = 1
+        ''' <summary>
+        ''' Not a type: the index of the first system, for ValidSys.
+        ''' </summary>
+        X1 = 1
     End Enum
 
     Friend meintType As menuType

@@ -2883,7 +2883,7 @@ Friend Class clsTutorial
             intI0 = IIfInt(intB0 = 0, 0, 1)
             blnStatFound = False
             If Not (mTutBoxStat Is Nothing) Then
-                sngKpt(intB0) = mTutBoxStat(intB0)
+                sngKpt(intB0) = mTutBoxStat.ProbRight(intB0)
                 blnStatFound = sngKpt(intB0) >= 0
             End If
             ' Without a stored statistic (a value below 0), the share comes from the middle of

@@ -31,8 +31,8 @@ Friend Class frmCrosswordCreate
         clsMonoProblem.InitializeComponent2(Me)
         mblnInitializeDone = EarlyInitializeDone()
         gColors.NewColors(Me, modForms.genuForm.CrosswordCreate, clsColors.menuResolveMode.FirstTime)
-        Me.cmdCancel.BackColor = gColors.ColCmd
-        Me.cmdStart.BackColor = gColors.ColCmd
+        Me.cmdCancel.BackColor = gColors.ColCmd(clsColors.menuType.SystemControl)
+        Me.cmdStart.BackColor = gColors.ColCmd(clsColors.menuType.SystemControl)
         'Ty Forms
         Call Ty(Me, ToolTip1, modForms.genuForm.CrosswordCreate, Ty("Rätsel erstellen§00489§"), clsUserInterface.menuResolveMode.FirstTime)
         'Formate Komponente

@@ -832,6 +832,12 @@ Friend Class frmEvaluate
 
 
     End Sub
+    Private Sub cmdOK_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdOK.Click
+        ValidateControls(Me)
+        OptionsGet()
+        FormHide(Me, genuForm.Evaluate)
+    End Sub
+
     Private Sub frmEvaluate_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles MyBase.KeyPress
         Dim eventArgs As System.Windows.Forms.KeyPressEventArgs = e
         Dim KeyAscii As Short = Asc(eventArgs.KeyChar)

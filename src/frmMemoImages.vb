@@ -27,7 +27,7 @@ Partial Friend Class frmMemoImages
         picForA(1) = picForA_1 : picForA(2) = picForA_2 : picForA(3) = picForA_3 : picForA(4) = picForA_4 : picForA(5) = picForA_5 : picForA(6) = picForA_6
         mrecPicWmfsBounds = picWmfs.Bounds
         mrecPicForQBounds(1) = picForQ_1.Bounds ' wg. Media Player Bounden PictureBox immer nach Form_Paint
-        mrecPicForQBounds(1) = picForA_1.Bounds ' dto.
+        mrecPicForABounds(1) = picForA_1.Bounds ' dto.
         '
         ' TextBars mit frmOption-Texten aufladen:
         Ty(Me, ToolTip1, genuForm.MemoImages, Ty("Bilder für die Memo-Karten§02375§"), clsUserInterface.menuResolveMode.FirstTime)
@@ -111,6 +111,35 @@ Partial Friend Class frmMemoImages
         ' Cancelling stops the form from entering its built-in help-cursor mode after the hint is
         ' shown.
         e.Cancel = True
+    End Sub
+    Private Sub cmdWmf_0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) 'Bild hinzufügen (Q)
+        ' Adds the picture shown from the list to the next free question slot.
+        If mintShowWmf < 0 Then Exit Sub
+        With mWmfs
+            If .mshoNForQ < mintM_FOR_Q Then
+                .mshoNForQ += 1S
+                .mintForQ(.mshoNForQ) = mintShowWmf
+                .mintWmfLIQ(.mshoNForQ) = lstWmfs.SelectedIndex
+                If mrecPicForQBounds(.mshoNForQ).IsEmpty Then mrecPicForQBounds(.mshoNForQ) = picForQ(.mshoNForQ).Bounds
+                gPicColls.mPicCollMem.ShowPicFile("", ObjStr(lstWmfs.SelectedItem, "", ""), gUser.MergeTempPathFile, picForQ(.mshoNForQ), mrecPicForQBounds(.mshoNForQ))
+                picForQ(.mshoNForQ).Visible = True
+                CmdWmfOKCaption()
+            End If
+        End With
+    End Sub
+    Private Sub cmdWmf_1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) 'Bild hinzufügen (A)
+        If mintShowWmf < 0 Then Exit Sub
+        With mWmfs
+            If .mshoNForA < mintM_FOR_A Then
+                .mshoNForA += 1S
+                .mintForA(.mshoNForA) = mintShowWmf
+                .mintWmfLIA(.mshoNForA) = lstWmfs.SelectedIndex
+                If mrecPicForABounds(.mshoNForA).IsEmpty Then mrecPicForABounds(.mshoNForA) = picForA(.mshoNForA).Bounds
+                gPicColls.mPicCollMem.ShowPicFile("", ObjStr(lstWmfs.SelectedItem, "", ""), gUser.MergeTempPathFile, picForA(.mshoNForA), mrecPicForABounds(.mshoNForA))
+                picForA(.mshoNForA).Visible = True
+                CmdWmfOKCaption()
+            End If
+        End With
     End Sub
     Private Sub cmdWmf_2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdWmf_2.Click 'Bild entfernen (Q)
         ' Removal does nothing while mintShowWmf is still -1, as it is until a selection has been

@@ -76,7 +76,7 @@ Partial Friend Class frmTutProgress
 		' This call is required by the Windows Form Designer.
 		InitializeComponent()
 
-		Call InitializeComponent2(Me)
+		Call clsMonoProblem.InitializeComponent2(Me)
 
 		' Add any initialization after the InitializeComponent() call.
 		mblnInitializeDone = EarlyInitializeDone()

@@ -42,7 +42,7 @@ Partial Friend Class frmTutRemark
 					' passes "abc".
 					If StrBeginsWith(lstrPic, "$", True) Then
 						lowner = Mid(lstrPic, 2)
-						If TutOwnPicShow(gInstallInfo, gUser, lowner, picTutPic, mrecPicTutPicBounds) Then lblnNoPicTutPic = False
+						If clsTutor.TutOwnPicShow(gInstallInfo, gUser, lowner, picTutPic, mrecPicTutPicBounds) Then lblnNoPicTutPic = False
 					Else
 						lintResult = gPicColls.mPicCollTut.ShowPicFile(lstrPic, "", gUser.MergeTempPathFile, picTutPic, mrecPicTutPicBounds)
 						' A negative result counts as no picture.
@@ -151,7 +151,7 @@ Partial Friend Class frmTutRemark
 		InitializeComponent()
 
 		' Add any initialization after the InitializeComponent() call.
-		Call InitializeComponent2(Me)
+		Call clsMonoProblem.InitializeComponent2(Me)
 
 		mblnInitializeDone = EarlyInitializeDone()
 

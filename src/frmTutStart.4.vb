@@ -8,12 +8,12 @@ Partial Friend Class frmTutStart
     '(auch Anzeige modifizieren).
 
     Private mTxtEndDate As clsTxtDate
-    Private mTxtAccept As clsTxtNum
-    Private mTxtRefuseMin As clsTxtNum
-    Private mTxtRefuseMax As clsTxtNum
-    Private mTxtVocsPerDay As clsTxtNum
-    Private mTxtNewVocsPerDayMin As clsTxtNum
-    Private mTxtNewVocsPerDayMax As clsTxtNum
+    Friend mTxtAccept As clsTxtNum
+    Friend mTxtRefuseMin As clsTxtNum
+    Friend mTxtRefuseMax As clsTxtNum
+    Friend mTxtVocsPerDay As clsTxtNum
+    Friend mTxtNewVocsPerDayMin As clsTxtNum
+    Friend mTxtNewVocsPerDayMax As clsTxtNum
     Private mTxtMoveUp As clsTxtNum
     Private mTxtMoveDown As clsTxtNum
     '(0: keine aktiviert)

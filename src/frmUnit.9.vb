@@ -32,6 +32,12 @@ Partial Friend Class frmUnit
         Form = 3
         Gap = 4
         FormAndGap = 5
+        ''' <summary>
+        ''' The names the smart mobile export uses for Form, Gap and FormAndGap.
+        ''' </summary>
+        WrdFormGapA = Form
+        PhrGapA = Gap
+        WrdFormPhrGapA = FormAndGap
 
     End Enum
 
@@ -40,6 +46,7 @@ Partial Friend Class frmUnit
         Lang1ToLang2 = 0 '<-->Direc=83 'Lang1 To Lang2
         Lang2ToLang1 = 1 '<-->Direc=49 'Lang2 To Lang1
         Both = 3 '<-->Direc=51 'Both
+        Reverse = Lang2ToLang1
     End Enum
 
 

@@ -16,7 +16,7 @@ Partial Friend Class uctConnect
     Private mStopWatchQ As New clsStopWatch
     Private mStopWatchQA As New clsStopWatch
 
-    Private mGraphStateLearn As New clsGraphState
+    Friend mGraphStateLearn As New clsGraphState
 
     ' Control block is not shared but one per instance
     Private mControlBlock As New clsControlBlock
@@ -30,18 +30,18 @@ Partial Friend Class uctConnect
     Private mHalfOfPic(40) As clsHalf
 
     'InstanceArray classes to manage different instances of clsHalf
-    Private mHalfExts As New clsHalfExts 'manage extension
+    Friend mHalfExts As New clsHalfExts 'manage extension
 
     Private mExam As New clsExam
 
 
-    Private mToAsk As New clsToAsk
+    Friend mToAsk As New clsToAsk
 
     ' Must not be shared because may change if Connect shows another group
-    Private mSysGroup As New clsSysGroup
+    Friend mSysGroup As New clsSysGroup
 
     ' Must not be shared because back to screen even if new call of .Show
-    Private mScreens As New clsConnScreens
+    Friend mScreens As New clsConnScreens
 
     ' Layout arguments must not be shared (avoid access conflict)
     Private mVPLayoutArgs(2) As clsVPLayoutArgs
@@ -344,7 +344,7 @@ Partial Friend Class uctConnect
 
         ' Continuing a unit keeps timing, screens and half extensions from the last run.
         If Not vblnContinueUnit Then
-            gTiming.Initialize()
+            mStopWatchQ.SWSet(0) : mStopWatchQA.SWSet(0)
 
             mScreens.Clear()
             mHalfExts.Clear()

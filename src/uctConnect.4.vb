@@ -457,7 +457,7 @@ Continue_For:
                 Case 1
                     lintHideTillSent = vHalf.mintShowTillSent
                     If lintHideTillSent >= 0 And lintHideTillSent < Len(rstrSentMx) Then
-                        rstrSentMx = Left(rstrSentMx, lintHideTillSent) & _
+                        rstrSentMx = Strings.Left(rstrSentMx, lintHideTillSent) & _
                             New String("0"c, Len(rstrSentMx) - lintHideTillSent)
                     End If
 

@@ -16,7 +16,7 @@ Partial Friend Class uctConnect
         PicOfMousePos = 0
 
         Select Case mUnitOpt.meintTrainType
-            Case menuTT.MChoice
+            Case genuTT.MChoice
                 For iA1 = (mintPicAnOffset + 1) To (mintPicAnOffset + mintThisConAn)
                     ' In multiple choice only the strip left of an answer tile, within its height,
                     ' selects it.
@@ -27,7 +27,7 @@ Partial Friend Class uctConnect
                 Next iA1
 
 #Region "Verb-Verb zuordnen"
-            Case menuTT.Connect
+            Case genuTT.Connect
                 ' Before a link is started, only the gap between the two columns counts. Once a
                 ' link is started, the whole width from the left column's left edge to the right
                 ' column's right edge counts.
@@ -71,7 +71,7 @@ Partial Friend Class uctConnect
                 End If
 #End Region
 #Region "Verb-Verb an- und absehen"
-            Case menuTT.View
+            Case genuTT.View
                 ' Question tiles are tested before answer tiles, so a point inside both returns
                 ' the question.
                 For iA1 = 1 To mintThisConQu
@@ -95,7 +95,7 @@ Partial Friend Class uctConnect
 
         ' Record acts on both key down and key up, so holding the key works like holding the
         ' button. Every other key acts on key down only.
-        If (gOptionsOpt.KeyMatch(e, menuKey.Record) _
+        If (gOptionsOpt.KeyMatch(e, clsOptionsOpt.menuKey.Record) _
             AndAlso (IsClickable(cmdRecordLarge) Or IsClickable(cmdRecordSmall))) Then
             If vblnKeyDown Then
 
@@ -112,115 +112,115 @@ Partial Friend Class uctConnect
         blnX = True
         Select Case gOptionsOpt.Key(e)
 #Region "Tasten: F1-F9"
-            Case menuKey.Solve
+            Case clsOptionsOpt.menuKey.Solve
                 If IsClickable(cmdSolve) Then
                     Me.cmdSolve_Click(Me.cmdSolve, New System.EventArgs())
                     e.Handled = True
                 End If
-            Case menuKey.Wrong
+            Case clsOptionsOpt.menuKey.Wrong
                 If blnX And IsClickable(cmdWrong) Then
                     Me.cmdWrong_Click(Me.cmdWrong, New System.EventArgs())
                     e.Handled = True
                 End If
-            Case menuKey.Right
+            Case clsOptionsOpt.menuKey.Right
                 If blnX And IsClickable(cmdRight) Then
                     Me.cmdRight_Click(Me.cmdRight, New System.EventArgs())
                     e.Handled = True
                 End If
-            Case menuKey.Learned
+            Case clsOptionsOpt.menuKey.Learned
                 If (blnX) And IsClickable(cmdLearned) Then
                     Me.cmdLearned_Click(Me.cmdLearned, New System.EventArgs())
                     e.Handled = True
                 End If
 
-            Case menuKey.Solve2
+            Case clsOptionsOpt.menuKey.Solve2
                 If IsClickable(cmdSolve2) Then
                     Me.cmdSolve2_Click(Me.cmdSolve2, New System.EventArgs())
                     e.Handled = True
                 End If
-            Case menuKey.Wrong2
+            Case clsOptionsOpt.menuKey.Wrong2
                 If blnX And IsClickable(cmdWrong2) Then
                     Me.cmdWrong2_Click(Me.cmdWrong2, New System.EventArgs())
                     e.Handled = True
                 End If
-            Case menuKey.Right2
+            Case clsOptionsOpt.menuKey.Right2
                 If blnX And IsClickable(cmdRight2) Then
                     Me.cmdRight2_Click(Me.cmdRight2, New System.EventArgs())
                     e.Handled = True
                 End If
-            Case menuKey.Learned2
+            Case clsOptionsOpt.menuKey.Learned2
                 If blnX And IsClickable(cmdLearned2) Then
                     Me.cmdLearned2_Click(Me.cmdLearned2, New System.EventArgs())
                     e.Handled = True
                 End If
 
-            Case menuKey.AddInfoQ1
+            Case clsOptionsOpt.menuKey.AddInfoQ1
                 If IsClickable(cmdAddInfoQ1) Then
                     Me.cmdAddInfo_Click(Me.cmdAddInfoQ1, New System.EventArgs())
                     e.Handled = True
                 End If
-            Case menuKey.AddInfoA1
+            Case clsOptionsOpt.menuKey.AddInfoA1
                 If IsClickable(cmdAddInfoA1) Then
                     Me.cmdAddInfo_Click(Me.cmdAddInfoA1, New System.EventArgs())
                     e.Handled = True
                 End If
-            Case menuKey.AddSentQ1
+            Case clsOptionsOpt.menuKey.AddSentQ1
                 If IsClickable(cmdAddSentQ1) Then
                     Me.cmdAddSent_Click(Me.cmdAddSentQ1, New System.EventArgs())
                     e.Handled = True
                 End If
-            Case menuKey.AddSentA1
+            Case clsOptionsOpt.menuKey.AddSentA1
                 If IsClickable(cmdAddSentA1) Then
                     Me.cmdAddSent_Click(Me.cmdAddSentA1, New System.EventArgs())
                     e.Handled = True
                 End If
 
-            Case menuKey.AddInfoQ2
+            Case clsOptionsOpt.menuKey.AddInfoQ2
                 If IsClickable(cmdAddInfoQ2) Then
                     Me.cmdAddInfo_Click(Me.cmdAddInfoQ2, New System.EventArgs())
                     e.Handled = True
                 End If
-            Case menuKey.AddInfoA2
+            Case clsOptionsOpt.menuKey.AddInfoA2
                 If IsClickable(cmdAddInfoA2) Then
                     Me.cmdAddInfo_Click(Me.cmdAddInfoA2, New System.EventArgs())
                     e.Handled = True
                 End If
-            Case menuKey.AddSentQ2
+            Case clsOptionsOpt.menuKey.AddSentQ2
                 If IsClickable(cmdAddSentQ2) Then
                     Me.cmdAddSent_Click(Me.cmdAddSentQ2, New System.EventArgs())
                     e.Handled = True
                 End If
-            Case menuKey.AddSentA2
+            Case clsOptionsOpt.menuKey.AddSentA2
                 If IsClickable(cmdAddSentA2) Then
                     Me.cmdAddSent_Click(Me.cmdAddSentA2, New System.EventArgs())
                     e.Handled = True
                 End If
 
             ' Already handled above for both key directions.
-            Case menuKey.Record
+            Case clsOptionsOpt.menuKey.Record
 
-            Case menuKey.Replay
+            Case clsOptionsOpt.menuKey.Replay
                 If IsClickable(cmdReplayLarge) Or IsClickable(cmdReplaySmall) Then
                     Me.cmdReplay_Click(Nothing, New System.EventArgs())
                     e.Handled = True
                 End If
 
-            Case menuKey.AudioQ1
+            Case clsOptionsOpt.menuKey.AudioQ1
                 If IsClickable(cmdAudioQ1) Then
                     cmdAudioQ1_Click(cmdAudioQ1, New System.EventArgs())
                     e.Handled = True
                 End If
-            Case menuKey.AudioA1
+            Case clsOptionsOpt.menuKey.AudioA1
                 If IsClickable(cmdAudioA1) Then
                     cmdAudioA1_Click(cmdAudioA1, New System.EventArgs())
                     e.Handled = True
                 End If
-            Case menuKey.AudioQ2
+            Case clsOptionsOpt.menuKey.AudioQ2
                 If IsClickable(cmdAudioQ2) Then
                     cmdAudioQ2_Click(cmdAudioQ2, New System.EventArgs())
                     e.Handled = True
                 End If
-            Case menuKey.AudioA2
+            Case clsOptionsOpt.menuKey.AudioA2
                 If IsClickable(cmdAudioA2) Then
                     cmdAudioA2_Click(cmdAudioA2, New System.EventArgs())
                     e.Handled = True
@@ -266,14 +266,14 @@ Partial Friend Class uctConnect
         blnTimeUsedBefore = mUnitStat.HasTimeCopy
 
         mUnitStat.Reset()
-        mControlBlock.Button(menuButton.Right).ToolTip = ""
-        mControlBlock.Button(menuButton.Wrong).ToolTip = ""
+        mControlBlock.Button(clsControlBlock.menuButton.Right).ToolTip = ""
+        mControlBlock.Button(clsControlBlock.menuButton.Wrong).ToolTip = ""
 
         If mUnitOpt.IsExamOrView Then
             ' While an exam runs, and always in View, only progress (plus time and speed when
             ' timed) is shown. Points and mark appear only after evaluation, and the mark never
             ' appears in View.
-            If mUnitOpt.IsRunningExam Or (mUnitOpt.meintTrainType = menuTT.View) Then
+            If mUnitOpt.IsRunningExam Or (mUnitOpt.meintTrainType = genuTT.View) Then
                 mUnitStat.AddProgress()
 
                 If mUnitOpt.mblnExamRunning And mUnitOpt.mblnTimeUse Then
@@ -288,7 +288,7 @@ Partial Friend Class uctConnect
                 mUnitStat.AddProgress()
                 mUnitStat.AddPoints()
 
-                If (mUnitOpt.meintTrainType <> menuTT.View) Then
+                If (mUnitOpt.meintTrainType <> genuTT.View) Then
                     mUnitStat.AddMark()
                 End If
 
@@ -299,7 +299,7 @@ Partial Friend Class uctConnect
             mControlBlock.EnableSolve(True)
         Else 'Learn, PracticeWrong, PracticeLast
             mUnitStat.AddProgress()
-            If (mUnitOpt.meintTrainType <> menuTT.View) Then
+            If (mUnitOpt.meintTrainType <> genuTT.View) Then
                 mUnitStat.AddPoints()
             End If
 
@@ -311,7 +311,7 @@ Partial Friend Class uctConnect
 
             mControlBlock.ToolTipNormal(gOptionsOpt, mstrSolveText)
 
-            mControlBlock.Button(menuButton.Solve).Text = mstrSolveText
+            mControlBlock.Button(clsControlBlock.menuButton.Solve).Text = mstrSolveText
         End If
 
         mUnitStat.Show(Me.ToolTip1, Ty("Bearbeitet§00218§"), Ty("Punkte{{score}}§00219§"), Ty("Bewertung§00220§"), Ty("Restzeit§00221§"), Ty("Arbeitstempo§00222§"), Ty("Gesamtwertung§00223§"), gOptionsOpt)
@@ -373,7 +373,7 @@ Partial Friend Class uctConnect
         End If
 
         Select Case vHalf.meintCT
-            Case menuCT.QU
+            Case genuCT.QU
                 ' Reactivating the current half without recalculation does nothing more.
                 If (vHalf Is mCurHalfQU) And Not vblnCalcAnew Then
                     'do nothing
@@ -381,7 +381,7 @@ Partial Friend Class uctConnect
                 Else
                     mCurHalfQU = vHalf
                 End If
-            Case menuCT.AN
+            Case genuCT.AN
                 If (vHalf Is mCurHalfAN) And Not vblnCalcAnew Then
                     'do nothing
                     Exit Sub
@@ -405,7 +405,7 @@ Partial Friend Class uctConnect
             mblnAnswerVisible = True
             CallPPP(vHalf, False, True)
 
-            blnCont = vHalf.meintCont = menuCont.Translation
+            blnCont = vHalf.meintCont = clsAbf.menuCont.Translation
             vHalf.mVP.Layout(vHalf.meintCT, _
                 picText(vHalf.mintPicIndex), mVPLayoutArgs(vHalf.meintCT), mCurVPLayoutScale, Not blnCont, modMain.gColors)
             vHalf.mVP.mblnVsbMade = True
@@ -452,7 +452,7 @@ Partial Friend Class uctConnect
         mblnAnswerVisible = True
         CallPPP(vHalf, False, True)
 
-        blnCont = vHalf.meintCont = menuCont.Translation
+        blnCont = vHalf.meintCont = clsAbf.menuCont.Translation
         vHalf.mVP.Layout(vHalf.meintCT, _
             picText(intI), mVPLayoutArgs(vHalf.meintCT), mCurVPLayoutScale, Not blnCont, modMain.gColors)
         vHalf.mVP.MakeVsbText(vsbText(intI), sngVsbPosition)
@@ -506,7 +506,7 @@ Partial Friend Class uctConnect
             End If
         Else
             Select Case mUnitOpt.meintTrainType
-                Case menuTT.MChoice
+                Case genuTT.MChoice
                     ' InStr gives the 1-based position in the key string, which is the answer row,
                     ' or 0 when the character is absent.
                     shoCode = CShort(InStr(mstrKEYS_NUM_LR, strT))
@@ -529,7 +529,7 @@ Partial Friend Class uctConnect
                         e.Handled = True
                     End If
 
-                Case menuTT.Connect
+                Case genuTT.Connect
                     ' Esc (27) and Space (32) both drop a started link. Only Space also removes
                     ' existing links.
                     If (shocChar = 27) Or (shocChar = 32) Then
@@ -602,7 +602,7 @@ Partial Friend Class uctConnect
                     End If
 
 
-                Case menuTT.View
+                Case genuTT.View
                     shoCode = CInt(InStr(mstrKEYS_NUM_LR, strT))
                     ' A key outside the question range only re-applies visibility.
                     If (shoCode <= 0) Or (shoCode > mintThisConQu) Then
@@ -720,7 +720,7 @@ Partial Friend Class uctConnect
 
             ' A positive mintSolved makes digit keys file words into boxes.
             mintSolved = 2
-            If (mUnitOpt.meintTrainType = menuTT.Connect) Then
+            If (mUnitOpt.meintTrainType = genuTT.Connect) Then
                 chkShowCorrLink_CheckStateChanged(chkShowCorrLink, New System.EventArgs())
             End If
 
@@ -732,7 +732,7 @@ Partial Friend Class uctConnect
             cmdHint.Visible = False
 
             Dim intWrong As Integer, shoCh As Short, strT As String '##F Native Unicode
-            If mUnitOpt.IsExam And (mUnitOpt.meintTrainType <> menuTT.View) Then
+            If mUnitOpt.IsExam And (mUnitOpt.meintTrainType <> genuTT.View) Then
                 'set mAbfs.mAbf(ix).mintExamResTime(Res___) = mintTime(ix)
                 For intI = 1 To mAbfs.Count
                     ' Every entry's exam result is reset before the screens are summed, so
@@ -834,7 +834,7 @@ Partial Friend Class uctConnect
         Dim intI As Integer, intQ As Integer, strL As String, strC As StringBuilder, sBuilder1 As StringBuilder
         Dim intWr As Integer, intCL As Integer
 
-        If mUnitOpt.IsExam And (mUnitOpt.meintTrainType <> menuTT.View) Then
+        If mUnitOpt.IsExam And (mUnitOpt.meintTrainType <> genuTT.View) Then
             sBuilder1 = New StringBuilder
             intWr = 0
             intCL = 0
@@ -871,7 +871,7 @@ Partial Friend Class uctConnect
         End If
 
 
-        If (mUnitOpt.meintTrainType = menuTT.View) Then
+        If (mUnitOpt.meintTrainType = genuTT.View) Then
             sBuilder1 = New StringBuilder
             For intQ = 1 To mintThisConQu
                 ' Stores each half's ViewGen flag, questions first and then answers, so the

@@ -247,7 +247,7 @@ Partial Friend Class uctConnect
 		' recognition both read the normalized file.
 		Dim oWavFileTrimmed As New clsWavFile(gUser.RecRawPathFile, False, True)
 		'                                                            ^Don't close file afterwards
-		oWavFileTrimmed.Trim(oWavNoiseGate)
+		oWavFileTrimmed.Trim(oWavNoiseGate, True)
 
 		Dim oWavConvertOpt As New clsWavConvertOpt
 		oWavConvertOpt.SetPrefs()
@@ -591,7 +591,7 @@ Partial Friend Class uctConnect
 	''' </summary>
 	Private Sub ControlVis()
 		Me.mControlBlock.ShowMainAndRecord(gOptionsOpt, mUnitOpt)
-		Me.mControlBlock.ShowInfoAndSent(gOptionsOpt)
+		Me.mControlBlock.ShowInfoAndSent(gOptionsOpt, 2)
 	End Sub
 
 #End Region ' Window States
@@ -866,7 +866,7 @@ Partial Friend Class uctConnect
 		' meant for showing is made visible only after printing.
 		If Me.mUnitOpt.meintTrainType = genuTT.View And Not vHalf.mblnViewNow Then Me.picText(vHalf.mintPicIndex).Visible = False
 
-		Me.PrintVoc(vHalf, intIPic)
+		Me.PrintVoc(vHalf, intIPic, True)
 
 		If Me.mUnitOpt.meintTrainType = genuTT.View And vHalf.mblnViewNow Then
 			Me.picText(vHalf.mintPicIndex).Visible = True
@@ -970,7 +970,7 @@ Partial Friend Class uctConnect
 		If Me.mUnitOpt.IsExamOrView Then
 			Me.mExam.Paint(e.Graphics, Me.picBox, Me.mAbfs, Me.ToolTip1)
 		Else
-			Me.mGraphStateLearn.Paint(e.Graphics, Me.mGraphData, gGraphStyleLearn, Nothing, True)
+			Me.mGraphStateLearn.Paint(e.Graphics, Me.mGraphData, gGraphStyleLearn, Nothing, True, False)
 		End If
 
 	End Sub
@@ -985,7 +985,7 @@ Partial Friend Class uctConnect
 				And Not Me.mUnitOpt.IsTraz Then
 
 			' jump
-			Me.mGraphStateLearn.Jump(Me.picBox, Me.mGraphData, gGraphStyleLearn, gOptionsOpt.mblnBoxShowNums, vintBoxFrom, vintBoxTo, Me.mUnitOpt.mshoNConQuR, , gOptionsOpt.msngBoxAnimLen / 100)
+			Me.mGraphStateLearn.Jump(Me.picBox, Me.mGraphData, gGraphStyleLearn, gOptionsOpt.mblnBoxShowNums, vintBoxFrom, vintBoxTo, Me.mUnitOpt.mshoNConQuR, False, gOptionsOpt.msngBoxAnimLen / 100)
 
 		End If
 
@@ -1035,10 +1035,10 @@ Partial Friend Class uctConnect
 		' The layout arguments are indexed by the CT value of the half, and both entries 1 and
 		' 2 are set in OptionsSet.
 		oHalf.mVP.Paint(oHalf.meintCT, False, e.Graphics, Me.vsbText(intIPic),
-		 , , Me.mVPLayoutArgs(CInt(oHalf.meintCT)), clsVPPaintArgs.menuOutOfCanvasAction.PrintIfPartlyVisible,
+		 0, 0, Me.mVPLayoutArgs(CInt(oHalf.meintCT)), clsVPPaintArgs.menuOutOfCanvasAction.PrintIfPartlyVisible,
 		 Me.picText(intIPic).ClientRectangle.Width, Me.picText(intIPic).ClientRectangle.Height,
 		 vblnIsTrans, oHalf.mstrTransMx, oHalf.mstrTransMx,
-		 False, False, vblnPaintSol, True, , Me.picText(intIPic).BackColor, , , oVPPaintBorderArgs)
+		 False, False, vblnPaintSol, True, 1, Me.picText(intIPic).BackColor, Nothing, -1, oVPPaintBorderArgs)
 
 	End Sub
 

@@ -2,10 +2,10 @@ Partial Friend Class uctCrossword
 
 	Inherits System.Windows.Forms.UserControl
 
-    Private mCAbfs As New clsCrossAbfs
-    Private mField As New clsCrossField
+    Friend mCAbfs As New clsCrossAbfs
+    Friend mField As New clsCrossField
     Private mDisplay As New clsCrossDisplay
-    Private mState As New clsCrossState
+    Friend mState As New clsCrossState
     ''' <summary>
     ''' Index 0 of mHalf, mVP and mVPPaintBorderOfHalf is never filled; halves are numbered 1 to 4.
     ''' </summary>
@@ -492,7 +492,7 @@ Partial Friend Class uctCrossword
                     intLen = vHalf.mintShowTillSent
                     ' Example: mask "1111" with mintShowTillSent 2 becomes "1100".
                     If intLen >= 0 And intLen < Len(rstrSentMx) Then
-                        rstrSentMx = Left(rstrSentMx, intLen) & New String(CChar("0"), Len(rstrSentMx) - intLen)
+                        rstrSentMx = Strings.Left(rstrSentMx, intLen) & New String(CChar("0"), Len(rstrSentMx) - intLen)
                     End If
 
             End Select

@@ -79,6 +79,7 @@ Partial Friend Class uctCrossword
         Dim shoNWordsHalf(3) As Short
         Dim strTxt As String
         Dim intJLight, intNLightBefore As Integer
+        Dim blnMedVisCalcTemp As Boolean
 
         ' Re-entrancy guard. Every exit after the flag is set must clear it again, as the Search
         ' exit below does.
@@ -301,7 +302,7 @@ Partial Friend Class uctCrossword
         If blnNewWordFound Or blnThereIsNoWordOfCurrentDirec Then
             shoHalf = mshoHalfOfPic(CInt(mState.meintCurDirec))
             frmMedShow.Clear()
-            If vblnAllowMediaPlay And gOptionsOpt.mshoAudioPlayMode(clsOptions.menuCategory.vokabeltrainer) <> 0 Then
+            If vblnAllowMediaPlay And gOptionsOpt.mshoAudioPlayMode(genuAudioPlayMode.CrossQu) <> 0 Then
                 ' mblnCalculating is cleared only for the playback call and restored afterwards,
                 ' leaving the caller's guard as it was.
                 blnMedVisCalcTemp = mblnCalculating

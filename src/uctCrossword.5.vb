@@ -28,7 +28,7 @@ Partial Friend Class uctCrossword
 
     If intCX > 0 And intCY > 0 Then
       For j = 1 To VCAbf.mintLen
-        strChar = mField.Chars(intCX, intCY)
+        strChar = mField.FieldSolution(intCX, intCY)
         ' Only cells whose text differs from the expected letter are written and counted. Solving
         ' an already correct word raises no counter.
         If strChar <> mField.FieldText(intCX, intCY) Then
@@ -529,7 +529,7 @@ Partial Friend Class uctCrossword
       vintIX += vintDx
       vintIY += vintDy
 
-      If CharIsRightToLeft(mField.Chars(vintIX, vintIY)) Then
+      If CharIsRightToLeft(mField.FieldSolution(vintIX, vintIY)) Then
         blnLeftWasRight = Not blnLeftWasRight
       End If
     Catch exc As Exception

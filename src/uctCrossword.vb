@@ -106,5 +106,6 @@ Partial Friend Class uctCrossword
     Friend Const mintN_TEXT_SIZE As Integer = 5
     
     Private mblnCalculating As Boolean
+    Private mblnShowPositionBusy As Boolean
     
 End Class

@@ -62,7 +62,7 @@ Partial Friend Class uctTraining
                 End Select
             End If
             Do
-                StopAudio() : StopVideo()
+                clsMedia.StopAudio() : clsMedia.StopVideo()
                 If mUnitOpt.IsExam Then
                     mExam.CurTask = mUnitOpt.mintAskNext
                     mExam.PaintOrInvalidateCurTask(picBox, mAbfs, ToolTip1)
@@ -199,10 +199,10 @@ LoadNewVoc:
                 mHalfAN.mstrText = NoMatchText()
                 mHalfTR.mstrText = NoMatchText()
             Else
-                mHalfQU.mstrText = mVF.get_VEntry(mHalfQU.mshoLang, drwVocID)
-                mHalfAN.mstrText = mVF.get_VEntry(mHalfAN.mshoLang, drwVocID)
+                mHalfQU.mstrText = mVF.VEntry(mHalfQU.mshoLang, drwVocID)
+                mHalfAN.mstrText = mVF.VEntry(mHalfAN.mshoLang, drwVocID)
                 ' The translation always uses the language not shown in the question.
-                mHalfTR.mstrText = mVF.get_VEntry(IIfInt(mHalfQU.mshoLang = 1, 2, 1), drwVocID)
+                mHalfTR.mstrText = mVF.VEntry(IIfInt(mHalfQU.mshoLang = 1, 2, 1), drwVocID)
             End If
             mHalfQU.mstrVocMx = mAbfCur.mstrQVocMx
             mHalfQU.mstrSentMx = mAbfCur.mstrQSentMx
@@ -242,9 +242,9 @@ LoadNewVoc:
                 mblnPicTextClear(mshoPicAN) = True
                 mblnPicTextClear(mshoPicTR) = True
 
-                .Item(1).VEntry = New clsVEntry(mHalfQU.mshoLang, mHalfQU.mstrText, True, True, True, True, mVF, shoDispInfo, False, mUnitOpt.mstrHapiInitSum)
-                .Item(2).VEntry = New clsVEntry(mHalfAN.mshoLang, mHalfAN.mstrText, True, True, True, True, mVF, shoDispInfo, False, mUnitOpt.mstrHapiInitSum)
-                If mblnMayShowTranslation Then .Item(3).VEntry = New clsVEntry(mHalfTR.mshoLang, mHalfTR.mstrText, True, True, True, True, mVF, shoDispInfo, False, mUnitOpt.mstrHapiInitSum)
+                mVP(1).VEntry = New clsVEntry(mHalfQU.mshoLang, mHalfQU.mstrText, True, True, True, True, mVF, shoDispInfo, False, mUnitOpt.mstrHapiInitSum)
+                mVP(2).VEntry = New clsVEntry(mHalfAN.mshoLang, mHalfAN.mstrText, True, True, True, True, mVF, shoDispInfo, False, mUnitOpt.mstrHapiInitSum)
+                If mblnMayShowTranslation Then mVP(3).VEntry = New clsVEntry(mHalfTR.mshoLang, mHalfTR.mstrText, True, True, True, True, mVF, shoDispInfo, False, mUnitOpt.mstrHapiInitSum)
                 ' Once a schedule exists from the previous Super entry, the new texts are loaded
                 ' here, but fill-ins, printing and audio wait for step 2 of a later call.
                 If meintExactTrainType = menuExactTrainType.Super Then
@@ -262,9 +262,9 @@ NoNextVoc:  mActiveFillIn = Nothing
                 If mUnitOpt.IsExam And mAbfCur.mintTry > 0 Then 'Retuschen, wenn zur zweiten Frage gewechselt wurde
                     RestoreData()
                 Else
-                    .Item(1).CreateNewFillIns()
-                    .Item(2).FillIns = .Item(1).FillIns
-                    .Item(3).CreateNewFillIns()
+                    mVP(1).CreateNewFillIns()
+                    mVP(2).FillIns = mVP(1).FillIns
+                    mVP(3).CreateNewFillIns()
 
                     mHalfQU.mintShowTillSent = -1
                     mHalfAN.mintShowTillSent = -1
@@ -302,20 +302,20 @@ NoNextVoc:  mActiveFillIn = Nothing
                     'Locations anpassen...
                     AdjustPhrYPos()
 
-                    If mUnitOpt.IsFinishedExam Then .Item(1).FillIns.SetSolved(True)
+                    If mUnitOpt.IsFinishedExam Then mVP(1).FillIns.SetSolved(True)
 
                     ' Keep the increment and decrement paired, so mintChangingVsb is raised only
                     ' while the value is set here.
                     mintChangingVsb += 1 : vsbTextQU.Value = 0 : mintChangingVsb -= 1
-                    .Item(1).MakeVsbText(vsbTextQU, 0)
+                    mVP(1).MakeVsbText(vsbTextQU, 0)
                     PrintVoc(genuCT.QU, False, False)
                     ' Outside a finished exam the answer is not printed when the question appears.
                     If mUnitOpt.IsFinishedExam Then
-                        .Item(2).MakeVsbText(vsbTextAN, 0)
+                        mVP(2).MakeVsbText(vsbTextAN, 0)
                         PrintVoc(genuCT.AN, False, False)
                     End If
                     If mblnTranslationVisible Then
-                        .Item(3).MakeVsbText(vsbTextTR, 0)
+                        mVP(3).MakeVsbText(vsbTextTR, 0)
                         PrintVoc(genuCT.TR, False, False)
                     End If
 
@@ -324,7 +324,7 @@ NoNextVoc:  mActiveFillIn = Nothing
                     Dim blnFillInFocused As Boolean
                     ' Focuses the first fill-in that is not a view. With none, the text picture
                     ' gets focus.
-                    With .Item(1).FillIns
+                    With mVP(1).FillIns
                         If .Count > 0 Then
                             For i = 1 To .Count
                                 If .FillIn(i).IsTypeView = False Then
@@ -359,12 +359,12 @@ NoNextVoc:  mActiveFillIn = Nothing
             ' language, and other modes clear it.
             If meintExactTrainType <> menuExactTrainType.Dictation Then
                 If meintExactTrainType = menuExactTrainType.Speak Then
-                    mSpeech = New clsSpeech(mVF.get_Lang(mHalfQU.mshoLang).ISOLang, mVF.meintHAPILang(mHalfQU.mshoLang))
+                    mSpeech = New clsSpeech(mVF.Lang(mHalfQU.mshoLang).ISOLang, mVF.meintHAPILang(mHalfQU.mshoLang))
                 Else
                     mSpeech = Nothing
                 End If
 
-                PlayFirstMx3(mAct, mVF, mVP.Item(1), mHalfQU.mshoLang, genuCT.QU, mHalfQU.mstrVocMx, mHalfQU.mstrSentMx, False, False, True, mHalfQU.meintCont, True, mUnitOpt, gOptionsOpt, genuCT.QU, mControlBlock, TriState.UseDefault, False, mSpeech)
+                clsMedia.PlayFirstMx3(mAct, mVF, mVP(1), mHalfQU.mshoLang, genuCT.QU, mHalfQU.mstrVocMx, mHalfQU.mstrSentMx, False, False, True, mHalfQU.meintCont, True, mUnitOpt, gOptionsOpt, genuCT.QU, mControlBlock, TriState.UseDefault, False, mSpeech)
             End If
 
             ' The box is shown, following the user option, only when none of the four display
@@ -567,7 +567,7 @@ NoNextVoc:  mActiveFillIn = Nothing
         If Not IsNothing(mActiveFillIn) Then FillInFocus(mActiveFillIn)
 
         If intCT <> genuCT.Irrelevant Then
-            PlayMxPos(mAct, mVF, mVP(intCT), HalfOfCT(intCT).mshoLang, intCT, False, True, intMayBeSameAsPrev, HalfOfCT(intCT).mintShowTillSent, False, False, True, True, mUnitOpt, gOptionsOpt, intCT, mControlBlock, False, Nothing)
+            clsMedia.PlayMxPos(mAct, mVF, mVP(intCT), HalfOfCT(intCT).mshoLang, intCT, False, True, intMayBeSameAsPrev, HalfOfCT(intCT).mintShowTillSent, False, False, True, True, mUnitOpt, gOptionsOpt, intCT, mControlBlock, False, Nothing)
         End If
     End Sub
 

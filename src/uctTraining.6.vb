@@ -388,7 +388,7 @@ Partial Friend Class uctTraining
                         End If
                         'Speziell Phonemfür HAPImitteilen
                         If Not mVMeds Is Nothing Then
-                            mVMedType = mVMeds.mType(clsAbf.menuCont.IPAPhonem)
+                            mVMedType = mVMeds.mType(genuMT.Pho)
                             For showMed = 0 To mVMedType.mintNElem - 1
                                 hapiNet.Add(mVMedType.mElem(showMed), Nothing)
                             Next

@@ -48,7 +48,7 @@ Friend Class uctTutUnit
         mGraphData = New clsGraphData(gColors(clsColors.menuType.SystemHighlight))
         mChapDirs = New clsChapDirs(clsChapDirs.menuDirType.ChapDir, picChapDir, vsbChapDir)
         mUctInfo = New clsUctInfo( _
-                        Me, genuForm.TutUnit, clsUctInfo.menuParentForm.Frame)
+                        Me, genuForm.TutUnit, clsUctInfo.menuParentForm.Frame, "", Nothing)
         UIChanged(clsUserInterface.menuResolveMode.FirstTimeStoreIDs)
         ColorsChanged(clsColors.menuResolveMode.FirstTimeStoreColors)
         ' Set last, so layout handlers and Size setters treat everything before this as
@@ -229,7 +229,7 @@ Friend Class uctTutUnit
         For intVocID = 1 To mVF.mintVocIDMax
             If Not blnEntryExists(intVocID) Then Continue For
             Dim objTutResult As clsTutResult
-            objTutResult = mAct.mTutResults.ItemOfVocID(intVocID)
+            objTutResult = mAct.mTutResults.ItemOfVocID(intVocID, False)
             If objTutResult Is Nothing Then Continue For
             ' New or out entries and IDs without a tut result are left out. Only entries already
             ' in the tutor system are passed to the start dialog.
@@ -332,7 +332,7 @@ Friend Class uctTutUnit
         ' Only IDs whose FilterSort has Filter set go into the lesson; IDs without a FilterSort
         ' are skipped.
         For intVocID = 1 To mVF.mintVocIDMax
-            objFilterSort = mAct.mFilterSorts.ItemOfVocID(intVocID)
+            objFilterSort = mAct.mFilterSorts.ItemOfVocID(intVocID, False)
             If (objFilterSort Is Nothing) Then Continue For
             If Not objFilterSort.Filter Then Continue For
             objAbfEvals.Add(intVocID)
@@ -389,7 +389,7 @@ Friend Class uctTutUnit
     End Sub
 
     Friend Sub frmTutUnit_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
-        gfrmFrame.GenKeyPress(e)
+        gfrmFrame.GenKeyPress(e, False)
     End Sub
 
     Friend Sub frmTutUnit_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown

@@ -1558,10 +1558,10 @@ Namespace BreakOut
                     Next i
                     'Schüsse abfeuern
                     For intNBat = 0 To mintNBat - 1
-                        ' At most one bullet per bat per refresh, and only when FiringAllowed.
+                        ' At most one bullet per bat per refresh, and only when MayFire.
                         ' Each shot uses one round of the bat's ammunition.
                         With mBat(intNBat)
-                            If Not .FiringAllowed(dtmNow) Then Continue For
+                            If Not .MayFire(dtmNow) Then Continue For
                             If Not mKeys.Fire(vGame.mPlayers, .mintPlayer) Then Continue For
                             .mdtmLastBullet = dtmNow
                             .mintNBullet -= 1
