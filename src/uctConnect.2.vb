@@ -521,6 +521,92 @@ Partial Friend Class uctConnect
     End Sub
 #End Region
 
+#Region "Positions"
+    ''' <summary>
+    ''' Lays out the control by the position options. mAbfForm places the card graph, the control
+    ''' panel and the statistics and leaves the element area. There the question pictures fill the
+    ''' left column and the answer pictures the right one, each picture with its scroll bar at its
+    ''' right edge and, left of it, room for its key label and the link dot. picConnect spans the
+    ''' gap between the columns. A Vocatraz game covers all below the menu when maximized, else the
+    ''' right or lower half of the element area.
+    ''' </summary>
+    Private Sub Positions()
+        Dim intBrd_Px As Integer = Pix(8)
+        Dim intGap_Px As Integer = Pix(8)
+        Dim intTop_Px As Integer
+        Dim intX_Px, intY_Px, intW_Px, intH_Px As Integer
+        Dim intSideW_Px As Integer
+        Dim intMidW_Px As Integer
+        Dim intColW_Px As Integer
+        Dim intColX_Px As Integer
+        Dim intRowH_Px As Integer
+        Dim intN As Integer
+        Dim intIPic As Integer
+        Dim i As Integer
+        Dim intCol As Integer
+
+        If Not mblnInitializeDone Or mUnitOpt Is Nothing Then Exit Sub
+        If ClientRectangle.Width < Pix(33) Or ClientRectangle.Height < Pix(33) Then Exit Sub
+
+        intTop_Px = IIfInt(mnsMain.Visible, mnsMain.Bottom, 0)
+        mAbfForm.SetBounds(gOptionsOpt, mUnitStat, True, gOptionsOpt.mshoPosControlCon, _
+                           ClientRectangle.Width, ClientRectangle.Height, _
+                           Pix(gOptionsOpt.mshoDeskSizeXCon), Pix(gOptionsOpt.mshoDeskSizeYCon), _
+                           intBrd_Px, intBrd_Px, intTop_Px + intBrd_Px, intBrd_Px, intGap_Px, Pix(160), Pix(120), _
+                           gOptionsOpt.mshoPosBoxCon, gOptionsOpt.mshoPosStatCon, intX_Px, intY_Px, intW_Px, intH_Px)
+        If intW_Px <= 0 Or intH_Px <= 0 Then Exit Sub
+
+        If mUnitOpt.IsTraz And Not mGame Is Nothing Then
+            If gOptionsOpt.mblnTrazMaximize Then
+                pnlGame.SetBounds(0, intTop_Px, ClientRectangle.Width, ClientRectangle.Height - intTop_Px)
+            ElseIf intW_Px >= intH_Px Then
+                intW_Px = (intW_Px - intGap_Px) \ 2
+                pnlGame.SetBounds(intX_Px + intW_Px + intGap_Px, intY_Px, intW_Px, intH_Px)
+                pnlGame.Visible = True
+            Else
+                intH_Px = (intH_Px - intGap_Px) \ 2
+                pnlGame.SetBounds(intX_Px, intY_Px + intH_Px + intGap_Px, intW_Px, intH_Px)
+                pnlGame.Visible = True
+            End If
+            If pnlGame.Visible Then pnlGame.BringToFront()
+            mGame.Layout()
+        Else
+            pnlGame.Visible = False
+        End If
+
+        mintDotWidth_Px = Pix(10)
+        mintDotHeight_Px = Pix(10)
+        intSideW_Px = lblKeyCode(1).Width + mintDotWidth_Px + Pix(4)
+        ' Links are drawn between the columns, so Connect gets a wider gap there.
+        intMidW_Px = IIfInt(mUnitOpt.meintTrainType = genuTT.Connect, MaxInt(Pix(40), intW_Px \ 6), intGap_Px)
+        intColW_Px = (intW_Px - 2 * intSideW_Px - intMidW_Px) \ 2
+        If intColW_Px < Pix(16) Then Exit Sub
+
+        For intCol = 0 To 1
+            If intCol = 0 Then
+                intN = mUnitOpt.mshoNConQu
+                intColX_Px = intX_Px + intSideW_Px
+            Else
+                intN = mUnitOpt.mshoNConAn
+                intColX_Px = intX_Px + 2 * intSideW_Px + intColW_Px + intMidW_Px
+            End If
+            If intN < 1 Then Continue For
+            intRowH_Px = (intH_Px - (intN - 1) * intGap_Px) \ intN
+            For i = 1 To intN
+                intIPic = IIfInt(intCol = 0, i, mintPicAnOffset + i)
+                If intIPic > mintNPicLoaded Then Exit For
+                picText(intIPic).SetBounds(intColX_Px, intY_Px + (i - 1) * (intRowH_Px + intGap_Px), intColW_Px, intRowH_Px)
+                vsbText(intIPic).SetBounds(picText(intIPic).Right - vsbText(intIPic).Width, picText(intIPic).Top, vsbText(intIPic).Width, intRowH_Px)
+                vsbText(intIPic).BringToFront()
+                lblKeyCode(intIPic).SetBounds(intColX_Px - intSideW_Px, picText(intIPic).Top, lblKeyCode(intIPic).Width, intRowH_Px)
+                lblKeyCode(intIPic).BringToFront()
+            Next i
+        Next intCol
+
+        picConnect.SetBounds(intX_Px + intSideW_Px + intColW_Px, intY_Px, intMidW_Px + intSideW_Px, intH_Px)
+    End Sub
+#End Region
+
 #Region "InitializeVP (VP shared between Q and A)"
     Private Sub InitializeVP()
         For lngIndex As Integer = 1 To 20

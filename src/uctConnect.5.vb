@@ -61,6 +61,7 @@ Partial Friend Class uctConnect
                 ' The game later calls back with vblnFromTraz = True, and that call builds the
                 ' next screen.
                 mblnGameRunning = True
+                mGame.BringToFront()
                 mGame.StartTimer(mintLastAnswerPercentage)
                 tmrExam.Enabled = False
                 mdtmTmrExamPausedByTraz = Now

@@ -22,6 +22,7 @@ Partial Friend Class uctTraining
             End If
         ElseIf mUnitOpt.IsTraz Then
             mblnGameRunning = True
+            mGame.BringToFront()
             mGame.StartTimer(mintLastAnswerPercentage)
             tmrExam.Enabled = False
             mdtmTmrExamPausedByTraz = Now()
@@ -427,6 +428,124 @@ NoNextVoc:  mActiveFillIn = Nothing
             ' Any failure is reported and ends the method, and steps already done stay in effect.
             ErrorMsg(genuErrorLevel.High, exc, "", "")
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' Lays out the control by the position options. mAbfForm places the card graph, the control
+    ''' panel and the statistics and leaves the element area. In it, from the top: the two HAPI
+    ''' pictures (Speak), the input row above (PosRtf 0) or below (1) question and answer or between
+    ''' them (2, only one above the other), the choice picture above (PosMc 0, 2) or below (1, 3),
+    ''' and question, answer and, when the translation may show, translation, one above the other
+    ''' (PosQa 0, 1) or side by side (2, 3), the question second for 1 and 3. A Vocatraz game
+    ''' covers all below the menu when maximized, else the right or lower half of the element area.
+    ''' </summary>
+    Private Sub Positions()
+        Dim intBrd_Px As Integer = Pix(8)
+        Dim intGap_Px As Integer = Pix(8)
+        Dim intTop_Px As Integer
+        Dim intX_Px, intY_Px, intW_Px, intH_Px As Integer
+        Dim intRowH_Px As Integer
+        Dim intPicW_Px, intPicH_Px As Integer
+        Dim blnBeside As Boolean
+        Dim blnRtfBetween As Boolean
+        Dim blnHasCont0 As Boolean
+        Dim shoPic(2) As Short
+        Dim intNPic As Integer
+        Dim i As Integer
+
+        If Not mblnInitializeDone Or mUnitOpt Is Nothing Then Exit Sub
+        If ClientRectangle.Width < Pix(33) Or ClientRectangle.Height < Pix(33) Then Exit Sub
+
+        intTop_Px = IIfInt(mnsMain.Visible, mnsMain.Bottom, 0)
+        mAbfForm.SetBounds(gOptionsOpt, mUnitStat, True, gOptionsOpt.mshoPosControlAbf, _
+                           ClientRectangle.Width, ClientRectangle.Height, _
+                           Pix(gOptionsOpt.mshoDeskSizeXAbf), Pix(gOptionsOpt.mshoDeskSizeYAbf), _
+                           intBrd_Px, intBrd_Px, intTop_Px + intBrd_Px, intBrd_Px, intGap_Px, Pix(160), Pix(120), _
+                           gOptionsOpt.mshoPosBoxAbf, gOptionsOpt.mshoPosStatAbf, intX_Px, intY_Px, intW_Px, intH_Px)
+        If intW_Px <= 0 Or intH_Px <= 0 Then Exit Sub
+
+        If mUnitOpt.IsTraz And Not mGame Is Nothing Then
+            If gOptionsOpt.mblnTrazMaximize Then
+                pnlGame.SetBounds(0, intTop_Px, ClientRectangle.Width, ClientRectangle.Height - intTop_Px)
+            ElseIf intW_Px >= intH_Px Then
+                intW_Px = (intW_Px - intGap_Px) \ 2
+                pnlGame.SetBounds(intX_Px + intW_Px + intGap_Px, intY_Px, intW_Px, intH_Px)
+                pnlGame.Visible = True
+            Else
+                intH_Px = (intH_Px - intGap_Px) \ 2
+                pnlGame.SetBounds(intX_Px, intY_Px + intH_Px + intGap_Px, intW_Px, intH_Px)
+                pnlGame.Visible = True
+            End If
+            If pnlGame.Visible Then pnlGame.BringToFront()
+            mGame.Layout()
+        Else
+            pnlGame.Visible = False
+        End If
+
+        If meintExactTrainType = menuExactTrainType.Speak Then
+            intRowH_Px = picHAPIGiven.Height
+            picHAPIGiven.SetBounds(intX_Px, intY_Px, intW_Px, intRowH_Px)
+            picHAPIUser.SetBounds(intX_Px, intY_Px + intRowH_Px + intGap_Px, intW_Px, intRowH_Px)
+            intY_Px += 2 * (intRowH_Px + intGap_Px)
+            intH_Px -= 2 * (intRowH_Px + intGap_Px)
+        End If
+        picHAPIGiven.Visible = (meintExactTrainType = menuExactTrainType.Speak)
+
+        blnBeside = (gOptionsOpt.mshoPosQa = 2 Or gOptionsOpt.mshoPosQa = 3)
+        blnRtfBetween = (gOptionsOpt.mshoPosRtf = 2 And Not blnBeside)
+        blnHasCont0 = mAbfs.HasCont(clsAbf.menuCont.Translation)
+        intRowH_Px = mintRtfTransH_Px
+        If gOptionsOpt.mshoPosRtf = 0 Then
+            PositionsWriteSpecialChar(intX_Px, intY_Px, intW_Px, 0, intRowH_Px, blnHasCont0, intGap_Px)
+            intY_Px += intRowH_Px + intGap_Px
+            intH_Px -= intRowH_Px + intGap_Px
+        ElseIf Not blnRtfBetween Then
+            PositionsWriteSpecialChar(intX_Px, intY_Px + intH_Px - intRowH_Px, intW_Px, 0, intRowH_Px, blnHasCont0, intGap_Px)
+            intH_Px -= intRowH_Px + intGap_Px
+        End If
+
+        intRowH_Px = picTextMC.Height
+        If gOptionsOpt.mshoPosMc = 0 Or gOptionsOpt.mshoPosMc = 2 Then
+            picTextMC.SetBounds(intX_Px, intY_Px, intW_Px, intRowH_Px)
+            intY_Px += intRowH_Px + intGap_Px
+        Else
+            picTextMC.SetBounds(intX_Px, intY_Px + intH_Px - intRowH_Px, intW_Px, intRowH_Px)
+        End If
+        intH_Px -= intRowH_Px + intGap_Px
+        vsbTextMC.SetBounds(picTextMC.Right - vsbTextMC.Width, picTextMC.Top, vsbTextMC.Width, picTextMC.Height)
+        If blnRtfBetween Then intH_Px -= mintRtfTransH_Px + intGap_Px
+        If intH_Px < Pix(16) Then Exit Sub
+
+        If gOptionsOpt.mshoPosQa = 1 Or gOptionsOpt.mshoPosQa = 3 Then
+            shoPic(0) = mshoPicAN : shoPic(1) = mshoPicQU
+        Else
+            shoPic(0) = mshoPicQU : shoPic(1) = mshoPicAN
+        End If
+        shoPic(2) = mshoPicTR
+        intNPic = IIfInt(TranslationActive, 3, 2)
+        picTextTR.Visible = TranslationActive
+        If blnBeside Then
+            intPicW_Px = (intW_Px - (intNPic - 1) * intGap_Px) \ intNPic
+            intPicH_Px = intH_Px
+        Else
+            intPicW_Px = intW_Px
+            intPicH_Px = (intH_Px - (intNPic - 1) * intGap_Px) \ intNPic
+        End If
+        For i = 0 To intNPic - 1
+            picText(shoPic(i)).SetBounds(intX_Px, intY_Px, intPicW_Px, intPicH_Px)
+            vsbText(shoPic(i)).SetBounds(intX_Px + intPicW_Px - vsbText(shoPic(i)).Width, intY_Px, vsbText(shoPic(i)).Width, intPicH_Px)
+            vsbText(shoPic(i)).BringToFront()
+            If blnBeside Then
+                intX_Px += intPicW_Px + intGap_Px
+            Else
+                intY_Px += intPicH_Px + intGap_Px
+                ' The input row between question and answer.
+                If i = 0 And blnRtfBetween Then
+                    PositionsWriteSpecialChar(intX_Px, intY_Px, intW_Px, 0, mintRtfTransH_Px, blnHasCont0, intGap_Px)
+                    intY_Px += mintRtfTransH_Px + intGap_Px
+                End If
+            End If
+        Next i
     End Sub
 
     ''' <summary>

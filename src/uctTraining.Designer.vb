@@ -102,7 +102,7 @@ Partial Class uctTraining
     Private mHalfQU As clsHalf
     Private mHalfAN As clsHalf
     Private mHalfTR As clsHalf
-    Private mVP() As clsVP
+    Private mVP(4) As clsVP
     Private mAbfForm As clsAbfForm
     Private mGraphData As clsGraphData
     Friend mFillInsOfAbf() As clsFillIns
@@ -122,7 +122,7 @@ Partial Class uctTraining
     Private mWavRecording As clsWavRecording
     Private meintLastRecType As menuRecType
     Private mintAbfIndex As Integer
-    Private mFillInFocusOfCT() As clsFillInFocus
+    Private mFillInFocusOfCT(4) As clsFillInFocus
     Private mIndex As clsIndex
     Private mstrIndexPathFile As String
     Private mSpeech As clsSpeech
@@ -130,9 +130,9 @@ Partial Class uctTraining
     Private mintLastAnswerPercentage As Integer
     Private mPause As clsPause
     Private mintExamMark As Integer
-    Private meintControlsOfCT() As menuControls
-    Private mshoPicOfCT() As Short
-    Private meintCTOfPic() As modMain.genuCT
+    Private meintControlsOfCT(4) As menuControls
+    Private mshoPicOfCT(6) As Short
+    Private meintCTOfPic(5) As modMain.genuCT
     Private mshoPicQU As Short
     Private mshoPicAN As Short
     Private mshoPicTR As Short
@@ -153,7 +153,7 @@ Partial Class uctTraining
     Private mintCurStyleAbf As Integer
     Private mblnTrainingRunning As Boolean
     Private mdtmLastBreakDate As Date
-    Private mVPLayoutArgs() As clsVPLayoutArgs
+    Private mVPLayoutArgs(4) As clsVPLayoutArgs
     Private mVPLayoutScale As clsVPLayoutScale
     Private mCurVPLayoutScale As clsVPLayoutScale
     Private mblnShowSpChEngaged As Boolean
@@ -173,9 +173,9 @@ Partial Class uctTraining
     Private mintDragGapY_Px As Integer
     Private mintDragFormY_Px As Integer
     Private mintDragPicQY_Px As Integer
-    Private mblnMouseInPic() As Boolean
+    Private mblnMouseInPic(5) As Boolean
     Private mblnDraggedToQ As Boolean
-    Private mdtmNextSuperDate() As Date
+    Private mdtmNextSuperDate(3) As Date
     Private mshoSuperFate As Short
     Private mblnUnitCancelled As Boolean
     Private mblnSolveHAPI As Boolean
@@ -187,11 +187,11 @@ Partial Class uctTraining
     Private mintSuperIndex As Integer
     Private mdtmSuperStartDate As Date
     Private mintActiveMChoice As Integer
-    Private mblnPicTextClear() As Boolean
+    Private mblnPicTextClear(5) As Boolean
     Private mmuFontMap() As System.Windows.Forms.ToolStripMenuItem
-    Private mmuStyle() As System.Windows.Forms.ToolStripMenuItem
-    Private picText() As System.Windows.Forms.PictureBox
-    Private vsbText() As System.Windows.Forms.VScrollBar
+    Private mmuStyle(0) As System.Windows.Forms.ToolStripMenuItem
+    Private picText(5) As System.Windows.Forms.PictureBox
+    Private vsbText(3) As System.Windows.Forms.VScrollBar
     Private mshoFate As Short
     Private mblnTransTask As Boolean
     Private mblnSolve2Clicked As Boolean
