@@ -570,7 +570,7 @@ Friend Class uctTutUnit
         End If
     End Sub
 
-    Private Sub picBox_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub picBox_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles picBox.MouseMove
         mTutorial.StatusReset(lblDoNextCapt, lblDoNext)
     End Sub
 
