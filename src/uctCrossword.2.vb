@@ -24,12 +24,12 @@ Partial Friend Class uctCrossword
     Private mVPLayoutScale As New clsVPLayoutScale
     Private mblnPicTextClear(4) As Boolean
 
-    Private mUctInfo As clsUctInfo
+    Friend mUctInfo As clsUctInfo
 
     Private cmdDirec(3) As Button
-    Private mmuFontSize(5) As ToolStripMenuItem
-    Private mmuTextPos(3) As ToolStripMenuItem
-    Private mmuTextSize(4) As ToolStripMenuItem
+    Friend mmuFontSize(5) As ToolStripMenuItem
+    Friend mmuTextPos(3) As ToolStripMenuItem
+    Friend mmuTextSize(4) As ToolStripMenuItem
     Private lblWordsLeft(3) As Label
     Private picText(3) As PictureBox
     Private vsbText(3) As VScrollBar
