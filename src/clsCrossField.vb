@@ -2372,15 +2372,6 @@ DoKreisrand:
         End Set
     End Property
 
-    ''' <summary>
-    ''' The solution letter under the name the printout uses.
-    ''' </summary>
-    Friend ReadOnly Property Field(ByVal vintPosX As Integer, ByVal vintPosY As Integer) As Char
-        Get
-            Return FieldSolution(vintPosX, vintPosY)
-        End Get
-    End Property
-
     Friend Property FieldText(ByVal vintPosX As Integer, ByVal vintPosY As Integer) As Char
         Get
             'Dieser Buchstabe gehört zum System 1 der Kreuzworterstellung
