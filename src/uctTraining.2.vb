@@ -22,6 +22,7 @@ Partial Friend Class uctTraining
             End If
         ElseIf mUnitOpt.IsTraz Then
             mblnGameRunning = True
+            mGame.BringToFront()
             mGame.StartTimer(mintLastAnswerPercentage)
             tmrExam.Enabled = False
             mdtmTmrExamPausedByTraz = Now()
@@ -62,7 +63,7 @@ Partial Friend Class uctTraining
                 End Select
             End If
             Do
-                StopAudio() : StopVideo()
+                clsMedia.StopAudio() : clsMedia.StopVideo()
                 If mUnitOpt.IsExam Then
                     mExam.CurTask = mUnitOpt.mintAskNext
                     mExam.PaintOrInvalidateCurTask(picBox, mAbfs, ToolTip1)
@@ -242,9 +243,9 @@ LoadNewVoc:
                 mblnPicTextClear(mshoPicAN) = True
                 mblnPicTextClear(mshoPicTR) = True
 
-                .Item(1).VEntry = New clsVEntry(mHalfQU.mshoLang, mHalfQU.mstrText, True, True, True, True, mVF, shoDispInfo, False, mUnitOpt.mstrHapiInitSum)
-                .Item(2).VEntry = New clsVEntry(mHalfAN.mshoLang, mHalfAN.mstrText, True, True, True, True, mVF, shoDispInfo, False, mUnitOpt.mstrHapiInitSum)
-                If mblnMayShowTranslation Then .Item(3).VEntry = New clsVEntry(mHalfTR.mshoLang, mHalfTR.mstrText, True, True, True, True, mVF, shoDispInfo, False, mUnitOpt.mstrHapiInitSum)
+                mVP(1).VEntry = New clsVEntry(mHalfQU.mshoLang, mHalfQU.mstrText, True, True, True, True, mVF, shoDispInfo, False, mUnitOpt.mstrHapiInitSum)
+                mVP(2).VEntry = New clsVEntry(mHalfAN.mshoLang, mHalfAN.mstrText, True, True, True, True, mVF, shoDispInfo, False, mUnitOpt.mstrHapiInitSum)
+                If mblnMayShowTranslation Then mVP(3).VEntry = New clsVEntry(mHalfTR.mshoLang, mHalfTR.mstrText, True, True, True, True, mVF, shoDispInfo, False, mUnitOpt.mstrHapiInitSum)
                 ' Once a schedule exists from the previous Super entry, the new texts are loaded
                 ' here, but fill-ins, printing and audio wait for step 2 of a later call.
                 If meintExactTrainType = menuExactTrainType.Super Then
@@ -262,9 +263,9 @@ NoNextVoc:  mActiveFillIn = Nothing
                 If mUnitOpt.IsExam And mAbfCur.mintTry > 0 Then 'Retuschen, wenn zur zweiten Frage gewechselt wurde
                     RestoreData()
                 Else
-                    .Item(1).CreateNewFillIns()
-                    .Item(2).FillIns = .Item(1).FillIns
-                    .Item(3).CreateNewFillIns()
+                    mVP(1).CreateNewFillIns()
+                    mVP(2).FillIns = mVP(1).FillIns
+                    mVP(3).CreateNewFillIns()
 
                     mHalfQU.mintShowTillSent = -1
                     mHalfAN.mintShowTillSent = -1
@@ -302,20 +303,20 @@ NoNextVoc:  mActiveFillIn = Nothing
                     'Locations anpassen...
                     AdjustPhrYPos()
 
-                    If mUnitOpt.IsFinishedExam Then .Item(1).FillIns.SetSolved(True)
+                    If mUnitOpt.IsFinishedExam Then mVP(1).FillIns.SetSolved(True)
 
                     ' Keep the increment and decrement paired, so mintChangingVsb is raised only
                     ' while the value is set here.
                     mintChangingVsb += 1 : vsbTextQU.Value = 0 : mintChangingVsb -= 1
-                    .Item(1).MakeVsbText(vsbTextQU, 0)
+                    mVP(1).MakeVsbText(vsbTextQU, 0)
                     PrintVoc(genuCT.QU, False, False)
                     ' Outside a finished exam the answer is not printed when the question appears.
                     If mUnitOpt.IsFinishedExam Then
-                        .Item(2).MakeVsbText(vsbTextAN, 0)
+                        mVP(2).MakeVsbText(vsbTextAN, 0)
                         PrintVoc(genuCT.AN, False, False)
                     End If
                     If mblnTranslationVisible Then
-                        .Item(3).MakeVsbText(vsbTextTR, 0)
+                        mVP(3).MakeVsbText(vsbTextTR, 0)
                         PrintVoc(genuCT.TR, False, False)
                     End If
 
@@ -324,7 +325,7 @@ NoNextVoc:  mActiveFillIn = Nothing
                     Dim blnFillInFocused As Boolean
                     ' Focuses the first fill-in that is not a view. With none, the text picture
                     ' gets focus.
-                    With .Item(1).FillIns
+                    With mVP(1).FillIns
                         If .Count > 0 Then
                             For i = 1 To .Count
                                 If .FillIn(i).IsTypeView = False Then
@@ -364,7 +365,7 @@ NoNextVoc:  mActiveFillIn = Nothing
                     mSpeech = Nothing
                 End If
 
-                PlayFirstMx3(mAct, mVF, mVP.Item(1), mHalfQU.mshoLang, genuCT.QU, mHalfQU.mstrVocMx, mHalfQU.mstrSentMx, False, False, True, mHalfQU.meintCont, True, mUnitOpt, gOptionsOpt, genuCT.QU, mControlBlock, TriState.UseDefault, False, mSpeech)
+                clsMedia.PlayFirstMx3(mAct, mVF, mVP(1), mHalfQU.mshoLang, genuCT.QU, mHalfQU.mstrVocMx, mHalfQU.mstrSentMx, False, False, True, mHalfQU.meintCont, True, mUnitOpt, gOptionsOpt, genuCT.QU, mControlBlock, TriState.UseDefault, False, mSpeech)
             End If
 
             ' The box is shown, following the user option, only when none of the four display
@@ -427,6 +428,124 @@ NoNextVoc:  mActiveFillIn = Nothing
             ' Any failure is reported and ends the method, and steps already done stay in effect.
             ErrorMsg(genuErrorLevel.High, exc, "", "")
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' Lays out the control by the position options. mAbfForm places the card graph, the control
+    ''' panel and the statistics and leaves the element area. In it, from the top: the two HAPI
+    ''' pictures (Speak), the input row above (PosRtf 0) or below (1) question and answer or between
+    ''' them (2, only one above the other), the choice picture above (PosMc 0, 2) or below (1, 3),
+    ''' and question, answer and, when the translation may show, translation, one above the other
+    ''' (PosQa 0, 1) or side by side (2, 3), the question second for 1 and 3. A Vocatraz game
+    ''' covers all below the menu when maximized, else the right or lower half of the element area.
+    ''' </summary>
+    Private Sub Positions()
+        Dim intBrd_Px As Integer = Pix(8)
+        Dim intGap_Px As Integer = Pix(8)
+        Dim intTop_Px As Integer
+        Dim intX_Px, intY_Px, intW_Px, intH_Px As Integer
+        Dim intRowH_Px As Integer
+        Dim intPicW_Px, intPicH_Px As Integer
+        Dim blnBeside As Boolean
+        Dim blnRtfBetween As Boolean
+        Dim blnHasCont0 As Boolean
+        Dim shoPic(2) As Short
+        Dim intNPic As Integer
+        Dim i As Integer
+
+        If Not mblnInitializeDone Or mUnitOpt Is Nothing Then Exit Sub
+        If ClientRectangle.Width < Pix(33) Or ClientRectangle.Height < Pix(33) Then Exit Sub
+
+        intTop_Px = IIfInt(mnsMain.Visible, mnsMain.Bottom, 0)
+        mAbfForm.SetBounds(gOptionsOpt, mUnitStat, True, gOptionsOpt.mshoPosControlAbf, _
+                           ClientRectangle.Width, ClientRectangle.Height, _
+                           Pix(gOptionsOpt.mshoDeskSizeXAbf), Pix(gOptionsOpt.mshoDeskSizeYAbf), _
+                           intBrd_Px, intBrd_Px, intTop_Px + intBrd_Px, intBrd_Px, intGap_Px, Pix(160), Pix(120), _
+                           gOptionsOpt.mshoPosBoxAbf, gOptionsOpt.mshoPosStatAbf, intX_Px, intY_Px, intW_Px, intH_Px)
+        If intW_Px <= 0 Or intH_Px <= 0 Then Exit Sub
+
+        If mUnitOpt.IsTraz And Not mGame Is Nothing Then
+            If gOptionsOpt.mblnTrazMaximize Then
+                pnlGame.SetBounds(0, intTop_Px, ClientRectangle.Width, ClientRectangle.Height - intTop_Px)
+            ElseIf intW_Px >= intH_Px Then
+                intW_Px = (intW_Px - intGap_Px) \ 2
+                pnlGame.SetBounds(intX_Px + intW_Px + intGap_Px, intY_Px, intW_Px, intH_Px)
+                pnlGame.Visible = True
+            Else
+                intH_Px = (intH_Px - intGap_Px) \ 2
+                pnlGame.SetBounds(intX_Px, intY_Px + intH_Px + intGap_Px, intW_Px, intH_Px)
+                pnlGame.Visible = True
+            End If
+            If pnlGame.Visible Then pnlGame.BringToFront()
+            mGame.Layout()
+        Else
+            pnlGame.Visible = False
+        End If
+
+        If meintExactTrainType = menuExactTrainType.Speak Then
+            intRowH_Px = picHAPIGiven.Height
+            picHAPIGiven.SetBounds(intX_Px, intY_Px, intW_Px, intRowH_Px)
+            picHAPIUser.SetBounds(intX_Px, intY_Px + intRowH_Px + intGap_Px, intW_Px, intRowH_Px)
+            intY_Px += 2 * (intRowH_Px + intGap_Px)
+            intH_Px -= 2 * (intRowH_Px + intGap_Px)
+        End If
+        picHAPIGiven.Visible = (meintExactTrainType = menuExactTrainType.Speak)
+
+        blnBeside = (gOptionsOpt.mshoPosQa = 2 Or gOptionsOpt.mshoPosQa = 3)
+        blnRtfBetween = (gOptionsOpt.mshoPosRtf = 2 And Not blnBeside)
+        blnHasCont0 = mAbfs.HasCont(clsAbf.menuCont.Translation)
+        intRowH_Px = mintRtfTransH_Px
+        If gOptionsOpt.mshoPosRtf = 0 Then
+            PositionsWriteSpecialChar(intX_Px, intY_Px, intW_Px, 0, intRowH_Px, blnHasCont0, intGap_Px)
+            intY_Px += intRowH_Px + intGap_Px
+            intH_Px -= intRowH_Px + intGap_Px
+        ElseIf Not blnRtfBetween Then
+            PositionsWriteSpecialChar(intX_Px, intY_Px + intH_Px - intRowH_Px, intW_Px, 0, intRowH_Px, blnHasCont0, intGap_Px)
+            intH_Px -= intRowH_Px + intGap_Px
+        End If
+
+        intRowH_Px = picTextMC.Height
+        If gOptionsOpt.mshoPosMc = 0 Or gOptionsOpt.mshoPosMc = 2 Then
+            picTextMC.SetBounds(intX_Px, intY_Px, intW_Px, intRowH_Px)
+            intY_Px += intRowH_Px + intGap_Px
+        Else
+            picTextMC.SetBounds(intX_Px, intY_Px + intH_Px - intRowH_Px, intW_Px, intRowH_Px)
+        End If
+        intH_Px -= intRowH_Px + intGap_Px
+        vsbTextMC.SetBounds(picTextMC.Right - vsbTextMC.Width, picTextMC.Top, vsbTextMC.Width, picTextMC.Height)
+        If blnRtfBetween Then intH_Px -= mintRtfTransH_Px + intGap_Px
+        If intH_Px < Pix(16) Then Exit Sub
+
+        If gOptionsOpt.mshoPosQa = 1 Or gOptionsOpt.mshoPosQa = 3 Then
+            shoPic(0) = mshoPicAN : shoPic(1) = mshoPicQU
+        Else
+            shoPic(0) = mshoPicQU : shoPic(1) = mshoPicAN
+        End If
+        shoPic(2) = mshoPicTR
+        intNPic = IIfInt(TranslationActive, 3, 2)
+        picTextTR.Visible = TranslationActive
+        If blnBeside Then
+            intPicW_Px = (intW_Px - (intNPic - 1) * intGap_Px) \ intNPic
+            intPicH_Px = intH_Px
+        Else
+            intPicW_Px = intW_Px
+            intPicH_Px = (intH_Px - (intNPic - 1) * intGap_Px) \ intNPic
+        End If
+        For i = 0 To intNPic - 1
+            picText(shoPic(i)).SetBounds(intX_Px, intY_Px, intPicW_Px, intPicH_Px)
+            vsbText(shoPic(i)).SetBounds(intX_Px + intPicW_Px - vsbText(shoPic(i)).Width, intY_Px, vsbText(shoPic(i)).Width, intPicH_Px)
+            vsbText(shoPic(i)).BringToFront()
+            If blnBeside Then
+                intX_Px += intPicW_Px + intGap_Px
+            Else
+                intY_Px += intPicH_Px + intGap_Px
+                ' The input row between question and answer.
+                If i = 0 And blnRtfBetween Then
+                    PositionsWriteSpecialChar(intX_Px, intY_Px, intW_Px, 0, mintRtfTransH_Px, blnHasCont0, intGap_Px)
+                    intY_Px += mintRtfTransH_Px + intGap_Px
+                End If
+            End If
+        Next i
     End Sub
 
     ''' <summary>
@@ -567,7 +686,7 @@ NoNextVoc:  mActiveFillIn = Nothing
         If Not IsNothing(mActiveFillIn) Then FillInFocus(mActiveFillIn)
 
         If intCT <> genuCT.Irrelevant Then
-            PlayMxPos(mAct, mVF, mVP(intCT), HalfOfCT(intCT).mshoLang, intCT, False, True, intMayBeSameAsPrev, HalfOfCT(intCT).mintShowTillSent, False, False, True, True, mUnitOpt, gOptionsOpt, intCT, mControlBlock, False, Nothing)
+            clsMedia.PlayMxPos(mAct, mVF, mVP(intCT), HalfOfCT(intCT).mshoLang, intCT, False, True, intMayBeSameAsPrev, HalfOfCT(intCT).mintShowTillSent, False, False, True, True, mUnitOpt, gOptionsOpt, intCT, mControlBlock, False, Nothing)
         End If
     End Sub
 

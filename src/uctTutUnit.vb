@@ -48,7 +48,7 @@ Friend Class uctTutUnit
         mGraphData = New clsGraphData(gColors(clsColors.menuType.SystemHighlight))
         mChapDirs = New clsChapDirs(clsChapDirs.menuDirType.ChapDir, picChapDir, vsbChapDir)
         mUctInfo = New clsUctInfo( _
-                        Me, genuForm.TutUnit, clsUctInfo.menuParentForm.Frame)
+                        Me, genuForm.TutUnit, clsUctInfo.menuParentForm.Frame, "", Nothing)
         UIChanged(clsUserInterface.menuResolveMode.FirstTimeStoreIDs)
         ColorsChanged(clsColors.menuResolveMode.FirstTimeStoreColors)
         ' Set last, so layout handlers and Size setters treat everything before this as
@@ -389,7 +389,7 @@ Friend Class uctTutUnit
     End Sub
 
     Friend Sub frmTutUnit_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
-        gfrmFrame.GenKeyPress(e)
+        gfrmFrame.GenKeyPress(e, False)
     End Sub
 
     Friend Sub frmTutUnit_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
@@ -570,7 +570,7 @@ Friend Class uctTutUnit
         End If
     End Sub
 
-    Private Sub picBox_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub picBox_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles picBox.MouseMove
         mTutorial.StatusReset(lblDoNextCapt, lblDoNext)
     End Sub
 
