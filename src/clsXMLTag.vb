@@ -692,7 +692,7 @@ Friend Class clsXMLTag
     ''' <summary>
     ''' Only text nodes convert; any other tag gives "".
     ''' </summary>
-    Friend ReadOnly Property UnicodeText(ByVal vblnRemoveAccents As Boolean, _
+    Default Friend ReadOnly Property UnicodeText(ByVal vblnRemoveAccents As Boolean, _
                                          Optional ByVal vEDict As clsEDict = Nothing, _
                                          Optional ByVal vDict As clsDict = Nothing) As String
         Get

@@ -70,8 +70,8 @@ Partial Friend Class frmConvertVT3
 #End Region
 
 #Region "Variables"
-    Private mFilMain As clsFileListBox
-    Private mFilVoc As clsFileListBox
+    Friend mFilMain As clsFileListBox
+    Friend mFilVoc As clsFileListBox
 #End Region
 
 #Region "Properties"

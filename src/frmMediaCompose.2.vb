@@ -175,7 +175,7 @@ Partial Friend Class frmMediaCompose
         ' Any open media collections are closed before a new composition starts.
         gMediaCollManager.CloseAll()
 
-        gAccess.set_CboAuthorType(cboAuthorType, gAccess.NewVFAuthorType)
+        gAccess.CboAuthorType(cboAuthorType) = gAccess.NewVFAuthorType
 
         cboLang.Items.Clear()
         lstSourceVF.Items.Clear()

@@ -510,7 +510,7 @@ Friend Class frmWikiUpload
             strIsoLang_Target = mstrFILE_NAME_BIT_UNKNOWN
             blnOK = False
         Else
-            Dim vLangInfo As clsLangInfo = gLangInfos.ISOLang(Trim(cboTargetGroup.Text))
+            Dim vLangInfo As clsISOLang = gLangInfos.ISOLang(Trim(cboTargetGroup.Text))
             If vLangInfo IsNot Nothing Then
                 strIsoLang_Target = vLangInfo.sISOLang
             Else

@@ -9,7 +9,7 @@ Partial Friend Class uctTextFile
     Friend mTxtNum As clsTxtNum
     Friend mTxtPreviewChar As clsTxtNum
 
-    Private mUctInfo As clsUctInfo
+    Friend mUctInfo As clsUctInfo
 
     Private mTextExportOpt As New clsTextExportOpt
     Private mTextImportOpt As New clsTextImportOpt

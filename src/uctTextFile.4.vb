@@ -286,7 +286,7 @@ TextFileQuestion:
 			' A refreshed wiki file is reloaded before write access is requested, so the import
 			' writes into the current data.
 			If .IsWikiFile And gShow.WikiDownload Then
-				If frmWikiDownload.CallShow(mAct) = clsWikiDownload.menuResult.FileRefreshed Then
+				If frmWikiDownload.CallShow(mAct, False, False) = clsWikiDownload.menuResult.FileRefreshed Then
 					'Wurde neu geladen. Die Datei nochmals neu laden, damit
 					' sichergestellt ist, dass der Schreibpuffer synchronisiert ist.
 					Call mAct.Reload(False, gWinOpt, True)
