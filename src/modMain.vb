@@ -255,101 +255,108 @@ Friend Module modMain
 
     Friend Sub Main()
         Randomize()
-        Dim blnReturn As Boolean
         Try
-            modCommonControl.MousePointerHourglass()
-            modForms.Initialize()
-            modEntry.Initialize()
-            gLangInfos = New clsLangInfos()
-            gLangInfos.SetPrefs()
-            blnReturn = False
-            gInstallInfo = New clsInstallInfo(My.Application.Info.DirectoryPath, True, blnReturn, genuVersion.V5, True, True)
-            gInstallInfo.LoadDefaultUserInterfaceLang()
-            ' The interface language comes from gInstallInfo, so gInstallInfo must be built and
-            ' its default language loaded first.
-            gUserInterface = New clsUserInterface(genuVersion.V5, gInstallInfo.mUIDefaultISOLang)
-            ' Must run after gUserInterface is created on the line above. Ty resolves every
-            ' caption through gUserInterface, so calling it earlier fails on a Nothing reference.
-            ResolveConst()
-            gInstallInfo.CheckNetwork()
-            gNotify = New clsNotify()
-            ' The array index must equal the genuAT value (Giv = 0 ... Puz = 4). The array holds
-            ' gintN_ADD_TYPES = 5 entries.
-            gAddType(0) = New clsAddType(genuAT.Giv, gstrSfAdd(0))
-            gAddType(1) = New clsAddType(genuAT.Rig, gstrSfAdd(1))
-            gAddType(2) = New clsAddType(genuAT.Wro, gstrSfAdd(2))
-            gAddType(3) = New clsAddType(genuAT.Inf, gstrSfAdd(3))
-            gAddType(4) = New clsAddType(genuAT.Puz, gstrSfAdd(4))
-            gCharSets = New clsCharSets()
-            ' LKG gets colours and graph styles with the first flag False. BrVR and VR get it
-            ' True.
-            Select Case gAccess.Publisher
-                Case genuPublisher.LKG
-                    gColors = New clsColors(False, False)
-                    gGraphStyleLearn = New clsGraphStyle(clsSystems.menuType.Learn, False, False)
-                    gGraphStyleTut = New clsGraphStyle(clsSystems.menuType.Tut, False, False)
-                Case genuPublisher.BrVR, genuPublisher.VR
-                    gColors = New clsColors(True, False)
-                    gGraphStyleLearn = New clsGraphStyle(clsSystems.menuType.Learn, True, False)
-                    gGraphStyleTut = New clsGraphStyle(clsSystems.menuType.Tut, True, False)
-                Case Else
-                    UnexpectedCase()
-            End Select
-            gDirStyles = New clsDirStyles(clsChapDirs.menuDirType.ChapDir, False)
-            gFontMap = New clsFontMap()
-            gFontSizes = New clsFontSizes()
-            gGrammarInfos = New clsGrammarInfos()
-            gHAPI = New clsHAPI()
-            gHelp = New clsHelp(genuVersion.V5)
-            gIPA = New clsIPA()
-            gLearnSystems = New clsSystems(clsSystems.menuType.Learn)
-            gLicence = New clsLicence(gInstallInfo)
-            gMediaCollManager = New clsMediaCollManager()
-            gMediaCollManagerMusic = New clsMediaCollManager()
-            ' The array index must equal the genuMTView value (Aud = 0 ... PhoIPA = 5). The array
-            ' holds gintN_MED_TYPE_VIEW = 6 entries, indices 0 to 5.
-            gMedType(0) = New clsMedType(genuMTView.Aud, gstrSfMed(0), 1, New String() {".wav", ".mid", ".mp3"})
-            gMedType(1) = New clsMedType(genuMTView.Pic, gstrSfMed(1), 2, New String() {".bmp", ".jpg", ".gif", ".png", ".wmf", ".emf", ".ico"})
-            gMedType(2) = New clsMedType(genuMTView.Vid, gstrSfMed(2), 4, New String() {".avi", ".mpg", ".mpeg"})
-            gMedType(3) = New clsMedType(genuMTView.Txt, gstrSfMed(3), 8, New String() {".txt", ".rtf"})
-            ' gintM_BOX is 16 here, which fits the sequence 1, 2, 4, 8, 16, 32 of the neighbouring
-            ' entries. Changing gintM_BOX changes this argument too.
-            gMedType(4) = New clsMedType(genuMTView.PhoHAPI, gstrSfMed(4), gintM_BOX, New String() {".pho"})
-            ' Both phonetic views register the same ".pho" extension, so the extension alone does
-            ' not tell them apart.
-            gMedType(5) = New clsMedType(genuMTView.PhoIPA, gstrSfMed(5), 32, New String() {".pho"})
-            gShow = New clsShow()
-            If clsMonoProblem.IsMac() Then
-                gMP3 = New clsMP3(PathAndFile(gInstallInfo.AppPathLocal(), mstrLAME_FILE_MAC))
-            Else
-                gMP3 = New clsMP3(PathAndFile(gInstallInfo.AppPathLocal(), mstrLAME_FILE_WIN))
-            End If
-            gMusic = New clsMusic()
-            gOptionsOpt = New clsOptionsOpt()
-            gPicColls = New clsPicColls()
-            gPrinter = New clsPrinter()
-            gPuzzleChars = New clsPuzzleChars()
-            gSpellWrong = New clsSpellWrong()
-            gStatus = New clsStatus()
-            gTrainDef = New clsTrainDef()
-            gTutor = New clsTutor()
-            gTutSystems = New clsSystems(clsSystems.menuType.Tut)
-            gWinOpt = New clsWinOpt()
-            gInstallInfo.LoadOrCreatePrgID(gAccess)
-            gInstallInfo.LoadInstFonts(True)
-            ' gColors must be loaded before LoadPrefSettings, because gOptionsOpt.Load and
-            ' gDirStyles.Load receive it.
-            gColors.Load(gInstallInfo, True)
-            gLicence.LoadLangTable(genuVersion.V5)
-            gPicColls.Load(gInstallInfo)
-            ' Runs last, since it loads into objects that are all constructed above.
-            LoadPrefSettings()
+            InitializeGlobals()
             ' The main window registers itself as gfrmFrame; its Form_Shown runs the trial check
             ' (ShowSpecialForm) and the login.
             Application.Run(New frmFrame())
         Catch ex As Exception
             ErrorMsg(genuErrorLevel.High, ex)
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' Builds the program's global objects and loads the settings; Main then opens the main window.
+    ''' </summary>
+    Friend Sub InitializeGlobals()
+        Dim blnReturn As Boolean
+        modCommonControl.MousePointerHourglass()
+        modForms.Initialize()
+        modEntry.Initialize()
+        gLangInfos = New clsLangInfos()
+        gLangInfos.SetPrefs()
+        blnReturn = False
+        gInstallInfo = New clsInstallInfo(My.Application.Info.DirectoryPath, True, blnReturn, genuVersion.V5, True, True)
+        gInstallInfo.LoadDefaultUserInterfaceLang()
+        ' The interface language comes from gInstallInfo, so gInstallInfo must be built and
+        ' its default language loaded first.
+        gUserInterface = New clsUserInterface(genuVersion.V5, gInstallInfo.mUIDefaultISOLang)
+        ' Must run after gUserInterface is created on the line above. Ty resolves every
+        ' caption through gUserInterface, so calling it earlier fails on a Nothing reference.
+        ResolveConst()
+        gInstallInfo.CheckNetwork()
+        gNotify = New clsNotify()
+        ' The array index must equal the genuAT value (Giv = 0 ... Puz = 4). The array holds
+        ' gintN_ADD_TYPES = 5 entries.
+        gAddType(0) = New clsAddType(genuAT.Giv, gstrSfAdd(0))
+        gAddType(1) = New clsAddType(genuAT.Rig, gstrSfAdd(1))
+        gAddType(2) = New clsAddType(genuAT.Wro, gstrSfAdd(2))
+        gAddType(3) = New clsAddType(genuAT.Inf, gstrSfAdd(3))
+        gAddType(4) = New clsAddType(genuAT.Puz, gstrSfAdd(4))
+        gCharSets = New clsCharSets()
+        ' LKG gets colours and graph styles with the first flag False. BrVR and VR get it
+        ' True.
+        Select Case gAccess.Publisher
+            Case genuPublisher.LKG
+                gColors = New clsColors(False, False)
+                gGraphStyleLearn = New clsGraphStyle(clsSystems.menuType.Learn, False, False)
+                gGraphStyleTut = New clsGraphStyle(clsSystems.menuType.Tut, False, False)
+            Case genuPublisher.BrVR, genuPublisher.VR
+                gColors = New clsColors(True, False)
+                gGraphStyleLearn = New clsGraphStyle(clsSystems.menuType.Learn, True, False)
+                gGraphStyleTut = New clsGraphStyle(clsSystems.menuType.Tut, True, False)
+            Case Else
+                UnexpectedCase()
+        End Select
+        gDirStyles = New clsDirStyles(clsChapDirs.menuDirType.ChapDir, False)
+        gFontMap = New clsFontMap()
+        gFontSizes = New clsFontSizes()
+        gGrammarInfos = New clsGrammarInfos()
+        gHAPI = New clsHAPI()
+        gHelp = New clsHelp(genuVersion.V5)
+        gIPA = New clsIPA()
+        gLearnSystems = New clsSystems(clsSystems.menuType.Learn)
+        gLicence = New clsLicence(gInstallInfo)
+        gMediaCollManager = New clsMediaCollManager()
+        gMediaCollManagerMusic = New clsMediaCollManager()
+        ' The array index must equal the genuMTView value (Aud = 0 ... PhoIPA = 5). The array
+        ' holds gintN_MED_TYPE_VIEW = 6 entries, indices 0 to 5.
+        gMedType(0) = New clsMedType(genuMTView.Aud, gstrSfMed(0), 1, New String() {".wav", ".mid", ".mp3"})
+        gMedType(1) = New clsMedType(genuMTView.Pic, gstrSfMed(1), 2, New String() {".bmp", ".jpg", ".gif", ".png", ".wmf", ".emf", ".ico"})
+        gMedType(2) = New clsMedType(genuMTView.Vid, gstrSfMed(2), 4, New String() {".avi", ".mpg", ".mpeg"})
+        gMedType(3) = New clsMedType(genuMTView.Txt, gstrSfMed(3), 8, New String() {".txt", ".rtf"})
+        ' gintM_BOX is 16 here, which fits the sequence 1, 2, 4, 8, 16, 32 of the neighbouring
+        ' entries. Changing gintM_BOX changes this argument too.
+        gMedType(4) = New clsMedType(genuMTView.PhoHAPI, gstrSfMed(4), gintM_BOX, New String() {".pho"})
+        ' Both phonetic views register the same ".pho" extension, so the extension alone does
+        ' not tell them apart.
+        gMedType(5) = New clsMedType(genuMTView.PhoIPA, gstrSfMed(5), 32, New String() {".pho"})
+        gShow = New clsShow()
+        If clsMonoProblem.IsMac() Then
+            gMP3 = New clsMP3(PathAndFile(gInstallInfo.AppPathLocal(), mstrLAME_FILE_MAC))
+        Else
+            gMP3 = New clsMP3(PathAndFile(gInstallInfo.AppPathLocal(), mstrLAME_FILE_WIN))
+        End If
+        gMusic = New clsMusic()
+        gOptionsOpt = New clsOptionsOpt()
+        gPicColls = New clsPicColls()
+        gPrinter = New clsPrinter()
+        gPuzzleChars = New clsPuzzleChars()
+        gSpellWrong = New clsSpellWrong()
+        gStatus = New clsStatus()
+        gTrainDef = New clsTrainDef()
+        gTutor = New clsTutor()
+        gTutSystems = New clsSystems(clsSystems.menuType.Tut)
+        gWinOpt = New clsWinOpt()
+        gInstallInfo.LoadOrCreatePrgID(gAccess)
+        gInstallInfo.LoadInstFonts(True)
+        ' gColors must be loaded before LoadPrefSettings, because gOptionsOpt.Load and
+        ' gDirStyles.Load receive it.
+        gColors.Load(gInstallInfo, True)
+        gLicence.LoadLangTable(genuVersion.V5)
+        gPicColls.Load(gInstallInfo)
+        ' Runs last, since it loads into objects that are all constructed above.
+        LoadPrefSettings()
     End Sub
 
     Friend Sub ResolveConst()

@@ -1,0 +1,37 @@
+Imports Xunit
+Imports Vokabeltrainer
+
+' The program keeps its state in global objects (modMain), so the tests run one after the other.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' The program's own set-up for the tests: modMain.InitializeGlobals and the main window, as Main
+''' builds them (the window is not shown, so no login dialog opens), and a user logged in the way
+''' frmNewUser logs in a new one.
+''' </summary>
+Public NotInheritable Class ProgramFixture
+
+    Private Shared mblnStarted As Boolean
+
+    Public Shared Sub Start()
+        If mblnStarted Then Return
+        modMain.InitializeGlobals()
+        Dim frm As New frmFrame()
+        mblnStarted = True
+    End Sub
+
+    ''' <summary>
+    ''' Creates (or reloads) the user with this shortcut and makes it the current user.
+    ''' </summary>
+    Friend Shared Function LoginNewUser(ByVal vstrShortcut As String) As clsUser
+        Start()
+        Dim user As New clsUser(gInstallInfo, vstrShortcut, "Test " & vstrShortcut, "", gInstallInfo.mUIDefaultISOLang, clsShow.menuLevel.L3, "")
+        gLicence.LoadLangTable(genuVersion.V5)
+        gUser = user
+        gUser.Login(gNotify)
+        LoadUserResultsAndSettings(gUser)
+        SaveUser(gUser)
+        Return gUser
+    End Function
+
+End Class
