@@ -1381,8 +1381,9 @@ Friend Module modCommonControl
   Friend Function UserIsClosing(ByVal frm As Form,
                                 ByVal e As System.Windows.Forms.FormClosingEventArgs) As Boolean
     ' Only UserClosing counts. Closing by code, by the owner form or at Windows shutdown returns
-    ' False.
-    UserIsClosing = e.CloseReason = CloseReason.UserClosing
+    ' False. Mono ends a modal form hidden by code (FormHide) with UserClosing too: a hidden
+    ' form is not closed by the user.
+    UserIsClosing = e.CloseReason = CloseReason.UserClosing And frm.Visible
   End Function
   '
   '----------------------------------------------------------------------------------------------
