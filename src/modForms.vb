@@ -694,6 +694,12 @@ Friend Module modForms
                 Else
                     frm.Hide()
                 End If
+                ' Mono gives back the forms that ShowDialog disabled only in FormClosed, which
+                ' a modal form ended by Hide without a DialogResult never raises.
+                Dim frmModal As Form = TryCast(IIf(veintForm = genuForm.Filter_Modal, frmFilterForm, frm), Form)
+                If frmModal IsNot Nothing AndAlso frmModal.Modal AndAlso frmModal.DialogResult = DialogResult.None Then
+                    frmModal.DialogResult = DialogResult.Cancel
+                End If
 
 #End Region
             Case genuFormType.UserControl
