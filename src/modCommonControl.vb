@@ -1381,8 +1381,8 @@ Friend Module modCommonControl
   Friend Function UserIsClosing(ByVal frm As Form,
                                 ByVal e As System.Windows.Forms.FormClosingEventArgs) As Boolean
     ' Only UserClosing counts. Closing by code, by the owner form or at Windows shutdown returns
-    ' False.
-    UserIsClosing = e.CloseReason = CloseReason.UserClosing
+    ' False. Mono reports UserClosing also when a hidden modal form ends its ShowDialog.
+    UserIsClosing = e.CloseReason = CloseReason.UserClosing And frm.Visible
   End Function
   '
   '----------------------------------------------------------------------------------------------
