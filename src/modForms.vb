@@ -516,6 +516,12 @@ Friend Module modForms
                 End Select
                 ' The modal filter is shown through frmFilterForm, and frm is ignored for
                 ' Filter_Modal. FormHide and FormsClose use the same form for it.
+                ' Mono gives the forms that ShowDialog disabled back only on FormClosed, which a
+                ' dialog ended by FormHide never raises; they are enabled again below.
+                Dim frmsEnabled As New List(Of Form)
+                For Each frmOpen As Form In Application.OpenForms
+                    If frmOpen.Enabled Then frmsEnabled.Add(frmOpen)
+                Next
                 If veintForm = genuForm.Filter_Modal Then
                     mcctFormStack(mintNFormStack) = frmFilterForm
                     frmFilterForm.ShowDialog()
@@ -528,6 +534,9 @@ Friend Module modForms
                 ' The dialog has closed. Its slot is cleared so the stack keeps no reference
                 ' to it, and the depth is popped.
                 mcctFormStack(mintNFormStack) = Nothing
+                For Each frmOpen As Form In frmsEnabled
+                    frmOpen.Enabled = True
+                Next
 
                 mintNFormStack -= 1
                 Try
