@@ -115,8 +115,8 @@ Friend Class clsPrintAudioList
     Dim dpiY As Single = e.Graphics.DpiY / pix_inch ' Pixel per inch
     Dim xDoc As Single = e.PageBounds.Width ' in inch/100!
     Dim yDoc As Single = e.PageBounds.Height
-    Dim xPrintableArea As Single = e.PageSettings.PrintableArea.Width
-    Dim yPrintableArea As Single = e.PageSettings.PrintableArea.Height
+    Dim xPrintableArea As Single = vPrinter.PrintableArea(e.PageSettings).Width
+    Dim yPrintableArea As Single = vPrinter.PrintableArea(e.PageSettings).Height
     If e.PageSettings.Landscape Then
       SwapSng(xPrintableArea, yPrintableArea)
     End If

@@ -121,8 +121,8 @@ Friend Class clsPrintCrossField
         fhdc_pi = e.Graphics.DpiX / 100
         fhdc_pj = e.Graphics.DpiY / 100
 
-        flng_wcin = e.PageSettings.PrintableArea.Width
-        flng_hcin = e.PageSettings.PrintableArea.Height
+        flng_wcin = vPrinter.PrintableArea(e.PageSettings).Width
+        flng_hcin = vPrinter.PrintableArea(e.PageSettings).Height
         ' Swapped so width and height follow a landscape page.
         If e.PageSettings.Landscape Then SwapSng(flng_wcin, flng_hcin)
 

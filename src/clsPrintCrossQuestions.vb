@@ -161,8 +161,8 @@ Friend Class clsPrintCrossQuestions
             sngDPI_X = e.Graphics.DpiX / 100
             sngDPI_Y = e.Graphics.DpiY / 100
 
-            sngWidthPaper_cm = e.PageSettings.PrintableArea.Width
-            sngHeightPaper_cm = e.PageSettings.PrintableArea.Height
+            sngWidthPaper_cm = vPrinter.PrintableArea(e.PageSettings).Width
+            sngHeightPaper_cm = vPrinter.PrintableArea(e.PageSettings).Height
 			
 			'If printing landscape then swap coords
             If e.PageSettings.Landscape Then

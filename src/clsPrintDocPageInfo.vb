@@ -47,7 +47,7 @@ Public Class clsPrintDocPageInfo
     mintPageWidth_px = CInt(rect.Width * msngDpiFacX)
     mintPageHeight_px = CInt(rect.Height * msngDpiFacY)
     
-    rectSng = e.PageSettings.PrintableArea
+    rectSng = gPrinter.PrintableArea(e.PageSettings)
     mintPrintableWidth_px = CInt(rectSng.Width * msngDpiFacX)
     mintPrintableHeight_px = CInt(rectSng.Height * msngDpiFacY)
     mintHardMarginL_px = CInt(rectSng.Left * msngDpiFacX)

@@ -296,8 +296,8 @@ Friend Class clsPrintList
                 sngDpiFacX = e.Graphics.DpiX / 100
                 sngDpiFacY = e.Graphics.DpiY / 100
 
-                sngPrintableWidth = e.PageSettings.PrintableArea.Width
-                sngPrintableHeight = e.PageSettings.PrintableArea.Height
+                sngPrintableWidth = vPrinter.PrintableArea(e.PageSettings).Width
+                sngPrintableHeight = vPrinter.PrintableArea(e.PageSettings).Height
                 ' Keeps the printable width and height in the same orientation as the page bounds.
                 If e.PageSettings.Landscape Then
                     SwapSng(sngPrintableWidth, sngPrintableHeight)

@@ -250,6 +250,31 @@ Friend Class clsPrinter
     ''' Left offset in device pixels. Preview, or a left margin of 0 or less, centres the printable
     ''' area. For example, bounds 850, printable 800 and factor 6 give 50*6/2 = 150.
     ''' </summary>
+    ''' <summary>
+    ''' The printable area of the page settings, in hundredths of an inch for portrait. Mono leaves
+    ''' PageSettings.PrintableArea empty; then the paper less the non-printable margins set here.
+    ''' </summary>
+    Friend Function PrintableArea(ByVal vPageSettings As System.Drawing.Printing.PageSettings) As RectangleF
+        If Not vPageSettings.PrintableArea.IsEmpty Then Return vPageSettings.PrintableArea
+        Return New RectangleF(CinOfCm(msngMarginL_cm), CinOfCm(msngMarginT_cm),
+                              vPageSettings.PaperSize.Width - CinOfCm(msngMarginL_cm + msngMarginR_cm),
+                              vPageSettings.PaperSize.Height - CinOfCm(msngMarginT_cm + msngMarginB_cm))
+    End Function
+
+    ''' <summary>
+    ''' Windows starts a printed page at the corner of the printable area, Mono at the corner of the
+    ''' paper; there the origin is moved to the corner of the area PrintableArea gives.
+    ''' </summary>
+    Friend Sub OriginAtPrintableArea(ByVal e As System.Drawing.Printing.PrintPageEventArgs)
+        If Not e.PageSettings.PrintableArea.IsEmpty Then Exit Sub
+        Dim rctArea As RectangleF = PrintableArea(e.PageSettings)
+        If e.PageSettings.Landscape Then
+            e.Graphics.TranslateTransform(rctArea.Top, rctArea.Left)
+        Else
+            e.Graphics.TranslateTransform(rctArea.Left, rctArea.Top)
+        End If
+    End Sub
+
     Friend Function XSub_px(ByVal vblnForPreview As Boolean, ByVal vblnLandscape As Boolean, ByVal vintPageBoundsWidth As Integer, ByVal vsngPrintableWidth As Single, ByVal vsngDpiFacX As Single) As Integer
         '-----------------------------------------------------------------------
         '

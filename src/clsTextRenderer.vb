@@ -185,38 +185,61 @@ Friend Class clsTextRenderer
 
     Friend Sub DrawText(ByVal g As System.Drawing.Graphics, ByVal vintX As Integer, ByVal vintY As Integer,
             ByVal vcolText As Color)
-        If mblnUseDpiFact Then
-            ' The SingleLine flag keeps TextRenderer from wrapping inside the padded rectangle.
-            TextRenderer.DrawText(g, mstrSPACE & mstrText & mstrSPACE, mfntLarge, Rectangle(vintX, vintY),
-                    vcolText, tffSingleLine)
-        Else
-            TextRenderer.DrawText(g, mstrSPACE & mstrText & mstrSPACE, mfntNormal, Rectangle(vintX, vintY),
-                    vcolText, tffSingleLine)
-        End If
+        DrawPadded(g, vintX, vintY, vcolText)
     End Sub
 
     Friend Sub DrawText(ByVal g As System.Drawing.Graphics, ByVal vstrText As String, ByVal vintX As Integer,
             ByVal vintY As Integer, ByVal vcolText As Color)
         Me.Text = vstrText
-        If mblnUseDpiFact Then
-            TextRenderer.DrawText(g, mstrSPACE & mstrText & mstrSPACE, mfntLarge, Rectangle(vintX, vintY),
-                    vcolText, tffSingleLine)
-        Else
-            TextRenderer.DrawText(g, mstrSPACE & mstrText & mstrSPACE, mfntNormal, Rectangle(vintX, vintY),
-                    vcolText, tffSingleLine)
-        End If
+        DrawPadded(g, vintX, vintY, vcolText)
     End Sub
 
     Friend Sub DrawText(ByVal g As System.Drawing.Graphics, ByVal vstrText As String, ByVal vfntText As Font,
             ByVal vintX As Integer, ByVal vintY As Integer, ByVal vcolText As Color)
         Me.Font = vfntText
         Me.Text = vstrText
-        If mblnUseDpiFact Then
+        DrawPadded(g, vintX, vintY, vcolText)
+    End Sub
+
+    ''' <summary>
+    ''' Windows draws TextRenderer text in device pixels whatever the page unit, and a page printed
+    ''' with a DPI factor is laid out in device pixels of that factor per page unit. Mono draws the
+    ''' text in page units and places printed text right only in points, so there it is drawn in
+    ''' points, at the size it takes on Windows (the enlarged font measured at 96 dpi) and unclipped,
+    ''' as the glyphs may run a little wider. The SingleLine flag keeps TextRenderer from wrapping
+    ''' inside the padded rectangle.
+    ''' </summary>
+    Private Sub DrawPadded(ByVal g As System.Drawing.Graphics, ByVal vintX As Integer, ByVal vintY As Integer,
+            ByVal vcolText As Color)
+        If Not mblnUseDpiFact Then
+            TextRenderer.DrawText(g, mstrSPACE & mstrText & mstrSPACE, mfntNormal, Rectangle(vintX, vintY),
+                    vcolText, tffSingleLine)
+        ElseIf Not clsMonoProblem.IsRunningInMono() Then
             TextRenderer.DrawText(g, mstrSPACE & mstrText & mstrSPACE, mfntLarge, Rectangle(vintX, vintY),
                     vcolText, tffSingleLine)
         Else
-            TextRenderer.DrawText(g, mstrSPACE & mstrText & mstrSPACE, mfntNormal, Rectangle(vintX, vintY),
-                    vcolText, tffSingleLine)
+            ' Page units an inch: 100 on a printer page in Display units, 96 on a preview image.
+            Dim sngUnitsPerInch As Single = 96 * mfntLarge.GetHeight(g) / mfntLarge.GetHeight(96)
+            Dim sngPtX As Single = 72 / (sngUnitsPerInch * msngDpiFacX)
+            Dim sngPtY As Single = 72 / (sngUnitsPerInch * msngDpiFacY)
+            Dim rctPx As Rectangle = Rectangle(vintX, vintY)
+            Dim gstState As Drawing2D.GraphicsState = g.Save()
+            Dim eintUnit As GraphicsUnit = g.PageUnit
+            Dim mtxWorld As Drawing2D.Matrix = g.Transform
+            g.ResetTransform()
+            g.PageUnit = GraphicsUnit.Point
+            g.TranslateTransform(mtxWorld.OffsetX * 72 / sngUnitsPerInch, mtxWorld.OffsetY * 72 / sngUnitsPerInch)
+            Dim sngSizePt As Single = mfntLarge.SizeInPoints * 96 * sngPtY / 72
+            ' Mono prints glyphs at 96/72 of their size on a printer page (whose resolution is not the
+            ' page units an inch).
+            If sngUnitsPerInch <> g.DpiY Then sngSizePt = sngSizePt * 72 / 96
+            Using fntPt As Font = NewSecureFont(mfntLarge.Name, sngSizePt, mfntLarge.Style, GraphicsUnit.Point)
+                TextRenderer.DrawText(g, mstrSPACE & mstrText & mstrSPACE, fntPt,
+                        New Rectangle(CInt(rctPx.X * sngPtX), CInt(rctPx.Y * sngPtY), CInt(rctPx.Width * sngPtX), CInt(rctPx.Height * sngPtY)),
+                        vcolText, tffSingleLine Or TextFormatFlags.NoClipping)
+            End Using
+            g.PageUnit = eintUnit
+            g.Restore(gstState)
         End If
     End Sub
 End Class

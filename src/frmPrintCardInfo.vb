@@ -435,6 +435,7 @@ Friend Class frmPrintCardInfo
         ' A negative result from PrintPage stops the job. Otherwise the next page is printed while
         ' it stays within the range. Example: pages 2 to 4 print 2, 3 and 4, and HasMorePages
         ' turns False once mintIPage reaches 5.
+        gPrinter.OriginAtPrintableArea(e)
         If mPrintCard.PrintPage(sender, e, frmPrintCard.mOpt, mVF, mSelection, gPrinter, mintIPage, mblnFront, False, gColors, gUser, mAct, mProgress) < 0 Then
             e.HasMorePages = False
             e.Cancel = True

@@ -266,6 +266,7 @@ Friend Class frmPrintCrossInfo
 	End Sub
 
 	Private Sub pdocField_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles pdocField.PrintPage
+		gPrinter.OriginAtPrintableArea(e)
 		Call mField.PrintPage(sender, e, frmPrintCross.mOpt, mUnitOpt, mVF, frmCrossword.mField, frmCrossword.mCAbfs, mAbfs, gPrinter, False, mProgress)
 		If e.Cancel Then
 			Call EndPrintField()
@@ -296,6 +297,7 @@ Friend Class frmPrintCrossInfo
 	End Sub
 
 	Private Sub pdocQuestions_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles pdocQuestions.PrintPage
+		gPrinter.OriginAtPrintableArea(e)
 		Call mQuestions.PrintPage(sender, e, frmPrintCross.mOpt, mUnitOpt, gOptionsOpt, mVF, frmCrossword.mField, frmCrossword.mCAbfs, mAbfs, gPrinter, False, lblPagesVocsPrinted, mProgress, gColors)
 		If e.Cancel Then
 			Call EndPrintQuestions()

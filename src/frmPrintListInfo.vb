@@ -306,6 +306,7 @@ Friend Class frmPrintListInfo
         Dim blnCancelPrint As Boolean
         Dim lngNVocs As Integer
         Dim intNPage As Integer
+        gPrinter.OriginAtPrintableArea(e)
         lngNVocs = mSelection.Count
         ' Taken from the text fields on every page, so it reflects the clamped range. Example:
         ' from 3 to 5 gives 3.

@@ -130,6 +130,7 @@ Friend Class frmPrinter
 
     Private Sub pdoc_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles pdoc.PrintPage
         Try
+            gPrinter.OriginAtPrintableArea(e)
             Dim sngScaleX As Single
             ' PrintableArea is in hundredths of an inch, so DpiX / 100 gives device pixels per
             ' unit. At 600 dpi the scale is 6, and a printable width of 800 becomes 4800 pixels.
@@ -139,9 +140,9 @@ Friend Class frmPrinter
             sngScaleY = e.Graphics.DpiY / 100
 
             Dim sngPaperWidth As Single
-            sngPaperWidth = e.PageSettings.PrintableArea.Width
+            sngPaperWidth = gPrinter.PrintableArea(e.PageSettings).Width
             Dim sngPaperHeight As Single
-            sngPaperHeight = e.PageSettings.PrintableArea.Height
+            sngPaperHeight = gPrinter.PrintableArea(e.PageSettings).Height
             If e.PageSettings.Landscape Then
                 SwapSng(sngPaperWidth, sngPaperHeight)
             End If
