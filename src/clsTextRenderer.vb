@@ -204,10 +204,9 @@ Friend Class clsTextRenderer
     ''' <summary>
     ''' Windows draws TextRenderer text in device pixels whatever the page unit, and a page printed
     ''' with a DPI factor is laid out in device pixels of that factor per page unit. Mono draws the
-    ''' text in page units and places printed text right only in points, so there it is drawn in
-    ''' points, at the size it takes on Windows (the enlarged font measured at 96 dpi) and unclipped,
-    ''' as the glyphs may run a little wider. The SingleLine flag keeps TextRenderer from wrapping
-    ''' inside the padded rectangle.
+    ''' text in page units, so there it is scaled back by the factor, at the size Windows gives (the
+    ''' enlarged font measured at 96 dpi) and unclipped, as the glyphs may run a little wider. The
+    ''' SingleLine flag keeps TextRenderer from wrapping inside the padded rectangle.
     ''' </summary>
     Private Sub DrawPadded(ByVal g As System.Drawing.Graphics, ByVal vintX As Integer, ByVal vintY As Integer,
             ByVal vcolText As Color)
@@ -218,27 +217,27 @@ Friend Class clsTextRenderer
             TextRenderer.DrawText(g, mstrSPACE & mstrText & mstrSPACE, mfntLarge, Rectangle(vintX, vintY),
                     vcolText, tffSingleLine)
         Else
-            ' Page units an inch: 100 on a printer page in Display units, 96 on a preview image.
-            Dim sngUnitsPerInch As Single = 96 * mfntLarge.GetHeight(g) / mfntLarge.GetHeight(96)
-            Dim sngPtX As Single = 72 / (sngUnitsPerInch * msngDpiFacX)
-            Dim sngPtY As Single = 72 / (sngUnitsPerInch * msngDpiFacY)
             Dim rctPx As Rectangle = Rectangle(vintX, vintY)
+            Dim sngX As Single = 1 / msngDpiFacX
+            Dim sngY As Single = 1 / msngDpiFacY
+            ' Page units an inch: the pixels of a preview image, 100 on a printer page in Display
+            ' units. Mono places printed text right only in points, and prints its glyphs at 96/72
+            ' of their size.
+            Dim sngUnitsPerInch As Single = 96 * mfntLarge.GetHeight(g) / mfntLarge.GetHeight(96)
             Dim gstState As Drawing2D.GraphicsState = g.Save()
-            Dim eintUnit As GraphicsUnit = g.PageUnit
-            Dim mtxWorld As Drawing2D.Matrix = g.Transform
-            g.ResetTransform()
-            g.PageUnit = GraphicsUnit.Point
-            g.TranslateTransform(mtxWorld.OffsetX * 72 / sngUnitsPerInch, mtxWorld.OffsetY * 72 / sngUnitsPerInch)
-            Dim sngSizePt As Single = mfntLarge.SizeInPoints * 96 * sngPtY / 72
-            ' Mono prints glyphs at 96/72 of their size on a printer page (whose resolution is not the
-            ' page units an inch).
-            If sngUnitsPerInch <> g.DpiY Then sngSizePt = sngSizePt * 72 / 96
-            Using fntPt As Font = NewSecureFont(mfntLarge.Name, sngSizePt, mfntLarge.Style, GraphicsUnit.Point)
-                TextRenderer.DrawText(g, mstrSPACE & mstrText & mstrSPACE, fntPt,
-                        New Rectangle(CInt(rctPx.X * sngPtX), CInt(rctPx.Y * sngPtY), CInt(rctPx.Width * sngPtX), CInt(rctPx.Height * sngPtY)),
+            If Math.Abs(sngUnitsPerInch - g.DpiY) > 1 Then
+                sngX = sngX * 72 / sngUnitsPerInch
+                sngY = sngY * 72 / sngUnitsPerInch
+                Dim mtxWorld As Drawing2D.Matrix = g.Transform
+                g.ResetTransform()
+                g.PageUnit = GraphicsUnit.Point
+                g.TranslateTransform(mtxWorld.OffsetX * 72 / sngUnitsPerInch, mtxWorld.OffsetY * 72 / sngUnitsPerInch)
+            End If
+            Using fntPage As Font = NewSecureFont(mfntLarge.Name, mfntLarge.SizeInPoints * sngY, mfntLarge.Style, GraphicsUnit.Point)
+                TextRenderer.DrawText(g, mstrSPACE & mstrText & mstrSPACE, fntPage,
+                        New Rectangle(CInt(rctPx.X * sngX), CInt(rctPx.Y * sngY), CInt(rctPx.Width * sngX), CInt(rctPx.Height * sngY)),
                         vcolText, tffSingleLine Or TextFormatFlags.NoClipping)
             End Using
-            g.PageUnit = eintUnit
             g.Restore(gstState)
         End If
     End Sub
