@@ -890,7 +890,12 @@ Friend Class clsURL
 #End Region
 
     Friend Shared Sub Show(ByVal vstrURL As String)
-        System.Diagnostics.Process.Start(vstrURL)
+        ' Mono's shell execute hands a URL to no opener outside Windows: xdg-open gets it directly.
+        If clsMonoProblem.IsRunningInMono AndAlso Environment.OSVersion.Platform = PlatformID.Unix Then
+            System.Diagnostics.Process.Start("xdg-open", """" & vstrURL & """")
+        Else
+            System.Diagnostics.Process.Start(vstrURL)
+        End If
     End Sub
 
 End Class

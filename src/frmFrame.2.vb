@@ -536,6 +536,12 @@ Partial Friend Class frmFrame
         mmuOnlineInternet.Visible = gShow.Internet
         mmuOnlineForum.Visible = gShow.HelpForum
         mmuOnlineOrderFull.Visible = gShow.Order And gAccess.OrderMore And Not gAccess.UserLevelsRestricted
+        ' One item for each link of the URL configuration that has a menu slot (captions: UIChanged).
+        blnI = mURLConfig IsNot Nothing AndAlso mURLConfig.mintNOnlineLink > 0
+        mmuSepURLConfig.Visible = blnI
+        For intA = 1 To intMMmuURLConfig
+            mmuURLConfig(intA).Visible = blnI AndAlso intA <= mURLConfig.mintNOnlineLink AndAlso mURLConfig.mOnlineLink(intA).EnableMenu
+        Next
 
         'Hilfe:
         mmuHelpContext.Visible = gShow.HelpContext

@@ -232,6 +232,13 @@ Partial Friend Class frmFrame
         mblnInitializeDone = EarlyInitializeDone()
         If gfrmFrame Is Nothing Then gfrmFrame = Me
 
+        ' The shop links: the setup's URL configuration file, else the edition's standard one.
+        Dim filURLConfig As clsFile = gInstallInfo.File(clsFile.menuType.URLConfig)
+        If filURLConfig.Found OrElse gAccess.CreateStandardURLConfig Then
+            mURLConfig = New clsURLConfig
+            If filURLConfig.Found Then mURLConfig.LoadPublic(genuVersion.V5, filURLConfig.PathFile) Else mURLConfig.SetPrefs()
+        End If
+
         UIChanged(clsUserInterface.menuResolveMode.FirstTime)
         ColorsChanged(clsColors.menuResolveMode.FirstTime)
         LevelChanged()

@@ -16,6 +16,7 @@ Friend Module Site
     Dim strHost As String = req.Host.Split(":"c)(0).ToLowerInvariant
     Dim strRoot As String = IO.Path.Combine(gstrSiteRoot, strHost)
     Dim strFile As String = IO.Path.GetFullPath(IO.Path.Combine(strRoot, req.Path.TrimStart("/"c)))
+    If req.Path.EndsWith("/") Then strFile = IO.Path.Combine(strFile, "index.htm")
     If Not strFile.StartsWith(strRoot & IO.Path.DirectorySeparatorChar) OrElse Not IO.File.Exists(strFile) Then
       Return HttpResponse.Text(404, "not found: " & req.Path)
     End If
