@@ -124,17 +124,17 @@ Friend Class clsMonoProblem
 
 
     ''' <summary>
-    ''' Always False, so callers never take their anchor workaround branch.
+    ''' Mono does not move hidden anchored controls when their form is resized.
     ''' </summary>
     Friend Shared Function AnchorInvisibleProblem() As Boolean
-        Return False
-        'should be problem solved in svn rev. 2012
+        Return IsRunningInMono()
     End Function
 
     ''' <summary>
-    ''' Always returns the normal location. The alternative is ignored.
+    ''' The alternative location where hidden anchored controls stay behind (AnchorInvisibleProblem).
     ''' </summary>
     Friend Shared Function CorrectLocation(ByVal vintNormalLocation As Integer, ByVal vintAlternativeLocation As Integer) As Integer
+        If AnchorInvisibleProblem() Then Return vintAlternativeLocation
         Return vintNormalLocation
     End Function
 

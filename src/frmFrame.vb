@@ -227,7 +227,7 @@ Partial Friend Class frmFrame
 
         mimgMenuL = gInstallInfo.LoadImage(clsFile.menuType.MenuL, "", "")
         mimgMenuM = gInstallInfo.LoadImage(clsFile.menuType.MenuM, "", "")
-        Me.Size = New Size(Pix(mintSTART_WIDTH_px), Pix(mintSTART_HEIGHT_px))
+        SetFrmBounds(Me, mintSTART_WIDTH_px, mintSTART_HEIGHT_px, picTrain, picTutPic)
 
         mblnInitializeDone = EarlyInitializeDone()
         If gfrmFrame Is Nothing Then gfrmFrame = Me
