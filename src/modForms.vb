@@ -516,12 +516,6 @@ Friend Module modForms
                 End Select
                 ' The modal filter is shown through frmFilterForm, and frm is ignored for
                 ' Filter_Modal. FormHide and FormsClose use the same form for it.
-                ' Mono enables the forms that ShowDialog disabled again only when the dialog
-                ' closes, not when it is hidden, as FormHide ends these dialogs.
-                Dim frmsEnabled As New List(Of System.Windows.Forms.Form)
-                For Each frmOpen As System.Windows.Forms.Form In System.Windows.Forms.Application.OpenForms
-                    If frmOpen.Enabled Then frmsEnabled.Add(frmOpen)
-                Next
                 If veintForm = genuForm.Filter_Modal Then
                     mcctFormStack(mintNFormStack) = frmFilterForm
                     frmFilterForm.ShowDialog()
@@ -531,9 +525,6 @@ Friend Module modForms
                     ' it run their own FormShow and push above this slot.
                     DirectCast(frm, System.Windows.Forms.Form).ShowDialog()
                 End If
-                For Each frmOpen As System.Windows.Forms.Form In frmsEnabled
-                    frmOpen.Enabled = True
-                Next
                 ' The dialog has closed. Its slot is cleared so the stack keeps no reference
                 ' to it, and the depth is popped.
                 mcctFormStack(mintNFormStack) = Nothing
