@@ -93,15 +93,15 @@ Partial Class uctTraining
     Private mblnGameRunning As Boolean
     Private Const mshoNO_INPUT_CODE As Short = 101
     Private mstrKEY_CHOICE As String
-    Friend mRTF As clsRTF
+    Friend mRTF As New clsRTF
     Private mUnitStat As clsUnitStat
-    Private mStopWatchQ As clsStopWatch
-    Private mStopWatchQA As clsStopWatch
-    Friend mGraphStateLearn As clsGraphState
-    Private mControlBlock As clsControlBlock
-    Private mHalfQU As clsHalf
-    Private mHalfAN As clsHalf
-    Private mHalfTR As clsHalf
+    Private mStopWatchQ As New clsStopWatch
+    Private mStopWatchQA As New clsStopWatch
+    Friend mGraphStateLearn As New clsGraphState
+    Private mControlBlock As New clsControlBlock
+    Private mHalfQU As New clsHalf(genuCT.QU)
+    Private mHalfAN As New clsHalf(genuCT.AN)
+    Private mHalfTR As New clsHalf(genuCT.TR)
     Private mVP(4) As clsVP
     Private mAbfForm As clsAbfForm
     Private mGraphData As clsGraphData
@@ -109,13 +109,13 @@ Partial Class uctTraining
     Private mActiveFillIn As clsFillIn
     Private mLastActiveFillIn As clsFillIn
     Private mSpecialChar As clsSpecialChar
-    Private mExam As clsExam
+    Private mExam As New clsExam
     Private mAbfCur As clsAbf
-    Friend mToAsk As clsToAsk
+    Friend mToAsk As New clsToAsk
     Friend mSysGroup As clsSysGroup
-    Private mPicDrag As clsTrainingPicDrag
+    Private mPicDrag As New clsTrainingPicDrag
     Private mFader As clsTrainingFader
-    Private mSpelling As clsSpelling
+    Private mSpelling As New clsSpelling
     Friend mHAPINet As clsHAPINet
     Friend mHAPIResult As clsHAPIResult
     Friend mWavFileUser As clsWavFile
@@ -154,8 +154,8 @@ Partial Class uctTraining
     Private mblnTrainingRunning As Boolean
     Private mdtmLastBreakDate As Date
     Private mVPLayoutArgs(4) As clsVPLayoutArgs
-    Private mVPLayoutScale As clsVPLayoutScale
-    Private mCurVPLayoutScale As clsVPLayoutScale
+    Private mVPLayoutScale As New clsVPLayoutScale
+    Private mCurVPLayoutScale As New clsVPLayoutScale
     Private mblnShowSpChEngaged As Boolean
     Private mintRtfTransW_Px As Integer
     Private mintRtfTransL_Px As Integer
