@@ -224,14 +224,14 @@ Friend Class clsBitmap
 
         'return number of extra bytes added at end of each image row
         'calculated in order to reach a group of 4 bytes
-        intRowSize_by = vshoBitsPerPixel \ 8 * vintImageWidth_px
+        intRowSize_by = (vshoBitsPerPixel \ 8) * vintImageWidth_px
         Return (4 - intRowSize_by Mod 4) Mod 4
     End Function
     ''' <summary>
     ''' Example: 5 x 3 at 24 bit gives 3 * 15 + 3 * 1 = 48 bytes.
     ''' </summary>
     Private Shared Function ImageDataSize(ByVal vshoBitsPerPixel As Short, ByVal vintImageWidth_px As Integer, ByVal vintImageHeight_px As Integer) As Integer
-        Return vshoBitsPerPixel \ 8 * (vintImageWidth_px * vintImageHeight_px) + vintImageHeight_px * ExtraBytesAtEndOfRow(vshoBitsPerPixel, vintImageWidth_px)
+        Return (vshoBitsPerPixel \ 8) * (vintImageWidth_px * vintImageHeight_px) + vintImageHeight_px * ExtraBytesAtEndOfRow(vshoBitsPerPixel, vintImageWidth_px)
     End Function
     ''' <summary>
     ''' Never throws: returns -1 on any error and 0 on success. An existing file at the path is
