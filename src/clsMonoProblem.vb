@@ -68,6 +68,17 @@ Friend Class clsMonoProblem
     Friend Shared Sub RTF_SelectionCharOffset_set(ByVal vrtf As RichTextBox, ByVal vintValue As Integer)
         vrtf.SelectionCharOffset = vintValue
     End Sub
+    ''' <summary>
+    ''' Mono's getter throws where no text tag lies at the caret (an empty box); that reads as
+    ''' Nothing, the value the framework gives for a selection without one font.
+    ''' </summary>
+    Friend Shared Function RTF_SelectionFont_get(ByVal vrtf As RichTextBox) As Font
+        Try
+            Return vrtf.SelectionFont
+        Catch ex As NullReferenceException
+            Return Nothing
+        End Try
+    End Function
     Friend Shared Sub RTF_SelectionColor_set(ByVal vrtf As RichTextBox, ByVal vcolValue As Color)
         vrtf.SelectionColor = vcolValue
     End Sub

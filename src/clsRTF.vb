@@ -1112,7 +1112,7 @@ Friend Class clsRTF
   Friend Shared Sub ChangeFont(ByVal rtf As System.Windows.Forms.RichTextBox, ByVal vfntNew As Font)
     If rtf Is Nothing Then Exit Sub '(Vergl.: RTF_SelectionFont_set)
     ' Schrift geändert?
-    If FontsDiffer(rtf.SelectionFont, vfntNew, False) Then
+    If FontsDiffer(clsMonoProblem.RTF_SelectionFont_get(rtf), vfntNew, False) Then
       rtf.SelectionFont = vfntNew
     End If
   End Sub

@@ -112,7 +112,7 @@ Partial Class uctTraining
     Private mExam As New clsExam
     Private mAbfCur As clsAbf
     Friend mToAsk As New clsToAsk
-    Friend mSysGroup As clsSysGroup
+    Friend mSysGroup As New clsSysGroup
     Private mPicDrag As New clsTrainingPicDrag
     Private mFader As clsTrainingFader
     Private mSpelling As New clsSpelling
