@@ -232,13 +232,7 @@ Partial Friend Class frmFrame
         mblnInitializeDone = EarlyInitializeDone()
         If gfrmFrame Is Nothing Then gfrmFrame = Me
 
-        ' The shop links: the setup's URL configuration file, else the edition's standard one.
-        Dim filURLConfig As clsFile = gInstallInfo.File(clsFile.menuType.URLConfig)
-        If filURLConfig.Found OrElse gAccess.CreateStandardURLConfig Then
-            mURLConfig = New clsURLConfig
-            If filURLConfig.Found Then mURLConfig.LoadPublic(genuVersion.V5, filURLConfig.PathFile) Else mURLConfig.SetPrefs()
-        End If
-
+        LoadURLConfig()
         UIChanged(clsUserInterface.menuResolveMode.FirstTime)
         ColorsChanged(clsColors.menuResolveMode.FirstTime)
         LevelChanged()
@@ -254,6 +248,18 @@ Partial Friend Class frmFrame
     ''' Completes a menu control array from its designer item vmmu1 (name ending in "_1"): items 2 to
     ''' vintCount are created after it, named with their index, and clicked through vehdClick.
     ''' </summary>
+    ''' <summary>
+    ''' The shop links: the setup's URL configuration file (Data/Cfg), else the edition's standard one.
+    ''' </summary>
+    Friend Sub LoadURLConfig()
+        Dim filURLConfig As clsFile = gInstallInfo.File(clsFile.menuType.URLConfig)
+        mURLConfig = Nothing
+        If filURLConfig.Found OrElse gAccess.CreateStandardURLConfig Then
+            mURLConfig = New clsURLConfig
+            If filURLConfig.Found Then mURLConfig.LoadPublic(genuVersion.V5, filURLConfig.PathFile) Else mURLConfig.SetPrefs()
+        End If
+    End Sub
+
     Private Shared Function MenuItemArray(ByVal vmmu1 As ToolStripMenuItem, ByVal vintCount As Integer, _
                                           ByVal vehdClick As EventHandler) As ToolStripMenuItem()
         Dim mmuArray(vintCount) As ToolStripMenuItem

@@ -239,8 +239,8 @@ Friend Class frmUpdateCheck
             gNotify.UpdateLoad_mUpdateInfo = .SuggestedUpdate
 
             'Set variable indicating whether mnuMainOnlineLoadUpdate should be called and user prompt to further procedure accordingly:
-            With gNotify.UpdateLoad_mUpdateInfo 'UpdateInfo.SuggestedUpdate
-                If .IsEmpty = True Then
+            ' No suitable update leaves SuggestedUpdate Nothing.
+                If gNotify.UpdateLoad_mUpdateInfo Is Nothing OrElse gNotify.UpdateLoad_mUpdateInfo.IsEmpty Then
                     'User wants to load updates and UpdateInfo doesn't suggest any update: There is no newer update available.
                     'Therefore: Don't call mnuMainOnlineLoadUpdate procedure and tell user to keep current version.
                     modMain.MsgBoxWithProgramTitle(modCommonVar.Tx(modMain.Ty("Die auf diesem System installierte Version ~1 vom ~2 ist aktuell. Ein neueres Update ist gegenwärtig nicht verfügbar!§04026§"), clsInstallInfo.VersionString(40050, clsInstallInfo.menuVersionFormat.VersionSubBuild, 1), "10.11.2011"))
@@ -252,7 +252,6 @@ Friend Class frmUpdateCheck
                     'UpdateInfo suggests an update: Continue with mnuMainOnlineLoadUpdate procedure which will inform the user whether the listed version updates are desired.
                     meintResult = menuResult.frmUpdateLoad
                 End If
-            End With
         End With
 
         HideForm()

@@ -1,0 +1,214 @@
+Imports System.IO
+Imports Xunit
+Imports Vokabeltrainer
+
+''' <summary>
+''' The stand-in of the publisher's web servers (stubs/LearnwordsWeb), started in this process on a
+''' free port of 127.0.0.1 and reached as the HTTP proxy, as a run reaches it through http_proxy.
+''' Its site folder is filled by each test. A browser and the help viewer are a script that notes
+''' the address it is handed (xdg-open passes it on through BROWSER, Mono's Help through
+''' MONO_HELP_VIEWER).
+''' </summary>
+Friend NotInheritable Class PartHWeb
+
+    Friend Shared Site As String
+    Friend Shared State As String
+    Private Shared mstrOpened As String
+
+    Friend Shared Sub Start()
+        ProgramFixture.LoginNewUser("hw")
+        If Site IsNot Nothing Then Return
+        Dim strRoot As String = Path.Combine(Path.GetTempPath(), "partH-" & Guid.NewGuid.ToString("N"))
+        Site = Path.Combine(strRoot, "site")
+        State = Path.Combine(strRoot, "state")
+        Directory.CreateDirectory(Site)
+        Dim lst As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        lst.Start()
+        Dim intPort As Integer = CType(lst.LocalEndpoint, Net.IPEndPoint).Port
+        lst.Stop()
+        Dim main As Reflection.MethodInfo = Reflection.Assembly.Load("LearnwordsWeb").GetType("LearnwordsWeb.Program").GetMethod("Main")
+        Dim thr As New Threading.Thread(Sub() main.Invoke(Nothing, New Object() {New String() {"--port", CStr(intPort), "--site", Site, "--state", State}}))
+        thr.IsBackground = True
+        thr.Start()
+        Net.WebRequest.DefaultWebProxy = New Net.WebProxy("http://127.0.0.1:" & intPort)
+        For i As Integer = 1 To 100
+            Try
+                Using New Net.Sockets.TcpClient("127.0.0.1", intPort)
+                End Using
+                Exit For
+            Catch ex As Net.Sockets.SocketException
+                Threading.Thread.Sleep(50)
+            End Try
+        Next
+
+        mstrOpened = Path.Combine(strRoot, "opened.txt")
+        Dim strBrowser As String = Path.Combine(strRoot, "browser.sh")
+        File.WriteAllText(strBrowser, "#!/bin/sh" & vbLf & "echo ""$1"" >> '" & mstrOpened & "'" & vbLf)
+        Process.Start("chmod", "+x """ & strBrowser & """").WaitForExit()
+        Environment.SetEnvironmentVariable("BROWSER", strBrowser)
+        Environment.SetEnvironmentVariable("MONO_HELP_VIEWER", strBrowser)
+    End Sub
+
+    ''' <summary>
+    ''' A file of the site of www.learnwords.example, with its folder made.
+    ''' </summary>
+    Friend Shared Function SiteFile(ByVal vstrPath As String) As String
+        Dim strPF As String = Path.Combine(Site, "www.learnwords.example", vstrPath)
+        Directory.CreateDirectory(Path.GetDirectoryName(strPF))
+        Return strPF
+    End Function
+
+    ''' <summary>
+    ''' Runs the action and returns the address that it handed to the browser.
+    ''' </summary>
+    Friend Shared Function Opened(ByVal vAction As Action) As String
+        Start()
+        File.Delete(mstrOpened)
+        vAction()
+        For i As Integer = 1 To 200
+            If File.Exists(mstrOpened) AndAlso File.ReadAllText(mstrOpened).Length > 0 Then Return File.ReadAllText(mstrOpened).Trim
+            Threading.Thread.Sleep(50)
+        Next
+        Return ""
+    End Function
+
+End Class
+
+Public Class PartHWebTests
+
+    ' Job 67: the index that frmImportWeb downloads lists the file, and the download manager that
+    ' StartDownload feeds fetches its data pack and installs it.
+    <Fact>
+    Public Sub DownloadFilesFromOtherUsers()
+        PartHWeb.Start()
+        Dim strVF As String = Path.Combine(gUser.TempPath, "Tiere.vt4")
+        File.WriteAllText(strVF, "Hund - dog")
+        Dim pack As New clsDataPack
+        pack.CompressAndAdd(strVF, Path.Combine("Englisch", "Tiere.vt4"), 40050, 40050, clsDataPackFile.menuFileType.VF)
+        pack.Create(PartHWeb.SiteFile("v5/download/tiere.lvx"), False, 40050)
+        Dim dir As New clsWebDir(clsURL.DownloadRoot & "v5/download/")
+        Dim wdf As New clsWebDirFile With {.meintAudience = clsWebDir.menuAudience.LKG, .mstrFolder = "Englisch", .mstrFile = "Tiere", .mstrURLDownload = "tiere.lvx", .mintNVoc = 1}
+        dir.AddFile(wdf)
+        dir.Save(PartHWeb.SiteFile("v5/" & clsURL.DownloadIndexFile(genuVersion.V5)))
+
+        Dim strIndex As String = Path.Combine(gUser.TempPath, "DownloadIndex.tmp")
+        Assert.True(New clsDownload().DownloadFile(clsURL.DownloadIndex(genuVersion.V5), strIndex) > 0)
+        Dim loaded As New clsWebDir("")
+        Assert.True(loaded.Load(genuVersion.V5, strIndex))
+        Assert.Equal(1, loaded.FileCount)
+        Assert.Equal("Tiere", loaded.mFile(1).mstrFile)
+
+        Dim strDest As String = Path.Combine(gUser.TempPath, "dest")
+        Dim man As New clsDownloadManager(2)
+        man.AddVFDataPack(loaded.mstrLocation & loaded.mFile(1).mstrURLDownload, Path.Combine(gUser.TempPath, "DownloadComp.tmp"), strDest, "Englisch - Tiere")
+        For i As Integer = 1 To 200
+            man.Tick()
+            System.Windows.Forms.Application.DoEvents()
+            If man.Done Then Exit For
+            Threading.Thread.Sleep(50)
+        Next
+        Assert.Equal("Hund - dog", File.ReadAllText(Path.Combine(strDest, "Englisch", "Tiere.vt4")))
+    End Sub
+
+    ' Job 77: the update check reads the update information of the edition and suggests the newest
+    ' update that suits it; entries whose address check fails are dropped.
+    <Fact>
+    Public Sub UpdateCheckSuggestsTheNewestSuitableUpdate()
+        PartHWeb.Start()
+        Dim lines As New Text.StringBuilder("40050" & vbCrLf & "1" & vbCrLf & "3" & vbCrLf)
+        For Each ver As String In New String() {"40060", "40070", "40080"}
+            Dim strURL As String = clsURL.DownloadRoot & "v5/setup-" & ver & ".exe"
+            Dim strCheck As String = If(ver = "40080", "forged", clsCrypt.Crypt(clsCrypt.menuType.UpdateURL, strURL))
+            lines.Append("8" & vbCrLf & ver & vbCrLf & "40000" & vbCrLf & "2024-01-15" & vbCrLf & "0" & vbCrLf & "1000" & vbCrLf & _
+                         "setup-" & ver & ".exe" & vbCrLf & strURL & vbCrLf & strCheck & vbCrLf)
+        Next
+        File.WriteAllText(PartHWeb.SiteFile(clsURL.UpdateIndex(genuVersion.V5).Substring(clsURL.DownloadRoot.Length)), lines.ToString)
+
+        Dim strInfo As String = Path.Combine(gUser.TempPath, "UpdateInfo.tmp")
+        Assert.True(New clsDownload().DownloadFile(clsURL.UpdateIndex(genuVersion.V5), strInfo) > 0)
+        Dim infos As New clsUpdateInfos
+        Assert.Equal(0, infos.Load(genuVersion.V5, strInfo))
+        Assert.Equal(40070, infos.SuggestedUpdate.UpdateVersion)
+    End Sub
+
+    ' Job 78: the version history window navigates to a page that the site serves.
+    <Fact>
+    Public Sub VersionHistoryPageIsServed()
+        PartHWeb.Start()
+        File.WriteAllText(PartHWeb.SiteFile(clsURL.VersionHistory(genuVersion.V5).Substring(clsURL.DownloadRoot.Length)), "<h1>5.0.25</h1>")
+        Assert.True(New clsDownload().DownloadFile(clsURL.VersionHistory(genuVersion.V5)) > 0)
+        Assert.True(New clsDownload().DownloadFile(clsURL.DownloadRoot & "v5/missing.htm") < 0)
+    End Sub
+
+    ' Job 10: the statistics code that frmSubmitStat builds reaches the statistics address.
+    <Fact>
+    Public Sub SubmitLearningStatistics()
+        PartHWeb.Start()
+        Dim frm As New frmSubmitStat
+        GetType(frmSubmitStat).GetMethod("CalcSubmitCode", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, Nothing)
+        Dim strCode As String = CStr(GetType(frmSubmitStat).GetField("mstrSubmitCode", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frm))
+        Assert.StartsWith("?stat=", strCode)
+        Assert.Equal(0L, New clsDownload().DownloadFile(clsURL.SubmitStat(genuVersion.V5) & strCode, "", Nothing, Nothing))
+        Assert.Contains(Uri.EscapeDataString(strCode.Substring(6)), File.ReadAllText(Path.Combine(PartHWeb.State, "submitstat.log")))
+    End Sub
+
+    ' Jobs 80 and 81: the wiki client logs in, uploads a page and reads back its last revision; a
+    ' wrong password is refused.
+    <Fact>
+    Public Sub WikiUploadAndRefresh()
+        PartHWeb.Start()
+        File.WriteAllText(Path.Combine(PartHWeb.Site, "wiki-users.txt"), "Hanna" & vbTab & "geheim" & vbLf)
+        Dim api As New clsWikiApi(clsURL.DownloadRoot & "wiki/")
+        Assert.Equal(clsWikiApiLogin.menuResult.WrongPass, api.Login("Hanna", "falsch").meintResult)
+        Assert.Equal(clsWikiApiLogin.menuResult.Success, api.Login("Hanna", "geheim").meintResult)
+        Dim page As clsWikiApiPageInfo = api.PageInfo("Tiere", False, True)
+        Assert.True(page.HasValidEditToken)
+        Assert.NotNull(api.PostArticleUsingSubmit("Tiere", "{| class=""wikitable""" & vbLf & "| Hund || dog" & vbLf & "|}", "Upload", "", page.mstrEditToken))
+        Assert.Contains("Hund || dog", api.LastRevisionInfo("Tiere", Nothing, True).mstrWTContent)
+    End Sub
+
+    ' Job 68: the premium link of the URL configuration opens its redirect page in the browser.
+    <Fact>
+    Public Sub PremiumDownloadLinkOpensTheRedirectPage()
+        Dim strURL As String = PartHWeb.Opened(Sub() gfrmFrame.mURLConfig.PremiumDownloadLink.ShowInBrowser(False))
+        Assert.Equal("http://www.learnwords.example/v5/redirect/wellerel_download-shop_content.htm", strURL)
+    End Sub
+
+    ' Job 79: the forum menu opens the forum page in the browser.
+    <Fact>
+    Public Sub ForumOpensInTheBrowser()
+        Assert.Equal("http://www.learnwords.example/forum/", PartHWeb.Opened(Sub() gfrmFrame.mmuOnlineForum.PerformClick()))
+    End Sub
+
+    ' Job 86: without local help a help topic goes to Mono's help viewer as an address of the help
+    ' site.
+    <Fact>
+    Public Sub HelpGlossaryOpensTheOnlineTopic()
+        Assert.Equal(clsURL.HelpBase(genuVersion.V5) & "Glossary.htm", PartHWeb.Opened(Sub() gHelp.ShowGlossary()))
+    End Sub
+
+    ' Job 97: a URL configuration saved for the setup gives the program its shop links; without one
+    ' the edition's standard configuration stands.
+    <Fact>
+    Public Sub UrlConfigurationFileGivesTheShopLinks()
+        PartHWeb.Start()
+        Dim cfg As New clsURLConfig With {.mstrShopName = "Testshop", .mintNOnlineLink = 1}
+        ReDim cfg.mOnlineLink(1)
+        cfg.mOnlineLink(1) = New clsURLConfigLink(cfg)
+        cfg.mOnlineLink(1).SetPrefs(clsURLConfigLink.menuTextType.Download_Dicts, "Testshop")
+        Dim strPF As String = Path.Combine(gInstallInfo.PathInstalled(clsFile.menuFolder.Data_Cfg), clsFile.FileName(genuVersion.V5, clsFile.menuType.URLConfig))
+        Try
+            cfg.SavePublic(strPF)
+            gfrmFrame.LoadURLConfig()
+            Assert.Equal("Testshop", gfrmFrame.mURLConfig.mstrShopName)
+            Assert.False(gfrmFrame.mURLConfig.HasPremiumDownloadLink)
+            Assert.Contains("Testshop", gfrmFrame.mURLConfig.mOnlineLink(1).Text(False))
+        Finally
+            File.Delete(strPF)
+            gfrmFrame.LoadURLConfig()
+        End Try
+        Assert.Equal("Wellerel", gfrmFrame.mURLConfig.mstrShopName)
+        Assert.True(gfrmFrame.mURLConfig.HasPremiumDownloadLink)
+    End Sub
+
+End Class
