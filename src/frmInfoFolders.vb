@@ -168,9 +168,9 @@ Friend Class frmInfoFolders
 
     Private Sub OpenPath(vstrPath As String)
 
-        ' An empty path is ignored. Process.Start hands a folder path to the shell, which opens it
-        ' in Explorer; any exception it throws is not caught here.
-        If Not String.IsNullOrEmpty(vstrPath) Then Process.Start(vstrPath)
+        ' An empty path is ignored. The shell opens the folder, as clsURL.Show opens a URL (under
+        ' Mono through xdg-open); any exception it throws is not caught here.
+        If Not String.IsNullOrEmpty(vstrPath) Then clsURL.Show(vstrPath)
     End Sub
 
 End Class
