@@ -1572,10 +1572,11 @@ Friend Module modForms
                 If ctrParent Is gfrmFrame.pnlClient Then
                     ' Merged items go back onto the panel's own strip in the order they were
                     ' taken. mnuChild is then cleared so the next docked panel can merge its
-                    ' own menus.
+                    ' own menus. Insert takes an item off the frame's strip; Mono's Add leaves it
+                    ' there as well.
                     If mnsMain IsNot Nothing And gfrmFrame.mnuChild IsNot Nothing Then
                         For i As Integer = 0 To gfrmFrame.mnuChild.Length - 1
-                            mnsMain.Items.Add(gfrmFrame.mnuChild(i))
+                            mnsMain.Items.Insert(mnsMain.Items.Count, gfrmFrame.mnuChild(i))
                         Next
                         gfrmFrame.mnuChild = Nothing
                     End If
