@@ -477,12 +477,14 @@ Friend Class clsUserInterface
       Return RemoveCurlyBracks(Left$(vstrTextWithCode, intPos - 1))
     End If
 
-    If rintCode > mintNText Then
-      rintCode = 0
+    ' Without a loaded table the inline text is used and the id is kept for the tag, so a later
+    ' language change can resolve it.
+    If mintNText = 0 Then
       Return RemoveCurlyBracks(Left$(vstrTextWithCode, intPos - 1))
     End If
 
-    If mintNText = 0 Then
+    If rintCode > mintNText Then
+      rintCode = 0
       Return RemoveCurlyBracks(Left$(vstrTextWithCode, intPos - 1))
     End If
 

@@ -232,7 +232,7 @@ Partial Friend Class frmFrame
         mblnInitializeDone = EarlyInitializeDone()
         If gfrmFrame Is Nothing Then gfrmFrame = Me
 
-        UIChanged(clsUserInterface.menuResolveMode.FirstTime)
+        UIChanged(clsUserInterface.menuResolveMode.FirstTimeStoreIDs)
         ColorsChanged(clsColors.menuResolveMode.FirstTime)
         LevelChanged()
         LoadLogo()
