@@ -604,6 +604,8 @@ Partial Friend Class uctConnect
         Next intCol
 
         picConnect.SetBounds(intX_Px + intSideW_Px + intColW_Px, intY_Px, intMidW_Px + intSideW_Px, intH_Px)
+        ' The links and dots of matching are drawn in picConnect, between the columns.
+        picConnect.Visible = mUnitOpt.meintTrainType = genuTT.Connect
     End Sub
 #End Region
 
