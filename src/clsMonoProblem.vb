@@ -79,6 +79,16 @@ Friend Class clsMonoProblem
             Return Nothing
         End Try
     End Function
+    ''' <summary>
+    ''' As RTF_SelectionFont_get: Mono's getter throws on an empty box, which reads as Color.Empty.
+    ''' </summary>
+    Friend Shared Function RTF_SelectionColor_get(ByVal vrtf As RichTextBox) As Color
+        Try
+            Return vrtf.SelectionColor
+        Catch ex As NullReferenceException
+            Return Color.Empty
+        End Try
+    End Function
     Friend Shared Sub RTF_SelectionColor_set(ByVal vrtf As RichTextBox, ByVal vcolValue As Color)
         vrtf.SelectionColor = vcolValue
     End Sub

@@ -124,10 +124,10 @@ Partial Friend Class uctTraining
             End If
             ' Cuts the selection back so it does not reach past the end of the text.
             If rtfInput.SelectionStart + rtfInput.SelectionLength > Len(rtfInput.Text) Then rtfInput.SelectionLength = MaxInt(Len(rtfInput.Text) - rtfInput.SelectionStart, 0)
-            If IsDBNull(rtfInput.SelectionColor) Then
+            If IsDBNull(clsMonoProblem.RTF_SelectionColor_get(rtfInput)) Then
                 shoStyleOnBorder = -1
             Else
-                shoStyleOnBorder = clsRTF.StyOfCol(rtfInput.SelectionColor)
+                shoStyleOnBorder = clsRTF.StyOfCol(clsMonoProblem.RTF_SelectionColor_get(rtfInput))
                 shoStyleOnBorder = MinMaxInt(shoStyleOnBorder, -1, mVF.Stys.mintStyAdd1)
             End If
             mintCurStyleAbf = shoStyleOnBorder
