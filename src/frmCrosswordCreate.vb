@@ -69,6 +69,10 @@ Friend Class frmCrosswordCreate
                 Call UnexpectedCase("")
         End Select
 
+        ' The worker fills frmCrossword while picPreview paints from it: the panel is built here,
+        ' on the thread of the windows, so that the worker does not build it alongside.
+        Dim uctCross As uctCrossword = modForms.frmCrossword
+
         modForms.gfrmFrame.ShowWithCmdGen(Me, modForms.genuForm.CrosswordCreate)
 
         Select Case Me.meintResult
