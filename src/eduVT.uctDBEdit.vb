@@ -87,10 +87,84 @@ Partial Friend Class uctDBEdit
 #End Region ' Selection
 #End Region ' Variablen
 #Region "Propagierte Methoden"
+    ''' <summary>
+    ''' Builds the control arrays of both parts from the designer's controls (index 1 and 2; the
+    ''' category rows, tables and style items from the first ones), the edit panels and the view
+    ''' previews. Further category rows and style items are added as needed.
+    ''' </summary>
+    Public Sub New()
+        InitializeComponent()
+        clsMonoProblem.InitializeComponent2(Me)
+
+        mUctInfo = New clsUctInfo(Me, genuForm.DBEdit, clsUctInfo.menuParentForm.Frame, "", mnsMain)
+        Ty(Me, ToolTip1, genuForm.DBEdit, clsUserInterface.menuResolveMode.FirstTime)
+        gColors.NewColors(Me, genuForm.DBEdit, clsColors.menuResolveMode.FirstTime)
+
+        mTxtWrdLines = New clsTxtNum(txtWrdLines, True, True, True, 1, 8, 1, 1, 1)
+        mTxtPhrLines = New clsTxtNum(txtPhrLines, True, True, True, 1, 8, 1, 1, 1)
+        mTxtAddLines = New clsTxtNum(txtAddLines, True, True, True, 1, 10, 1, 1, 1)
+        mTxtTabLines = New clsTxtNum(txtCatLines, True, True, True, 1, 8, 1, 1, 1)
+        mSpecialChar = New clsSpecialChar(picSpecialChar)
+        mSelection = New clsSelection
+        mVPLayoutArgs = New clsVPLayoutArgs(genuCT.QU)
+        mVPLayoutScale = New clsVPLayoutScale
+        rtfPaste = New RichTextBox
+        mintRTF_GAP_px = Pix(2)
+        msngDisplaySizeFac = 1
+        msngRTFHeightFac = 1
+
+        mPanelWrd = New clsEditPanel() {Nothing,
+            New clsEditPanel(clsEditPanel.menuType.Wrd, 1, pnlWrd1, lblWrd1Capt, lblWrd1Warning, lblWrd_1_1, txtWrdSep_1_1, rtfWrd_1_1, vsbWrd1),
+            New clsEditPanel(clsEditPanel.menuType.Wrd, 2, pnlWrd2, lblWrd2Capt, lblWrd2Warning, lblWrd_2_1, txtWrdSep_2_1, rtfWrd_2_1, vsbWrd2)}
+        mPanelPhr = New clsEditPanel() {Nothing,
+            New clsEditPanel(clsEditPanel.menuType.Phr, 1, pnlPhr1, lblPhr1Capt, lblPhr1Warning, lblPhr_1_1, txtPhrSep_1_1, rtfPhr_1_1, vsbPhr1),
+            New clsEditPanel(clsEditPanel.menuType.Phr, 2, pnlPhr2, lblPhr2Capt, lblPhr2Warning, lblPhr_2_1, txtPhrSep_2_1, rtfPhr_2_1, vsbPhr2)}
+        mPanelAdd = New clsEditPanel() {Nothing,
+            New clsEditPanel(clsEditPanel.menuType.Add, 1, pnlAdd1, lblAdd1Capt, lblAdd1Warning, lblAdd_1_1, txtAddSep_1_1, rtfAdd_1_1, vsbAdd1, lblAdd1Num, hsbAdd1),
+            New clsEditPanel(clsEditPanel.menuType.Add, 2, pnlAdd2, lblAdd2Capt, lblAdd2Warning, lblAdd_2_1, txtAddSep_2_1, rtfAdd_2_1, vsbAdd2, lblAdd2Num, hsbAdd2)}
+        mPanelMed = New clsEditPanelMed() {Nothing,
+            New clsEditPanelMed(1, pnlMed1, lblMed1Capt, lblMed1Warning, lblMedIcon_1_0, lblMedIcon_1_1, lblMedIcon_1_2, lblMedIcon_1_3, lblMedIcon_1_4,
+                                txtMed_1_0, txtMed_1_1, txtMed_1_2, txtMed_1_3, txtMed_1_4, vsbMed1, lblMed1Num, hsbMed1, cmdMed1),
+            New clsEditPanelMed(2, pnlMed2, lblMed2Capt, lblMed2Warning, lblMedIcon_2_0, lblMedIcon_2_1, lblMedIcon_2_2, lblMedIcon_2_3, lblMedIcon_2_4,
+                                txtMed_2_0, txtMed_2_1, txtMed_2_2, txtMed_2_3, txtMed_2_4, vsbMed2, lblMed2Num, hsbMed2, cmdMed2)}
+        ReDim mCurEntry(2)
+
+        pnlStudio = New Panel() {Nothing, pnlStudio1, pnlStudio2}
+        lblStudioCapt = New Label() {Nothing, lblStudio1Capt, lblStudio2Capt}
+        lblStudio = New Label() {Nothing, lblStudio1, lblStudio2}
+        cmdStudio = New Button() {Nothing, cmdStudio1, cmdStudio2}
+        pnlView = New Panel() {Nothing, pnlView1, pnlView2}
+        lblViewCapt = New Label() {Nothing, lblView1Capt, lblView2Capt}
+        picView = New PictureBox() {Nothing, picView_1, picView_2}
+        vsbView = New VScrollBar() {Nothing, vsbView_1, vsbView_2}
+        ReDim mVPView(2)
+        ClearVP()
+        mViewCache = New clsDBEditViewCache() {Nothing, New clsDBEditViewCache, New clsDBEditViewCache}
+
+        cboCatField = New ComboBox() {Nothing, cboCatField_1}
+        cboCatEntry = New ComboBox() {Nothing, cboCatEntry_1}
+        mintMTabControl = 1
+        mintNTabControl = 1
+        ReDim meintCboCatFieldType(mintMTabControl)
+        ReDim mCatEntryRef(mintMTabControl)
+
+        cboCatTable = New ComboBox() {Nothing, cboCatTable_1, cboCatTable_2, cboCatTable_3}
+        dgvEdit = New DataGridView() {dgvVoc, dgvCat_1, dgvCat_2, dgvCat_3}
+        ReDim meintDgvEditFT(mintM_CAT_TABLE)
+        ReDim mstrDgvEditFName(mintM_CAT_TABLE)
+        ReDim mVirtualDgvCat(mintM_CAT_TABLE)
+
+        mmuStyle = New ToolStripMenuItem() {mmuStyle_0}
+        mintNMmuStyle = 1
+
+        mblnInitializeDone = True
+    End Sub
+
     Friend Sub CallShow(ByVal vAct As clsAct)
         Dim intPart As Integer
         mAct = vAct
         mVF = vAct.mVF
+        InitializeVP()
         ' Parts 1 and 2 match the file's two languages, Lang(1) and Lang(2).
         For intPart = 1 To 2
             mCurEntry(intPart) = New clsCurEntry(mVF, intPart, mPanelWrd(intPart), mPanelPhr(intPart), mPanelAdd(intPart), mPanelMed(intPart))

@@ -1381,8 +1381,9 @@ Friend Module modCommonControl
   Friend Function UserIsClosing(ByVal frm As Form,
                                 ByVal e As System.Windows.Forms.FormClosingEventArgs) As Boolean
     ' Only UserClosing counts. Closing by code, by the owner form or at Windows shutdown returns
-    ' False.
-    UserIsClosing = e.CloseReason = CloseReason.UserClosing
+    ' False. Mono reports a modal form that the code hides as UserClosing too: a form the user
+    ' closes is still visible.
+    UserIsClosing = e.CloseReason = CloseReason.UserClosing AndAlso frm.Visible
   End Function
   '
   '----------------------------------------------------------------------------------------------

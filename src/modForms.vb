@@ -689,11 +689,17 @@ Friend Module modForms
                 ' The layer is cleared before hiding, so FormIsVisible is already False while
                 ' the form is hiding.
                 mintFormVisibleLayer(veintForm) = 0
+                Dim frmModal As Form
                 If veintForm = genuForm.Filter_Modal Then
-                    frmFilterForm.Hide()
+                    frmModal = frmFilterForm
                 Else
-                    frm.Hide()
+                    frmModal = DirectCast(frm, Form)
                 End If
+                frmModal.Hide()
+                ' A modal form that is only hidden ends ShowDialog with Cancel. Mono raises
+                ' FormClosed, which enables the forms that ShowDialog disabled, only when the
+                ' dialog has a result.
+                If frmModal.Modal Then frmModal.DialogResult = DialogResult.Cancel
 
 #End Region
             Case genuFormType.UserControl

@@ -92,7 +92,7 @@ Partial Friend Class uctDBEdit
     ''' Runs only when ExitLayout is false and the event concerns this control. With tabs on top the
     ''' buttons sit at the top right; otherwise they sit at the bottom.
     ''' </summary>
-    Private Sub frmDBEdit_Layout(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LayoutEventArgs)
+    Private Sub frmDBEdit_Layout(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LayoutEventArgs) Handles Me.Layout
         Dim intTop As Integer
         Dim intHSpace As Integer
         Dim intCmdLeft As Integer
@@ -128,7 +128,7 @@ Partial Friend Class uctDBEdit
 
     End Sub
 
-    Private Sub frmDBEdit_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmDBEdit_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         OptionsSet(True)
     End Sub
 
