@@ -44,8 +44,9 @@ Friend Class clsAct
         mParentUser = vParentUser
         meintLocation = vVFListItem.meintLocation
         mstrFolder = vVFListItem.mstrFolder
-        ' The list item holds the full path, so only its directory part is passed as the path.
-        meintVFOpenError = LoadVF(PathOf(vVFListItem.mstrPathFile), vVFListItem.mstrFile, vblnWriteAccess, vWinOpt, True)
+        ' The list item holds the full path, so only its directory part is passed as the path,
+        ' with the trailing separator the other callers give (AllowsVFile compares it).
+        meintVFOpenError = LoadVF(PathOf(vVFListItem.mstrPathFile) & DirSep(), vVFListItem.mstrFile, vblnWriteAccess, vWinOpt, True)
     End Sub
 
     Friend Sub New( _
