@@ -124,11 +124,11 @@ Friend Class clsMonoProblem
 
 
     ''' <summary>
-    ''' Always False, so callers never take their anchor workaround branch.
+    ''' True under Mono, whose layout still leaves hidden anchored controls where they are, so
+    ''' callers take their anchor workaround branch there.
     ''' </summary>
     Friend Shared Function AnchorInvisibleProblem() As Boolean
-        Return False
-        'should be problem solved in svn rev. 2012
+        Return IsRunningInMono()
     End Function
 
     ''' <summary>
