@@ -95,11 +95,9 @@ Imports Microsoft.DirectX.DirectSound
 
 	Private mFilMed As clsFileListBox
 	''' <summary>
-	''' Unsized arrays stay Nothing until they are assigned or ReDim'd, and indexing them or reading
-	''' Length before that throws a NullReferenceException. The same holds for mMedRef,
-	''' meintRtfPhoIPALang, mstrImportPath, mstrWavTempPathFile and mblnAlign.
+	''' The two phonetic text boxes, txtPho_0 and txtPho_1.
 	''' </summary>
-	Private txtPho() As TextBox
+	Private txtPho(1) As TextBox
 	Private mWavFile As clsWavFile
 	Private mWavRecording As clsWavRecording
 	Private mAudioQueue As clsAudioQueue
@@ -139,9 +137,9 @@ Imports Microsoft.DirectX.DirectSound
 	''' </summary>
 	Private mstrLastFrame As String
 	Private mstrLastMiddle As String
-	Private mstrWavTempPathFile() As String
+	Private mstrWavTempPathFile(mintN_WAV_TEMP) As String
 	Private mintCurWavTemp As Integer
-	Private mblnAlign() As Boolean
+	Private mblnAlign(2) As Boolean
 	Private mblnBold As Boolean
 	Private mblnItalic As Boolean
 	Private mblnUnderline As Boolean

@@ -915,10 +915,11 @@ Friend Module modCommonVar
     End Function
 
     ''' <summary>
-    ''' Füllt rstrText mit vintLength Leerzeichen (die feste Länge alter Datensätze).
+    ''' Bringt rstrText auf die feste Länge vintLength (die feste Länge alter Datensätze): rechts
+    ''' mit Leerzeichen aufgefüllt oder abgeschnitten, wie eine Zeichenkette fester Länge.
     ''' </summary>
     Friend Sub FixedLenStrInit(ByRef rstrText As String, ByVal vintLength As Integer)
-        rstrText = Space(vintLength)
+        rstrText = Left(rstrText & Space(vintLength), vintLength)
     End Sub
 
     Friend Function Base64OfByteArray(ByVal vbytData() As Byte) As String
