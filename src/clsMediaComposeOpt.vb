@@ -61,6 +61,7 @@ Friend Class clsMediaComposeOpt
     Friend mblnCancel As Boolean
     Private mMedCollDest As clsMediaColl
     Private mMedCollDestTSent As clsMediaColl
+    Private mUser As clsUser
 
     Friend Shared Function SourceIsDatabase(ByVal veintSource As frmMediaCompose.menuSource) As Boolean
         Select Case veintSource
@@ -90,6 +91,8 @@ Friend Class clsMediaComposeOpt
             mRefItem = .mRefItem
             mintNRefItem = .mintNRefItem
             mSourceMedColl = clsMediaCollList.GetSelectedItems(.lstSourceMedColl)
+            ' GetSelectedItems gives Nothing when no collection is checked.
+            If mSourceMedColl Is Nothing Then mSourceMedColl = New clsMediaCollInfo() {}
             mstrDatabasePath = .txtDatabasePath.Text
             mstrSpeakerPriority = Split(.txtSpeakerPriority.Text, ",")
             For intI = 0 To mstrSpeakerPriority.Length - 1
@@ -108,6 +111,7 @@ Friend Class clsMediaComposeOpt
 
             If BlnOfChk(.chkIgnore) Then
                 Dim aIgnore() As clsMediaCollInfo = clsMediaCollList.GetSelectedItems(.lstIgnore)
+                If aIgnore Is Nothing Then aIgnore = New clsMediaCollInfo() {}
                 ReDim mstrIgnorePathFile(aIgnore.Length - 1)
                 For intI = 0 To aIgnore.Length - 1
                     mstrIgnorePathFile(intI) = aIgnore(intI).mstrPathFile
@@ -243,6 +247,7 @@ Friend Class clsMediaComposeOpt
         Dim strDestPathFile As String
 
         mblnCancel = False
+        mUser = vUser
         vStat.Clear()
 
         If SourceIsDatabase(meintSource) Then
@@ -489,7 +494,15 @@ Friend Class clsMediaComposeOpt
         For Each strIgnore As String In mstrIgnorePathFile
             If gMediaCollManager.HasMed(strIgnore, meintMedType, vstrKey) Then Exit Sub
         Next
+        Dim lstTemp As New List(Of String)
+        If mblnConvertAudio Then
+            vstrPathFileOrString = ConvertedAudio(vstrPathFileOrString, vstrKey, lstTemp)
+            If String.IsNullOrEmpty(vstrPathFileOrString) Then Exit Sub
+        End If
         KeyRef = vMedColl.AddMed(vstrPathFileOrString, meintMedType, vstrKey, True, False, True)
+        For Each strTemp As String In lstTemp
+            SecureKill(strTemp)
+        Next
         If KeyRef Is Nothing Then
             ' The collection has probably reached its limit.
             mblnCancel = True
@@ -502,6 +515,58 @@ Friend Class clsMediaComposeOpt
         vStat.mintMedFileCount += 1
         vStat.mlngTotalSize = SecureFileSize(vMedColl.DataPathFile)
     End Sub
+
+    ''' <summary>
+    ''' The form's audio settings for one file: a WAV (with MP3AndWav also an MP3, decoded first) is
+    ''' cut, normalized and coded to MP3 in temp files, as clsCompileMediaOpt treats the media of
+    ''' V+files. Returns the file to add, "" when MP3 coding failed (then nothing is added);
+    ''' rlstTemp gets the temp files.
+    ''' </summary>
+    Private Function ConvertedAudio(ByVal vstrPathFile As String, ByVal vstrKey As String, ByVal rlstTemp As List(Of String)) As String
+        Dim strPathFile As String = vstrPathFile
+
+        If meintConvertAudioFormat = frmMediaCompose.menuConvertAudioFormat.MP3AndWav AndAlso clsMedType.FileHasMP3Suffix(strPathFile) Then
+            Dim strWav As String = mUser.NewTempPathFile(".wav")
+            If gMP3.DecodeFromMP3(strPathFile, strWav, mUser) = 0 Then
+                strPathFile = strWav
+                rlstTemp.Add(strWav)
+            End If
+        End If
+        ' Only WAV files are treated; any other file is added as it is.
+        If Not FileHasSuffix(strPathFile, ".wav") Then Return strPathFile
+
+        If mblnAudioCut Or mblnAudioNormalize Then
+            Dim Wav As New clsWavFile(strPathFile, True, True)
+            If Wav.mblnHeaderLoaded Then
+                If mblnAudioCut Then
+                    Dim optCut As New clsWavCutOpt
+                    Dim NoiseGate As New clsWavNoiseGate
+                    optCut.SetPrefsNoiseGate(0.005F, 200)
+                    NoiseGate.GetFromOpt(optCut, Wav)
+                    Wav.Trim(NoiseGate, True)
+                    optCut.Dispose()
+                End If
+                If mblnAudioNormalize Then
+                    Dim optConv As New clsWavConvertOpt
+                    optConv.SetPrefsNormalizer()
+                    Wav.Normalize(optConv, 0)
+                    optConv.Dispose()
+                End If
+                strPathFile = mUser.NewTempPathFile(".wav")
+                Wav.Save(strPathFile, Nothing, False)
+                rlstTemp.Add(strPathFile)
+            End If
+            Wav.Dispose(True)
+        End If
+
+        If mblnAudioCompress Then
+            Dim strMP3 As String = mUser.NewTempPathFile(".mp3")
+            If gMP3.CodeToMP3ForPublishing(strPathFile, strMP3, mUser, mISOLang, vstrKey) < 0 Then Return ""
+            strPathFile = strMP3
+            rlstTemp.Add(strMP3)
+        End If
+        Return strPathFile
+    End Function
 
 #End Region
 
