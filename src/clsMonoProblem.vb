@@ -124,11 +124,11 @@ Friend Class clsMonoProblem
 
 
     ''' <summary>
-    ''' Always False, so callers never take their anchor workaround branch.
+    ''' True: Mono's layout leaves hidden anchored controls at their design bounds, so callers make
+    ''' them visible while a form is resized (SetFrmBounds).
     ''' </summary>
     Friend Shared Function AnchorInvisibleProblem() As Boolean
-        Return False
-        'should be problem solved in svn rev. 2012
+        Return True
     End Function
 
     ''' <summary>
