@@ -68,6 +68,27 @@ Friend Class clsMonoProblem
     Friend Shared Sub RTF_SelectionCharOffset_set(ByVal vrtf As RichTextBox, ByVal vintValue As Integer)
         vrtf.SelectionCharOffset = vintValue
     End Sub
+    ''' <summary>
+    ''' Mono's getter throws where no text tag lies at the caret (an empty box); that reads as
+    ''' Nothing, the value the framework gives for a selection without one font.
+    ''' </summary>
+    Friend Shared Function RTF_SelectionFont_get(ByVal vrtf As RichTextBox) As Font
+        Try
+            Return vrtf.SelectionFont
+        Catch ex As NullReferenceException
+            Return Nothing
+        End Try
+    End Function
+    ''' <summary>
+    ''' As RTF_SelectionFont_get: Mono's getter throws on an empty box, which reads as Color.Empty.
+    ''' </summary>
+    Friend Shared Function RTF_SelectionColor_get(ByVal vrtf As RichTextBox) As Color
+        Try
+            Return vrtf.SelectionColor
+        Catch ex As NullReferenceException
+            Return Color.Empty
+        End Try
+    End Function
     Friend Shared Sub RTF_SelectionColor_set(ByVal vrtf As RichTextBox, ByVal vcolValue As Color)
         vrtf.SelectionColor = vcolValue
     End Sub
@@ -124,17 +145,17 @@ Friend Class clsMonoProblem
 
 
     ''' <summary>
-    ''' True under Mono, whose layout still leaves hidden anchored controls where they are, so
-    ''' callers take their anchor workaround branch there.
+    ''' Mono does not move hidden anchored controls when their form is resized.
     ''' </summary>
     Friend Shared Function AnchorInvisibleProblem() As Boolean
         Return IsRunningInMono()
     End Function
 
     ''' <summary>
-    ''' Always returns the normal location. The alternative is ignored.
+    ''' The alternative location where hidden anchored controls stay behind (AnchorInvisibleProblem).
     ''' </summary>
     Friend Shared Function CorrectLocation(ByVal vintNormalLocation As Integer, ByVal vintAlternativeLocation As Integer) As Integer
+        If AnchorInvisibleProblem() Then Return vintAlternativeLocation
         Return vintNormalLocation
     End Function
 
