@@ -516,12 +516,6 @@ Friend Module modForms
                 End Select
                 ' The modal filter is shown through frmFilterForm, and frm is ignored for
                 ' Filter_Modal. FormHide and FormsClose use the same form for it.
-                ' Mono gives the forms that ShowDialog disabled back only on FormClosed, which a
-                ' dialog ended by FormHide never raises; they are enabled again below.
-                Dim frmsEnabled As New List(Of Form)
-                For Each frmOpen As Form In Application.OpenForms
-                    If frmOpen.Enabled Then frmsEnabled.Add(frmOpen)
-                Next
                 If veintForm = genuForm.Filter_Modal Then
                     mcctFormStack(mintNFormStack) = frmFilterForm
                     frmFilterForm.ShowDialog()
@@ -534,9 +528,6 @@ Friend Module modForms
                 ' The dialog has closed. Its slot is cleared so the stack keeps no reference
                 ' to it, and the depth is popped.
                 mcctFormStack(mintNFormStack) = Nothing
-                For Each frmOpen As Form In frmsEnabled
-                    frmOpen.Enabled = True
-                Next
 
                 mintNFormStack -= 1
                 Try
@@ -702,6 +693,12 @@ Friend Module modForms
                     frmFilterForm.Hide()
                 Else
                     frm.Hide()
+                End If
+                ' Mono gives back the forms that ShowDialog disabled only in FormClosed, which
+                ' a modal form ended by Hide without a DialogResult never raises.
+                Dim frmModal As Form = TryCast(IIf(veintForm = genuForm.Filter_Modal, frmFilterForm, frm), Form)
+                If frmModal IsNot Nothing AndAlso frmModal.Modal AndAlso frmModal.DialogResult = DialogResult.None Then
+                    frmModal.DialogResult = DialogResult.Cancel
                 End If
 
 #End Region
