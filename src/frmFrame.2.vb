@@ -536,6 +536,9 @@ Partial Friend Class frmFrame
         mmuOnlineInternet.Visible = gShow.Internet
         mmuOnlineForum.Visible = gShow.HelpForum
         mmuOnlineOrderFull.Visible = gShow.Order And gAccess.OrderMore And Not gAccess.UserLevelsRestricted
+        mmuOnlineOrderDemo.Visible = gShow.Order And gAccess.OrderFull
+        mmuOnlineOrderTest.Visible = gShow.Order And gAccess.FullVersion
+        mmuOnlineOrderLanveNex.Visible = gShow.Order And gAccess.OrderLanveNex
         ' One item for each link of the URL configuration that has a menu slot (captions: UIChanged).
         blnI = mURLConfig IsNot Nothing AndAlso mURLConfig.mintNOnlineLink > 0
         mmuSepURLConfig.Visible = blnI

@@ -1,0 +1,59 @@
+Imports System.Drawing
+Imports System.IO
+Imports Xunit
+Imports Vokabeltrainer
+
+Public Class PartBSettingsTests
+
+    ' Job 31: font styles saved under a name on frmStyle's file page come back as saved.
+    <Fact>
+    Public Sub SavedFontStylesLoadBack()
+        ProgramFixture.LoginNewUser("b31")
+        Dim stys As New clsStys
+        stys.SetPrefs()
+        stys.mSty(0).msngSize = 16
+        stys.mSty(0).mblnBold = True
+        Dim strFile As String = PathAndFile(gUser.Path(clsFile.menuFolder.Data), "b31sty.dt4")
+        Assert.Equal(0, stys.Save(strFile))
+        Dim loaded As New clsStys
+        loaded.Load(genuVersion.V5, False, strFile, False)
+        Assert.Equal(16.0!, loaded.mSty(0).msngSize)
+        Assert.True(loaded.mSty(0).mblnBold)
+        Assert.Equal(stys.mintNSty, loaded.mintNSty)
+    End Sub
+
+    ' Job 82: an option set in frmOptions is saved by its OK button and loaded again.
+    <Fact>
+    Public Sub OptionChangedInTheDialogIsSaved()
+        ProgramFixture.LoginNewUser("b82")
+        gOptionsOpt.Load(gInstallInfo, gUser, gColors)
+        Dim blnOld As Boolean = gOptionsOpt.mblnMusicSession
+        Using frm As New frmOptions
+            gOptionsOpt.SetToFrm(frm)
+            frm.chkMusicSession.Checked = Not blnOld
+            frm.cmdOK_Click(Nothing, Nothing)
+        End Using
+        gOptionsOpt.mblnMusicSession = blnOld
+        gOptionsOpt.Load(gInstallInfo, gUser, gColors)
+        Assert.Equal(Not blnOld, gOptionsOpt.mblnMusicSession)
+    End Sub
+
+    ' Job 85: a colour scheme saved by frmColors and chosen by the user colours the main window.
+    <Fact>
+    Public Sub ChosenColourSchemeColoursTheMainWindow()
+        ProgramFixture.LoginNewUser("b85")
+        Dim strCapt As String = clsFile.Prefix(clsFile.menuLocation.Personal) & "B85"
+        gColors(clsColors.menuType.FrameMenu) = Color.FromArgb(128, 255, 128)
+        gColors.Save(clsFile.SettingsPathFile(genuVersion.V5, clsFile.menuType.Colors_, strCapt, gstrSUFFIX_DT(genuVersion.V5), gUser))
+        Try
+            gUser.mstrColorsFileCapt = strCapt
+            gfrmFrame.SetColors(False)
+            Assert.Equal(Color.FromArgb(128, 255, 128).ToArgb(), gfrmFrame.mnsMain.BackColor.ToArgb())
+        Finally
+            gUser.mstrColorsFileCapt = ""
+            gfrmFrame.SetColors(False)
+        End Try
+        Assert.NotEqual(Color.FromArgb(128, 255, 128).ToArgb(), gfrmFrame.mnsMain.BackColor.ToArgb())
+    End Sub
+
+End Class
