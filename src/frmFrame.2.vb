@@ -511,6 +511,10 @@ Partial Friend Class frmFrame
 
         'User:
         mmuUserSettings.Visible = gShow.UserSettings
+        mmuUserLevel.Visible = gAccess.UserLevelSymbolAndMenu
+        For intA = 0 To 3
+            mmuUserLevelL(intA).Visible = gAccess.UserLevel_Show(CType(intA, clsShow.menuLevel))
+        Next
 
         mmuSepUserInfo.Visible = gShow.InfoUser Or gShow.HallOfFame
         mmuUserInfo.Visible = gShow.InfoUser
@@ -539,6 +543,12 @@ Partial Friend Class frmFrame
         mmuOnlineOrderDemo.Visible = gShow.Order And gAccess.OrderFull
         mmuOnlineOrderTest.Visible = gShow.Order And gAccess.FullVersion
         mmuOnlineOrderLanveNex.Visible = gShow.Order And gAccess.OrderLanveNex
+        blnP = gAccess.Internet_URLPublisher And Not String.IsNullOrEmpty(clsURL.PublisherOrder(genuVersion.V5))
+        blnE = gAccess.Internet_URLDeveloper And Not String.IsNullOrEmpty(clsURL.DeveloperOrder(genuVersion.V5))
+        mmuOnlineOrderFullPublisher.Visible = blnP
+        mmuOnlineOrderDemoPublisher.Visible = blnP
+        mmuOnlineOrderFullDeveloper.Visible = blnE
+        mmuOnlineOrderDemoDeveloper.Visible = blnE
         ' One item for each link of the URL configuration that has a menu slot (captions: UIChanged).
         blnI = mURLConfig IsNot Nothing AndAlso mURLConfig.mintNOnlineLink > 0
         mmuSepURLConfig.Visible = blnI

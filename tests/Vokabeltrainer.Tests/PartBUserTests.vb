@@ -58,8 +58,8 @@ Public Class PartBUserTests
         End Try
     End Sub
 
-    ' Job 4: the user mode changes the menus; the level button skips the mode the demo bars
-    ' (Basis), so it never reaches the full-version dialog.
+    ' Job 4: the user mode changes the menus; the demo neither offers nor lets the level button
+    ' reach the mode it bars (Basis), so the full-version dialog does not come up.
     <Fact>
     Public Sub UserModeChangesMenusAndSkipsBarredMode()
         ProgramFixture.LoginNewUser("b4")
@@ -70,6 +70,7 @@ Public Class PartBUserTests
         gfrmFrame.SetUserLevelAttempt(clsShow.menuLevel.L3)
         Assert.True(NItems() > intNL1)
         Assert.False(gAccess.UserLevel_Allow(clsShow.menuLevel.L0))
+        Assert.False(gfrmFrame.mmuUserLevelL_0.Available)
         gfrmFrame.cmdUserLevel_Click(Nothing, Nothing)
         Assert.Equal(clsShow.menuLevel.L1, gUser.meintProgramLevel)
         gfrmFrame.SetUserLevelAttempt(clsShow.menuLevel.L3)
