@@ -598,6 +598,8 @@ Friend Module modForms
                             ' original order.
                             For i As Integer = 0 To gfrmFrame.mnuChild.Length - 1
                                 If j < 0 Then
+                                    ' Mono's Items.Add leaves the item in its former strip too.
+                                    mnsMain.Items.Remove(gfrmFrame.mnuChild(i))
                                     gfrmFrame.mnsMain.Items.Add(gfrmFrame.mnuChild(i))
                                 Else
                                     gfrmFrame.mnsMain.Items.Insert(j, gfrmFrame.mnuChild(i))
@@ -1575,6 +1577,8 @@ Friend Module modForms
                     ' own menus.
                     If mnsMain IsNot Nothing And gfrmFrame.mnuChild IsNot Nothing Then
                         For i As Integer = 0 To gfrmFrame.mnuChild.Length - 1
+                            ' Mono's Items.Add leaves the item in the frame's strip too.
+                            gfrmFrame.mnsMain.Items.Remove(gfrmFrame.mnuChild(i))
                             mnsMain.Items.Add(gfrmFrame.mnuChild(i))
                         Next
                         gfrmFrame.mnuChild = Nothing
