@@ -1,0 +1,98 @@
+Imports System.IO
+Imports System.Windows.Forms
+Imports Xunit
+Imports Vokabeltrainer
+
+''' <summary>
+''' Part D: learning units, learning systems and the BreakOut game, through the classes the units
+''' call.
+''' </summary>
+Public Class PartDUnitTests
+
+    Private Shared Function TempPathFile(ByVal vstrName As String) As String
+        Dim strPath As String = Path.Combine(Path.GetTempPath(), "PartD-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(strPath)
+        Return Path.Combine(strPath, vstrName)
+    End Function
+
+    ' Job 47: a unit with the game writes the player's mission file when the game is closed,
+    ' and the next unit continues it from there.
+    <Fact>
+    Public Sub BreakOutGame_WritesMissionFileAndLoadsItBack()
+        ProgramFixture.LoginNewUser("dg")
+        Dim User As New clsUser(gInstallInfo, "dg", True, True)
+        Dim strMissionPF As String = TempPathFile("Traz.dt4")
+        Using pnlGame As New Panel, picScreen As New PictureBox, picInfo As New PictureBox, tt As New ToolTip
+            pnlGame.Controls.Add(picScreen)
+            pnlGame.Controls.Add(picInfo)
+            Dim Game As New BreakOut.clsGame(BreakOut.clsGame.menuClient.Training, pnlGame, picScreen, picInfo, tt, User.mstrName)
+            Game.CallShow(strMissionPF, True, User.mTrazHighscore)
+            Game.Dispose()
+            Assert.True(File.Exists(strMissionPF))
+            Assert.Equal("10000", File.ReadAllLines(strMissionPF)(0))
+
+            Dim Game2 As New BreakOut.clsGame(BreakOut.clsGame.menuClient.Training, pnlGame, picScreen, picInfo, tt, User.mstrName)
+            Game2.CallShow(strMissionPF, True, User.mTrazHighscore)
+            Assert.False(Game2.mblnShowMap)
+            Game2.Dispose()
+        End Using
+    End Sub
+
+    ' Job 47: the highscore is kept in the user's data file, best score first.
+    <Fact>
+    Public Sub BreakOutHighscore_IsSavedWithTheUserBestFirst()
+        ProgramFixture.LoginNewUser("dh")
+        Dim User As New clsUser(gInstallInfo, "dh", True, True)
+        User.mTrazHighscore.Clear()
+        User.mTrazHighscore.Add(New BreakOut.clsHighscoreEntry("Map", 3, "Low", 120, Now, Now))
+        User.mTrazHighscore.Add(New BreakOut.clsHighscoreEntry("Map", 3, "High", 900, Now, Now))
+        SaveUser(User)
+
+        Dim Reloaded As New clsUser(gInstallInfo, "dh", True, True)
+        Dim strText As String = Reloaded.mTrazHighscore(10)
+        Assert.True(strText.IndexOf("High") > 0 AndAlso strText.IndexOf("High") < strText.IndexOf("Low"), strText)
+    End Sub
+
+    ' Job 84: a learning system added in frmSys is saved with the others and loaded again.
+    <Fact>
+    Public Sub LearningSystems_AddedSystemSurvivesSaveAndLoad()
+        ProgramFixture.Start()
+        Dim Systems As New clsSystems(clsSystems.menuType.Learn)
+        Systems.SetPrefs()
+        Dim intCount As Integer = Systems.Count
+        Systems.Add(Systems.DefaultSys(), "Part D system")
+        Dim strPF As String = TempPathFile("LearnSys.dt4")
+        Systems.Save(strPF)
+
+        Dim Loaded As New clsSystems(clsSystems.menuType.Learn)
+        Assert.Equal(0, Loaded.Load(genuVersion.V5, False, strPF))
+        Assert.Equal(intCount + 1, Loaded.Count)
+        Assert.Equal("Part D system", Loaded.ValidSys(intCount + 1).NameUntranslated)
+    End Sub
+
+    ' Job 39: with throw-back, a wrong answer follows the wrong targets down to the lowest box,
+    ' without it the card falls one box.
+    <Fact>
+    Public Sub LearningSystem_WrongAnswerThrowsBackAlongTheChain()
+        ProgramFixture.Start()
+        Dim Sys As New clsSys
+        Sys.FromStringV(genuVersion.V5, gLearnSystems.DefaultSys().ToStringV())
+        Dim intTop As Integer = Sys.mintNBox
+        Assert.True(intTop >= 2)
+        Assert.Equal(intTop - 1, Sys.WBox(intTop, False))
+        Assert.Equal(1, Sys.WBox(intTop, True))
+    End Sub
+
+    ' The card-box graph of a unit draws bitmaps whose rows need padding (3 bytes a pixel, an
+    ' odd width): they must load.
+    <Fact>
+    Public Sub Bitmap_WithPaddedRows_LoadsAsImage()
+        Dim Bmp As New clsBitmap(73, 43, Drawing.Color.White, True)
+        Bmp.SetPixel(72, 42, Drawing.Color.Red)
+        Dim Img As Drawing.Bitmap = Bmp.ToBitmap()
+        Assert.NotNull(Img)
+        Assert.Equal(73, Img.Width)
+        Assert.Equal(Drawing.Color.Red.ToArgb(), Img.GetPixel(72, 42).ToArgb())
+    End Sub
+
+End Class
