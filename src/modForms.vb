@@ -598,6 +598,8 @@ Friend Module modForms
                             ' original order.
                             For i As Integer = 0 To gfrmFrame.mnuChild.Length - 1
                                 If j < 0 Then
+                                    ' Mono's Items.Add leaves the item in its former strip too.
+                                    mnsMain.Items.Remove(gfrmFrame.mnuChild(i))
                                     gfrmFrame.mnsMain.Items.Add(gfrmFrame.mnuChild(i))
                                 Else
                                     gfrmFrame.mnsMain.Items.Insert(j, gfrmFrame.mnuChild(i))
