@@ -1111,8 +1111,14 @@ Friend Class clsRTF
   ''' </summary>
   Friend Shared Sub ChangeFont(ByVal rtf As System.Windows.Forms.RichTextBox, ByVal vfntNew As Font)
     If rtf Is Nothing Then Exit Sub '(Vergl.: RTF_SelectionFont_set)
-    ' Schrift geändert?
-    If FontsDiffer(rtf.SelectionFont, vfntNew, False) Then
+    ' Schrift geändert? Mono's RichTextBox fails to find the format of some selections; the font
+    ' is then set.
+    Dim fntCur As Font = Nothing
+    Try
+      fntCur = rtf.SelectionFont
+    Catch exc As NullReferenceException
+    End Try
+    If FontsDiffer(fntCur, vfntNew, False) Then
       rtf.SelectionFont = vfntNew
     End If
   End Sub

@@ -1575,6 +1575,8 @@ Friend Module modForms
                     ' own menus.
                     If mnsMain IsNot Nothing And gfrmFrame.mnuChild IsNot Nothing Then
                         For i As Integer = 0 To gfrmFrame.mnuChild.Length - 1
+                            ' Mono's Add leaves the item in the frame's strip too.
+                            gfrmFrame.mnsMain.Items.Remove(gfrmFrame.mnuChild(i))
                             mnsMain.Items.Add(gfrmFrame.mnuChild(i))
                         Next
                         gfrmFrame.mnuChild = Nothing
