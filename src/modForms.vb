@@ -598,6 +598,8 @@ Friend Module modForms
                             ' original order.
                             For i As Integer = 0 To gfrmFrame.mnuChild.Length - 1
                                 If j < 0 Then
+                                    ' Mono's Items.Add leaves the item in its former strip too.
+                                    mnsMain.Items.Remove(gfrmFrame.mnuChild(i))
                                     gfrmFrame.mnsMain.Items.Add(gfrmFrame.mnuChild(i))
                                 Else
                                     gfrmFrame.mnsMain.Items.Insert(j, gfrmFrame.mnuChild(i))
@@ -689,17 +691,17 @@ Friend Module modForms
                 ' The layer is cleared before hiding, so FormIsVisible is already False while
                 ' the form is hiding.
                 mintFormVisibleLayer(veintForm) = 0
-                Dim frmModal As Form
                 If veintForm = genuForm.Filter_Modal Then
-                    frmModal = frmFilterForm
+                    frmFilterForm.Hide()
                 Else
-                    frmModal = DirectCast(frm, Form)
+                    frm.Hide()
                 End If
-                frmModal.Hide()
-                ' A modal form that is only hidden ends ShowDialog with Cancel. Mono raises
-                ' FormClosed, which enables the forms that ShowDialog disabled, only when the
-                ' dialog has a result.
-                If frmModal.Modal Then frmModal.DialogResult = DialogResult.Cancel
+                ' Mono gives back the forms that ShowDialog disabled only in FormClosed, which
+                ' a modal form ended by Hide without a DialogResult never raises.
+                Dim frmModal As Form = TryCast(IIf(veintForm = genuForm.Filter_Modal, frmFilterForm, frm), Form)
+                If frmModal IsNot Nothing AndAlso frmModal.Modal AndAlso frmModal.DialogResult = DialogResult.None Then
+                    frmModal.DialogResult = DialogResult.Cancel
+                End If
 
 #End Region
             Case genuFormType.UserControl
@@ -1572,12 +1574,11 @@ Friend Module modForms
                 If ctrParent Is gfrmFrame.pnlClient Then
                     ' Merged items go back onto the panel's own strip in the order they were
                     ' taken. mnuChild is then cleared so the next docked panel can merge its
-                    ' own menus.
+                    ' own menus. Insert takes an item off the frame's strip; Mono's Add leaves it
+                    ' there as well.
                     If mnsMain IsNot Nothing And gfrmFrame.mnuChild IsNot Nothing Then
                         For i As Integer = 0 To gfrmFrame.mnuChild.Length - 1
-                            ' Mono's Add leaves the item in the frame's strip too.
-                            gfrmFrame.mnsMain.Items.Remove(gfrmFrame.mnuChild(i))
-                            mnsMain.Items.Add(gfrmFrame.mnuChild(i))
+                            mnsMain.Items.Insert(mnsMain.Items.Count, gfrmFrame.mnuChild(i))
                         Next
                         gfrmFrame.mnuChild = Nothing
                     End If
