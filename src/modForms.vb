@@ -1628,9 +1628,12 @@ Friend Module modForms
         ' hidden again afterwards. Controls anchored only Top and Left do not move with the
         ' size and are left alone.
         If clsMonoProblem.AnchorInvisibleProblem() Then
+            ' Before the form is shown, Visible is False for every control; Mono keeps the control's
+            ' own flag in VisibleInternal, so only the controls hidden themselves are taken.
+            Dim prpOwnVisible As System.Reflection.PropertyInfo = GetType(Control).GetProperty("VisibleInternal", System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Instance)
             If vctrInvisibleAnchored IsNot Nothing AndAlso vctrInvisibleAnchored.Length > 0 Then
                 For Each ctr In vctrInvisibleAnchored
-                    If Not ctr.Visible Then
+                    If Not CBool(If(prpOwnVisible Is Nothing, ctr.Visible, prpOwnVisible.GetValue(ctr, Nothing))) Then
                         If ctr.Anchor <> (AnchorStyles.Top Or AnchorStyles.Left) Then
                             ReDim Preserve ctrInvisibles(intN)
                             ctrInvisibles(intN) = ctr
