@@ -233,7 +233,7 @@ Partial Friend Class frmFrame
         If gfrmFrame Is Nothing Then gfrmFrame = Me
 
         LoadURLConfig()
-        UIChanged(clsUserInterface.menuResolveMode.FirstTime)
+        UIChanged(clsUserInterface.menuResolveMode.FirstTimeStoreIDs)
         ColorsChanged(clsColors.menuResolveMode.FirstTime)
         LevelChanged()
         LoadLogo()
