@@ -292,12 +292,13 @@ Friend Class clsMemoCard
 
               If bXEOK Then
                 Dim X3 As Integer
+                Dim x2 As Integer
                 Dim y2 As Integer
                 X3 = MinInt(right - X1, y1 - bottom)
-                X = right - X3
+                x2 = right - X3
                 y2 = bottom + X3
 
-                g.DrawLine(objHatchPen, right, bottom, X, y2)
+                g.DrawLine(objHatchPen, right, bottom, x2, y2)
               End If
 
               X = X + Pix(3)
