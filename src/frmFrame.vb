@@ -227,12 +227,13 @@ Partial Friend Class frmFrame
 
         mimgMenuL = gInstallInfo.LoadImage(clsFile.menuType.MenuL, "", "")
         mimgMenuM = gInstallInfo.LoadImage(clsFile.menuType.MenuM, "", "")
-        Me.Size = New Size(Pix(mintSTART_WIDTH_px), Pix(mintSTART_HEIGHT_px))
+        SetFrmBounds(Me, mintSTART_WIDTH_px, mintSTART_HEIGHT_px, picTrain, picTutPic)
 
         mblnInitializeDone = EarlyInitializeDone()
         If gfrmFrame Is Nothing Then gfrmFrame = Me
 
-        UIChanged(clsUserInterface.menuResolveMode.FirstTime)
+        LoadURLConfig()
+        UIChanged(clsUserInterface.menuResolveMode.FirstTimeStoreIDs)
         ColorsChanged(clsColors.menuResolveMode.FirstTime)
         LevelChanged()
         LoadLogo()
@@ -247,6 +248,18 @@ Partial Friend Class frmFrame
     ''' Completes a menu control array from its designer item vmmu1 (name ending in "_1"): items 2 to
     ''' vintCount are created after it, named with their index, and clicked through vehdClick.
     ''' </summary>
+    ''' <summary>
+    ''' The shop links: the setup's URL configuration file (Data/Cfg), else the edition's standard one.
+    ''' </summary>
+    Friend Sub LoadURLConfig()
+        Dim filURLConfig As clsFile = gInstallInfo.File(clsFile.menuType.URLConfig)
+        mURLConfig = Nothing
+        If filURLConfig.Found OrElse gAccess.CreateStandardURLConfig Then
+            mURLConfig = New clsURLConfig
+            If filURLConfig.Found Then mURLConfig.LoadPublic(genuVersion.V5, filURLConfig.PathFile) Else mURLConfig.SetPrefs()
+        End If
+    End Sub
+
     Private Shared Function MenuItemArray(ByVal vmmu1 As ToolStripMenuItem, ByVal vintCount As Integer, _
                                           ByVal vehdClick As EventHandler) As ToolStripMenuItem()
         Dim mmuArray(vintCount) As ToolStripMenuItem

@@ -598,6 +598,8 @@ Friend Module modForms
                             ' original order.
                             For i As Integer = 0 To gfrmFrame.mnuChild.Length - 1
                                 If j < 0 Then
+                                    ' Mono's Items.Add leaves the item in its former strip too.
+                                    mnsMain.Items.Remove(gfrmFrame.mnuChild(i))
                                     gfrmFrame.mnsMain.Items.Add(gfrmFrame.mnuChild(i))
                                 Else
                                     gfrmFrame.mnsMain.Items.Insert(j, gfrmFrame.mnuChild(i))
@@ -1572,10 +1574,11 @@ Friend Module modForms
                 If ctrParent Is gfrmFrame.pnlClient Then
                     ' Merged items go back onto the panel's own strip in the order they were
                     ' taken. mnuChild is then cleared so the next docked panel can merge its
-                    ' own menus.
+                    ' own menus. Insert takes an item off the frame's strip; Mono's Add leaves it
+                    ' there as well.
                     If mnsMain IsNot Nothing And gfrmFrame.mnuChild IsNot Nothing Then
                         For i As Integer = 0 To gfrmFrame.mnuChild.Length - 1
-                            mnsMain.Items.Add(gfrmFrame.mnuChild(i))
+                            mnsMain.Items.Insert(mnsMain.Items.Count, gfrmFrame.mnuChild(i))
                         Next
                         gfrmFrame.mnuChild = Nothing
                     End If
@@ -1628,9 +1631,12 @@ Friend Module modForms
         ' hidden again afterwards. Controls anchored only Top and Left do not move with the
         ' size and are left alone.
         If clsMonoProblem.AnchorInvisibleProblem() Then
+            ' Before the form is shown, Visible is False for every control; Mono keeps the control's
+            ' own flag in VisibleInternal, so only the controls hidden themselves are taken.
+            Dim prpOwnVisible As System.Reflection.PropertyInfo = GetType(Control).GetProperty("VisibleInternal", System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Instance)
             If vctrInvisibleAnchored IsNot Nothing AndAlso vctrInvisibleAnchored.Length > 0 Then
                 For Each ctr In vctrInvisibleAnchored
-                    If Not ctr.Visible Then
+                    If Not CBool(If(prpOwnVisible Is Nothing, ctr.Visible, prpOwnVisible.GetValue(ctr, Nothing))) Then
                         If ctr.Anchor <> (AnchorStyles.Top Or AnchorStyles.Left) Then
                             ReDim Preserve ctrInvisibles(intN)
                             ctrInvisibles(intN) = ctr
