@@ -70,18 +70,18 @@ Friend Class clsTextRenderer
                             value.Unit)
             End If
             If mblnUseDpiFact Then
-                mintSpaceWidth = TextRenderer.MeasureText(mstrSPACE, mfntLarge).Width
+                mintSpaceWidth = Measure(mstrSPACE, mfntLarge).Width
                 ' TextRenderer.MeasureText adds padding to every string it measures. Measuring one
                 ' space twice and two spaces once therefore differs by exactly that padding.
                 ' Example: " " measures 10 and "  " measures 14, so the padding is 2*10 - 14 = 6.
                 mintExtraSpace =
-                        2 * TextRenderer.MeasureText(mstrSPACE, mfntLarge).Width -
-                        TextRenderer.MeasureText(mstrSPACE & mstrSPACE, mfntLarge).Width
+                        2 * Measure(mstrSPACE, mfntLarge).Width -
+                        Measure(mstrSPACE & mstrSPACE, mfntLarge).Width
             Else
-                mintSpaceWidth = TextRenderer.MeasureText(mstrSPACE, mfntNormal).Width
+                mintSpaceWidth = Measure(mstrSPACE, mfntNormal).Width
                 mintExtraSpace =
-                    2 * TextRenderer.MeasureText(mstrSPACE, mfntNormal).Width -
-                    TextRenderer.MeasureText(mstrSPACE & mstrSPACE, mfntNormal).Width
+                    2 * Measure(mstrSPACE, mfntNormal).Width -
+                    Measure(mstrSPACE & mstrSPACE, mfntNormal).Width
             End If
             ' This keeps only the glyph width of one space, which is 10 - 6 = 4 with the numbers
             ' above. The clamp at 0 stops a negative value from narrowing the draw rectangle.
@@ -99,9 +99,9 @@ Friend Class clsTextRenderer
             ' makes it draw literally.
             mstrText = SReplace(value, "&", "&&", False)
             If mblnUseDpiFact Then
-                msizWithSpace = TextRenderer.MeasureText(mstrText, mfntLarge)
+                msizWithSpace = Measure(mstrText, mfntLarge)
             Else
-                msizWithSpace = TextRenderer.MeasureText(mstrText, mfntNormal)
+                msizWithSpace = Measure(mstrText, mfntNormal)
             End If
             If String.IsNullOrEmpty(mstrText) Then
                 msizReal.Width = 0
@@ -178,6 +178,19 @@ Friend Class clsTextRenderer
         ' 4, padding 6 and x = 100 give left 100 - 4 - 3 = 93 and a width of text + 8 + 6.
         Rectangle = New Rectangle(vintX - mintSpaceWidth - mintExtraSpace \ 2, vintY,
                 Width() + 2 * mintSpaceWidth + mintExtraSpace, Height())
+    End Function
+
+    ''' <summary>
+    ''' Mono's TextRenderer leaves trailing spaces out of the measure, so there a string ending in a
+    ''' space is measured with an "a" after it, less the width of that "a".
+    ''' </summary>
+    Private Shared Function Measure(ByVal vstrText As String, ByVal vfnt As Font) As Size
+        Dim siz As Size = TextRenderer.MeasureText(vstrText, vfnt)
+        If vstrText.EndsWith(mstrSPACE) AndAlso clsMonoProblem.IsRunningInMono() Then
+            siz.Width = TextRenderer.MeasureText(vstrText & "a", vfnt).Width -
+                    TextRenderer.MeasureText("aa", vfnt).Width + TextRenderer.MeasureText("a", vfnt).Width
+        End If
+        Return siz
     End Function
 
     Private Function RectangleDEL(ByVal vintX As Integer, ByVal vintY As Integer) As Point
