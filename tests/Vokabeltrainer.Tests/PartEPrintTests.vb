@@ -1,0 +1,186 @@
+Imports Xunit
+Imports Vokabeltrainer
+Imports System.Drawing
+Imports System.Drawing.Printing
+
+''' <summary>
+''' Printing as frmPreview and the print dialogs join it (jobs 56, 57, 59, 83): the print classes
+''' draw each page of a print document. Mono lays out print pages only for an installed printer
+''' (a PDF printer serves), so without one these tests have nothing to draw on and return.
+''' </summary>
+Public Class PartEPrintTests
+
+    Private Shared ReadOnly mstrENTRIES() As String = {"dog|Hund", "cat|Katze", "horse|Pferd", "bird|Vogel", "fish|Fisch"}
+
+    Private Shared Function HasPrinter() As Boolean
+        ProgramFixture.LoginNewUser("pe")
+        Return PrinterSettings.InstalledPrinters.Count > 0
+    End Function
+
+    ''' <summary>
+    ''' A new file (as frmFileInfo makes it) with five entries as the editor stores them, all of
+    ''' them selected.
+    ''' </summary>
+    Private Shared Function NewAct(ByRef rSelection As clsSelection) As clsAct
+        Dim act As clsAct = PartCFileTests.NewFile("PartE Tiere")
+        For Each strPair As String In mstrENTRIES
+            Dim vEntry(2) As clsVEntry
+            For i As Integer = 1 To 2
+                vEntry(i) = New clsVEntry(i)
+                vEntry(i).BuildAddWrd(clsVLin.menuType.Normal, "", Split(strPair, "|")(i - 1))
+            Next
+            act.mVF.CalcVocIDMax()
+            Dim drow As DataRow = act.mVF.mdtabVoc.NewRow
+            drow.Item(clsVF.mstrCOL_INT_ID) = act.mVF.mintVocIDMax + 1
+            act.mVF.mdtabVoc.Rows.Add(drow)
+            act.mVF.VEntrySetBoth(drow, vEntry(1).ToStringV(False), vEntry(2).ToStringV(False))
+        Next
+        act.mVF.CalcNVoc()
+        act.mVF.SetWriteAccess(act.meintLocation, act.PathFile, False)
+        act.SaveVF(False)
+        act.mVF.SetReadAccess()
+        act.mVF = PartCFileTests.Reopen(act)
+        rSelection = New clsSelection
+        rSelection.GetFromVF(act.mVF)
+        Return act
+    End Function
+
+    ''' <summary>The pages as the preview's print document renders them.</summary>
+    Private Shared Function Pages(ByVal vBegin As PrintEventHandler, ByVal vPage As PrintPageEventHandler) As Bitmap()
+        Dim pdoc As New PrintDocument
+        Dim ppc As New PreviewPrintController
+        pdoc.PrintController = ppc
+        AddHandler pdoc.BeginPrint, vBegin
+        AddHandler pdoc.PrintPage, vPage
+        pdoc.Print()
+        Return Array.ConvertAll(ppc.GetPreviewPageInfo(), Function(p) DirectCast(p.Image, Bitmap))
+    End Function
+
+    ''' <summary>Dark pixels in the rectangle (each second pixel).</summary>
+    Private Shared Function Ink(ByVal vbmp As Bitmap, ByVal vrct As Rectangle) As Integer
+        For x As Integer = vrct.Left To vrct.Right - 1 Step 2
+            For y As Integer = vrct.Top To vrct.Bottom - 1 Step 2
+                If vbmp.GetPixel(x, y).GetBrightness < 0.5 Then Ink += 1
+            Next
+        Next
+    End Function
+
+    ''' <summary>The middle of card (row, column) of a 2 x 4 page.</summary>
+    Private Shared Function CardMiddle(ByVal vbmp As Bitmap, ByVal vintRow As Integer, ByVal vintCol As Integer) As Rectangle
+        Return New Rectangle(vbmp.Width * (2 * vintCol - 1) \ 4 - 90, vbmp.Height * (2 * vintRow - 1) \ 8 - 50, 180, 100)
+    End Function
+
+    ' Job 56: the standard layout puts two cards a row; the reverse side mirrors the columns, so
+    ' the fifth entry's back lands in the right column.
+    <Fact>
+    Public Sub FlashCardsPreviewFrontAndMirroredReverse()
+        If Not HasPrinter() Then Return
+        Dim sel As clsSelection = Nothing
+        Dim act As clsAct = NewAct(sel)
+        Dim opt As New clsPrintCardOpt
+        opt.SetPrefs()
+        Dim card As New clsPrintCard
+        card.Initialize(act.mVF, gOptionsOpt, gColors, gUser)
+        For Each blnFront As Boolean In New Boolean() {True, False}
+            Dim page As Bitmap = Pages(Sub(s, e) card.BeginPrint(s, e, opt),
+                                       Sub(s, e) card.PrintPage(s, e, opt, act.mVF, sel, gPrinter, 1, blnFront, True, gColors, gUser, act, Nothing))(0)
+            Assert.True(Ink(page, CardMiddle(page, 1, 1)) > 10)
+            Assert.True(Ink(page, CardMiddle(page, 2, 2)) > 10)
+            Assert.Equal(blnFront, Ink(page, CardMiddle(page, 3, 1)) > 10)
+            Assert.Equal(Not blnFront, Ink(page, CardMiddle(page, 3, 2)) > 10)
+            Assert.Equal(0, Ink(page, CardMiddle(page, 4, 1)))
+        Next
+        Assert.Equal(8, opt.mintVocsPerPage)
+        Assert.Contains("5", card.DocumentName(act, sel))
+    End Sub
+
+    ''' <summary>Text rows: lines with dark pixels between x0 and x1, 5 pixels apart or more.</summary>
+    Private Shared Function Rows(ByVal vbmp As Bitmap, ByVal vintX0 As Integer, ByVal vintX1 As Integer) As Integer
+        Dim intLastInk As Integer = -10
+        For y As Integer = 0 To vbmp.Height - 1
+            If Ink(vbmp, New Rectangle(vintX0, y, vintX1 - vintX0, 1)) > 0 Then
+                If y - intLastInk > 5 Then Rows += 1
+                intLastInk = y
+            End If
+        Next
+    End Function
+
+    ' Job 57: the standard list has a number, a first and a second language column, one row an
+    ' entry.
+    <Fact>
+    Public Sub ListPreviewHasARowForEachEntry()
+        If Not HasPrinter() Then Return
+        Dim sel As clsSelection = Nothing
+        Dim act As clsAct = NewAct(sel)
+        ' The list panel's options, as its standard settings and the preview leave them.
+        Dim opt As clsPrintListOpt = frmPrintList.mOpt
+        opt.SetPrefs(act.mVF)
+        opt.mblnInitialized = True
+        Dim list As New clsPrintList
+        list.Initialize(act.mVF, gOptionsOpt, gColors, gUser)
+        Dim page As Bitmap = Pages(Sub(s, e) list.BeginPrint(s, e, opt),
+                                   Sub(s, e) list.PrintPage(s, e, opt, act.mVF, sel, gPrinter, 1, clsPrintList.menuTask.Preview, Nothing, Nothing, Nothing, Nothing, gColors))(0)
+        Dim w As Integer = page.Width
+        Assert.Equal(5, Rows(page, w * 10 \ 100, w * 19 \ 100))
+        Assert.Equal(5, Rows(page, w * 20 \ 100, w * 45 \ 100))
+        Assert.Equal(5, Rows(page, w * 55 \ 100, w * 85 \ 100))
+        Assert.Equal(1, gNotify.PrintList_mintNPages)
+    End Sub
+
+    ' Job 83: OK in the printer settings keeps the non-printable margins for the user; where the
+    ' printer gives no printable area (Mono), the paper less those margins stands for it, and a
+    ' printed page starts at its corner.
+    <Fact>
+    Public Sub PrinterSettingsOkKeepsTheMarginsOfThePrintableArea()
+        If Not HasPrinter() Then Return
+        Dim frm As frmPrinter = Global.Vokabeltrainer.My.MyProject.Forms.frmPrinter
+        frm.Show()
+        frm.mTxtMarginL.FromSng(2)
+        frm.cmdOK.PerformClick()
+        Dim printer As New clsPrinter
+        printer.Load(gInstallInfo, True, gUser)
+        Assert.Equal(2.0!, printer.msngMarginL_cm)
+        Dim ps As New PageSettings
+        Dim rct As RectangleF = printer.PrintableArea(ps)
+        Assert.Equal(CinOfCm(2), rct.Left, 2)
+        Assert.Equal(ps.PaperSize.Width - CinOfCm(2.5), rct.Width, 2)
+        Using bmp As New Bitmap(100, 100), g As Graphics = Graphics.FromImage(bmp)
+            printer.OriginAtPrintableArea(New PrintPageEventArgs(g, Rectangle.Empty, Rectangle.Empty, ps))
+            Assert.Equal(rct.Left, g.Transform.OffsetX, 2)
+        End Using
+        frm.Show()
+        frm.mTxtMarginL.FromSng(clsPrinter.msngPREF_MARGIN_L_CM)
+        frm.cmdOK.PerformClick()
+    End Sub
+
+    ' Job 59 and the text of every print: a results cell's text lies on its coloured background,
+    ' and a space keeps its width in the layout (Mono's measure leaves trailing spaces out).
+    <Fact>
+    Public Sub PrintedTextLiesInItsCellAndKeepsItsSpaces()
+        If Not HasPrinter() Then Return
+        Dim opt As New clsPrintDocOpt
+        opt.SetPrefs()
+        Dim doc As New clsPrintDoc(opt)
+        Dim row As New clsPrintDocRow(New clsPrintDocTable(doc, clsPrintDocTable.menuType.Body, 1))
+        Dim cell As New clsPrintDocCell(row, "0% 0%", New clsPrintDocStyle(NewSecureFont("Arial", 12)), 1)
+        cell.mcolBackColor = Color.FromArgb(192, 0, 0)
+        Dim page As Bitmap = Pages(Sub(s, e) doc.BeginPrint(s, e),
+                                   Sub(s, e) doc.PrintPage(s, e, 1, clsPrintDoc.menuTask.Preview, Nothing, Nothing, Nothing, Nothing))(0)
+        Dim rctBack As Rectangle = Rectangle.Empty
+        Dim rctText As Rectangle = Rectangle.Empty
+        For y As Integer = 0 To page.Height \ 4
+            For x As Integer = 0 To page.Width - 1
+                Dim col As Color = page.GetPixel(x, y)
+                Dim rctPixel As New Rectangle(x, y, 1, 1)
+                If col.R > 150 And col.G < 60 Then rctBack = If(rctBack.IsEmpty, rctPixel, Rectangle.Union(rctBack, rctPixel))
+                If col.GetBrightness < 0.25 Then rctText = If(rctText.IsEmpty, rctPixel, Rectangle.Union(rctText, rctPixel))
+            Next
+        Next
+        Assert.False(rctText.IsEmpty)
+        Assert.True(rctBack.Contains(rctText))
+        Dim tr As New clsTextRenderer(1, 1)
+        Assert.True(tr.Width(" ") > 0)
+        Assert.InRange(tr.Width("a b") - tr.Width("a") - tr.Width(" ") - tr.Width("b"), -2, 2)
+    End Sub
+
+End Class
