@@ -98,6 +98,8 @@ Friend Class clsTextRenderer
             ' TextRenderer treats a single "&" as a mnemonic prefix and hides it. Doubling it
             ' makes it draw literally.
             mstrText = SReplace(value, "&", "&&", False)
+            ' With SingleLine Windows draws line breaks as nothing, Mono breaks the line there.
+            If clsMonoProblem.IsRunningInMono() Then mstrText = mstrText.Replace(vbCr, "").Replace(vbLf, "")
             If mblnUseDpiFact Then
                 msizWithSpace = Measure(mstrText, mfntLarge)
             Else
