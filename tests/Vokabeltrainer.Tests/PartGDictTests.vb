@@ -86,13 +86,20 @@ Public Class PartGDictTests
         frm.txtEnterLang2.Text = "Zebra"
         frm.cmdEnterToVoc.PerformClick()
         frm.Close()
-        frm = Dict(act)
+        ' The hit of one file of the folder is taken into another file, once.
+        Dim actDest As clsAct = NewVF("PartGCopy")
+        frm = Dict(actDest)
         CheckOnly(frm, "PartGFind")
         Assert.Matches("^zebra\|\(•.PartGFind ENG -> DEU\)", Search(frm, "zebra"))
         Assert.Contains("Zebra", frm.rtfText_2.Text)
+        frm.cmdEnterToVoc.PerformClick()
+        frm.cmdEnterToVoc.PerformClick()
+        Assert.Contains("bereits vorhanden", frm.lblEnterID.Text)
         ' A word the file lacks gives only its nearest entry, marked as approximate.
         Assert.StartsWith("-----  zebra", Search(frm, "Apfel"))
         frm.Close()
+        Assert.Equal(1, actDest.mVF.mdtabVoc.Rows.Count)
+        Assert.Contains("[lin]Zebra[/lin]", actDest.mVF.VEntry2(actDest.mVF.mdtabVoc.Rows(0)))
     End Sub
 
     ''' <summary>
