@@ -120,4 +120,27 @@ Public Class PartGDictTests
         Assert.Equal(vblnFound, res.mResult(0).mblnPreciseMatch)
     End Sub
 
+    ''' <summary>
+    ''' The program's two other dictionary formats, written here under names the program lists:
+    ''' XML (searched through an index it builds) and LFG (searched like SGML).
+    ''' </summary>
+    <Theory>
+    <InlineData("TW_DEU_ENG_Demo.xml", "<dict>|<entry><lemma>Buch</lemma><normal> book</normal></entry>|<entry><lemma>Tisch</lemma><normal> table</normal></entry>|</dict>", "Taschenwörterbuch", "Tisch", "table")>
+    <InlineData("FachK-Wi_DEU_ENG_Demo.lfg", "<!-- sample -->|<DE id=1><FG>Bilanz</FG><SG><TR>balance sheet</TR></SG></DE>|<DE id=2><FG>Kosten</FG><SG><TR>costs</TR><TR>expenses</TR></SG></DE>|<DE id=3><FG>Umsatz</FG><SG><TR>turnover</TR></SG></DE>", "Fachwörterbuch", "Kosten", "costs")>
+    Public Sub LooksUpInXmlAndLfgDictionaries(ByVal vstrFile As String, ByVal vstrLines As String, ByVal vstrName As String, ByVal vstrWord As String, ByVal vstrTrans As String)
+        Dim act As clsAct = NewVF("PartGFormats")
+        Dim strPathFile As String = PathAndFile(gInstallInfo.PathInstalled(clsFile.menuFolder.Data_Dic), vstrFile)
+        System.IO.File.WriteAllText(strPathFile, vstrLines.Replace("|", vbCrLf) & vbCrLf, System.Text.Encoding.ASCII)
+        Try
+            Dim frm As frmDict = Dict(act)
+            CheckOnly(frm, vstrName)
+            Assert.StartsWith(vstrWord & "|", Search(frm, vstrWord))
+            frm.cmdEnterToVoc.PerformClick()
+            frm.Close()
+            Assert.Contains(vstrTrans & "[/lin]", act.mVF(act.mVF.mdtabVoc.Rows(0)))
+        Finally
+            System.IO.File.Delete(strPathFile)
+        End Try
+    End Sub
+
 End Class
