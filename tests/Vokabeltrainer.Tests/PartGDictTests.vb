@@ -8,6 +8,8 @@ Imports Vokabeltrainer
 Public Class PartGDictTests
 
     Private Shared Function Dict(ByVal vAct As clsAct) As frmDict
+        ' As under Application.Run: the index worker reports its end on this thread.
+        System.Threading.SynchronizationContext.SetSynchronizationContext(New System.Windows.Forms.WindowsFormsSynchronizationContext())
         Dim frm As frmDict = Vokabeltrainer.My.MyProject.Forms.frmDict
         frm.CallShow(vAct, gstrDemoFolder, False, True, True)
         frm.Show()
