@@ -646,7 +646,7 @@ Partial Friend Class frmDict
                             ' so the next entry is still delimited on both sides. Example:
                             ' removing " A" at position 1 from Chr(0)+" A"+Chr(0)+" B"+Chr(0)
                             ' leaves Chr(0)+" B"+Chr(0).
-                            strSort = VB.Left(strSort, intPos - 1) & Mid(strSort, intPos + Len(Chr(0)) + Len(strFile))
+                            strSort = VB.Left(strSort, intPos - 1) & Mid(strSort, intPos + Len(CStr(Chr(0))) + Len(strFile))
                         End If
                     End If
                 Next strFile

@@ -7,11 +7,11 @@ Imports Vokabeltrainer
 ''' </summary>
 Public Class PartGDictTests
 
-    Private Shared Function Dict(ByVal vAct As clsAct) As frmDict
+    Private Shared Function Dict(ByVal vAct As clsAct, Optional ByVal vstrFolder As String = "Demo") As frmDict
         ' As under Application.Run: the index worker reports its end on this thread.
         System.Threading.SynchronizationContext.SetSynchronizationContext(New System.Windows.Forms.WindowsFormsSynchronizationContext())
         Dim frm As frmDict = Vokabeltrainer.My.MyProject.Forms.frmDict
-        frm.CallShow(vAct, gstrDemoFolder, False, True, True)
+        frm.CallShow(vAct, vstrFolder, False, True, True)
         frm.Show()
         Return frm
     End Function
@@ -34,12 +34,12 @@ Public Class PartGDictTests
     End Sub
 
     ''' <summary>A new English-German file in the Demo folder, made as frmFileInfo makes one.</summary>
-    Private Shared Function NewVF(ByVal vstrName As String) As clsAct
+    Private Shared Function NewVF(ByVal vstrName As String, Optional ByVal vstrFolder As String = "Demo") As clsAct
         ProgramFixture.LoginNewUser("gd")
-        Dim strPathFile As String = PathAndFile(gInstallInfo.PathCommonVoc(gstrDemoFolder), WithSuffixVTCur(vstrName))
+        Dim strPathFile As String = PathAndFile(gInstallInfo.PathCommonVoc(vstrFolder), WithSuffixVTCur(vstrName))
         CreateDirTree(PathOf(strPathFile), False)
         SecureKill(strPathFile)
-        Dim act As New clsAct(gUser, clsFile.menuLocation.Common, strPathFile, New clsLanguage(gstrDemoFolder, gLangInfos), Nothing, WithSuffixVTCur(vstrName), New clsLanguage("Englisch", gLangInfos), New clsLanguage("Deutsch", gLangInfos), False, "", True)
+        Dim act As New clsAct(gUser, clsFile.menuLocation.Common, strPathFile, New clsLanguage(vstrFolder, gLangInfos), Nothing, WithSuffixVTCur(vstrName), New clsLanguage("Englisch", gLangInfos), New clsLanguage("Deutsch", gLangInfos), False, "", True)
         Dim stys As New clsStys
         stys.Load(gInstallInfo, True, gUser)
         act.mVF.StysCommon.CopyFrom(stys)
@@ -143,6 +143,26 @@ Public Class PartGDictTests
         Finally
             System.IO.File.Delete(strPathFile)
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' The list of a folder comes in its saved order, each file an entry of its own.
+    ''' </summary>
+    <Fact>
+    Public Sub DictionaryListKeepsSavedOrder()
+        Dim strNames() As String = {"PartGOrderD", "PartGOrderC", "PartGOrderB", "PartGOrderA"}
+        For Each strName As String In strNames
+            NewVF(strName, "PartGOrder")
+        Next
+        Dim strPrefix As String = ChrW(160) & clsFile.Prefix(clsFile.menuLocation.Common)
+        gWinOpt.mstrDictFileSort = ChrW(1) & "PARTGORDER" & ChrW(0) & strPrefix & String.Join(ChrW(0) & strPrefix, strNames) & ChrW(0) & ChrW(1)
+        Dim frm As frmDict = Dict(Nothing, "PartGOrder")
+        Dim strItems As New List(Of String)
+        For Each obj As Object In frm.lstDict.Items
+            strItems.Add(Mid(obj.ToString(), Len(strPrefix) + 1))
+        Next
+        frm.Close()
+        Assert.Equal(strNames, strItems)
     End Sub
 
 End Class
