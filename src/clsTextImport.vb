@@ -832,7 +832,15 @@ Friend Class clsTextImport
         ' Plain sources leave here with style character ChrW(0). Only rich text with exactly
         ' one imported style changes it below.
         mchrStyDefault = vbNullChar
-        If meintSourceFormat = menuSourceFormat.PlainText Then Exit Sub
+        If meintSourceFormat = menuSourceFormat.PlainText Then
+            ' A text without CR, such as a file written on Linux, ends its lines with LF alone.
+            If InStr(mstrSourceText, vbCr) = 0 Then
+                For i = 1 To mintNElem
+                    mElem(i).mstrPrefix = SReplace(mElem(i).mstrPrefix, vbNewLine, vbLf, False)
+                Next i
+            End If
+            Exit Sub
+        End If
 
         ' These flags decide whether StartCalcStyString reads the font, the color, or both,
         ' for each character. An unknown property sets both.
