@@ -92,4 +92,27 @@ Public Class PartCFileTests
         Assert.Equal(0, sel.Count)
     End Sub
 
+    ''' <summary>
+    ''' The import that uctTextFile starts, with its default layout "[lang 1]<TAB>[lang 2]<ENTER>",
+    ''' on a text whose lines end in LF (as on Linux) or CR LF.
+    ''' </summary>
+    <Fact>
+    Public Sub TextImportReadsLinesEndingInLfOrCrLf()
+        Dim act As clsAct = NewFile("PartC Import")
+        gNotify.TextFile_mblnImport = True
+        frmTextFile.CallShow(act, False)
+        Dim fields As clsTextFileFields = DirectCast(GetType(uctTextFile).GetField("mFields", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frmTextFile), clsTextFileFields)
+        Assert.Equal(genuVFOpenError.None, act.SetWriteAccess())
+        For Each strText As String In New String() {"cat" & vbTab & "Katze" & vbLf & "horse" & vbTab & "Pferd" & vbLf,
+                                                    "cow" & vbTab & "Kuh" & vbCrLf & "bird" & vbTab & "Vogel" & vbCrLf}
+            Dim imp As New clsTextImport
+            Assert.Null(imp.GetFromFrm(frmTextFile, act, fields, New clsSelection))
+            imp.SetSourceString(strText)
+            imp.Start()
+        Next
+        act.mVF.CalcNVoc()
+        Assert.Equal(4, act.mVF.mintNVoc)
+        Assert.Equal("Pferd", CStr(act.mVF.mdtabVoc.Rows(1)("Deutsch")))
+    End Sub
+
 End Class
