@@ -7,12 +7,22 @@ Imports Vokabeltrainer
 ''' selection of uctFilter (job 35).
 ''' </summary>
 Public Class PartCFileTests
+    Implements IDisposable
+
+    Private mstrFiles As New List(Of String)
+
+    ''' <summary>The files a test made are deleted, so the other parts' tests do not find them.</summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each strFile As String In mstrFiles
+            If IO.File.Exists(strFile) Then IO.File.Delete(strFile)
+        Next
+    End Sub
 
     ''' <summary>
     ''' A new, empty Englisch-Deutsch file in the Common folder "Englisch", as frmFileInfo's OK
     ''' creates it; the frame holds it as its open file.
     ''' </summary>
-    Friend Shared Function NewFile(ByVal vstrName As String) As clsAct
+    Friend Function NewFile(ByVal vstrName As String) As clsAct
         ProgramFixture.LoginNewUser("pc")
         ' After a login frmNewUser applies the user's level, which builds the output frame.
         gfrmFrame.SetProgramLevel(gUser.meintProgramLevel)
@@ -36,6 +46,7 @@ Public Class PartCFileTests
         act.SaveVF(False)
         act.mVF.SetReadAccess()
         gfrmFrame.mAct = act
+        mstrFiles.Add(act.PathFile)
         Return act
     End Function
 
