@@ -27,9 +27,6 @@ Public Class PartAFrameTests
     ''' </summary>
     Private Shared Sub Login(ByVal vstrShortcut As String)
         ProgramFixture.LoginNewUser(vstrShortcut)
-        gfrmFrame.SetUserInterfaceLang(gUser.mUserInterfaceISOLang, False)
-        gfrmFrame.SetColors(False)
-        gfrmFrame.SetProgramLevel(gUser.meintProgramLevel)
     End Sub
 
     Private Shared Sub SetPopupEntry(ByVal vEntry As clsFileDirEntry)

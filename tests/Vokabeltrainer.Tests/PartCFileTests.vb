@@ -24,8 +24,6 @@ Public Class PartCFileTests
     ''' </summary>
     Friend Function NewFile(ByVal vstrName As String) As clsAct
         ProgramFixture.LoginNewUser("pc")
-        ' After a login frmNewUser applies the user's level, which builds the output frame.
-        gfrmFrame.SetProgramLevel(gUser.meintProgramLevel)
         ' The demo edition keeps new files in its demo folder, as frmFileInfo does.
         Dim folder As New clsLanguage(gstrDemoFolder, gLangInfos)
         Dim strPath As String = PathAndPath(gInstallInfo.Path(clsFile.menuLocation.Common, clsFile.menuFolder.Voc, gUser), folder.Caption)

@@ -21,7 +21,8 @@ Public NotInheritable Class ProgramFixture
     End Sub
 
     ''' <summary>
-    ''' Creates (or reloads) the user with this shortcut and makes it the current user.
+    ''' Creates (or reloads) the user with this shortcut and makes it the current user, with its
+    ''' language, colours and level applied.
     ''' </summary>
     Friend Shared Function LoginNewUser(ByVal vstrShortcut As String) As clsUser
         Start()
@@ -31,6 +32,11 @@ Public NotInheritable Class ProgramFixture
         gUser.Login(gNotify)
         LoadUserResultsAndSettings(gUser)
         SaveUser(gUser)
+        ' As the frame does after a login: the user's language, colours and level (the level
+        ' builds the output frame).
+        gfrmFrame.SetUserInterfaceLang(gUser.mUserInterfaceISOLang, False)
+        gfrmFrame.SetColors(False)
+        gfrmFrame.SetProgramLevel(gUser.meintProgramLevel)
         Return gUser
     End Function
 
