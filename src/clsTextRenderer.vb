@@ -185,38 +185,60 @@ Friend Class clsTextRenderer
 
     Friend Sub DrawText(ByVal g As System.Drawing.Graphics, ByVal vintX As Integer, ByVal vintY As Integer,
             ByVal vcolText As Color)
-        If mblnUseDpiFact Then
-            ' The SingleLine flag keeps TextRenderer from wrapping inside the padded rectangle.
-            TextRenderer.DrawText(g, mstrSPACE & mstrText & mstrSPACE, mfntLarge, Rectangle(vintX, vintY),
-                    vcolText, tffSingleLine)
-        Else
-            TextRenderer.DrawText(g, mstrSPACE & mstrText & mstrSPACE, mfntNormal, Rectangle(vintX, vintY),
-                    vcolText, tffSingleLine)
-        End If
+        DrawPadded(g, vintX, vintY, vcolText)
     End Sub
 
     Friend Sub DrawText(ByVal g As System.Drawing.Graphics, ByVal vstrText As String, ByVal vintX As Integer,
             ByVal vintY As Integer, ByVal vcolText As Color)
         Me.Text = vstrText
-        If mblnUseDpiFact Then
-            TextRenderer.DrawText(g, mstrSPACE & mstrText & mstrSPACE, mfntLarge, Rectangle(vintX, vintY),
-                    vcolText, tffSingleLine)
-        Else
-            TextRenderer.DrawText(g, mstrSPACE & mstrText & mstrSPACE, mfntNormal, Rectangle(vintX, vintY),
-                    vcolText, tffSingleLine)
-        End If
+        DrawPadded(g, vintX, vintY, vcolText)
     End Sub
 
     Friend Sub DrawText(ByVal g As System.Drawing.Graphics, ByVal vstrText As String, ByVal vfntText As Font,
             ByVal vintX As Integer, ByVal vintY As Integer, ByVal vcolText As Color)
         Me.Font = vfntText
         Me.Text = vstrText
-        If mblnUseDpiFact Then
+        DrawPadded(g, vintX, vintY, vcolText)
+    End Sub
+
+    ''' <summary>
+    ''' Windows draws TextRenderer text in device pixels whatever the page unit, and a page printed
+    ''' with a DPI factor is laid out in device pixels of that factor per page unit. Mono draws the
+    ''' text in page units, so there it is scaled back by the factor, at the size Windows gives (the
+    ''' enlarged font measured at 96 dpi) and unclipped, as the glyphs may run a little wider. The
+    ''' SingleLine flag keeps TextRenderer from wrapping inside the padded rectangle.
+    ''' </summary>
+    Private Sub DrawPadded(ByVal g As System.Drawing.Graphics, ByVal vintX As Integer, ByVal vintY As Integer,
+            ByVal vcolText As Color)
+        If Not mblnUseDpiFact Then
+            TextRenderer.DrawText(g, mstrSPACE & mstrText & mstrSPACE, mfntNormal, Rectangle(vintX, vintY),
+                    vcolText, tffSingleLine)
+        ElseIf Not clsMonoProblem.IsRunningInMono() Then
             TextRenderer.DrawText(g, mstrSPACE & mstrText & mstrSPACE, mfntLarge, Rectangle(vintX, vintY),
                     vcolText, tffSingleLine)
         Else
-            TextRenderer.DrawText(g, mstrSPACE & mstrText & mstrSPACE, mfntNormal, Rectangle(vintX, vintY),
-                    vcolText, tffSingleLine)
+            Dim rctPx As Rectangle = Rectangle(vintX, vintY)
+            Dim sngX As Single = 1 / msngDpiFacX
+            Dim sngY As Single = 1 / msngDpiFacY
+            ' Page units an inch: the pixels of a preview image, 100 on a printer page in Display
+            ' units. Mono places printed text right only in points, and prints its glyphs at 96/72
+            ' of their size.
+            Dim sngUnitsPerInch As Single = 96 * mfntLarge.GetHeight(g) / mfntLarge.GetHeight(96)
+            Dim gstState As Drawing2D.GraphicsState = g.Save()
+            If Math.Abs(sngUnitsPerInch - g.DpiY) > 1 Then
+                sngX = sngX * 72 / sngUnitsPerInch
+                sngY = sngY * 72 / sngUnitsPerInch
+                Dim mtxWorld As Drawing2D.Matrix = g.Transform
+                g.ResetTransform()
+                g.PageUnit = GraphicsUnit.Point
+                g.TranslateTransform(mtxWorld.OffsetX * 72 / sngUnitsPerInch, mtxWorld.OffsetY * 72 / sngUnitsPerInch)
+            End If
+            Using fntPage As Font = NewSecureFont(mfntLarge.Name, mfntLarge.SizeInPoints * sngY, mfntLarge.Style, GraphicsUnit.Point)
+                TextRenderer.DrawText(g, mstrSPACE & mstrText & mstrSPACE, fntPage,
+                        New Rectangle(CInt(rctPx.X * sngX), CInt(rctPx.Y * sngY), CInt(rctPx.Width * sngX), CInt(rctPx.Height * sngY)),
+                        vcolText, tffSingleLine Or TextFormatFlags.NoClipping)
+            End Using
+            g.Restore(gstState)
         End If
     End Sub
 End Class
