@@ -109,11 +109,27 @@ Friend Class clsMonoProblem
         Return vrtf.EnableAutoDragDrop
     End Function
     Friend Shared Sub RTF_Rtf_set(ByVal vrtfDest As RichTextBox, ByVal vstrRtfSourceRtf As String)
-        vrtfDest.Rtf = vstrRtfSourceRtf
+        vrtfDest.Rtf = RtfEscaped(vstrRtfSourceRtf)
     End Sub
     Friend Shared Sub RTF_SelectedRtf_set(ByVal vrtf As RichTextBox, ByVal vstrText As String)
-        vrtf.SelectedRtf = (vstrText)
+        vrtf.SelectedRtf = RtfEscaped(vstrText)
     End Sub
+    ''' <summary>
+    ''' Mono reads the characters above 127 of an RTF string as "?", so under Mono they go in as
+    ''' RTF's \uN? escapes (N signed 16 bit): "ä" becomes "\u228?".
+    ''' </summary>
+    Private Shared Function RtfEscaped(ByVal vstrRtf As String) As String
+        If vstrRtf Is Nothing OrElse Not IsRunningInMono() Then Return vstrRtf
+        Dim sb As New System.Text.StringBuilder(vstrRtf.Length)
+        For Each chrI As Char In vstrRtf
+            If AscW(chrI) > 127 Then
+                sb.Append("\u" & CStr(CShort(IIf(AscW(chrI) > 32767, AscW(chrI) - 65536, AscW(chrI)))) & "?")
+            Else
+                sb.Append(chrI)
+            End If
+        Next
+        Return sb.ToString()
+    End Function
 
     Friend Shared Sub CBO_AutoCompleteMode_set(ByVal vcbo As ComboBox, ByVal vacmValue As AutoCompleteMode)
         vcbo.AutoCompleteMode = (vacmValue)

@@ -53,8 +53,8 @@ Public Class PartGDictTests
         ProgramFixture.LoginNewUser("gd")
         Dim frm As frmDict = Dict(Nothing)
         CheckOnly(frm, "Eurowörterbuch Deutsch -> Englisch")
-        Assert.StartsWith("Haus|(Euro-WB Deutsch -> Englisch (Demo))", Search(frm, "Haus"))
-        Assert.Contains("house; home", frm.rtfText_1.Text)
+        Assert.StartsWith("Mädchen|(Euro-WB Deutsch -> Englisch (Demo))", Search(frm, "Mädchen"))
+        Assert.Matches("^Mädchen n ?girl", frm.rtfText_1.Text)
         ' A word the dictionary lacks gives only the nearest entry, marked as approximate.
         Assert.StartsWith("-----", Search(frm, "Qualle"))
         frm.Close()
