@@ -7,9 +7,11 @@ Imports Vokabeltrainer
 ''' </summary>
 Public Class PartGDictTests
 
-    Private Shared Function Dict(ByVal vAct As clsAct) As frmDict
+    Private Shared Function Dict(ByVal vAct As clsAct, Optional ByVal vstrFolder As String = "Demo") As frmDict
+        ' As under Application.Run: the index worker reports its end on this thread.
+        System.Threading.SynchronizationContext.SetSynchronizationContext(New System.Windows.Forms.WindowsFormsSynchronizationContext())
         Dim frm As frmDict = Vokabeltrainer.My.MyProject.Forms.frmDict
-        frm.CallShow(vAct, gstrDemoFolder, False, True, True)
+        frm.CallShow(vAct, vstrFolder, False, True, True)
         frm.Show()
         Return frm
     End Function
@@ -32,12 +34,12 @@ Public Class PartGDictTests
     End Sub
 
     ''' <summary>A new English-German file in the Demo folder, made as frmFileInfo makes one.</summary>
-    Private Shared Function NewVF(ByVal vstrName As String) As clsAct
+    Private Shared Function NewVF(ByVal vstrName As String, Optional ByVal vstrFolder As String = "Demo") As clsAct
         ProgramFixture.LoginNewUser("gd")
-        Dim strPathFile As String = PathAndFile(gInstallInfo.PathCommonVoc(gstrDemoFolder), WithSuffixVTCur(vstrName))
+        Dim strPathFile As String = PathAndFile(gInstallInfo.PathCommonVoc(vstrFolder), WithSuffixVTCur(vstrName))
         CreateDirTree(PathOf(strPathFile), False)
         SecureKill(strPathFile)
-        Dim act As New clsAct(gUser, clsFile.menuLocation.Common, strPathFile, New clsLanguage(gstrDemoFolder, gLangInfos), Nothing, WithSuffixVTCur(vstrName), New clsLanguage("Englisch", gLangInfos), New clsLanguage("Deutsch", gLangInfos), False, "", True)
+        Dim act As New clsAct(gUser, clsFile.menuLocation.Common, strPathFile, New clsLanguage(vstrFolder, gLangInfos), Nothing, WithSuffixVTCur(vstrName), New clsLanguage("Englisch", gLangInfos), New clsLanguage("Deutsch", gLangInfos), False, "", True)
         Dim stys As New clsStys
         stys.Load(gInstallInfo, True, gUser)
         act.mVF.StysCommon.CopyFrom(stys)
@@ -51,8 +53,8 @@ Public Class PartGDictTests
         ProgramFixture.LoginNewUser("gd")
         Dim frm As frmDict = Dict(Nothing)
         CheckOnly(frm, "Eurowörterbuch Deutsch -> Englisch")
-        Assert.StartsWith("Haus|(Euro-WB Deutsch -> Englisch (Demo))", Search(frm, "Haus"))
-        Assert.Contains("house; home", frm.rtfText_1.Text)
+        Assert.StartsWith("Mädchen|(Euro-WB Deutsch -> Englisch (Demo))", Search(frm, "Mädchen"))
+        Assert.Matches("^Mädchen n ?girl", frm.rtfText_1.Text)
         ' A word the dictionary lacks gives only the nearest entry, marked as approximate.
         Assert.StartsWith("-----", Search(frm, "Qualle"))
         frm.Close()
@@ -86,13 +88,20 @@ Public Class PartGDictTests
         frm.txtEnterLang2.Text = "Zebra"
         frm.cmdEnterToVoc.PerformClick()
         frm.Close()
-        frm = Dict(act)
+        ' The hit of one file of the folder is taken into another file, once.
+        Dim actDest As clsAct = NewVF("PartGCopy")
+        frm = Dict(actDest)
         CheckOnly(frm, "PartGFind")
         Assert.Matches("^zebra\|\(•.PartGFind ENG -> DEU\)", Search(frm, "zebra"))
         Assert.Contains("Zebra", frm.rtfText_2.Text)
+        frm.cmdEnterToVoc.PerformClick()
+        frm.cmdEnterToVoc.PerformClick()
+        Assert.Contains("bereits vorhanden", frm.lblEnterID.Text)
         ' A word the file lacks gives only its nearest entry, marked as approximate.
         Assert.StartsWith("-----  zebra", Search(frm, "Apfel"))
         frm.Close()
+        Assert.Equal(1, actDest.mVF.mdtabVoc.Rows.Count)
+        Assert.Contains("[lin]Zebra[/lin]", actDest.mVF.VEntry2(actDest.mVF.mdtabVoc.Rows(0)))
     End Sub
 
     ''' <summary>
@@ -111,6 +120,49 @@ Public Class PartGDictTests
         ProgramFixture.Start()
         Dim res As clsDictSearchResults = frmDict.SearchDict(gInstallInfo.PathInstalled(clsFile.menuFolder.Data_Dic), "Euro_DEU_ENG_Demo.sgml", clsDicts.menuDataType.SGML, vstrWord, vblnCase)
         Assert.Equal(vblnFound, res.mResult(0).mblnPreciseMatch)
+    End Sub
+
+    ''' <summary>
+    ''' The program's two other dictionary formats, written here under names the program lists:
+    ''' XML (searched through an index it builds) and LFG (searched like SGML).
+    ''' </summary>
+    <Theory>
+    <InlineData("TW_DEU_ENG_Demo.xml", "<dict>|<entry><lemma>Buch</lemma><normal> book</normal></entry>|<entry><lemma>Tisch</lemma><normal> table</normal></entry>|</dict>", "Taschenwörterbuch", "Tisch", "table")>
+    <InlineData("FachK-Wi_DEU_ENG_Demo.lfg", "<!-- sample -->|<DE id=1><FG>Bilanz</FG><SG><TR>balance sheet</TR></SG></DE>|<DE id=2><FG>Kosten</FG><SG><TR>costs</TR><TR>expenses</TR></SG></DE>|<DE id=3><FG>Umsatz</FG><SG><TR>turnover</TR></SG></DE>", "Fachwörterbuch", "Kosten", "costs")>
+    Public Sub LooksUpInXmlAndLfgDictionaries(ByVal vstrFile As String, ByVal vstrLines As String, ByVal vstrName As String, ByVal vstrWord As String, ByVal vstrTrans As String)
+        Dim act As clsAct = NewVF("PartGFormats")
+        Dim strPathFile As String = PathAndFile(gInstallInfo.PathInstalled(clsFile.menuFolder.Data_Dic), vstrFile)
+        System.IO.File.WriteAllText(strPathFile, vstrLines.Replace("|", vbCrLf) & vbCrLf, System.Text.Encoding.ASCII)
+        Try
+            Dim frm As frmDict = Dict(act)
+            CheckOnly(frm, vstrName)
+            Assert.StartsWith(vstrWord & "|", Search(frm, vstrWord))
+            frm.cmdEnterToVoc.PerformClick()
+            frm.Close()
+            Assert.Contains(vstrTrans & "[/lin]", act.mVF(act.mVF.mdtabVoc.Rows(0)))
+        Finally
+            System.IO.File.Delete(strPathFile)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The list of a folder comes in its saved order, each file an entry of its own.
+    ''' </summary>
+    <Fact>
+    Public Sub DictionaryListKeepsSavedOrder()
+        Dim strNames() As String = {"PartGOrderD", "PartGOrderC", "PartGOrderB", "PartGOrderA"}
+        For Each strName As String In strNames
+            NewVF(strName, "PartGOrder")
+        Next
+        Dim strPrefix As String = ChrW(160) & clsFile.Prefix(clsFile.menuLocation.Common)
+        gWinOpt.mstrDictFileSort = ChrW(1) & "PARTGORDER" & ChrW(0) & strPrefix & String.Join(ChrW(0) & strPrefix, strNames) & ChrW(0) & ChrW(1)
+        Dim frm As frmDict = Dict(Nothing, "PartGOrder")
+        Dim strItems As New List(Of String)
+        For Each obj As Object In frm.lstDict.Items
+            strItems.Add(Mid(obj.ToString(), Len(strPrefix) + 1))
+        Next
+        frm.Close()
+        Assert.Equal(strNames, strItems)
     End Sub
 
 End Class
