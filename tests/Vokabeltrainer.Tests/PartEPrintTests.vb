@@ -9,6 +9,14 @@ Imports System.Drawing.Printing
 ''' (a PDF printer serves), so without one these tests have nothing to draw on and return.
 ''' </summary>
 Public Class PartEPrintTests
+    Implements IDisposable
+
+    ' Part C's helper makes the vocabulary files and deletes them when the test ends.
+    Private mFiles As New PartCFileTests
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        mFiles.Dispose()
+    End Sub
 
     Private Shared ReadOnly mstrENTRIES() As String = {"dog|Hund", "cat|Katze", "horse|Pferd", "bird|Vogel", "fish|Fisch"}
 
@@ -21,8 +29,8 @@ Public Class PartEPrintTests
     ''' A new file (as frmFileInfo makes it) with five entries as the editor stores them, all of
     ''' them selected.
     ''' </summary>
-    Private Shared Function NewAct(ByRef rSelection As clsSelection) As clsAct
-        Dim act As clsAct = PartCFileTests.NewFile("PartE Tiere")
+    Private Function NewAct(ByRef rSelection As clsSelection) As clsAct
+        Dim act As clsAct = mFiles.NewFile("PartE Tiere")
         For Each strPair As String In mstrENTRIES
             Dim vEntry(2) As clsVEntry
             For i As Integer = 1 To 2
