@@ -1,0 +1,304 @@
+Imports System.ComponentModel
+Imports System.IO
+Imports System.Windows.Forms
+Imports Xunit
+Imports Vokabeltrainer
+
+''' <summary>
+''' Part F: media of the entries, media collections, Smart Audio, Smart Mobile and the background
+''' music, through the classes that the media forms call. The V+file PartFData/Tiere.vt4 (English -
+''' German, "house" and "tree") was made with the program.
+''' </summary>
+Public Class PartFMediaTests
+
+    ''' <summary>A mono 16 bit PCM .wav of 22050 Hz: vsngSilence_s of silence, a tone, silence.</summary>
+    Private Shared Function NewWav(ByVal vstrPathFile As String, ByVal vsngSilence_s As Single, ByVal vsngTone_s As Single) As String
+        Dim intSilence As Integer = CInt(22050 * vsngSilence_s), intTone As Integer = CInt(22050 * vsngTone_s)
+        Dim intN As Integer = 2 * intSilence + intTone
+        Using wr As New BinaryWriter(File.Create(vstrPathFile))
+            wr.Write("RIFF".ToCharArray) : wr.Write(36 + 2 * intN) : wr.Write("WAVEfmt ".ToCharArray)
+            wr.Write(16) : wr.Write(CShort(1)) : wr.Write(CShort(1)) : wr.Write(22050) : wr.Write(44100)
+            wr.Write(CShort(2)) : wr.Write(CShort(16)) : wr.Write("data".ToCharArray) : wr.Write(2 * intN)
+            For i As Integer = 0 To intN - 1
+                Dim blnTone As Boolean = i >= intSilence And i < intSilence + intTone
+                wr.Write(CShort(If(blnTone, 8000 * Math.Sin(2 * Math.PI * 440 * i / 22050), 0)))
+            Next
+        End Using
+        Return vstrPathFile
+    End Function
+
+    ''' <summary>An empty folder of this name in the user's temp folder.</summary>
+    Private Shared Function NewFolder(ByVal vstrName As String) As String
+        Dim strPath As String = Path.Combine(gUser.TempPath, vstrName)
+        If Directory.Exists(strPath) Then Directory.Delete(strPath, True)
+        Directory.CreateDirectory(strPath)
+        Return strPath
+    End Function
+
+    ''' <summary>
+    ''' Runs vfnc while a timer closes each message box that it opens (opening the file tells that
+    ''' the system lacks the font Arial of its styles).
+    ''' </summary>
+    Private Shared Function ClosingMessages(Of T)(ByVal vfnc As Func(Of T)) As T
+        Using tmr As New Timer With {.Interval = 100}
+            AddHandler tmr.Tick, Sub()
+                                     For Each frm As Form In Application.OpenForms.Cast(Of Form).ToArray
+                                         If frm.GetType.Name = "MessageBoxForm" Then frm.Close()
+                                     Next
+                                 End Sub
+            tmr.Start()
+            Return vfnc()
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' Logs a new user in and opens the personal copy of Tiere.vt4 as frmFrame.VFileLoad2 does.
+    ''' </summary>
+    Private Shared Function OpenTiere(ByVal vstrShortcut As String) As clsAct
+        ProgramFixture.LoginNewUser(vstrShortcut)
+        ' as frmNewUser after the login; it also builds the output frame
+        gfrmFrame.SetProgramLevel(clsShow.menuLevel.L3)
+        gMediaCollManager.CloseAll()
+        Dim strMedia As String = gInstallInfo.Path(clsFile.menuLocation.Personal, clsFile.menuFolder.Media, gUser)
+        If Directory.Exists(strMedia) Then Directory.Delete(strMedia, True)
+        ' The demo edition opens the files of the folder Demo only.
+        Dim strPath As String = gUser.PathVoc(gstrDemoFolder)
+        If Directory.Exists(strPath) Then Directory.Delete(strPath, True)
+        Directory.CreateDirectory(strPath)
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "PartFData", "Tiere.vt4"), PathAndFile(strPath, "Tiere.vt4"), True)
+        Return ReopenTiere(strPath)
+    End Function
+
+    Private Shared Function ReopenTiere(ByVal vstrPath As String) As clsAct
+        Return ClosingMessages(Function() New clsAct(gUser, clsFile.menuLocation.Personal, vstrPath, "Demo", "Tiere.vt4", False, gWinOpt))
+    End Function
+
+    ''' <summary>
+    ''' What frmOutputFrame.CallShow stores before it shows the frame modally, where its children
+    ''' (Smart Audio, Smart Mobile, media collection) are opened.
+    ''' </summary>
+    Private Shared Function OutputFrameFor(ByVal vAct As clsAct, ByVal veintTask As clsTaskOutput.menuType) As clsSelection
+        Dim sel As New clsSelection
+        sel.GetFromVF(vAct.mVF)
+        For Each kv As KeyValuePair(Of String, Object) In New Dictionary(Of String, Object) From {{"mAct", vAct}, {"meintCall_Task", veintTask}, {"mCall_SelectionFree", sel}, {"mCall_SelectionUnit", New clsSelection}}
+            GetType(frmOutputFrame).GetField(kv.Key, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(gfrmOutputFrame, kv.Value)
+        Next
+        Return sel
+    End Function
+
+    ''' <summary>
+    ''' As frmMedia does for an entry: its media sources get the collection Audio_ENG_User_Main of
+    ''' the file's location as destination, and a new file goes there under the entry's text.
+    ''' </summary>
+    Private Shared Sub AttachMedia(ByVal vAct As clsAct, ByVal veintMT As genuMT, ByVal vstrPathFile As String, ByVal vstrKey As String)
+        Dim strPath As String = gInstallInfo.Path(vAct.meintLocation, clsFile.menuFolder.Media, gUser)
+        vAct.mVF.mMediaSources(1).BasePath = strPath
+        Dim mtss As clsMediaTypeSources = vAct.mVF.mMediaSources(1)(veintMT)
+        Dim strName As String = clsMediaCollInfo.SuggestNameUser(veintMT, vAct.mVF.Lang(1).ISOLang) & "Main"
+        mtss.AddSource(clsMediaTypeSource.menuType.MediaColl, False, PathAndFile(strPath, WithSuffix(strName, gstrSUFFIX_MI(genuVersion.V5))), True)
+        Dim MC As clsMediaColl = gMediaCollManager.MediaColl(mtss.DestForNewFiles.mstrSource)
+        If MC Is Nothing Then MC = New clsMediaColl(gAccess.NewVFAuthorType, genuVersion.V5, NoSuffix(mtss.DestForNewFiles.mstrSource, gstrSUFFIX_MI(genuVersion.V5), False), False)
+        MC.AddMed(vstrPathFile, veintMT, vstrKey, True, False, False)
+        MC.Save(False)
+        MC.Close()
+        ' as when the file is closed
+        gMediaCollManager.CloseAll()
+    End Sub
+
+    ' Job 30: a .wav and a picture attached to the entry "house" are found again, with their
+    ' formats, when the file is opened anew (the media link by the entry's text).
+    <Fact>
+    Public Sub MediaForEntries_AttachedWavAndPictureAreFoundAfterReopening()
+        Dim act As clsAct = OpenTiere("fa")
+        Dim strWav As String = NewWav(Path.Combine(gUser.TempPath, "haus.wav"), 0.1F, 0.3F)
+        Dim strPic As String = Path.Combine(gUser.TempPath, "haus.png")
+        Using bmp As New Drawing.Bitmap(8, 8) : bmp.Save(strPic, Drawing.Imaging.ImageFormat.Png) : End Using
+        AttachMedia(act, genuMT.Aud, strWav, "house")
+        AttachMedia(act, genuMT.Pic, strPic, "house")
+        act.SaveVFOptAndDispose(True)
+
+        act = ReopenTiere(gUser.PathVoc(gstrDemoFolder))
+        Dim strAud As String = act.mVF.mMediaSources(1)(genuMT.Aud).GetFile("house", gUser.TempPath, clsMediaTypeSources.menuAudioFormat.LeaveUnchanged)
+        Dim strPicGot As String = act.mVF.mMediaSources(1)(genuMT.Pic).GetFile("house", gUser.TempPath, clsMediaTypeSources.menuAudioFormat.LeaveUnchanged)
+        Assert.Equal(".WAV", Path.GetExtension(strAud))
+        Assert.Equal(File.ReadAllBytes(strWav), File.ReadAllBytes(strAud))
+        Assert.Equal(".PNG", Path.GetExtension(strPicGot))
+        Assert.True(act.mVF.mMediaSources(1)(genuMT.Aud).HasFileOrString("house"))
+        Assert.False(act.mVF.mMediaSources(1)(genuMT.Aud).HasFileOrString("tree"))
+        act.SaveVFOptAndDispose(True)
+    End Sub
+
+    ''' <summary>The options of frmMediaCompose for a new personal collection from a table.</summary>
+    Private Shared Function ComposeOptOfTable(ByVal vstrMedPath As String, ByVal vstrDest As String, ByVal ParamArray vstrKeyFile() As String) As clsMediaComposeOpt
+        Dim opt As New clsMediaComposeOpt
+        opt.GetFromFrm(New frmMediaCompose)
+        opt.meintSource = frmMediaCompose.menuSource.RefTable
+        opt.meintMedType = genuMT.Aud
+        opt.mISOLang = New clsISOLang("eng")
+        opt.mstrMedPath = vstrMedPath
+        opt.mintNRefItem = vstrKeyFile.Length \ 2
+        opt.mRefItem = New clsComposeRefItem(opt.mintNRefItem) {}
+        For i As Integer = 1 To opt.mintNRefItem
+            opt.mRefItem(i) = New clsComposeRefItem(vstrKeyFile(2 * i - 2), vstrKeyFile(2 * i - 1))
+        Next
+        opt.mblnDestFileNew = True
+        opt.meintDestFileNewLocation = clsFile.menuLocation.Personal
+        opt.mstrDestFileNew = vstrDest
+        Return opt
+    End Function
+
+    ' Job 32: a collection is composed from a reference table (text -> file) of a folder; with
+    ' "Audio-Dateien nachbearbeiten" the silence around the recording is cut off.
+    <Fact>
+    Public Sub CreateMediaCollection_FromTableCutsTheSilence()
+        ProgramFixture.LoginNewUser("fb")
+        If Directory.Exists(gUser.mstrPathMedia) Then Directory.Delete(gUser.mstrPathMedia, True)
+        Dim strSrc As String = NewFolder("src")
+        NewWav(Path.Combine(strSrc, "haus.wav"), 0.5F, 0.5F)
+        NewWav(Path.Combine(strSrc, "baum.wav"), 0.5F, 0.5F)
+        Dim opt As clsMediaComposeOpt = ComposeOptOfTable(strSrc, "Audio_ENG_User_Tiere", "house", "haus.wav", "tree", "baum.wav", "dog", "hund.wav")
+        opt.mblnConvertAudio = True
+        opt.mblnAudioCut = True
+        opt.mblnAudioNormalize = False
+        opt.mblnAudioCompress = False
+        Dim log As New clsToolsLog
+        Dim stat As New clsCompileMediaStat
+
+        Assert.Equal(0, opt.Start(gInstallInfo, gUser, stat, gAccess.NewVFAuthorType, log, False))
+
+        Assert.True(stat.mintMedFileCount = 2, log.ToText)
+        Assert.Equal(1, log.LineCount)
+        Dim MC As New clsMediaColl(gAccess.NewVFAuthorType, genuVersion.V5, PathAndFile(gUser.mstrPathMedia, "Audio_ENG_User_Tiere"), True)
+        Assert.True(MC.HasMed(genuMT.Aud, "house") And MC.HasMed(genuMT.Aud, "tree"))
+        Dim lngCut As Long = New FileInfo(MC.GetMed(genuMT.Aud, "house", gUser.TempPath)).Length
+        Assert.InRange(lngCut, 1000, New FileInfo(Path.Combine(strSrc, "haus.wav")).Length * 3 \ 4)
+        MC.Close()
+    End Sub
+
+    ' Job 33: an entry marked as deleted in frmMediaEdit is gone after the collection is compacted,
+    ' and the other one keeps its recording.
+    <Fact>
+    Public Sub EditMediaCollection_DeletedEntryIsRemovedByCompacting()
+        ProgramFixture.LoginNewUser("fc")
+        If Directory.Exists(gUser.mstrPathMedia) Then Directory.Delete(gUser.mstrPathMedia, True)
+        Dim strPF As String = PathAndFile(gUser.mstrPathMedia, "Audio_ENG_User_Edit")
+        CreateDirTree(strPF, True)
+        Dim MC As New clsMediaColl(gAccess.NewVFAuthorType, genuVersion.V5, strPF, False)
+        MC.AddMed(NewWav(Path.Combine(gUser.TempPath, "a.wav"), 0, 0.4F), genuMT.Aud, "house", True, False, False)
+        MC.AddMed(NewWav(Path.Combine(gUser.TempPath, "b.wav"), 0, 0.2F), genuMT.Aud, "tree", True, False, False)
+        MC.Save(False)
+        Dim lngBefore As Long = New FileInfo(MC.DataPathFile).Length
+        Dim KeyRef As clsMediaCollKeyRef = MC.KeyRefFirst()
+        Do Until KeyRef.mstrKey = "house" : KeyRef = MC.KeyRefNext() : Loop
+        KeyRef.Deleted = Not KeyRef.Deleted
+        MC.Save(False)
+        MC.CompactData()
+        MC.Close()
+
+        MC = New clsMediaColl(gAccess.NewVFAuthorType, genuVersion.V5, strPF, True)
+        Assert.False(MC.HasMed(genuMT.Aud, "house"))
+        Assert.Equal(File.ReadAllBytes(Path.Combine(gUser.TempPath, "b.wav")), File.ReadAllBytes(MC.GetMed(genuMT.Aud, "tree", gUser.TempPath)))
+        Assert.True(New FileInfo(MC.DataPathFile).Length < lngBefore)
+        MC.Close()
+    End Sub
+
+    ' Job 60: Smart Audio writes the audio lesson of the entries with audio (WAV and the text to
+    ' read along) into the chosen folder.
+    <Fact>
+    Public Sub SmartAudio_WritesTheLessonIntoTheFolder()
+        Dim act As clsAct = OpenTiere("fd")
+        AttachMedia(act, genuMT.Aud, NewWav(Path.Combine(gUser.TempPath, "haus.wav"), 0.1F, 0.5F), "house")
+        Dim strOut As String = NewFolder("SmartAudio")
+        Dim sel As clsSelection = OutputFrameFor(act, clsTaskOutput.menuType.SmartAudio)
+        Dim uct As uctSmartAudio = modForms.frmSmartAudio
+        uct.CallShow(act)
+        For Each chk As CheckBox In {uct.chkFormatMP3, uct.chkSimpleFormatMP3, uct.chkFormatLRC, uct.chkSimpleFormatLRC}
+            chk.Checked = False
+        Next
+        For Each chk As CheckBox In {uct.chkFormatWAV, uct.chkSimpleFormatWAV, uct.chkFormatTXT, uct.chkSimpleFormatTXT}
+            chk.Checked = True
+        Next
+        uct.txtPathWAV.Text = strOut
+        uct.txtPathTXT.Text = strOut
+        ' as uctSmartAudio.StartExport, and frmSmartAudioInfo's worker then
+        uct.mOpt.GetFromFrm(uct)
+        Dim SmAud As New clsSmartAudio
+        SmAud.GetFromFrm(uct, gLearnSystems, act.mVF)
+        Assert.True(ClosingMessages(Function() SmAud.IsValid(uct, False)))
+        SmAud.Start(New BackgroundWorker With {.WorkerReportsProgress = True, .WorkerSupportsCancellation = True}, act.mVF, sel, gUser.mTrainResults, gDirStyles, gWinOpt, Nothing, New CheckBox, gUser.TempPath, gUser)
+
+        Dim strTxt As String = Directory.GetFiles(strOut, "*.txt").Single
+        Assert.Contains("house", File.ReadAllText(strTxt))
+        Assert.DoesNotContain("tree", File.ReadAllText(strTxt))
+        Assert.True(New FileInfo(Directory.GetFiles(strOut, "*.wav").Single).Length > 22050)
+        act.SaveVFOptAndDispose(True)
+    End Sub
+
+    ' Job 61: Smart Mobile renders the entries to picture files in the chosen folder.
+    <Fact>
+    Public Sub SmartMobile_RendersTheEntriesToPictures()
+        Dim act As clsAct = OpenTiere("fe")
+        Dim strOut As String = NewFolder("SmartMobile")
+        Dim sel As clsSelection = OutputFrameFor(act, clsTaskOutput.menuType.SmartMobile)
+        Dim uct As uctSmartMobile = modForms.frmSmartMobile
+        uct.CallShow(act)
+        uct.txtPathPIC.Text = strOut
+        ' as uctSmartMobile.StartExport, and frmSmartMobileInfo's worker then
+        uct.mOpt.GetFromFrm(uct)
+        Dim SmMob As New clsSmartMobile
+        SmMob.Initialize(act, gOptionsOpt, gColors, gUser)
+        SmMob.GetFromFrm(uct, gLearnSystems, act.mVF)
+        Assert.True(ClosingMessages(Function() SmMob.IsValid(uct, False)))
+        SmMob.Start(New BackgroundWorker With {.WorkerReportsProgress = True, .WorkerSupportsCancellation = True}, sel, gUser.mTrainResults, gOptionsOpt, gDirStyles, gWinOpt, gUser)
+
+        Dim strPics() As String = Directory.GetFiles(strOut, "*.png", SearchOption.AllDirectories)
+        Assert.True(strPics.Length >= 2, strPics.Length.ToString)
+        Using img As Drawing.Image = Drawing.Image.FromFile(strPics(0))
+            Assert.Equal(320, img.Width)
+        End Using
+        act.SaveVFOptAndDispose(True)
+    End Sub
+
+    ' Job 65: the media collection for the file collects the media of its entries into a new
+    ' collection and writes the file again under the new suffix.
+    <Fact>
+    Public Sub MediaCollectionForTheFile_CollectsTheEntriesMedia()
+        Dim act As clsAct = OpenTiere("ff")
+        AttachMedia(act, genuMT.Aud, NewWav(Path.Combine(gUser.TempPath, "haus.wav"), 0, 0.3F), "house")
+        Dim sel As clsSelection = OutputFrameFor(act, clsTaskOutput.menuType.CompileMedia)
+        Dim uct As uctCompileMedia = modForms.frmCompileMedia
+        uct.CallShow(act)
+        uct.MedType = genuMT.Aud
+        uct.txtMedCollNewFileBase.Text = "Audio_ENG_User_Tiere"
+        ' as uctCompileMedia.Start, and frmCompileMediaInfo then
+        uct.mOpt.GetFromFrm(uct)
+        uct.mOpt.mblnAudioCompress = False
+        Assert.True(ClosingMessages(Function() uct.mOpt.CheckIntegrity(uct)))
+        Dim stat As New clsCompileMediaStat
+        ClosingMessages(Function() uct.mOpt.Start(act, sel, gUser, stat, gAccess.NewVFAuthorType, New clsToolsLog))
+
+        Assert.Equal(1, stat.mintMedFileCount)
+        Dim MC As New clsMediaColl(gAccess.NewVFAuthorType, genuVersion.V5, NoSuffix(stat.mstrDestPathFile, gstrSUFFIX_MI(genuVersion.V5), False), True)
+        Assert.True(MC.HasMed(genuMT.Aud, "house"))
+        MC.Close()
+        act.SaveVFOptAndDispose(True)
+    End Sub
+
+    ' Job 88: a tune added on the options' music page plays with the session, and the ? menu then
+    ' names it.
+    <Fact>
+    Public Sub BackgroundMusic_AddedTunePlaysAndIsNamed()
+        ProgramFixture.LoginNewUser("fg")
+        Dim strMid As String = gUser.Path(clsFile.menuFolder.Data_Mid)
+        CreateDirTree(strMid, False)
+        NewWav(PathAndFile(strMid, "melodie.wav"), 0, 0.5F)
+        gMusic.CreateFileList(gUser, "", "")
+        gOptionsOpt.mblnMusicSession = True
+        gMusic.Play(clsMusic.menuEvent.Session, gOptionsOpt, gUser)
+
+        Assert.Contains("melodie.wav", gMusic.CurMusicInfo(gUser))
+        gMusic.Play(clsMusic.menuEvent.Logout, gOptionsOpt, gUser)
+        Assert.True(String.IsNullOrEmpty(gMusic.CurMusicInfo(gUser)))
+    End Sub
+
+End Class
