@@ -36,22 +36,6 @@ Public Class PartFMediaTests
     End Function
 
     ''' <summary>
-    ''' Runs vfnc while a timer closes each message box that it opens (opening the file tells that
-    ''' the system lacks the font Arial of its styles).
-    ''' </summary>
-    Private Shared Function ClosingMessages(Of T)(ByVal vfnc As Func(Of T)) As T
-        Using tmr As New Timer With {.Interval = 100}
-            AddHandler tmr.Tick, Sub()
-                                     For Each frm As Form In Application.OpenForms.Cast(Of Form).ToArray
-                                         If frm.GetType.Name = "MessageBoxForm" Then frm.Close()
-                                     Next
-                                 End Sub
-            tmr.Start()
-            Return vfnc()
-        End Using
-    End Function
-
-    ''' <summary>
     ''' Logs a new user in and opens the personal copy of Tiere.vt4 as frmFrame.VFileLoad2 does.
     ''' </summary>
     Private Shared Function OpenTiere(ByVal vstrShortcut As String) As clsAct
@@ -70,7 +54,7 @@ Public Class PartFMediaTests
     End Function
 
     Private Shared Function ReopenTiere(ByVal vstrPath As String) As clsAct
-        Return ClosingMessages(Function() New clsAct(gUser, clsFile.menuLocation.Personal, vstrPath, "Demo", "Tiere.vt4", False, gWinOpt))
+        Return ProgramFixture.ClosingMessages(Function() New clsAct(gUser, clsFile.menuLocation.Personal, vstrPath, "Demo", "Tiere.vt4", False, gWinOpt))
     End Function
 
     ''' <summary>
@@ -224,7 +208,7 @@ Public Class PartFMediaTests
         uct.mOpt.GetFromFrm(uct)
         Dim SmAud As New clsSmartAudio
         SmAud.GetFromFrm(uct, gLearnSystems, act.mVF)
-        Assert.True(ClosingMessages(Function() SmAud.IsValid(uct, False)))
+        Assert.True(ProgramFixture.ClosingMessages(Function() SmAud.IsValid(uct, False)))
         SmAud.Start(New BackgroundWorker With {.WorkerReportsProgress = True, .WorkerSupportsCancellation = True}, act.mVF, sel, gUser.mTrainResults, gDirStyles, gWinOpt, Nothing, New CheckBox, gUser.TempPath, gUser)
 
         Dim strTxt As String = Directory.GetFiles(strOut, "*.txt").Single
@@ -248,7 +232,7 @@ Public Class PartFMediaTests
         Dim SmMob As New clsSmartMobile
         SmMob.Initialize(act, gOptionsOpt, gColors, gUser)
         SmMob.GetFromFrm(uct, gLearnSystems, act.mVF)
-        Assert.True(ClosingMessages(Function() SmMob.IsValid(uct, False)))
+        Assert.True(ProgramFixture.ClosingMessages(Function() SmMob.IsValid(uct, False)))
         SmMob.Start(New BackgroundWorker With {.WorkerReportsProgress = True, .WorkerSupportsCancellation = True}, sel, gUser.mTrainResults, gOptionsOpt, gDirStyles, gWinOpt, gUser)
 
         Dim strPics() As String = Directory.GetFiles(strOut, "*.png", SearchOption.AllDirectories)
@@ -273,9 +257,9 @@ Public Class PartFMediaTests
         ' as uctCompileMedia.Start, and frmCompileMediaInfo then
         uct.mOpt.GetFromFrm(uct)
         uct.mOpt.mblnAudioCompress = False
-        Assert.True(ClosingMessages(Function() uct.mOpt.CheckIntegrity(uct)))
+        Assert.True(ProgramFixture.ClosingMessages(Function() uct.mOpt.CheckIntegrity(uct)))
         Dim stat As New clsCompileMediaStat
-        ClosingMessages(Function() uct.mOpt.Start(act, sel, gUser, stat, gAccess.NewVFAuthorType, New clsToolsLog))
+        ProgramFixture.ClosingMessages(Function() uct.mOpt.Start(act, sel, gUser, stat, gAccess.NewVFAuthorType, New clsToolsLog))
 
         Assert.Equal(1, stat.mintMedFileCount)
         Dim MC As New clsMediaColl(gAccess.NewVFAuthorType, genuVersion.V5, NoSuffix(stat.mstrDestPathFile, gstrSUFFIX_MI(genuVersion.V5), False), True)

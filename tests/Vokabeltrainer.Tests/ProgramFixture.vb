@@ -40,4 +40,30 @@ Public NotInheritable Class ProgramFixture
         Return gUser
     End Function
 
+    ''' <summary>
+    ''' The full edition, set up by the test's own call: the program itself runs as the demo, whose
+    ''' checks refuse some jobs. Give gAccess back to the demo afterwards (Try/Finally).
+    ''' </summary>
+    Friend Shared Function FullEdition() As clsAccess
+        Dim ctor As New clsAccessConstructor
+        ctor.meintAccessType = clsAccess.menuType.Full
+        Return New clsAccess(ctor, genuVersion.V5)
+    End Function
+
+    ''' <summary>
+    ''' Runs vfnc while a timer closes each message box that it opens (opening a file tells that
+    ''' the system lacks the font Arial of its styles; a box would stop the test).
+    ''' </summary>
+    Friend Shared Function ClosingMessages(Of T)(ByVal vfnc As Func(Of T)) As T
+        Using tmr As New System.Windows.Forms.Timer With {.Interval = 100}
+            AddHandler tmr.Tick, Sub()
+                                     For Each frm As System.Windows.Forms.Form In System.Windows.Forms.Application.OpenForms.Cast(Of System.Windows.Forms.Form).ToArray
+                                         If frm.GetType.Name = "MessageBoxForm" Then frm.Close()
+                                     Next
+                                 End Sub
+            tmr.Start()
+            Return vfnc()
+        End Using
+    End Function
+
 End Class
