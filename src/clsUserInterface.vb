@@ -77,7 +77,9 @@ Friend Class clsUserInterface
     AddDefKey("den+V+trainer", "den Vokabeltrainer")
     AddDefKey("am+V+trainer", "am Vokabeltrainer")
     AddDefKey("im+V+trainer", "im Vokabeltrainer")
+    AddDefKey("Im+V+trainer", "Im Vokabeltrainer")
     AddDefKey("vom+V+trainer", "vom Vokabeltrainer")
+    AddDefKey("Vom+V+trainer", "Vom Vokabeltrainer")
     AddDefKey("zum+V+trainer", "zum Vokabeltrainer")
 
     AddDefKey("V+training", "Vokabeltraining")

@@ -1,4 +1,4 @@
-Option Explicit On
+﻿Option Explicit On
 Option Strict On
 
 Partial Friend Class frmFrame
@@ -246,8 +246,17 @@ Partial Friend Class frmFrame
 	End Sub
 	
 	Friend Sub mmuExit_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mmuExit.Click
-		' All errors are swallowed so that End is always reached. End terminates the program
-		' without running form closing events, so everything to keep must be saved above.
+		' End terminates the program without running form closing events, so everything to keep
+		' must be saved before.
+		ExitSave()
+		End
+	End Sub
+	
+	''' <summary>
+	''' What the exit keeps and releases before End. All errors are swallowed so that End is
+	''' always reached.
+	''' </summary>
+	Friend Sub ExitSave()
 		Try
 			
 			If Not mAct Is Nothing Then
@@ -280,8 +289,6 @@ Partial Friend Class frmFrame
 		Catch exc As Exception
 			
 		End Try
-		
-		End
 	End Sub
 	
 	Friend Sub mmuFileInfo_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mmuEditFileInfo.Click

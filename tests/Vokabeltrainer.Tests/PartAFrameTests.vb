@@ -10,16 +10,81 @@ Imports Vokabeltrainer
 ''' menus and the panel call.
 ''' </summary>
 Public Class PartAFrameTests
+    Implements IDisposable
+
+    ' The files a test made, deleted after it (the demo edition refuses a fourth own file in a
+    ' folder, so none may stay for the next test).
+    Private mstrFiles As New List(Of String)
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If gfrmFrame IsNot Nothing AndAlso gfrmFrame.mAct IsNot Nothing Then gfrmFrame.mmuClose_Click(gfrmFrame.mmuClose, EventArgs.Empty)
+        For Each strFile As String In mstrFiles
+            If File.Exists(strFile) Then File.Delete(strFile)
+        Next
+    End Sub
 
     ''' <summary>
     ''' Puts the vocabulary file PartAData/Tiere.vt4 (made by the program: a new file in the Demo
     ''' folder and six entries read from a text file) into a folder. Its styles name Arial, which
     ''' this machine lacks; an installed family keeps the missing-font message box from opening.
     ''' </summary>
-    Private Shared Sub PutTestFile(ByVal vstrPath As String, ByVal vstrName As String, <CallerFilePath> Optional ByVal vstrHere As String = "")
+    Private Function PutTestFile(ByVal vstrPath As String, ByVal vstrName As String, <CallerFilePath> Optional ByVal vstrHere As String = "") As String
         Dim strText As String = File.ReadAllText(Path.Combine(Path.GetDirectoryName(vstrHere), "PartAData", "Tiere.vt4"))
         Directory.CreateDirectory(vstrPath)
-        File.WriteAllText(Path.Combine(vstrPath, vstrName & gstrSUFFIX_VT(genuVersion.V5)), strText.Replace(">Arial<", ">" & FontFamily.GenericSansSerif.Name & "<"))
+        Dim strFile As String = Path.Combine(vstrPath, vstrName & gstrSUFFIX_VT(genuVersion.V5))
+        File.WriteAllText(strFile, strText.Replace(">Arial<", ">" & FontFamily.GenericSansSerif.Name & "<"))
+        mstrFiles.Add(strFile)
+        Return strFile
+    End Function
+
+    ''' <summary>The test file in the user's Demo folder, opened from the recent files list.</summary>
+    Private Sub OpenTestFile(ByVal vstrName As String)
+        PutTestFile(PathAndPath(gUser.mstrPathVoc, gstrDemoFolder), vstrName)
+        gUser.LoadLastAdd(clsFile.menuLocation.Personal, gstrDemoFolder, vstrName)
+        gfrmFrame.mmuLoadLast_Click(gfrmFrame.mmuLoadLast_1, EventArgs.Empty)
+    End Sub
+
+    ''' <summary>A file dialog answered with this name (typed into its name box) and its OK button.</summary>
+    Private Shared Sub FileDialogOK(ByVal vfrm As Form, ByVal vstrName As String)
+        Dim ctls As New List(Of Control) From {vfrm}
+        Dim i As Integer = 0
+        Do While i < ctls.Count
+            ctls.AddRange(ctls(i).Controls.Cast(Of Control))
+            i += 1
+        Loop
+        ctls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = vstrName
+        DirectCast(vfrm.AcceptButton, Button).PerformClick()
+    End Sub
+
+    ''' <summary>
+    ''' Runs vact while a timer answers the dialogs that it opens as their user would: the answer
+    ''' named by the dialog's type sets its controls and clicks OK; a message box is closed. A
+    ''' dialog still open two seconds after it came is hidden, as FormHide ends one, so that no
+    ''' test hangs (closing frmLogin by hand would end the program).
+    ''' </summary>
+    Private Shared Sub Answering(ByVal vact As Action, ByVal vanswers As Dictionary(Of String, Action(Of Form)))
+        Dim seen As New Dictionary(Of Form, Integer)
+        Using tmr As New Timer With {.Interval = 100}
+            AddHandler tmr.Tick, Sub()
+                                     For Each frm As Form In Application.OpenForms.Cast(Of Form).ToArray
+                                         If Not frm.Visible OrElse frm Is gfrmFrame Then
+                                             seen.Remove(frm)
+                                         ElseIf frm.GetType.Name = "MessageBoxForm" Then
+                                             frm.Close()
+                                         ElseIf Not seen.ContainsKey(frm) Then
+                                             seen(frm) = 0
+                                             ' Answered after the tick, so that the next tick closes
+                                             ' a box that the answer opens.
+                                             If vanswers.ContainsKey(frm.GetType.Name) Then frm.BeginInvoke(vanswers(frm.GetType.Name), frm)
+                                         Else
+                                             seen(frm) += 1
+                                             If seen(frm) > 20 Then frm.Hide() : frm.DialogResult = DialogResult.Cancel
+                                         End If
+                                     Next
+                                 End Sub
+            tmr.Start()
+            vact()
+        End Using
     End Sub
 
     ''' <summary>
@@ -57,9 +122,7 @@ Public Class PartAFrameTests
     <Fact>
     Public Sub RecentFileOpensShowsItsInfoAndCloses()
         Login("pb")
-        PutTestFile(PathAndPath(gUser.mstrPathVoc, gstrDemoFolder), "PbTiere")
-        gUser.LoadLastAdd(clsFile.menuLocation.Personal, gstrDemoFolder, "PbTiere")
-        gfrmFrame.mmuLoadLast_Click(gfrmFrame.mmuLoadLast_1, EventArgs.Empty)
+        OpenTestFile("PbTiere")
         Assert.Equal(3S, gfrmFrame.mshoMenuStep)
         Assert.Equal(6, gfrmFrame.mAct.mVF.mintNVoc)
 
@@ -80,6 +143,7 @@ Public Class PartAFrameTests
         Dim strPersonal As String = PathAndPath(gUser.mstrPathVoc, gstrDemoFolder)
         Dim strCommon As String = PathAndPath(gInstallInfo.PathCommon(clsFile.menuFolder.Voc), gstrDemoFolder)
         PutTestFile(strPersonal, "PcTiere")
+        mstrFiles.Add(PathAndFile(strCommon, "PcTiere.vt4"))
         SetPopupEntry(New clsFileDirEntry(gstrDemoFolder, clsFileDirEntry.menuFileType.Voc, strPersonal, "PcTiere.vt4", "PcTiere", clsFile.menuLocation.Personal, gInstallInfo))
         gfrmFrame.cmuVFileMovePublic_Click(gfrmFrame.cmuVFileMovePublic, EventArgs.Empty)
         Assert.True(File.Exists(PathAndFile(strCommon, "PcTiere.vt4")))
@@ -129,18 +193,16 @@ Public Class PartAFrameTests
         With gInstallInfo.File(clsFile.menuLocation.Personal, clsFile.menuType.FontMap_, gUser, False)
             Directory.CreateDirectory(.Path)
             Using bmp As New Bitmap(40, 20)
-                bmp.Save(PathAndFile(.Path, .File & strFont & ".png"), Imaging.ImageFormat.Png)
+                mstrFiles.Add(PathAndFile(.Path, .File & strFont & ".png"))
+                bmp.Save(mstrFiles.Last, Imaging.ImageFormat.Png)
             End Using
         End With
         gFontMap.GetFiles(gInstallInfo, gUser)
-        PutTestFile(PathAndPath(gUser.mstrPathVoc, gstrDemoFolder), "PfTiere")
-        gUser.LoadLastAdd(clsFile.menuLocation.Personal, gstrDemoFolder, "PfTiere")
-        gfrmFrame.mmuLoadLast_Click(gfrmFrame.mmuLoadLast_1, EventArgs.Empty)
+        OpenTestFile("PfTiere")
         Assert.Contains(strFont, gfrmFrame.mmuInfoFontMap_1.Text)
         gfrmFrame.mmuInfoFontMap_Click(gfrmFrame.mmuInfoFontMap_1, EventArgs.Empty)
         Assert.True(Global.Vokabeltrainer.My.MyProject.Forms.frmMedShow.Visible)
         Global.Vokabeltrainer.My.MyProject.Forms.frmMedShow.HideForm()
-        gfrmFrame.mmuClose_Click(gfrmFrame.mmuClose, EventArgs.Empty)
     End Sub
 
     ' Job 87: the info symbol (cmdInfo, on a hidden window here) shows the hint on the current
@@ -166,6 +228,119 @@ Public Class PartAFrameTests
             Assert.True(UserIsClosing(frm, e))
             Assert.False(UserIsClosing(frm, New FormClosingEventArgs(CloseReason.None, False)))
         End Using
+    End Sub
+
+    ' The start and job 5: switching the user closes the file and keeps the logout time; the
+    ' login that menu step 0 opens (the user picked, OK) leads to step 1 for that user.
+    <Fact>
+    Public Sub SwitchedUserLogsInAgainAtStepOne()
+        Login("ph")
+        OpenTestFile("PhTiere")
+        Dim userBefore As clsUser = gUser
+        File.WriteAllText(PathAndFile(gUser.TempPath, "ph.tmp"), "")
+        Dim pickPh As Action(Of Form) = Sub(f)
+                                            Dim login As frmLogin = DirectCast(f, frmLogin)
+                                            login.cboUser.SelectedIndex = login.cboUser.Items.IndexOf("ph")
+                                            login.cmdOK.PerformClick()
+                                        End Sub
+        Answering(Sub() gfrmFrame.mmuChangeUser_Click(gfrmFrame.mmuChangeUser, EventArgs.Empty), New Dictionary(Of String, Action(Of Form)) From {{"frmLogin", pickPh}})
+        Assert.Null(gfrmFrame.mAct)
+        Assert.False(File.Exists(PathAndFile(gUser.TempPath, "ph.tmp")))
+        Assert.NotSame(userBefore, gUser)
+        Assert.Equal("ph", gUser.Shortcut)
+        Assert.True(gUser.mdtmLastLogout > Now.AddMinutes(-1))
+        Assert.True(gfrmFrame.mshoMenuStep >= 1S)
+    End Sub
+
+    ' Job 6: the exit (before its End) saves the open file's options and the user with the
+    ' logout time, and deletes the temporary files.
+    <Fact>
+    Public Sub ExitSavesFileOptionsAndUser()
+        Login("pi")
+        OpenTestFile("PiTiere")
+        gfrmFrame.mAct.mOpt.mintEditLastVocId = 4
+        File.WriteAllText(PathAndFile(gUser.TempPath, "pi.tmp"), "")
+        gfrmFrame.ExitSave()
+        Assert.False(File.Exists(PathAndFile(gUser.TempPath, "pi.tmp")))
+        Assert.True(New clsUser(gInstallInfo, "pi", True, True).mdtmLastLogout > Now.AddMinutes(-1))
+        Assert.Null(gfrmFrame.mAct)
+        gfrmFrame.mmuLoadLast_Click(gfrmFrame.mmuLoadLast_1, EventArgs.Empty)
+        Assert.Equal(4, gfrmFrame.mAct.mOpt.mintEditLastVocId)
+    End Sub
+
+    ' Job 13: the folders dialog shows the folders the program uses, under a title whose keyword
+    ' ('Vom+V+trainer') is resolved.
+    <Fact>
+    Public Sub DataFoldersAreShown()
+        Login("pj")
+        Dim frm As frmInfoFolders = Global.Vokabeltrainer.My.MyProject.Forms.frmInfoFolders
+        Answering(Sub() frm.CallShow(), New Dictionary(Of String, Action(Of Form)) From {{"frmInfoFolders", Sub(f) frm.cmdOK.PerformClick()}})
+        Assert.Equal(gInstallInfo.mstrPathUser, frm.txtPathUser.Text)
+        Assert.True(Directory.Exists(frm.txtPathCommon.Text))
+        Assert.False(frm.Visible)
+        Assert.DoesNotContain("+", frm.Text)
+    End Sub
+
+    ' Job 23: a copy of the open file is saved under another name (the full edition; the demo
+    ' refuses copies).
+    <Fact>
+    Public Sub CopyIsSaved()
+        Login("pk")
+        Dim demo = gAccess : gAccess = ProgramFixture.FullEdition()
+        Try
+            OpenTestFile("PkTiere")
+            mstrFiles.Add(PathAndFile(PathAndPath(gUser.mstrPathVoc, gstrDemoFolder), "PkKopie.vt4"))
+            Answering(Sub() gfrmFrame.mmuSaveAs_Click(gfrmFrame.mmuSaveAs, EventArgs.Empty),
+                      New Dictionary(Of String, Action(Of Form)) From {
+                          {"frmSaveAs", Sub(f) DirectCast(f, frmSaveAs).cmdOK.PerformClick()},
+                          {"DialogForm", Sub(f) FileDialogOK(f, "PkKopie.vt4")}})
+            Assert.True(File.Exists(mstrFiles.Last))
+            Assert.True(File.Exists(gfrmFrame.mAct.PathFile))
+            Assert.NotNull(gfrmFrame.mFileDir.FileDirEntry(gstrDemoFolder, "PkKopie"))
+        Finally
+            gAccess = demo
+        End Try
+    End Sub
+
+    ' Job 74: a current file from anywhere is adopted into the personal folder its folder caption
+    ' names, and that folder's files are shown.
+    <Fact>
+    Public Sub FileFromAnywhereIsAdopted()
+        Login("pl")
+        Dim strSource As String = PutTestFile(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "PartA"), "PlTiere")
+        mstrFiles.Add(PathAndFile(gUser.PathVoc("Englisch"), "PlTiere.vt4"))
+        Answering(Sub() gfrmFrame.mmuAdopt_Click(gfrmFrame.mmuAdopt, EventArgs.Empty),
+                  New Dictionary(Of String, Action(Of Form)) From {
+                      {"DialogForm", Sub(f) FileDialogOK(f, strSource)},
+                      {"frmSaveAs", Sub(f) DirectCast(f, frmSaveAs).cmdOK.PerformClick()}})
+        Assert.True(File.Exists(mstrFiles.Last))
+        Assert.Equal(2S, gfrmFrame.mshoMenuStep)
+        Assert.Equal(clsFile.menuLocation.Personal, gfrmFrame.mFileDir.FileDirEntry("Englisch", "PlTiere").meintLocation)
+    End Sub
+
+    ' Job 49: the pause (as a unit calls it) ends by its button; the rest break ends by itself
+    ' after its seconds, and unticking 'more breaks' in it switches them off for good.
+    <Fact>
+    Public Sub PauseEndsByItsButtonAndTheBreakByItself()
+        Login("pm")
+        Dim pause As frmPause = Global.Vokabeltrainer.My.MyProject.Forms.frmPause
+        Answering(Sub() pause.CallShow(), New Dictionary(Of String, Action(Of Form)) From {{"frmPause", Sub(f) pause.cmdCancel.PerformClick()}})
+        Assert.False(pause.Visible)
+        Dim brk As frmBreak = Global.Vokabeltrainer.My.MyProject.Forms.frmBreak
+        Dim sngSec As Single = gOptionsOpt.msngBreakSec
+        Dim blnOn As Boolean = gOptionsOpt.mblnBreakOn
+        gOptionsOpt.msngBreakSec = 0.5F
+        Try
+            Dim sw As Stopwatch = Stopwatch.StartNew()
+            Answering(Sub() brk.CallShow(New clsUnitOpt), New Dictionary(Of String, Action(Of Form)) From {{"frmBreak", Sub(f) brk.chkMoreBreaks.CheckState = CheckState.Unchecked}})
+            Assert.InRange(sw.Elapsed.TotalSeconds, 0.5, 1.9)
+            Dim opt As New clsOptionsOpt
+            opt.Load(gInstallInfo, gUser, gColors)
+            Assert.False(opt.mblnBreakOn)
+        Finally
+            gOptionsOpt.msngBreakSec = sngSec
+            gOptionsOpt.mblnBreakOn = blnOn
+        End Try
     End Sub
 
 End Class
