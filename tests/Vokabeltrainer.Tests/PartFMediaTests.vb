@@ -10,6 +10,15 @@ Imports Vokabeltrainer
 ''' German, "house" and "tree") was made with the program.
 ''' </summary>
 Public Class PartFMediaTests
+    Implements IDisposable
+
+    ''' <summary>The folders the test filled (temp, media, the demo files, the music) are deleted again.</summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        gMediaCollManager.CloseAll()
+        For Each strPath As String In {gUser.TempPath, gUser.mstrPathMedia, gUser.PathVoc(gstrDemoFolder), gUser.Path(clsFile.menuFolder.Data_Mid)}
+            If Directory.Exists(strPath) Then Directory.Delete(strPath, True)
+        Next
+    End Sub
 
     ''' <summary>A mono 16 bit PCM .wav of 22050 Hz: vsngSilence_s of silence, a tone, silence.</summary>
     Private Shared Function NewWav(ByVal vstrPathFile As String, ByVal vsngSilence_s As Single, ByVal vsngTone_s As Single) As String
@@ -72,7 +81,8 @@ Public Class PartFMediaTests
 
     ''' <summary>
     ''' As frmMedia does for an entry: its media sources get the collection Audio_ENG_User_Main of
-    ''' the file's location as destination, and a new file goes there under the entry's text.
+    ''' the file's location as destination, and a new file goes there under the entry's text; the
+    ''' file is then saved with that source, as frmFrame does after the media window.
     ''' </summary>
     Private Shared Sub AttachMedia(ByVal vAct As clsAct, ByVal veintMT As genuMT, ByVal vstrPathFile As String, ByVal vstrKey As String)
         Dim strPath As String = gInstallInfo.Path(vAct.meintLocation, clsFile.menuFolder.Media, gUser)
@@ -85,7 +95,10 @@ Public Class PartFMediaTests
         MC.AddMed(vstrPathFile, veintMT, vstrKey, True, False, False)
         MC.Save(False)
         MC.Close()
-        ' as when the file is closed
+        ' as frmFrame after the media window: the file is saved with its media sources
+        vAct.mVF.SetWriteAccess(vAct.meintLocation, vAct.PathFile, False)
+        vAct.SaveVF(False)
+        vAct.mVF.SetReadAccess()
         gMediaCollManager.CloseAll()
     End Sub
 
