@@ -95,4 +95,18 @@ Public Class PartDUnitTests
         Assert.Equal(Drawing.Color.Red.ToArgb(), Img.GetPixel(72, 42).ToArgb())
     End Sub
 
+    ' Job 44: a memo card still on the desk is painted hatched, and the painting ends.
+    <Fact>
+    Public Sub MemoCard_HatchedCardIsPainted()
+        ProgramFixture.Start()
+        Dim Card As New clsMemoCard
+        Card.SetFPos(0, 0, 60, 40)
+        Card.meintState = clsMemoCard.menuState.Normal
+        Using Bmp As New Drawing.Bitmap(60, 40), g As Drawing.Graphics = Drawing.Graphics.FromImage(Bmp)
+            Dim Paint As Threading.Tasks.Task = Threading.Tasks.Task.Run(Sub() Card.Paint(g, True))
+            Assert.True(Paint.Wait(10000), "the hatch loop did not end")
+            Assert.Equal(gColors(clsColors.menuType.MemoCardHatch).ToArgb(), Bmp.GetPixel(30, 2).ToArgb())
+        End Using
+    End Sub
+
 End Class
