@@ -70,18 +70,18 @@ Friend Class clsTextRenderer
                             value.Unit)
             End If
             If mblnUseDpiFact Then
-                mintSpaceWidth = TextRenderer.MeasureText(mstrSPACE, mfntLarge).Width
+                mintSpaceWidth = Measure(mstrSPACE, mfntLarge).Width
                 ' TextRenderer.MeasureText adds padding to every string it measures. Measuring one
                 ' space twice and two spaces once therefore differs by exactly that padding.
                 ' Example: " " measures 10 and "  " measures 14, so the padding is 2*10 - 14 = 6.
                 mintExtraSpace =
-                        2 * TextRenderer.MeasureText(mstrSPACE, mfntLarge).Width -
-                        TextRenderer.MeasureText(mstrSPACE & mstrSPACE, mfntLarge).Width
+                        2 * Measure(mstrSPACE, mfntLarge).Width -
+                        Measure(mstrSPACE & mstrSPACE, mfntLarge).Width
             Else
-                mintSpaceWidth = TextRenderer.MeasureText(mstrSPACE, mfntNormal).Width
+                mintSpaceWidth = Measure(mstrSPACE, mfntNormal).Width
                 mintExtraSpace =
-                    2 * TextRenderer.MeasureText(mstrSPACE, mfntNormal).Width -
-                    TextRenderer.MeasureText(mstrSPACE & mstrSPACE, mfntNormal).Width
+                    2 * Measure(mstrSPACE, mfntNormal).Width -
+                    Measure(mstrSPACE & mstrSPACE, mfntNormal).Width
             End If
             ' This keeps only the glyph width of one space, which is 10 - 6 = 4 with the numbers
             ' above. The clamp at 0 stops a negative value from narrowing the draw rectangle.
@@ -98,10 +98,12 @@ Friend Class clsTextRenderer
             ' TextRenderer treats a single "&" as a mnemonic prefix and hides it. Doubling it
             ' makes it draw literally.
             mstrText = SReplace(value, "&", "&&", False)
+            ' With SingleLine Windows draws line breaks as nothing, Mono breaks the line there.
+            If clsMonoProblem.IsRunningInMono() Then mstrText = mstrText.Replace(vbCr, "").Replace(vbLf, "")
             If mblnUseDpiFact Then
-                msizWithSpace = TextRenderer.MeasureText(mstrText, mfntLarge)
+                msizWithSpace = Measure(mstrText, mfntLarge)
             Else
-                msizWithSpace = TextRenderer.MeasureText(mstrText, mfntNormal)
+                msizWithSpace = Measure(mstrText, mfntNormal)
             End If
             If String.IsNullOrEmpty(mstrText) Then
                 msizReal.Width = 0
@@ -180,43 +182,78 @@ Friend Class clsTextRenderer
                 Width() + 2 * mintSpaceWidth + mintExtraSpace, Height())
     End Function
 
+    ''' <summary>
+    ''' Mono's TextRenderer leaves trailing spaces out of the measure, so there a string ending in a
+    ''' space is measured with an "a" after it, less the width of that "a".
+    ''' </summary>
+    Private Shared Function Measure(ByVal vstrText As String, ByVal vfnt As Font) As Size
+        Dim siz As Size = TextRenderer.MeasureText(vstrText, vfnt)
+        If vstrText.EndsWith(mstrSPACE) AndAlso clsMonoProblem.IsRunningInMono() Then
+            siz.Width = TextRenderer.MeasureText(vstrText & "a", vfnt).Width -
+                    TextRenderer.MeasureText("aa", vfnt).Width + TextRenderer.MeasureText("a", vfnt).Width
+        End If
+        Return siz
+    End Function
+
     Private Function RectangleDEL(ByVal vintX As Integer, ByVal vintY As Integer) As Point
     End Function
 
     Friend Sub DrawText(ByVal g As System.Drawing.Graphics, ByVal vintX As Integer, ByVal vintY As Integer,
             ByVal vcolText As Color)
-        If mblnUseDpiFact Then
-            ' The SingleLine flag keeps TextRenderer from wrapping inside the padded rectangle.
-            TextRenderer.DrawText(g, mstrSPACE & mstrText & mstrSPACE, mfntLarge, Rectangle(vintX, vintY),
-                    vcolText, tffSingleLine)
-        Else
-            TextRenderer.DrawText(g, mstrSPACE & mstrText & mstrSPACE, mfntNormal, Rectangle(vintX, vintY),
-                    vcolText, tffSingleLine)
-        End If
+        DrawPadded(g, vintX, vintY, vcolText)
     End Sub
 
     Friend Sub DrawText(ByVal g As System.Drawing.Graphics, ByVal vstrText As String, ByVal vintX As Integer,
             ByVal vintY As Integer, ByVal vcolText As Color)
         Me.Text = vstrText
-        If mblnUseDpiFact Then
-            TextRenderer.DrawText(g, mstrSPACE & mstrText & mstrSPACE, mfntLarge, Rectangle(vintX, vintY),
-                    vcolText, tffSingleLine)
-        Else
-            TextRenderer.DrawText(g, mstrSPACE & mstrText & mstrSPACE, mfntNormal, Rectangle(vintX, vintY),
-                    vcolText, tffSingleLine)
-        End If
+        DrawPadded(g, vintX, vintY, vcolText)
     End Sub
 
     Friend Sub DrawText(ByVal g As System.Drawing.Graphics, ByVal vstrText As String, ByVal vfntText As Font,
             ByVal vintX As Integer, ByVal vintY As Integer, ByVal vcolText As Color)
         Me.Font = vfntText
         Me.Text = vstrText
-        If mblnUseDpiFact Then
+        DrawPadded(g, vintX, vintY, vcolText)
+    End Sub
+
+    ''' <summary>
+    ''' Windows draws TextRenderer text in device pixels whatever the page unit, and a page printed
+    ''' with a DPI factor is laid out in device pixels of that factor per page unit. Mono draws the
+    ''' text in page units, so there it is scaled back by the factor, at the size Windows gives (the
+    ''' enlarged font measured at 96 dpi) and unclipped, as the glyphs may run a little wider. The
+    ''' SingleLine flag keeps TextRenderer from wrapping inside the padded rectangle.
+    ''' </summary>
+    Private Sub DrawPadded(ByVal g As System.Drawing.Graphics, ByVal vintX As Integer, ByVal vintY As Integer,
+            ByVal vcolText As Color)
+        If Not mblnUseDpiFact Then
+            TextRenderer.DrawText(g, mstrSPACE & mstrText & mstrSPACE, mfntNormal, Rectangle(vintX, vintY),
+                    vcolText, tffSingleLine)
+        ElseIf Not clsMonoProblem.IsRunningInMono() Then
             TextRenderer.DrawText(g, mstrSPACE & mstrText & mstrSPACE, mfntLarge, Rectangle(vintX, vintY),
                     vcolText, tffSingleLine)
         Else
-            TextRenderer.DrawText(g, mstrSPACE & mstrText & mstrSPACE, mfntNormal, Rectangle(vintX, vintY),
-                    vcolText, tffSingleLine)
+            Dim rctPx As Rectangle = Rectangle(vintX, vintY)
+            Dim sngX As Single = 1 / msngDpiFacX
+            Dim sngY As Single = 1 / msngDpiFacY
+            ' Page units an inch: the pixels of a preview image, 100 on a printer page in Display
+            ' units. Mono places printed text right only in points, and prints its glyphs at 96/72
+            ' of their size.
+            Dim sngUnitsPerInch As Single = 96 * mfntLarge.GetHeight(g) / mfntLarge.GetHeight(96)
+            Dim gstState As Drawing2D.GraphicsState = g.Save()
+            If Math.Abs(sngUnitsPerInch - g.DpiY) > 1 Then
+                sngX = sngX * 72 / sngUnitsPerInch
+                sngY = sngY * 72 / sngUnitsPerInch
+                Dim mtxWorld As Drawing2D.Matrix = g.Transform
+                g.ResetTransform()
+                g.PageUnit = GraphicsUnit.Point
+                g.TranslateTransform(mtxWorld.OffsetX * 72 / sngUnitsPerInch, mtxWorld.OffsetY * 72 / sngUnitsPerInch)
+            End If
+            Using fntPage As Font = NewSecureFont(mfntLarge.Name, mfntLarge.SizeInPoints * sngY, mfntLarge.Style, GraphicsUnit.Point)
+                TextRenderer.DrawText(g, mstrSPACE & mstrText & mstrSPACE, fntPage,
+                        New Rectangle(CInt(rctPx.X * sngX), CInt(rctPx.Y * sngY), CInt(rctPx.Width * sngX), CInt(rctPx.Height * sngY)),
+                        vcolText, tffSingleLine Or TextFormatFlags.NoClipping)
+            End Using
+            g.Restore(gstState)
         End If
     End Sub
 End Class

@@ -7,15 +7,23 @@ Imports Vokabeltrainer
 ''' selection of uctFilter (job 35).
 ''' </summary>
 Public Class PartCFileTests
+    Implements IDisposable
+
+    Private mstrFiles As New List(Of String)
+
+    ''' <summary>The files a test made are deleted, so the other parts' tests do not find them.</summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each strFile As String In mstrFiles
+            If IO.File.Exists(strFile) Then IO.File.Delete(strFile)
+        Next
+    End Sub
 
     ''' <summary>
     ''' A new, empty Englisch-Deutsch file in the Common folder "Englisch", as frmFileInfo's OK
     ''' creates it; the frame holds it as its open file.
     ''' </summary>
-    Friend Shared Function NewFile(ByVal vstrName As String) As clsAct
+    Friend Function NewFile(ByVal vstrName As String) As clsAct
         ProgramFixture.LoginNewUser("pc")
-        ' After a login frmNewUser applies the user's level, which builds the output frame.
-        gfrmFrame.SetProgramLevel(gUser.meintProgramLevel)
         ' The demo edition keeps new files in its demo folder, as frmFileInfo does.
         Dim folder As New clsLanguage(gstrDemoFolder, gLangInfos)
         Dim strPath As String = PathAndPath(gInstallInfo.Path(clsFile.menuLocation.Common, clsFile.menuFolder.Voc, gUser), folder.Caption)
@@ -36,6 +44,7 @@ Public Class PartCFileTests
         act.SaveVF(False)
         act.mVF.SetReadAccess()
         gfrmFrame.mAct = act
+        mstrFiles.Add(act.PathFile)
         Return act
     End Function
 
@@ -90,6 +99,29 @@ Public Class PartCFileTests
         cd.SelectAll(False)
         cd.Apply(act.mVF, sel)
         Assert.Equal(0, sel.Count)
+    End Sub
+
+    ''' <summary>
+    ''' The import that uctTextFile starts, with its default layout "[lang 1]<TAB>[lang 2]<ENTER>",
+    ''' on a text whose lines end in LF (as on Linux) or CR LF.
+    ''' </summary>
+    <Fact>
+    Public Sub TextImportReadsLinesEndingInLfOrCrLf()
+        Dim act As clsAct = NewFile("PartC Import")
+        gNotify.TextFile_mblnImport = True
+        frmTextFile.CallShow(act, False)
+        Dim fields As clsTextFileFields = DirectCast(GetType(uctTextFile).GetField("mFields", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frmTextFile), clsTextFileFields)
+        Assert.Equal(genuVFOpenError.None, act.SetWriteAccess())
+        For Each strText As String In New String() {"cat" & vbTab & "Katze" & vbLf & "horse" & vbTab & "Pferd" & vbLf,
+                                                    "cow" & vbTab & "Kuh" & vbCrLf & "bird" & vbTab & "Vogel" & vbCrLf}
+            Dim imp As New clsTextImport
+            Assert.Null(imp.GetFromFrm(frmTextFile, act, fields, New clsSelection))
+            imp.SetSourceString(strText)
+            imp.Start()
+        Next
+        act.mVF.CalcNVoc()
+        Assert.Equal(4, act.mVF.mintNVoc)
+        Assert.Equal("Pferd", CStr(act.mVF.mdtabVoc.Rows(1)("Deutsch")))
     End Sub
 
 End Class

@@ -21,7 +21,8 @@ Public NotInheritable Class ProgramFixture
     End Sub
 
     ''' <summary>
-    ''' Creates (or reloads) the user with this shortcut and makes it the current user.
+    ''' Creates (or reloads) the user with this shortcut and makes it the current user, with its
+    ''' language, colours and level applied.
     ''' </summary>
     Friend Shared Function LoginNewUser(ByVal vstrShortcut As String) As clsUser
         Start()
@@ -31,7 +32,38 @@ Public NotInheritable Class ProgramFixture
         gUser.Login(gNotify)
         LoadUserResultsAndSettings(gUser)
         SaveUser(gUser)
+        ' As the frame does after a login: the user's language, colours and level (the level
+        ' builds the output frame).
+        gfrmFrame.SetUserInterfaceLang(gUser.mUserInterfaceISOLang, False)
+        gfrmFrame.SetColors(False)
+        gfrmFrame.SetProgramLevel(gUser.meintProgramLevel)
         Return gUser
+    End Function
+
+    ''' <summary>
+    ''' The full edition, set up by the test's own call: the program itself runs as the demo, whose
+    ''' checks refuse some jobs. Give gAccess back to the demo afterwards (Try/Finally).
+    ''' </summary>
+    Friend Shared Function FullEdition() As clsAccess
+        Dim ctor As New clsAccessConstructor
+        ctor.meintAccessType = clsAccess.menuType.Full
+        Return New clsAccess(ctor, genuVersion.V5)
+    End Function
+
+    ''' <summary>
+    ''' Runs vfnc while a timer closes each message box that it opens (opening a file tells that
+    ''' the system lacks the font Arial of its styles; a box would stop the test).
+    ''' </summary>
+    Friend Shared Function ClosingMessages(Of T)(ByVal vfnc As Func(Of T)) As T
+        Using tmr As New System.Windows.Forms.Timer With {.Interval = 100}
+            AddHandler tmr.Tick, Sub()
+                                     For Each frm As System.Windows.Forms.Form In System.Windows.Forms.Application.OpenForms.Cast(Of System.Windows.Forms.Form).ToArray
+                                         If frm.GetType.Name = "MessageBoxForm" Then frm.Close()
+                                     Next
+                                 End Sub
+            tmr.Start()
+            Return vfnc()
+        End Using
     End Function
 
 End Class
