@@ -6,6 +6,18 @@ Imports Vokabeltrainer
 ''' loop), shown, searched and entered through its own buttons.
 ''' </summary>
 Public Class PartGDictTests
+    Implements IDisposable
+
+    ' The files a test made; they are deleted after it, so the Demo folder keeps no test files.
+    Private Shared mstrMadePathFile As New List(Of String)
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each strPathFile As String In mstrMadePathFile
+            SecureKill(strPathFile)
+        Next
+        mstrMadePathFile.Clear()
+        If gfrmFrame IsNot Nothing Then gfrmFrame.RefreshFileDir(True)
+    End Sub
 
     Private Shared Function Dict(ByVal vAct As clsAct, Optional ByVal vstrFolder As String = "Demo") As frmDict
         ' As under Application.Run: the index worker reports its end on this thread.
@@ -39,6 +51,7 @@ Public Class PartGDictTests
         Dim strPathFile As String = PathAndFile(gInstallInfo.PathCommonVoc(vstrFolder), WithSuffixVTCur(vstrName))
         CreateDirTree(PathOf(strPathFile), False)
         SecureKill(strPathFile)
+        mstrMadePathFile.Add(strPathFile)
         Dim act As New clsAct(gUser, clsFile.menuLocation.Common, strPathFile, New clsLanguage(vstrFolder, gLangInfos), Nothing, WithSuffixVTCur(vstrName), New clsLanguage("Englisch", gLangInfos), New clsLanguage("Deutsch", gLangInfos), False, "", True)
         Dim stys As New clsStys
         stys.Load(gInstallInfo, True, gUser)
