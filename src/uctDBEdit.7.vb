@@ -178,7 +178,7 @@ Partial Friend Class uctDBEdit
                 If i + 1 >= dgvVoc.RowCount Then i = 0 Else i += 1
                 ' A full circle without a hit shows the message, and the cursor then stays on the
                 ' starting row.
-                If i = intR Then
+                If i = intR AndAlso Not ObjBln(dgvVoc.Rows(i).Cells("User_Book").Value, False, False) Then
                     MsgBoxWithProgramTitle(Ty("Es konnte kein weiterer Eintrag mit Lesezeichen gefunden werden!§00754§"), MsgBoxStyle.OkOnly) : Exit Do
                 End If
             Loop While Not ObjBln(dgvVoc.Rows(i).Cells("User_Book").Value, False, False)
@@ -202,7 +202,7 @@ Partial Friend Class uctDBEdit
             i = intR
             Do
                 If i <= 0 Then i = dgvVoc.RowCount - 1 Else i -= 1
-                If i = intR Then
+                If i = intR AndAlso Not ObjBln(dgvVoc.Rows(i).Cells("User_Book").Value, False, False) Then
                     MsgBoxWithProgramTitle(Ty("Es konnte kein weiterer Eintrag mit Lesezeichen gefunden werden!§00755§"), MsgBoxStyle.OkOnly) : Exit Do
                 End If
             Loop While Not ObjBln(dgvVoc.Rows(i).Cells("User_Book").Value, False, False)
