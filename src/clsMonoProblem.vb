@@ -109,8 +109,19 @@ Friend Class clsMonoProblem
         Return vrtf.EnableAutoDragDrop
     End Function
     Friend Shared Sub RTF_Rtf_set(ByVal vrtfDest As RichTextBox, ByVal vstrRtfSourceRtf As String)
-        vrtfDest.Rtf = RtfEscaped(vstrRtfSourceRtf)
+        vrtfDest.Rtf = RtfEscaped(WithoutLastPar(vstrRtfSourceRtf))
     End Sub
+    ''' <summary>
+    ''' An RTF string closes its last paragraph with \par, which Windows does not read as a line
+    ''' break; Mono does, so a text went into the box with a line break more than it came out with
+    ''' (the editor stored "dog" as "dog" & vbLf). Under Mono that last \par is dropped.
+    ''' </summary>
+    Private Shared Function WithoutLastPar(ByVal vstrRtf As String) As String
+        If vstrRtf Is Nothing OrElse Not IsRunningInMono() Then Return vstrRtf
+        Dim intPos As Integer = vstrRtf.LastIndexOf("\par", StringComparison.Ordinal)
+        If intPos < 0 OrElse vstrRtf.Substring(intPos + 4).Trim(" "c, ControlChars.Cr, ControlChars.Lf, "}"c) <> "" Then Return vstrRtf
+        Return vstrRtf.Remove(intPos, 4)
+    End Function
     Friend Shared Sub RTF_SelectedRtf_set(ByVal vrtf As RichTextBox, ByVal vstrText As String)
         vrtf.SelectedRtf = RtfEscaped(vstrText)
     End Sub
