@@ -345,7 +345,8 @@ Friend Class clsPrintCrossQuestions
                         mintIVoc = mintIVoc + 1
                         mintPrintVocs = mintPrintVocs + 1
 
-                        If mintIVoc > vAbfs.Count Then Exit Do
+                        ' A word search lists only the mintNSearchSort words that lie in the field.
+                        If mintIVoc > IIfInt(vUnitOpt.meintTrainType = genuTT.Search, mintNSearchSort, vAbfs.Count) Then Exit Do
 						
                         intHeightMax = 0	'init maxheight of all halves of a line
 

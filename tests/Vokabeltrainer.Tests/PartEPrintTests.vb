@@ -29,8 +29,8 @@ Public Class PartEPrintTests
     ''' A new file (as frmFileInfo makes it) with five entries as the editor stores them, all of
     ''' them selected.
     ''' </summary>
-    Private Function NewAct(ByRef rSelection As clsSelection) As clsAct
-        Dim act As clsAct = mFiles.NewFile("PartE Tiere")
+    Friend Shared Function NewAct(ByVal vFiles As PartCFileTests, ByVal vstrName As String, ByRef rSelection As clsSelection) As clsAct
+        Dim act As clsAct = vFiles.NewFile(vstrName)
         For Each strPair As String In mstrENTRIES
             Dim vEntry(2) As clsVEntry
             For i As Integer = 1 To 2
@@ -54,11 +54,12 @@ Public Class PartEPrintTests
     End Function
 
     ''' <summary>The pages as the preview's print document renders them.</summary>
-    Private Shared Function Pages(ByVal vBegin As PrintEventHandler, ByVal vPage As PrintPageEventHandler) As Bitmap()
+    Private Shared Function Pages(ByVal vBegin As PrintEventHandler, ByVal vPage As PrintPageEventHandler, Optional ByVal vQuery As QueryPageSettingsEventHandler = Nothing) As Bitmap()
         Dim pdoc As New PrintDocument
         Dim ppc As New PreviewPrintController
         pdoc.PrintController = ppc
         AddHandler pdoc.BeginPrint, vBegin
+        If vQuery IsNot Nothing Then AddHandler pdoc.QueryPageSettings, vQuery
         AddHandler pdoc.PrintPage, vPage
         pdoc.Print()
         Return Array.ConvertAll(ppc.GetPreviewPageInfo(), Function(p) DirectCast(p.Image, Bitmap))
@@ -84,7 +85,7 @@ Public Class PartEPrintTests
     Public Sub FlashCardsPreviewFrontAndMirroredReverse()
         If Not HasPrinter() Then Return
         Dim sel As clsSelection = Nothing
-        Dim act As clsAct = NewAct(sel)
+        Dim act As clsAct = NewAct(mFiles, "PartE Tiere", sel)
         Dim opt As New clsPrintCardOpt
         opt.SetPrefs()
         Dim card As New clsPrintCard
@@ -119,7 +120,7 @@ Public Class PartEPrintTests
     Public Sub ListPreviewHasARowForEachEntry()
         If Not HasPrinter() Then Return
         Dim sel As clsSelection = Nothing
-        Dim act As clsAct = NewAct(sel)
+        Dim act As clsAct = NewAct(mFiles, "PartE Tiere", sel)
         ' The list panel's options, as its standard settings and the preview leave them.
         Dim opt As clsPrintListOpt = frmPrintList.mOpt
         opt.SetPrefs(act.mVF)
@@ -133,6 +134,42 @@ Public Class PartEPrintTests
         Assert.Equal(5, Rows(page, w * 20 \ 100, w * 45 \ 100))
         Assert.Equal(5, Rows(page, w * 55 \ 100, w * 85 \ 100))
         Assert.Equal(1, gNotify.PrintList_mintNPages)
+    End Sub
+
+    ' Job 58: a word search made of the five entries as frmCrosswordCreate makes it (one attempt,
+    ' which mostly leaves words out of the field); the preview prints its field and a row for each
+    ' word in the field.
+    <Fact>
+    Public Sub WordSearchPreviewPrintsFieldAndWords()
+        If Not HasPrinter() Then Return
+        Dim sel As clsSelection = Nothing
+        Dim act As clsAct = NewAct(mFiles, "PartE Tiere", sel)
+        ' The unit as frmUnit hands it on: each entry asked from the first language to the second.
+        Dim unit As New clsUnitOpt With {.meintTrainType = genuTT.Search, .meintPuzzleFieldForm = clsCrossField.menuType.Square,
+                                         .mintPuzzleFieldSizeX = 12, .mintPuzzleFieldSizeY = 12, .mblnPuzzleCapitals = True}
+        For i As Integer = 1 To sel.Count
+            Dim abf As clsAbf = unit.mAbfs.AddNew
+            abf.mintVocID = sel.mItem(i).mintVocID
+            abf.meintDirec = clsAbf.menuDirec.Lang1ToLang2
+            abf.mstrQVocMx = "2" : abf.mstrAVocMx = "3"
+        Next
+        frmCrossword.mCAbfs.Create(act.mVF, unit)
+        frmCrossword.mField.Calculate(Nothing, act, unit, frmCrossword.mCAbfs, 1, 0, 0, 1)
+        Dim opt As New clsPrintCrossOpt
+        opt.SetPrefs()
+        Dim field As New clsPrintCrossField
+        Dim pageField As Bitmap = Pages(Sub(s, e) field.BeginPrint(s, e, opt),
+                                        Sub(s, e) field.PrintPage(s, e, opt, unit, act.mVF, frmCrossword.mField, frmCrossword.mCAbfs, unit.mAbfs, gPrinter, True, Nothing),
+                                        Sub(s, e) field.QueryPageSettings(s, e, opt))(0)
+        Dim quest As New clsPrintCrossQuestions
+        quest.Initialize(act.mVF, gOptionsOpt, gColors, gUser)
+        Dim pageQuest As Bitmap = Pages(Sub(s, e) quest.BeginPrint(s, e, opt, unit, frmCrossword.mField, frmCrossword.mCAbfs, unit.mAbfs),
+                                        Sub(s, e) quest.PrintPage(s, e, opt, unit, gOptionsOpt, act.mVF, frmCrossword.mField, frmCrossword.mCAbfs, unit.mAbfs, gPrinter, True, Nothing, Nothing, gColors),
+                                        Sub(s, e) quest.QueryPageSettings(s, e, opt))(0)
+        Dim intNSearch As Integer = unit.mAbfs.Count - frmCrossword.mCAbfs.mintToEnter
+        Assert.InRange(intNSearch, 1, 5)
+        Assert.True(Ink(pageField, New Rectangle(0, 0, pageField.Width, pageField.Height \ 2)) > 100)
+        Assert.Equal(intNSearch, Rows(pageQuest, 0, pageQuest.Width))
     End Sub
 
     ' Job 83: OK in the printer settings keeps the non-printable margins for the user; where the

@@ -152,19 +152,88 @@ Public Class PartHWebTests
         Assert.Contains(Uri.EscapeDataString(strCode.Substring(6)), File.ReadAllText(Path.Combine(PartHWeb.State, "submitstat.log")))
     End Sub
 
-    ' Jobs 80 and 81: the wiki client logs in, uploads a page and reads back its last revision; a
-    ' wrong password is refused.
+    ' The wiki client that uploads (and refreshes) logs in: a wrong password is refused.
     <Fact>
-    Public Sub WikiUploadAndRefresh()
+    Public Sub WikiLoginRefusesAWrongPassword()
         PartHWeb.Start()
         File.WriteAllText(Path.Combine(PartHWeb.Site, "wiki-users.txt"), "Hanna" & vbTab & "geheim" & vbLf)
         Dim api As New clsWikiApi(clsURL.DownloadRoot & "wiki/")
         Assert.Equal(clsWikiApiLogin.menuResult.WrongPass, api.Login("Hanna", "falsch").meintResult)
-        Assert.Equal(clsWikiApiLogin.menuResult.Success, api.Login("Hanna", "geheim").meintResult)
-        Dim page As clsWikiApiPageInfo = api.PageInfo("Tiere", False, True)
-        Assert.True(page.HasValidEditToken)
-        Assert.NotNull(api.PostArticleUsingSubmit("Tiere", "{| class=""wikitable""" & vbLf & "| Hund || dog" & vbLf & "|}", "Upload", "", page.mstrEditToken))
-        Assert.Contains("Hund || dog", api.LastRevisionInfo("Tiere", Nothing, True).mstrWTContent)
+    End Sub
+
+    Private Shared mintUploads As Integer
+
+    ''' <summary>
+    ''' Uploads a new file of five entries (made as part C's tests make one) to the wiki of the wiki
+    ''' references, as frmWikiUpload's upload button hands it to clsWikiUpload, in the full edition
+    ''' and with the user's account for that wiki. vTest gets the wiki file that the upload saves
+    ''' beside the file (deleted afterwards, with the file).
+    ''' </summary>
+    Private Shared Sub WithUploadedFile(ByVal vTest As Action(Of clsAct))
+        PartHWeb.Start()
+        File.WriteAllText(Path.Combine(PartHWeb.Site, "wiki-users.txt"), "Hanna" & vbTab & "geheim" & vbLf)
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "..", "stubs", "LearnwordsWeb", "site", "www.learnwords.example", "v5", clsURL.WikiRefsFile),
+                  PartHWeb.SiteFile("v5/" & clsURL.WikiRefsFile), True)
+        Assert.True(clsWikiRefs.Download(True))
+        Dim ref As clsWikiRef = gWikiRefs.RefOfURL(clsURL.DownloadRoot & "wiki/", False)
+        mintUploads += 1
+        Using files As New PartCFileTests
+            Dim sel As clsSelection = Nothing
+            Dim act As clsAct = PartEPrintTests.NewAct(files, "PartH Tiere", sel)
+            gUser.AddWikiAccount(New clsWikiAccount(ref.mstrBaseURL, "Hanna", "geheim"))
+            Dim frm As New frmWikiUpload
+            frm.cboStandardFolder.Text = "Englisch"
+            frm.cboTargetGroup.Text = "Deutsch"
+            frm.txtFileName.Text = "Tiere " & mintUploads
+            frm.mChapDirCbos.Refresh(act.mVF)
+            Dim vf As New clsVF
+            Assert.Equal(genuVFOpenError.None, vf.LoadFile(act.PathFile, True, False, gUser))
+            Dim strWikiFile As String = WithSuffixVTCur(clsWiki.VFFileBaseWithWikiRef(frm.txtFileName.Text, ref))
+            Dim demo As clsAccess = gAccess
+            gAccess = ProgramFixture.FullEdition()
+            Try
+                ProgramFixture.ClosingMessages(Function()
+                                                   clsWikiUpload.bgwUpload_DoWork(New ComponentModel.BackgroundWorker With {.WorkerReportsProgress = True},
+                                                                                  New ComponentModel.DoWorkEventArgs(New clsWikiUploadBgwArgs(ref, vf, act, act.mVF, frm)))
+                                                   Return True
+                                               End Function)
+                vTest(New clsAct(gUser, act.meintLocation, act.Path, act.mstrFolder, strWikiFile, False, gWinOpt))
+            Finally
+                gAccess = demo
+                File.Delete(PathAndFile(act.Path, strWikiFile))
+            End Try
+        End Using
+    End Sub
+
+    ' Job 81 (the demo refuses it): the uploaded file becomes a wiki page of its entries, listed in
+    ' the folder's index, and the wiki file saved beside it refers to that page.
+    <Fact>
+    Public Sub WikiUploadMakesAPageOfTheFile()
+        WithUploadedFile(Sub(wiki)
+                             Assert.Equal("DEU:Englisch:Tiere " & mintUploads, wiki.mVF.mstrWikiPageName)
+                             Assert.Equal(5, wiki.mVF.mintNVoc)
+                             Dim api As New clsWikiApi(wiki.mVF.mstrWikiBaseURL)
+                             Assert.Contains("| Pferd", api.LastRevisionInfo(wiki.mVF.mstrWikiPageName, Nothing, True).mstrWTContent)
+                             Assert.Contains("Tiere " & mintUploads, api.LastRevisionInfo("DEU:Englisch:Index", Nothing, True).mstrWTContent)
+                         End Sub)
+    End Sub
+
+    ' Job 80 (the demo refuses it): refreshing the wiki file takes in what was changed on its page
+    ' since the upload.
+    <Fact>
+    Public Sub WikiRefreshTakesInTheChangedPage()
+        WithUploadedFile(Sub(wiki)
+                             Dim api As New clsWikiApi(wiki.mVF.mstrWikiBaseURL)
+                             api.Login("Hanna", "geheim")
+                             Dim page As clsWikiApiPageInfo = api.PageInfo(wiki.mVF.mstrWikiPageName, False, True, Nothing, True)
+                             Assert.NotNull(api.PostArticleUsingSubmit(wiki.mVF.mstrWikiPageName, page.mLastRevision.mstrWTContent.Replace("| Hund", "| Hündin"),
+                                                                       "Hündin", "", page.mstrEditToken, page.mLastRevision))
+                             Dim e As New ComponentModel.DoWorkEventArgs(New clsWikiDownloadBgwArgs(wiki, wiki.mVF, False))
+                             clsWikiDownload.bgwDownload_DoWork(New ComponentModel.BackgroundWorker With {.WorkerReportsProgress = True}, e)
+                             Assert.Equal(clsWikiDownload.menuResult.FileRefreshed, DirectCast(e.Result, clsWikiDownloadBgwResult).meintRetVal)
+                             Dim vf As clsVF = PartCFileTests.Reopen(wiki)
+                             Assert.Equal("Hündin", vf.VEntry(2, vf.mdtabVoc.Rows(0)))
+                         End Sub)
     End Sub
 
     ' Job 68: the premium link of the URL configuration opens its redirect page in the browser.
