@@ -442,7 +442,7 @@ Friend Class clsWikiApiRevisionInfo
             intCR = InStr(intChar, Me.mstrWTContent, vbLf) : If (intCR = 0) Then strNew.Append(Mid(Me.mstrWTContent, intChar)) : Exit Do
 
             'Append the line and a new CRLF
-            strNew.AppendLine(Mid(Me.mstrWTContent, intChar, (intCR - intChar)))
+            strNew.Append(Mid(Me.mstrWTContent, intChar, (intCR - intChar))).Append(vbCrLf)
 
             'Continue after the line feed
             intChar = (intCR + 1)

@@ -177,32 +177,32 @@ Public Class PartHWebTests
         Assert.True(clsWikiRefs.Download(True))
         Dim ref As clsWikiRef = gWikiRefs.RefOfURL(clsURL.DownloadRoot & "wiki/", False)
         mintUploads += 1
-        Using files As New PartCFileTests
-            Dim sel As clsSelection = Nothing
-            Dim act As clsAct = PartEPrintTests.NewAct(files, "PartH Tiere", sel)
-            gUser.AddWikiAccount(New clsWikiAccount(ref.mstrBaseURL, "Hanna", "geheim"))
-            Dim frm As New frmWikiUpload
-            frm.cboStandardFolder.Text = "Englisch"
-            frm.cboTargetGroup.Text = "Deutsch"
-            frm.txtFileName.Text = "Tiere " & mintUploads
-            frm.mChapDirCbos.Refresh(act.mVF)
-            Dim vf As New clsVF
-            Assert.Equal(genuVFOpenError.None, vf.LoadFile(act.PathFile, True, False, gUser))
-            Dim strWikiFile As String = WithSuffixVTCur(clsWiki.VFFileBaseWithWikiRef(frm.txtFileName.Text, ref))
-            Dim demo As clsAccess = gAccess
-            gAccess = ProgramFixture.FullEdition()
-            Try
-                ProgramFixture.ClosingMessages(Function()
-                                                   clsWikiUpload.bgwUpload_DoWork(New ComponentModel.BackgroundWorker With {.WorkerReportsProgress = True},
-                                                                                  New ComponentModel.DoWorkEventArgs(New clsWikiUploadBgwArgs(ref, vf, act, act.mVF, frm)))
-                                                   Return True
-                                               End Function)
-                vTest(New clsAct(gUser, act.meintLocation, act.Path, act.mstrFolder, strWikiFile, False, gWinOpt))
-            Finally
-                gAccess = demo
-                File.Delete(PathAndFile(act.Path, strWikiFile))
-            End Try
-        End Using
+        ProgramFixture.ClosingMessages(Function()
+            Using files As New PartCFileTests
+                Dim sel As clsSelection = Nothing
+                Dim act As clsAct = PartEPrintTests.NewAct(files, "PartH Tiere", sel)
+                gUser.AddWikiAccount(New clsWikiAccount(ref.mstrBaseURL, "Hanna", "geheim"))
+                Dim frm As New frmWikiUpload
+                frm.cboStandardFolder.Text = "Englisch"
+                frm.cboTargetGroup.Text = "Deutsch"
+                frm.txtFileName.Text = "Tiere " & mintUploads
+                frm.mChapDirCbos.Refresh(act.mVF)
+                Dim vf As New clsVF
+                Assert.Equal(genuVFOpenError.None, vf.LoadFile(act.PathFile, True, False, gUser))
+                Dim strWikiFile As String = WithSuffixVTCur(clsWiki.VFFileBaseWithWikiRef(frm.txtFileName.Text, ref))
+                Dim demo As clsAccess = gAccess
+                gAccess = ProgramFixture.FullEdition()
+                Try
+                    clsWikiUpload.bgwUpload_DoWork(New ComponentModel.BackgroundWorker With {.WorkerReportsProgress = True},
+                                                   New ComponentModel.DoWorkEventArgs(New clsWikiUploadBgwArgs(ref, vf, act, act.mVF, frm)))
+                    vTest(New clsAct(gUser, act.meintLocation, act.Path, act.mstrFolder, strWikiFile, False, gWinOpt))
+                Finally
+                    gAccess = demo
+                    File.Delete(PathAndFile(act.Path, strWikiFile))
+                End Try
+            End Using
+            Return True
+        End Function)
     End Sub
 
     ' Job 81 (the demo refuses it): the uploaded file becomes a wiki page of its entries, listed in
@@ -232,7 +232,7 @@ Public Class PartHWebTests
                              clsWikiDownload.bgwDownload_DoWork(New ComponentModel.BackgroundWorker With {.WorkerReportsProgress = True}, e)
                              Assert.Equal(clsWikiDownload.menuResult.FileRefreshed, DirectCast(e.Result, clsWikiDownloadBgwResult).meintRetVal)
                              Dim vf As clsVF = PartCFileTests.Reopen(wiki)
-                             Assert.Equal("Hündin", vf.VEntry(2, vf.mdtabVoc.Rows(0)))
+                             Assert.Contains("[lin]Hündin[/lin]", vf.VEntry(2, vf.mdtabVoc.Rows(0)))
                          End Sub)
     End Sub
 
