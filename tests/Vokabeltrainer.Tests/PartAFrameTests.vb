@@ -94,6 +94,15 @@ Public Class PartAFrameTests
         ProgramFixture.LoginNewUser(vstrShortcut)
     End Sub
 
+    ''' <summary>Answers the program's InputBox calls (a plain Form under Mono) with these names, one a call.</summary>
+    Private Shared Function InputBoxAnswers(ByVal ParamArray vstrNames() As String) As Dictionary(Of String, Action(Of Form))
+        Dim names As New Queue(Of String)(vstrNames)
+        Return New Dictionary(Of String, Action(Of Form)) From {{"Form", Sub(f)
+                                                                                    f.Controls.OfType(Of TextBox).First.Text = names.Dequeue
+                                                                                    DirectCast(f.AcceptButton, Button).PerformClick()
+                                                                                End Sub}}
+    End Function
+
     Private Shared Sub SetPopupEntry(ByVal vEntry As clsFileDirEntry)
         GetType(frmFrame).GetField("mPopupFileDirEntry", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(gfrmFrame, vEntry)
     End Sub
@@ -341,6 +350,38 @@ Public Class PartAFrameTests
             gOptionsOpt.msngBreakSec = sngSec
             gOptionsOpt.mblnBreakOn = blnOn
         End Try
+    End Sub
+
+    ' Job 15: 'Neue Sprache hinzufügen' of the folder menu makes the folder under the user's
+    ' personal Voc path.
+    <Fact>
+    Public Sub NewFolderIsMadeInThePersonalVocPath()
+        Login("pn")
+        Dim strPath As String = PathAndPath(gUser.mstrPathVoc, "PnNeu")
+        Answering(Sub() gfrmFrame.cmuVPathAdd_Click(gfrmFrame.cmuVPathAdd, EventArgs.Empty), InputBoxAnswers("PnNeu"))
+        Assert.True(Directory.Exists(strPath))
+        Directory.Delete(strPath)
+    End Sub
+
+    ' Job 16: renaming a folder to a name that exists is refused; a free name moves it.
+    <Fact>
+    Public Sub FolderIsRenamedUnlessTheNameIsTaken()
+        Login("po")
+        Dim strOld As String = PathAndPath(gUser.mstrPathVoc, "PoAlt")
+        Dim strTaken As String = PathAndPath(gUser.mstrPathVoc, "PoDa")
+        Dim strNew As String = PathAndPath(gUser.mstrPathVoc, "PoNeu")
+        Directory.CreateDirectory(strOld)
+        Directory.CreateDirectory(strTaken)
+        SetPopupEntry(New clsFileDirEntry("PoAlt", "PoAlt", Nothing))
+        Answering(Sub()
+                      gfrmFrame.cmuVPathRename_Click(gfrmFrame.cmuVPathRename, EventArgs.Empty)
+                      Assert.True(Directory.Exists(strOld))
+                      gfrmFrame.cmuVPathRename_Click(gfrmFrame.cmuVPathRename, EventArgs.Empty)
+                  End Sub, InputBoxAnswers("PoDa", "PoNeu"))
+        Assert.False(Directory.Exists(strOld))
+        Assert.True(Directory.Exists(strNew))
+        Directory.Delete(strNew)
+        Directory.Delete(strTaken)
     End Sub
 
 End Class
