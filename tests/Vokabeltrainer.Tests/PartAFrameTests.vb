@@ -103,6 +103,31 @@ Public Class PartAFrameTests
                                                                                 End Sub}}
     End Function
 
+    ''' <summary>
+    ''' A download package made as CreateDownload makes one: the test file packed under
+    ''' Vokabeln/Demo/name.vt4 into Demo_name.lvx in this folder.
+    ''' </summary>
+    Private Function PutTestPackage(ByVal vstrPath As String, ByVal vstrName As String) As String
+        Dim strVoc As String = PutTestFile(vstrPath, vstrName)
+        Dim pack As New clsDataPack
+        pack.CompressAndAdd(strVoc, PathAndFile(clsInstallInfo.FolderNameVoc(genuVersion.V5), gstrDemoFolder, FileOf(strVoc)), 40050, 40050, clsDataPackFile.menuFileType.VF)
+        Dim strPack As String = PathAndFile(vstrPath, gstrDemoFolder & "_" & vstrName & gstrSUFFIX_LVX(genuVersion.V5))
+        pack.Create(strPack, False)
+        pack.DeleteTempFiles()
+        ' Installed into the common Voc folder; the package is kept as .backup.
+        mstrFiles.AddRange({strPack, strPack & ".backup", PathAndFile(gInstallInfo.PathCommon(clsFile.menuFolder.Voc), gstrDemoFolder, FileOf(strVoc))})
+        Return strPack
+    End Function
+
+    ''' <summary>frmExtract is closed by its OK button once the extraction has ended.</summary>
+    Private Shared ReadOnly ExtractDone As New Dictionary(Of String, Action(Of Form)) From {{"frmExtract", Sub(f)
+                                                                                                                Dim frm As frmExtract = DirectCast(f, frmExtract)
+                                                                                                                Do Until frm.cmdOK.Visible
+                                                                                                                    Application.DoEvents()
+                                                                                                                Loop
+                                                                                                                frm.cmdOK.PerformClick()
+                                                                                                            End Sub}}
+
     Private Shared Sub SetPopupEntry(ByVal vEntry As clsFileDirEntry)
         GetType(frmFrame).GetField("mPopupFileDirEntry", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(gfrmFrame, vEntry)
     End Sub
@@ -382,6 +407,30 @@ Public Class PartAFrameTests
         Assert.True(Directory.Exists(strNew))
         Directory.Delete(strNew)
         Directory.Delete(strTaken)
+    End Sub
+
+    ' Job 69: a package in the folder chosen after 'Download-Pakete importieren' is installed by
+    ' frmExtract into the common Voc folder and kept as .backup.
+    <Fact>
+    Public Sub DownloadPackageOfTheChosenFolderIsInstalled()
+        Login("pp")
+        Dim strPack As String = PutTestPackage(PathAndPath(Path.GetTempPath, "PpPakete"), "PpTiere")
+        Answering(Sub() Global.Vokabeltrainer.My.MyProject.Forms.frmExtract.CallShow(New clsExtract({PathOf(strPack)}), clsFile.menuLocation.Common, gUser), ExtractDone)
+        Assert.True(File.Exists(mstrFiles(mstrFiles.Count - 1)))
+        Assert.True(File.Exists(strPack & ".backup"))
+        Directory.Delete(PathOf(strPack), True)
+    End Sub
+
+    ' Job 8: at the login step after the start, a package in Documents is installed before the
+    ' login dialog opens.
+    <Fact>
+    Public Sub DownloadPackageInDocumentsIsInstalledAtTheStart()
+        Login("pq")
+        Dim strPack As String = PutTestPackage(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "PqTiere")
+        GetType(frmFrame).GetField("mblnInstallPackages", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(gfrmFrame, True)
+        Answering(Sub() gfrmFrame.SetMenuStep(True, 0, False), ExtractDone)
+        Assert.True(File.Exists(mstrFiles(mstrFiles.Count - 1)))
+        Assert.False(File.Exists(strPack))
     End Sub
 
 End Class
