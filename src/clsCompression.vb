@@ -34,7 +34,9 @@ Friend Class clsCompression
         End If
       Loop While intRead <> 0
 
-      CompressFile = fstDestStream.Length
+      ' GZip writes its last blocks when it is closed, so the size is read from the closed file.
+      Call SecureClose(gzs, fstDestStream)
+      CompressFile = SecureFileSize(vstrDestPathFile)
 
     Catch ex As Exception
       CompressFile = -1

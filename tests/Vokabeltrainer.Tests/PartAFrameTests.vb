@@ -410,13 +410,13 @@ Public Class PartAFrameTests
     End Sub
 
     ' Job 69: a package in the folder chosen after 'Download-Pakete importieren' is installed by
-    ' frmExtract into the common Voc folder and kept as .backup.
+    ' frmExtract (unpacked as it was packed) into the common Voc folder and kept as .backup.
     <Fact>
     Public Sub DownloadPackageOfTheChosenFolderIsInstalled()
         Login("pp")
         Dim strPack As String = PutTestPackage(PathAndPath(Path.GetTempPath, "PpPakete"), "PpTiere")
         Answering(Sub() Global.Vokabeltrainer.My.MyProject.Forms.frmExtract.CallShow(New clsExtract({PathOf(strPack)}), clsFile.menuLocation.Common, gUser), ExtractDone)
-        Assert.True(File.Exists(mstrFiles(mstrFiles.Count - 1)))
+        Assert.Equal(File.ReadAllText(mstrFiles(0)), File.ReadAllText(mstrFiles(mstrFiles.Count - 1)))
         Assert.True(File.Exists(strPack & ".backup"))
         Directory.Delete(PathOf(strPack), True)
     End Sub
