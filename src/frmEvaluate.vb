@@ -1,4 +1,4 @@
-Imports VB = Microsoft.VisualBasic
+﻿Imports VB = Microsoft.VisualBasic
 
 Friend Class frmEvaluate
     Inherits System.Windows.Forms.Form
@@ -835,6 +835,21 @@ Friend Class frmEvaluate
     Private Sub cmdOK_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdOK.Click
         ValidateControls(Me)
         OptionsGet()
+        ' The learned entries take their new values into the user's results, which are saved, and
+        ' the unit is counted in the user's statistics.
+        For intI As Integer = 1 To mintNEvalDir
+            Dim RowVoc As DataRow = mVF.mdtabVoc.Rows.Find(mEvalDir(intI).mintVocID)
+            If mEvalDir(intI).mblnIsLearned AndAlso RowVoc IsNot Nothing Then
+                With gUser.mTrainResults.ItemOfHash(clsVF.Hash(RowVoc), True)
+                    If .Units = 0 Then .FirstLearned = mdtmEvaluateCalled
+                    .LastLearned = mdtmEvaluateCalled
+                    .Value = CByte(mEvalDir(intI).mintNewValue)
+                    .Units = CShort(.Units + 1)
+                End With
+            End If
+        Next
+        gUser.AddToStat(1, mUnitOpt.mintTimeSum, mUnitOpt.mintLearned, 0, mUnitOpt.mintPoints, True, False, mUnitOpt.IsExam, False, mUnitOpt.mblnThisIsTutUnit, mUnitOpt.meintTrainType)
+        gUser.SaveTrainResults()
         FormHide(Me, genuForm.Evaluate)
     End Sub
 
