@@ -1,0 +1,113 @@
+Imports System.Windows.Forms
+Imports Xunit
+Imports Vokabeltrainer
+
+''' <summary>
+''' Part D: units started from the main window's unit menu on a file with entries, as the user
+''' starts them: the unit window starts the unit, the unit's form is answered through its buttons,
+''' the evaluation is confirmed.
+''' </summary>
+Public Class PartDJobTests
+    Implements IDisposable
+
+    Private mFiles As New PartCFileTests
+
+    Public Sub New()
+        ProgramFixture.Start()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        ProgramFixture.ClosingMessages(Function()
+                                           If gfrmFrame.mAct IsNot Nothing Then gfrmFrame.mmuClose_Click(gfrmFrame.mmuClose, EventArgs.Empty)
+                                           Return 0
+                                       End Function)
+        mFiles.Dispose()
+    End Sub
+
+    ''' <summary>
+    ''' Runs vact while a timer starts the unit window's unit, confirms the evaluation and gives a
+    ''' message box the answer vAnswer.
+    ''' </summary>
+    Private Shared Sub Answering(ByVal vact As Action, Optional ByVal vAnswer As DialogResult = DialogResult.Cancel)
+        Using tmr As New Timer With {.Interval = 100}
+            AddHandler tmr.Tick, Sub()
+                                     For Each frm As Form In Application.OpenForms.Cast(Of Form).ToArray
+                                         If Not frm.Visible Then Continue For
+                                         If frm.GetType.Name = "MessageBoxForm" Then frm.DialogResult = vAnswer
+                                         If TypeOf frm Is frmUnit Then DirectCast(frm, frmUnit).cmdStartUnit.PerformClick()
+                                         If TypeOf frm Is frmEvaluate Then DirectCast(frm, frmEvaluate).cmdOK.PerformClick()
+                                     Next
+                                 End Sub
+            tmr.Start()
+            vact()
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A click on a button of the main window, which the tests do not show (PerformClick only
+    ''' clicks a visible button).
+    ''' </summary>
+    Private Shared Sub Click(ByVal vcmd As Button)
+        GetType(Button).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(vcmd, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>
+    ''' A new file with these entries (English TAB German, a line each), opened from the recent
+    ''' files, all its chapters selected, and the unit of this menu item started.
+    ''' </summary>
+    Private Function StartUnit(ByVal vmmu As ToolStripMenuItem, ByVal vstrEntries As String) As clsAct
+        Dim act As clsAct = mFiles.NewFile("PartD Unit")
+        gNotify.TextFile_mblnImport = True
+        frmTextFile.CallShow(act, False)
+        Dim fields As clsTextFileFields = DirectCast(GetType(uctTextFile).GetField("mFields", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frmTextFile), clsTextFileFields)
+        act.SetWriteAccess()
+        Dim imp As New clsTextImport
+        imp.GetFromFrm(frmTextFile, act, fields, New clsSelection)
+        imp.SetSourceString(vstrEntries)
+        imp.Start()
+        act.mVF.CalcNVoc()
+        act.SaveVF(False)
+        act.mVF.SetReadAccess()
+        ProgramFixture.ClosingMessages(Function()
+                                           gUser.LoadLastAdd(clsFile.menuLocation.Common, gstrDemoFolder, "PartD Unit")
+                                           gfrmFrame.mmuLoadLast_Click(gfrmFrame.mmuLoadLast_1, EventArgs.Empty)
+                                           Return 0
+                                       End Function)
+        Click(frmFilterNormal(True).cmdSelAll)
+        Answering(Sub() gfrmFrame.mmuUnitStartOfTask_Click(vmmu, EventArgs.Empty))
+        Return gfrmFrame.mAct
+    End Function
+
+    ''' <summary>The user's results file as it is on disk.</summary>
+    Private Shared Function SavedResults() As clsHashItems(Of clsTrainResult)
+        Dim results As New clsHashItems(Of clsTrainResult)
+        results.LoadOrCreate(genuVersion.V5, gInstallInfo.File(clsFile.menuLocation.Personal, clsFile.menuType.Results, gUser, True).PathFile)
+        Return results
+    End Function
+
+    ' Jobs 36 and 39: a unit started from the menu trains the entries: a wrong answer keeps the
+    ' card in box 1, a right one moves it to box 2; when all are learned, the evaluation's OK
+    ' writes the new values into the user's results file.
+    <Fact>
+    Public Sub TrainUnit_AnswersMoveTheCardsAndTheEvaluationSavesTheResults()
+        Dim act As clsAct = StartUnit(gfrmFrame.mmuUnitStartTrain, "dog" & vbTab & "Hund" & vbLf & "cat" & vbTab & "Katze" & vbLf)
+        Dim intHash As Integer = clsVF.Hash(act.mVF.mdtabVoc.Rows(0))
+        Dim intUnits As Integer = SavedResults().ItemOfHashOrEmptyItem(intHash).Units
+        Assert.Equal(genuForm.Training, gfrmFrame.ActiveChildForm())
+        Dim trn As uctTraining = frmTraining
+        Dim box() As Integer = trn.mGraphStateLearn.mintVocCount
+        Click(trn.cmdSolve) : Click(trn.cmdWrong)
+        Assert.Equal({0, 2, 0}, box.Take(3))
+        Click(trn.cmdSolve) : Click(trn.cmdRight)
+        Assert.Equal({0, 1, 1}, box.Take(3))
+        Answering(Sub()
+                      Do While gfrmFrame.ActiveChildForm() = genuForm.Training
+                          Click(trn.cmdSolve) : Click(trn.cmdLearned)
+                      Loop
+                  End Sub)
+        Dim result As clsTrainResult = SavedResults().ItemOfHashOrEmptyItem(intHash)
+        Assert.Equal(intUnits + 1, result.Units)
+        Assert.True(result.Value > 0)
+    End Sub
+
+End Class
