@@ -110,4 +110,43 @@ Public Class PartDJobTests
         Assert.True(result.Value > 0)
     End Sub
 
+    ''' <summary>The units of the file's entries in the user's results file on disk.</summary>
+    Private Shared Function SavedUnits(ByVal vAct As clsAct) As Integer
+        Dim results As clsHashItems(Of clsTrainResult) = SavedResults()
+        Return vAct.mVF.mdtabVoc.Rows.Cast(Of DataRow).Sum(Function(r) results.ItemOfHashOrEmptyItem(clsVF.Hash(r)).Units)
+    End Function
+
+    ' Job 50: a unit cancelled from its menu, and not kept for later, shows the evaluation of what
+    ' was learned; the results are saved and no continuation file stays.
+    <Fact>
+    Public Sub CancelledUnit_IsEvaluatedAndItsResultsSaved()
+        Dim act As clsAct = StartUnit(gfrmFrame.mmuUnitStartTrain, "dog" & vbTab & "Hund" & vbLf & "cat" & vbTab & "Katze" & vbLf)
+        Dim intUnits As Integer = SavedUnits(act)
+        Dim trn As uctTraining = frmTraining
+        Click(trn.cmdSolve) : Click(trn.cmdLearned)
+        Answering(Sub() trn.mmuCancel_Click(trn.mmuCancel, EventArgs.Empty), DialogResult.No)
+        Assert.Equal(genuForm.Filter_MdiChild, gfrmFrame.ActiveChildForm())
+        Assert.Equal(intUnits + 1, SavedUnits(act))
+        Assert.Empty(IO.Directory.GetFiles(gUser.mstrPathTrain, act.mVF.mstrTrainFile & "_*" & gstrSUFFIX_TU(genuVersion.V5)))
+    End Sub
+
+    ' Job 48: a unit interrupted and kept is written to its continuation file; the menu's
+    ' "continue" takes it up with the cards in the boxes where they were.
+    <Fact>
+    Public Sub InterruptedUnit_IsContinuedWhereItStopped()
+        Dim act As clsAct = StartUnit(gfrmFrame.mmuUnitStartTrain, "dog" & vbTab & "Hund" & vbLf & "cat" & vbTab & "Katze" & vbLf)
+        Dim trn As uctTraining = frmTraining
+        Click(trn.cmdSolve) : Click(trn.cmdRight)
+        Answering(Sub() trn.mmuCancel_Click(trn.mmuCancel, EventArgs.Empty), DialogResult.Yes)
+        Dim strPattern As String = act.mVF.mstrTrainFile & "_*" & gstrSUFFIX_TU(genuVersion.V5)
+        Assert.Single(IO.Directory.GetFiles(gUser.mstrPathTrain, strPattern))
+        Assert.Equal(genuForm.Filter_MdiChild, gfrmFrame.ActiveChildForm())
+
+        gfrmFrame.mmuUnitContinue_Click(gfrmFrame.mmuUnitContinue, EventArgs.Empty)
+        Assert.Equal(genuForm.Training, gfrmFrame.ActiveChildForm())
+        Assert.Equal({0, 1, 1}, trn.mGraphStateLearn.mintVocCount.Take(3))
+        Answering(Sub() trn.mmuCancel_Click(trn.mmuCancel, EventArgs.Empty), DialogResult.No)
+        Assert.Empty(IO.Directory.GetFiles(gUser.mstrPathTrain, strPattern))
+    End Sub
+
 End Class
