@@ -16,11 +16,15 @@ Public Class PartDJobTests
         ProgramFixture.Start()
     End Sub
 
+    ''' <summary>A unit still running is cancelled and not kept, the file closed and deleted.</summary>
     Public Sub Dispose() Implements IDisposable.Dispose
-        ProgramFixture.ClosingMessages(Function()
-                                           If gfrmFrame.mAct IsNot Nothing Then gfrmFrame.mmuClose_Click(gfrmFrame.mmuClose, EventArgs.Empty)
-                                           Return 0
-                                       End Function)
+        Answering(Sub()
+                      Select Case gfrmFrame.ActiveChildForm()
+                          Case genuForm.Training : frmTraining.mmuCancel_Click(Nothing, EventArgs.Empty)
+                          Case genuForm.Connect : frmConnect.mmuCancel_Click(Nothing, EventArgs.Empty)
+                      End Select
+                      If gfrmFrame.mAct IsNot Nothing Then gfrmFrame.mmuClose_Click(gfrmFrame.mmuClose, EventArgs.Empty)
+                  End Sub, DialogResult.No)
         mFiles.Dispose()
     End Sub
 
@@ -145,8 +149,64 @@ Public Class PartDJobTests
         gfrmFrame.mmuUnitContinue_Click(gfrmFrame.mmuUnitContinue, EventArgs.Empty)
         Assert.Equal(genuForm.Training, gfrmFrame.ActiveChildForm())
         Assert.Equal({0, 1, 1}, trn.mGraphStateLearn.mintVocCount.Take(3))
-        Answering(Sub() trn.mmuCancel_Click(trn.mmuCancel, EventArgs.Empty), DialogResult.No)
-        Assert.Empty(IO.Directory.GetFiles(gUser.mstrPathTrain, strPattern))
+    End Sub
+
+    ' Job 40: in a matching unit, the question linked by its key to its answer is right, and
+    ' the check moves the card on.
+    <Fact>
+    Public Sub MatchingUnit_RightLinkMovesTheCardOn()
+        StartUnit(gfrmFrame.mmuUnitStartConnect, "dog" & vbTab & "Hund" & vbLf)
+        Assert.Equal(genuForm.Connect, gfrmFrame.ActiveChildForm())
+        Dim con As uctConnect = frmConnect
+        Dim box() As Integer = con.mGraphStateLearn.mintVocCount
+        con.frmConnect_KeyPress(con, New KeyPressEventArgs("1"c))
+        con.frmConnect_KeyPress(con, New KeyPressEventArgs("1"c))
+        Click(con.cmdSolve)
+        Assert.Equal({0, 1, 0}, box.Take(3))
+        Click(con.cmdSolve)
+        Assert.Equal({0, 0, 1}, box.Take(3))
+    End Sub
+
+    ' Job 42: in a multiple choice unit, the answer chosen by its key is checked at once, and
+    ' the right one moves the card on.
+    <Fact>
+    Public Sub MultipleChoiceUnit_RightChoiceMovesTheCardOn()
+        StartUnit(gfrmFrame.mmuUnitStartMChoice, "dog" & vbTab & "Hund" & vbLf)
+        Assert.Equal(genuForm.Connect, gfrmFrame.ActiveChildForm())
+        Dim con As uctConnect = frmConnect
+        Dim box() As Integer = con.mGraphStateLearn.mintVocCount
+        con.frmConnect_KeyPress(con, New KeyPressEventArgs("1"c))
+        Assert.Equal({0, 1, 0}, box.Take(3))
+        Click(con.cmdSolve)
+        Assert.Equal({0, 0, 1}, box.Take(3))
+    End Sub
+
+    ' Job 37: in a view unit the key of a pair shows its answer, the pair counts as viewed, and
+    ' the unit's end evaluates it into the user's results.
+    <Fact>
+    Public Sub ViewUnit_ShownPairIsEvaluated()
+        Dim act As clsAct = StartUnit(gfrmFrame.mmuUnitStartView, "dog" & vbTab & "Hund" & vbLf & "cat" & vbTab & "Katze" & vbLf)
+        Dim intUnits As Integer = SavedUnits(act)
+        Assert.Equal(genuForm.Connect, gfrmFrame.ActiveChildForm())
+        Dim con As uctConnect = frmConnect
+        con.frmConnect_KeyPress(con, New KeyPressEventArgs("1"c))
+        Answering(Sub() con.mmuCancel_Click(con.mmuCancel, EventArgs.Empty), DialogResult.No)
+        Assert.Equal(intUnits + 1, SavedUnits(act))
+    End Sub
+
+    ' Job 38: superlearning presents the entries by itself, one after the other.
+    <Fact>
+    Public Sub SuperlearningUnit_MovesOnByItself()
+        StartUnit(gfrmFrame.mmuUnitStartSuper, "dog" & vbTab & "Hund" & vbLf & "cat" & vbTab & "Katze" & vbLf)
+        Assert.Equal(genuForm.Training, gfrmFrame.ActiveChildForm())
+        Dim box() As Integer = frmTraining.mGraphStateLearn.mintVocCount
+        Assert.Equal({1, 1, 0}, box.Take(3))
+        Dim dtm As Date = Now.AddSeconds(30)
+        Do While box(2) = 0 AndAlso Now < dtm
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Loop
+        Assert.Equal({0, 1, 1}, box.Take(3))
     End Sub
 
 End Class
