@@ -11,6 +11,7 @@ Public Class PartDJobTests
     Implements IDisposable
 
     Private mFiles As New PartCFileTests
+    Private Const mstrENTRIES As String = "dog" & vbTab & "Hund" & vbLf & "cat" & vbTab & "Katze" & vbLf
 
     Public Sub New()
         ProgramFixture.Start()
@@ -94,7 +95,7 @@ Public Class PartDJobTests
     ' writes the new values into the user's results file.
     <Fact>
     Public Sub TrainUnit_AnswersMoveTheCardsAndTheEvaluationSavesTheResults()
-        Dim act As clsAct = StartUnit(gfrmFrame.mmuUnitStartTrain, "dog" & vbTab & "Hund" & vbLf & "cat" & vbTab & "Katze" & vbLf)
+        Dim act As clsAct = StartUnit(gfrmFrame.mmuUnitStartTrain, mstrENTRIES)
         Dim intHash As Integer = clsVF.Hash(act.mVF.mdtabVoc.Rows(0))
         Dim intUnits As Integer = SavedResults().ItemOfHashOrEmptyItem(intHash).Units
         Assert.Equal(genuForm.Training, gfrmFrame.ActiveChildForm())
@@ -124,7 +125,7 @@ Public Class PartDJobTests
     ' was learned; the results are saved and no continuation file stays.
     <Fact>
     Public Sub CancelledUnit_IsEvaluatedAndItsResultsSaved()
-        Dim act As clsAct = StartUnit(gfrmFrame.mmuUnitStartTrain, "dog" & vbTab & "Hund" & vbLf & "cat" & vbTab & "Katze" & vbLf)
+        Dim act As clsAct = StartUnit(gfrmFrame.mmuUnitStartTrain, mstrENTRIES)
         Dim intUnits As Integer = SavedUnits(act)
         Dim trn As uctTraining = frmTraining
         Click(trn.cmdSolve) : Click(trn.cmdLearned)
@@ -138,7 +139,7 @@ Public Class PartDJobTests
     ' "continue" takes it up with the cards in the boxes where they were.
     <Fact>
     Public Sub InterruptedUnit_IsContinuedWhereItStopped()
-        Dim act As clsAct = StartUnit(gfrmFrame.mmuUnitStartTrain, "dog" & vbTab & "Hund" & vbLf & "cat" & vbTab & "Katze" & vbLf)
+        Dim act As clsAct = StartUnit(gfrmFrame.mmuUnitStartTrain, mstrENTRIES)
         Dim trn As uctTraining = frmTraining
         Click(trn.cmdSolve) : Click(trn.cmdRight)
         Answering(Sub() trn.mmuCancel_Click(trn.mmuCancel, EventArgs.Empty), DialogResult.Yes)
@@ -185,7 +186,7 @@ Public Class PartDJobTests
     ' the unit's end evaluates it into the user's results.
     <Fact>
     Public Sub ViewUnit_ShownPairIsEvaluated()
-        Dim act As clsAct = StartUnit(gfrmFrame.mmuUnitStartView, "dog" & vbTab & "Hund" & vbLf & "cat" & vbTab & "Katze" & vbLf)
+        Dim act As clsAct = StartUnit(gfrmFrame.mmuUnitStartView, mstrENTRIES)
         Dim intUnits As Integer = SavedUnits(act)
         Assert.Equal(genuForm.Connect, gfrmFrame.ActiveChildForm())
         Dim con As uctConnect = frmConnect
@@ -197,7 +198,7 @@ Public Class PartDJobTests
     ' Job 38: superlearning presents the entries by itself, one after the other.
     <Fact>
     Public Sub SuperlearningUnit_MovesOnByItself()
-        StartUnit(gfrmFrame.mmuUnitStartSuper, "dog" & vbTab & "Hund" & vbLf & "cat" & vbTab & "Katze" & vbLf)
+        StartUnit(gfrmFrame.mmuUnitStartSuper, mstrENTRIES)
         Assert.Equal(genuForm.Training, gfrmFrame.ActiveChildForm())
         Dim box() As Integer = frmTraining.mGraphStateLearn.mintVocCount
         Assert.Equal({1, 1, 0}, box.Take(3))
