@@ -1,0 +1,213 @@
+Imports System.Windows.Forms
+Imports Xunit
+Imports Vokabeltrainer
+
+''' <summary>
+''' Part D: units started from the main window's unit menu on a file with entries, as the user
+''' starts them: the unit window starts the unit, the unit's form is answered through its buttons,
+''' the evaluation is confirmed.
+''' </summary>
+Public Class PartDJobTests
+    Implements IDisposable
+
+    Private mFiles As New PartCFileTests
+    Private Const mstrENTRIES As String = "dog" & vbTab & "Hund" & vbLf & "cat" & vbTab & "Katze" & vbLf
+
+    Public Sub New()
+        ProgramFixture.Start()
+    End Sub
+
+    ''' <summary>A unit still running is cancelled and not kept, the file closed and deleted.</summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Answering(Sub()
+                      Select Case gfrmFrame.ActiveChildForm()
+                          Case genuForm.Training : frmTraining.mmuCancel_Click(Nothing, EventArgs.Empty)
+                          Case genuForm.Connect : frmConnect.mmuCancel_Click(Nothing, EventArgs.Empty)
+                      End Select
+                      If gfrmFrame.mAct IsNot Nothing Then gfrmFrame.mmuClose_Click(gfrmFrame.mmuClose, EventArgs.Empty)
+                  End Sub, DialogResult.No)
+        mFiles.Dispose()
+    End Sub
+
+    ''' <summary>
+    ''' Runs vact while a timer starts the unit window's unit, confirms the evaluation and gives a
+    ''' message box the answer vAnswer.
+    ''' </summary>
+    Private Shared Sub Answering(ByVal vact As Action, Optional ByVal vAnswer As DialogResult = DialogResult.Cancel)
+        Using tmr As New Timer With {.Interval = 100}
+            AddHandler tmr.Tick, Sub()
+                                     For Each frm As Form In Application.OpenForms.Cast(Of Form).ToArray
+                                         If Not frm.Visible Then Continue For
+                                         If frm.GetType.Name = "MessageBoxForm" Then frm.DialogResult = vAnswer
+                                         If TypeOf frm Is frmUnit Then DirectCast(frm, frmUnit).cmdStartUnit.PerformClick()
+                                         If TypeOf frm Is frmEvaluate Then DirectCast(frm, frmEvaluate).cmdOK.PerformClick()
+                                     Next
+                                 End Sub
+            tmr.Start()
+            vact()
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A click on a button of the main window, which the tests do not show (PerformClick only
+    ''' clicks a visible button).
+    ''' </summary>
+    Private Shared Sub Click(ByVal vcmd As Button)
+        GetType(Button).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(vcmd, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>
+    ''' A new file with these entries (English TAB German, a line each), opened from the recent
+    ''' files, all its chapters selected, and the unit of this menu item started.
+    ''' </summary>
+    Private Function StartUnit(ByVal vmmu As ToolStripMenuItem, ByVal vstrEntries As String) As clsAct
+        Dim act As clsAct = mFiles.NewFile("PartD Unit")
+        gNotify.TextFile_mblnImport = True
+        frmTextFile.CallShow(act, False)
+        Dim fields As clsTextFileFields = DirectCast(GetType(uctTextFile).GetField("mFields", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frmTextFile), clsTextFileFields)
+        act.SetWriteAccess()
+        Dim imp As New clsTextImport
+        imp.GetFromFrm(frmTextFile, act, fields, New clsSelection)
+        imp.SetSourceString(vstrEntries)
+        imp.Start()
+        act.mVF.CalcNVoc()
+        act.SaveVF(False)
+        act.mVF.SetReadAccess()
+        ProgramFixture.ClosingMessages(Function()
+                                           gUser.LoadLastAdd(clsFile.menuLocation.Common, gstrDemoFolder, "PartD Unit")
+                                           gfrmFrame.mmuLoadLast_Click(gfrmFrame.mmuLoadLast_1, EventArgs.Empty)
+                                           Return 0
+                                       End Function)
+        Click(frmFilterNormal(True).cmdSelAll)
+        Answering(Sub() gfrmFrame.mmuUnitStartOfTask_Click(vmmu, EventArgs.Empty))
+        Return gfrmFrame.mAct
+    End Function
+
+    ''' <summary>The user's results file as it is on disk.</summary>
+    Private Shared Function SavedResults() As clsHashItems(Of clsTrainResult)
+        Dim results As New clsHashItems(Of clsTrainResult)
+        results.LoadOrCreate(genuVersion.V5, gInstallInfo.File(clsFile.menuLocation.Personal, clsFile.menuType.Results, gUser, True).PathFile)
+        Return results
+    End Function
+
+    ' Jobs 36 and 39: a unit started from the menu trains the entries: a wrong answer keeps the
+    ' card in box 1, a right one moves it to box 2; when all are learned, the evaluation's OK
+    ' writes the new values into the user's results file.
+    <Fact>
+    Public Sub TrainUnit_AnswersMoveTheCardsAndTheEvaluationSavesTheResults()
+        Dim act As clsAct = StartUnit(gfrmFrame.mmuUnitStartTrain, mstrENTRIES)
+        Dim intHash As Integer = clsVF.Hash(act.mVF.mdtabVoc.Rows(0))
+        Dim intUnits As Integer = SavedResults().ItemOfHashOrEmptyItem(intHash).Units
+        Assert.Equal(genuForm.Training, gfrmFrame.ActiveChildForm())
+        Dim trn As uctTraining = frmTraining
+        Dim box() As Integer = trn.mGraphStateLearn.mintVocCount
+        Click(trn.cmdSolve) : Click(trn.cmdWrong)
+        Assert.Equal({0, 2, 0}, box.Take(3))
+        Click(trn.cmdSolve) : Click(trn.cmdRight)
+        Assert.Equal({0, 1, 1}, box.Take(3))
+        Answering(Sub()
+                      Do While gfrmFrame.ActiveChildForm() = genuForm.Training
+                          Click(trn.cmdSolve) : Click(trn.cmdLearned)
+                      Loop
+                  End Sub)
+        Dim result As clsTrainResult = SavedResults().ItemOfHashOrEmptyItem(intHash)
+        Assert.Equal(intUnits + 1, result.Units)
+        Assert.True(result.Value > 0)
+    End Sub
+
+    ''' <summary>The units of the file's entries in the user's results file on disk.</summary>
+    Private Shared Function SavedUnits(ByVal vAct As clsAct) As Integer
+        Dim results As clsHashItems(Of clsTrainResult) = SavedResults()
+        Return vAct.mVF.mdtabVoc.Rows.Cast(Of DataRow).Sum(Function(r) results.ItemOfHashOrEmptyItem(clsVF.Hash(r)).Units)
+    End Function
+
+    ' Job 50: a unit cancelled from its menu, and not kept for later, shows the evaluation of what
+    ' was learned; the results are saved and no continuation file stays.
+    <Fact>
+    Public Sub CancelledUnit_IsEvaluatedAndItsResultsSaved()
+        Dim act As clsAct = StartUnit(gfrmFrame.mmuUnitStartTrain, mstrENTRIES)
+        Dim intUnits As Integer = SavedUnits(act)
+        Dim trn As uctTraining = frmTraining
+        Click(trn.cmdSolve) : Click(trn.cmdLearned)
+        Answering(Sub() trn.mmuCancel_Click(trn.mmuCancel, EventArgs.Empty), DialogResult.No)
+        Assert.Equal(genuForm.Filter_MdiChild, gfrmFrame.ActiveChildForm())
+        Assert.Equal(intUnits + 1, SavedUnits(act))
+        Assert.Empty(IO.Directory.GetFiles(gUser.mstrPathTrain, act.mVF.mstrTrainFile & "_*" & gstrSUFFIX_TU(genuVersion.V5)))
+    End Sub
+
+    ' Job 48: a unit interrupted and kept is written to its continuation file; the menu's
+    ' "continue" takes it up with the cards in the boxes where they were.
+    <Fact>
+    Public Sub InterruptedUnit_IsContinuedWhereItStopped()
+        Dim act As clsAct = StartUnit(gfrmFrame.mmuUnitStartTrain, mstrENTRIES)
+        Dim trn As uctTraining = frmTraining
+        Click(trn.cmdSolve) : Click(trn.cmdRight)
+        Answering(Sub() trn.mmuCancel_Click(trn.mmuCancel, EventArgs.Empty), DialogResult.Yes)
+        Dim strPattern As String = act.mVF.mstrTrainFile & "_*" & gstrSUFFIX_TU(genuVersion.V5)
+        Assert.Single(IO.Directory.GetFiles(gUser.mstrPathTrain, strPattern))
+        Assert.Equal(genuForm.Filter_MdiChild, gfrmFrame.ActiveChildForm())
+
+        gfrmFrame.mmuUnitContinue_Click(gfrmFrame.mmuUnitContinue, EventArgs.Empty)
+        Assert.Equal(genuForm.Training, gfrmFrame.ActiveChildForm())
+        Assert.Equal({0, 1, 1}, trn.mGraphStateLearn.mintVocCount.Take(3))
+    End Sub
+
+    ' Job 40: in a matching unit, the question linked by its key to its answer is right, and
+    ' the check moves the card on.
+    <Fact>
+    Public Sub MatchingUnit_RightLinkMovesTheCardOn()
+        StartUnit(gfrmFrame.mmuUnitStartConnect, "dog" & vbTab & "Hund" & vbLf)
+        Assert.Equal(genuForm.Connect, gfrmFrame.ActiveChildForm())
+        Dim con As uctConnect = frmConnect
+        Dim box() As Integer = con.mGraphStateLearn.mintVocCount
+        con.frmConnect_KeyPress(con, New KeyPressEventArgs("1"c))
+        con.frmConnect_KeyPress(con, New KeyPressEventArgs("1"c))
+        Click(con.cmdSolve)
+        Assert.Equal({0, 1, 0}, box.Take(3))
+        Click(con.cmdSolve)
+        Assert.Equal({0, 0, 1}, box.Take(3))
+    End Sub
+
+    ' Job 42: in a multiple choice unit, the answer chosen by its key is checked at once, and
+    ' the right one moves the card on.
+    <Fact>
+    Public Sub MultipleChoiceUnit_RightChoiceMovesTheCardOn()
+        StartUnit(gfrmFrame.mmuUnitStartMChoice, "dog" & vbTab & "Hund" & vbLf)
+        Assert.Equal(genuForm.Connect, gfrmFrame.ActiveChildForm())
+        Dim con As uctConnect = frmConnect
+        Dim box() As Integer = con.mGraphStateLearn.mintVocCount
+        con.frmConnect_KeyPress(con, New KeyPressEventArgs("1"c))
+        Assert.Equal({0, 1, 0}, box.Take(3))
+        Click(con.cmdSolve)
+        Assert.Equal({0, 0, 1}, box.Take(3))
+    End Sub
+
+    ' Job 37: in a view unit the key of a pair shows its answer, the pair counts as viewed, and
+    ' the unit's end evaluates it into the user's results.
+    <Fact>
+    Public Sub ViewUnit_ShownPairIsEvaluated()
+        Dim act As clsAct = StartUnit(gfrmFrame.mmuUnitStartView, mstrENTRIES)
+        Dim intUnits As Integer = SavedUnits(act)
+        Assert.Equal(genuForm.Connect, gfrmFrame.ActiveChildForm())
+        Dim con As uctConnect = frmConnect
+        con.frmConnect_KeyPress(con, New KeyPressEventArgs("1"c))
+        Answering(Sub() con.mmuCancel_Click(con.mmuCancel, EventArgs.Empty), DialogResult.No)
+        Assert.Equal(intUnits + 1, SavedUnits(act))
+    End Sub
+
+    ' Job 38: superlearning presents the entries by itself, one after the other.
+    <Fact>
+    Public Sub SuperlearningUnit_MovesOnByItself()
+        StartUnit(gfrmFrame.mmuUnitStartSuper, mstrENTRIES)
+        Assert.Equal(genuForm.Training, gfrmFrame.ActiveChildForm())
+        Dim box() As Integer = frmTraining.mGraphStateLearn.mintVocCount
+        Assert.Equal({1, 1, 0}, box.Take(3))
+        Dim dtm As Date = Now.AddSeconds(30)
+        Do While box(2) = 0 AndAlso Now < dtm
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Loop
+        Assert.Equal({0, 1, 1}, box.Take(3))
+    End Sub
+
+End Class
