@@ -1254,7 +1254,7 @@ jmpEndError:
             strNewFile = PathAndFile(strNewPath, WithSuffixVTCur(vstrNewFile))
 
             langChap1 = New clsLanguage(strSLanguage1, gLangInfos)
-            langChap2 = New clsLanguage(strSLanguage1, gLangInfos)
+            langChap2 = New clsLanguage(strSLanguage2, gLangInfos)
 
             act = New clsAct(gUser, veintNewLocation, strNewFile, langVoc, Nothing, WithSuffixVTCur(vstrNewFile), langChap1, langChap2, False, "", False)
             VF = act.mVF
