@@ -1,3 +1,4 @@
+Imports System.Windows.Forms
 Imports Xunit
 Imports Vokabeltrainer
 
@@ -110,7 +111,7 @@ Public Class PartCFileTests
         Dim act As clsAct = NewFile("PartC Import")
         gNotify.TextFile_mblnImport = True
         frmTextFile.CallShow(act, False)
-        Dim fields As clsTextFileFields = DirectCast(GetType(uctTextFile).GetField("mFields", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frmTextFile), clsTextFileFields)
+        Dim fields As clsTextFileFields = TextFileFields()
         Assert.Equal(genuVFOpenError.None, act.SetWriteAccess())
         For Each strText As String In New String() {"cat" & vbTab & "Katze" & vbLf & "horse" & vbTab & "Pferd" & vbLf,
                                                     "cow" & vbTab & "Kuh" & vbCrLf & "bird" & vbTab & "Vogel" & vbCrLf}
@@ -122,6 +123,155 @@ Public Class PartCFileTests
         act.mVF.CalcNVoc()
         Assert.Equal(4, act.mVF.mintNVoc)
         Assert.Equal("Pferd", CStr(act.mVF.mdtabVoc.Rows(1)("Deutsch")))
+    End Sub
+
+    Private Shared Function TextFileFields() As clsTextFileFields
+        Return DirectCast(GetType(uctTextFile).GetField("mFields", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frmTextFile), clsTextFileFields)
+    End Function
+
+    ''' <summary>The export that uctTextFile starts with its default layout writes one line per entry (job 63).</summary>
+    <Fact>
+    Public Sub TextExportWritesOneLinePerEntry()
+        Dim sel As clsSelection = Nothing
+        Dim act As clsAct = PartEPrintTests.NewAct(Me, "PartC Export", sel)
+        gNotify.TextFile_mblnImport = False
+        frmTextFile.CallShow(act, False)
+        Dim exp As New clsTextExport
+        Assert.Null(exp.GetFromFrm(frmTextFile, act, TextFileFields(), sel))
+        Dim strFile As String = act.PathFile & ".txt"
+        mstrFiles.Add(strFile)
+        exp.SetDest(clsTextExport.menuExportDest.File, clsTextExport.menuDestFormat.PlainText, strFile)
+        exp.Start()
+        Dim strLines() As String = IO.File.ReadAllLines(strFile)
+        Assert.Equal(5, strLines.Length)
+        Assert.Equal("cat" & vbTab & "Katze", strLines(1))
+    End Sub
+
+    ''' <summary>
+    ''' Runs vact while a timer closes the message boxes that it opens (their count is returned)
+    ''' and hands each other dialog that it shows once to vanswer, as its user would answer it.
+    ''' </summary>
+    Private Shared Function Answering(ByVal vact As Action, Optional ByVal vanswer As Action(Of Form) = Nothing) As Integer
+        Dim intMsg As Integer = 0
+        Dim ticks As New Dictionary(Of Form, Integer)
+        Using tmr As New Timer With {.Interval = 100}
+            AddHandler tmr.Tick, Sub()
+                                     For Each frm As Form In Application.OpenForms.Cast(Of Form).ToArray
+                                         If frm.GetType.Name = "MessageBoxForm" Then
+                                             frm.Close() : intMsg += 1
+                                         ElseIf frm.Visible AndAlso frm.Modal Then
+                                             ' A dialog left open is ended after three seconds, so that no test hangs.
+                                             If Not ticks.ContainsKey(frm) AndAlso vanswer IsNot Nothing Then frm.BeginInvoke(vanswer, frm)
+                                             ticks(frm) = If(ticks.ContainsKey(frm), ticks(frm), 0) + 1
+                                             If ticks(frm) > 30 Then frm.Hide() : frm.DialogResult = DialogResult.Cancel
+                                         End If
+                                     Next
+                                 End Sub
+            tmr.Start()
+            vact()
+        End Using
+        Return intMsg
+    End Function
+
+    ''' <summary>
+    ''' A bookmark set on the entry shown in the editor (Lesezeichen › Setzen) is reached by the
+    ''' jumps from another entry and, as the only one, from itself without a message (job 29).
+    ''' </summary>
+    <Fact>
+    Public Sub BookmarkIsSetAndJumpedTo()
+        Dim act As clsAct = NewFile("PartC Book")
+        gfrmFrame.mmuEditVoc_Click(Nothing, Nothing)
+        frmDBEdit.AddEntry(False, False)
+        frmDBEdit.AddEntry(False, False)
+        Dim dgv As DataGridView = frmDBEdit.dgvVoc
+        Dim intCol As Integer = dgv.CurrentCell.ColumnIndex
+        frmDBEdit.tabEdit.SelectedTab = frmDBEdit.tpgTable
+        dgv.CurrentCell = dgv.Rows(2).Cells(intCol)
+        frmDBEdit.mmuBookSet_Click(Nothing, Nothing)
+        Assert.True(ObjBln(dgv.Rows(2).Cells("User_Book").Value, False, False))
+        dgv.CurrentCell = dgv.Rows(0).Cells(intCol)
+        Assert.Equal(0, Answering(Sub() frmDBEdit.mmuBookNext_Click(Nothing, Nothing)))
+        Assert.Equal(2, dgv.CurrentCell.RowIndex)
+        Assert.Equal(0, Answering(Sub() frmDBEdit.mmuBookPrev_Click(Nothing, Nothing)))
+        Assert.Equal(2, dgv.CurrentCell.RowIndex)
+        frmDBEdit.mmuOK_Click(Nothing, Nothing)
+    End Sub
+
+    ''' <summary>A name given in Bearbeiten › Einstellungen and saved by OK comes back on reopening (job 25).</summary>
+    <Fact>
+    Public Sub FileSettingIsSavedAndComesBack()
+        Dim act As clsAct = NewFile("PartC Settings")
+        Answering(Sub() gfrmFrame.mmuFileInfo_Click(Nothing, Nothing),
+                  Sub(f)
+                      DirectCast(f, frmFileInfo).txtLangCaption_1.Text = "Vokabel"
+                      DirectCast(f, frmFileInfo).cmdOK.PerformClick()
+                  End Sub)
+        Assert.Equal("Vokabel", Reopen(act).Lang(1).Caption)
+        Dim strShown As String = ""
+        Answering(Sub() gfrmFrame.mmuFileInfo_Click(Nothing, Nothing),
+                  Sub(f)
+                      strShown = DirectCast(f, frmFileInfo).txtLangCaption_1.Text
+                      DirectCast(f, frmFileInfo).cmdCancel.PerformClick()
+                  End Sub)
+        Assert.Equal("Vokabel", strShown)
+    End Sub
+
+    ''' <summary>
+    ''' Vokabeldatei › Neu nach Vorlage: the open file closes and frmFileInfo, filled from it,
+    ''' makes an empty file with its languages, which the frame then holds (job 22).
+    ''' </summary>
+    <Fact>
+    Public Sub NewFileFromTemplateTakesItsLanguages()
+        Dim sel As clsSelection = Nothing
+        Dim act As clsAct = PartEPrintTests.NewAct(Me, "PartC Source", sel)
+        gUser.LoadLastAdd(act.meintLocation, act.mstrFolder, act.Name(False))
+        Answering(Sub() gfrmFrame.mmuLoadLast_Click(gfrmFrame.mmuLoadLast_1, EventArgs.Empty))
+        Answering(Sub() gfrmFrame.mmuFileNewCopy.PerformClick(),
+                  Sub(f)
+                      DirectCast(f, frmFileInfo).txtName.Text = "PartC Copy"
+                      DirectCast(f, frmFileInfo).cmdOK.PerformClick()
+                  End Sub)
+        Dim copy As clsAct = gfrmFrame.mAct
+        mstrFiles.Add(copy.PathFile)
+        Assert.Equal(WithSuffixVTCur("PartC Copy"), FileOf(copy.PathFile))
+        Dim vf As clsVF = Reopen(copy)
+        Assert.Equal(0, vf.mintNVoc)
+        Assert.Equal("Englisch", vf.Lang(1).Caption)
+    End Sub
+
+    ''' <summary>
+    ''' Export into a new vocabulary file, behind the demo's refusal: uctExportDB's start and
+    ''' frmExportDBInfo's start write the selected entries into it (job 62).
+    ''' </summary>
+    <Fact>
+    Public Sub ExportIntoNewFileCopiesTheEntries()
+        Dim sel As clsSelection = Nothing
+        Dim act As clsAct = PartEPrintTests.NewAct(Me, "PartC ExpSrc", sel)
+        Dim demo As clsAccess = gAccess
+        gAccess = ProgramFixture.FullEdition()
+        Try
+            Dim strDest As String = PathAndFile(PathAndPath(gInstallInfo.Path(clsFile.menuLocation.Personal, clsFile.menuFolder.Voc, gUser), act.mstrFolder), WithSuffixVTCur("PartC ExpDest"))
+            mstrFiles.Add(strDest)
+            ' The output frame is a dialog: the destination is given and the export started in it.
+            Answering(Sub() gfrmFrame.mmuExportVF_Click(Nothing, Nothing),
+                      Sub(f)
+                          If TypeOf f Is frmExportDBInfo Then
+                              DirectCast(f, frmExportDBInfo).cmdStart.PerformClick()
+                              DirectCast(f, frmExportDBInfo).cmdOK.PerformClick()
+                          Else
+                              frmExportDB.chkNewFile.Checked = True
+                              frmExportDB.optPrivate.Checked = True
+                              frmExportDB.txtNewFile.Text = "PartC ExpDest"
+                              frmExportDB.StartExport(sel)
+                              f.Hide() : f.DialogResult = DialogResult.Cancel
+                          End If
+                      End Sub)
+            Dim vf As New clsVF
+            Assert.Equal(genuVFOpenError.None, vf.LoadFile(strDest, False, False, gUser))
+            Assert.Equal(5, vf.mintNVoc)
+        Finally
+            gAccess = demo
+        End Try
     End Sub
 
 End Class
