@@ -94,6 +94,40 @@ Public Class PartAFrameTests
         ProgramFixture.LoginNewUser(vstrShortcut)
     End Sub
 
+    ''' <summary>Answers the program's InputBox calls (a plain Form under Mono) with these names, one a call.</summary>
+    Private Shared Function InputBoxAnswers(ByVal ParamArray vstrNames() As String) As Dictionary(Of String, Action(Of Form))
+        Dim names As New Queue(Of String)(vstrNames)
+        Return New Dictionary(Of String, Action(Of Form)) From {{"Form", Sub(f)
+                                                                                    f.Controls.OfType(Of TextBox).First.Text = names.Dequeue
+                                                                                    DirectCast(f.AcceptButton, Button).PerformClick()
+                                                                                End Sub}}
+    End Function
+
+    ''' <summary>
+    ''' A download package made as CreateDownload makes one: the test file packed under
+    ''' Vokabeln/Demo/name.vt4 into Demo_name.lvx in this folder.
+    ''' </summary>
+    Private Function PutTestPackage(ByVal vstrPath As String, ByVal vstrName As String) As String
+        Dim strVoc As String = PutTestFile(vstrPath, vstrName)
+        Dim pack As New clsDataPack
+        pack.CompressAndAdd(strVoc, PathAndFile(clsInstallInfo.FolderNameVoc(genuVersion.V5), gstrDemoFolder, FileOf(strVoc)), 40050, 40050, clsDataPackFile.menuFileType.VF)
+        Dim strPack As String = PathAndFile(vstrPath, gstrDemoFolder & "_" & vstrName & gstrSUFFIX_LVX(genuVersion.V5))
+        pack.Create(strPack, False)
+        pack.DeleteTempFiles()
+        ' Installed into the common Voc folder; the package is kept as .backup.
+        mstrFiles.AddRange({strPack, strPack & ".backup", PathAndFile(gInstallInfo.PathCommon(clsFile.menuFolder.Voc), gstrDemoFolder, FileOf(strVoc))})
+        Return strPack
+    End Function
+
+    ''' <summary>frmExtract is closed by its OK button once the extraction has ended.</summary>
+    Private Shared ReadOnly ExtractDone As New Dictionary(Of String, Action(Of Form)) From {{"frmExtract", Sub(f)
+                                                                                                                Dim frm As frmExtract = DirectCast(f, frmExtract)
+                                                                                                                Do Until frm.cmdOK.Visible
+                                                                                                                    Application.DoEvents()
+                                                                                                                Loop
+                                                                                                                frm.cmdOK.PerformClick()
+                                                                                                            End Sub}}
+
     Private Shared Sub SetPopupEntry(ByVal vEntry As clsFileDirEntry)
         GetType(frmFrame).GetField("mPopupFileDirEntry", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(gfrmFrame, vEntry)
     End Sub
@@ -341,6 +375,62 @@ Public Class PartAFrameTests
             gOptionsOpt.msngBreakSec = sngSec
             gOptionsOpt.mblnBreakOn = blnOn
         End Try
+    End Sub
+
+    ' Job 15: 'Neue Sprache hinzufügen' of the folder menu makes the folder under the user's
+    ' personal Voc path.
+    <Fact>
+    Public Sub NewFolderIsMadeInThePersonalVocPath()
+        Login("pn")
+        Dim strPath As String = PathAndPath(gUser.mstrPathVoc, "PnNeu")
+        Answering(Sub() gfrmFrame.cmuVPathAdd_Click(gfrmFrame.cmuVPathAdd, EventArgs.Empty), InputBoxAnswers("PnNeu"))
+        Assert.True(Directory.Exists(strPath))
+        Directory.Delete(strPath)
+    End Sub
+
+    ' Job 16: renaming a folder to a name that exists is refused; a free name moves it.
+    <Fact>
+    Public Sub FolderIsRenamedUnlessTheNameIsTaken()
+        Login("po")
+        Dim strOld As String = PathAndPath(gUser.mstrPathVoc, "PoAlt")
+        Dim strTaken As String = PathAndPath(gUser.mstrPathVoc, "PoDa")
+        Dim strNew As String = PathAndPath(gUser.mstrPathVoc, "PoNeu")
+        Directory.CreateDirectory(strOld)
+        Directory.CreateDirectory(strTaken)
+        SetPopupEntry(New clsFileDirEntry("PoAlt", "PoAlt", Nothing))
+        Answering(Sub()
+                      gfrmFrame.cmuVPathRename_Click(gfrmFrame.cmuVPathRename, EventArgs.Empty)
+                      Assert.True(Directory.Exists(strOld))
+                      gfrmFrame.cmuVPathRename_Click(gfrmFrame.cmuVPathRename, EventArgs.Empty)
+                  End Sub, InputBoxAnswers("PoDa", "PoNeu"))
+        Assert.False(Directory.Exists(strOld))
+        Assert.True(Directory.Exists(strNew))
+        Directory.Delete(strNew)
+        Directory.Delete(strTaken)
+    End Sub
+
+    ' Job 69: a package in the folder chosen after 'Download-Pakete importieren' is installed by
+    ' frmExtract (unpacked as it was packed) into the common Voc folder and kept as .backup.
+    <Fact>
+    Public Sub DownloadPackageOfTheChosenFolderIsInstalled()
+        Login("pp")
+        Dim strPack As String = PutTestPackage(PathAndPath(Path.GetTempPath, "PpPakete"), "PpTiere")
+        Answering(Sub() Global.Vokabeltrainer.My.MyProject.Forms.frmExtract.CallShow(New clsExtract({PathOf(strPack)}), clsFile.menuLocation.Common, gUser), ExtractDone)
+        Assert.Equal(File.ReadAllText(mstrFiles(0)), File.ReadAllText(mstrFiles(mstrFiles.Count - 1)))
+        Assert.True(File.Exists(strPack & ".backup"))
+        Directory.Delete(PathOf(strPack), True)
+    End Sub
+
+    ' Job 8: at the login step after the start, a package in Documents is installed before the
+    ' login dialog opens.
+    <Fact>
+    Public Sub DownloadPackageInDocumentsIsInstalledAtTheStart()
+        Login("pq")
+        Dim strPack As String = PutTestPackage(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "PqTiere")
+        GetType(frmFrame).GetField("mblnInstallPackages", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(gfrmFrame, True)
+        Answering(Sub() gfrmFrame.SetMenuStep(True, 0, False), ExtractDone)
+        Assert.True(File.Exists(mstrFiles(mstrFiles.Count - 1)))
+        Assert.False(File.Exists(strPack))
     End Sub
 
 End Class
