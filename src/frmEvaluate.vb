@@ -835,6 +835,14 @@ Friend Class frmEvaluate
     Private Sub cmdOK_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdOK.Click
         ValidateControls(Me)
         OptionsGet()
+        ' A tutorial unit hands its evaluation to the tutor (new boxes and dates), unless the same
+        ' entries are to be trained once more; the tutor then builds the next unit.
+        If mUnitOpt.mblnThisIsTutUnit And Not BlnOfChk(chkTutSelRepeat) And Me.Visible Then
+            mAct.mTutorial.WriteToAsk(mAbfEvals, True, 0, False)
+            mAct.mTutorial.EvaluateEnd()
+            mAct.SaveVFOpt(True)
+            gNotify.TutUnit_mblnNextUnit = True
+        End If
         FormHide(Me, genuForm.Evaluate)
     End Sub
 
