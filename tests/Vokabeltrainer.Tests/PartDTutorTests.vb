@@ -1,0 +1,104 @@
+Imports System.Windows.Forms
+Imports Xunit
+Imports Vokabeltrainer
+
+''' <summary>
+''' Part D: the tutorial (jobs 52 to 55) and the puzzles (jobs 45, 46), started from the frame's
+''' menus on a file of six entries, with the dialogs answered by a timer.
+''' </summary>
+Public Class PartDTutorTests
+    Implements IDisposable
+
+    Private mFiles As New PartCFileTests
+    Private mAct As clsAct
+
+    ''' <summary>The unit or tutor form is closed, and the file and its training files deleted.</summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If mAct IsNot Nothing Then
+            If gfrmFrame.ActiveChildForm() = genuForm.TutUnit Then frmTutUnit.CloseForm()
+            For Each strSuffix As String In New String() {gstrSUFFIX_TT(genuVersion.V5), gstrSUFFIX_TP(genuVersion.V5), gstrSUFFIX_TF(genuVersion.V5), gstrSUFFIX_TO(genuVersion.V5)}
+                If IO.File.Exists(mAct.TrainPathFile(strSuffix)) Then IO.File.Delete(mAct.TrainPathFile(strSuffix))
+            Next
+        End If
+        mFiles.Dispose()
+    End Sub
+
+    ''' <summary>
+    ''' A new file with six entries read by the text import, at the beginner's level (so that the
+    ''' unit window has nothing to set), its chapters all selected.
+    ''' </summary>
+    Private Function AnimalsFile(ByVal vstrName As String) As clsAct
+        mAct = ProgramFixture.ClosingMessages(Function() mFiles.NewFile(vstrName))
+        gNotify.TextFile_mblnImport = True
+        frmTextFile.CallShow(mAct, False)
+        Dim fields As clsTextFileFields = DirectCast(GetType(uctTextFile).GetField("mFields", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frmTextFile), clsTextFileFields)
+        Assert.Equal(genuVFOpenError.None, mAct.SetWriteAccess())
+        Dim imp As New clsTextImport
+        Assert.Null(imp.GetFromFrm(frmTextFile, mAct, fields, New clsSelection))
+        imp.SetSourceString("dog" & vbTab & "Hund" & vbLf & "cat" & vbTab & "Katze" & vbLf & "horse" & vbTab & "Pferd" & vbLf &
+                            "bird" & vbTab & "Vogel" & vbLf & "fish" & vbTab & "Fisch" & vbLf & "cow" & vbTab & "Kuh" & vbLf)
+        imp.Start()
+        mAct.mVF.CalcNVoc()
+        mAct.SaveVF(False)
+        mAct.mVF.SetReadAccess()
+        gfrmFrame.SetProgramLevel(clsShow.menuLevel.L1)
+        ' Opened again from the recent files list, as the user opens it.
+        gUser.LoadLastAdd(clsFile.menuLocation.Common, gstrDemoFolder, vstrName)
+        ProgramFixture.ClosingMessages(Function()
+                                           gfrmFrame.mmuLoadLast_Click(gfrmFrame.mmuLoadLast_1, EventArgs.Empty)
+                                           Return 0
+                                       End Function)
+        mAct = gfrmFrame.mAct
+        frmFilterNormal(True).cmdSelAll.PerformClick()
+        Return mAct
+    End Function
+
+    ''' <summary>
+    ''' Runs vact while a timer presses, on each window that opens, the button named for its type;
+    ''' a message box gets its Yes or OK.
+    ''' </summary>
+    Private Shared Sub Pressing(ByVal vact As Action, ByVal vbuttons As Dictionary(Of String, String))
+        Dim pressed As New HashSet(Of Form)
+        Using tmr As New Timer With {.Interval = 200}
+            AddHandler tmr.Tick, Sub()
+                                     For Each frm As Form In Application.OpenForms.Cast(Of Form).ToArray
+                                         If Not frm.Visible Then pressed.Remove(frm) : Continue For
+                                         If pressed.Contains(frm) Then Continue For
+                                         If frm.GetType.Name = "MessageBoxForm" Then
+                                             pressed.Add(frm)
+                                             Dim cmd As Button = frm.Controls.OfType(Of Button).FirstOrDefault(Function(c) c.Text = "Yes" OrElse c.Text = "OK")
+                                             If cmd Is Nothing Then frm.Close() Else frm.BeginInvoke(New Action(AddressOf cmd.PerformClick))
+                                             Continue For
+                                         End If
+                                         Dim strButton As String = Nothing
+                                         If Not vbuttons.TryGetValue(frm.GetType.Name, strButton) Then Continue For
+                                         Dim ctls As Control() = frm.Controls.Find(strButton, True)
+                                         If ctls.Length > 0 AndAlso ctls(0).Visible AndAlso ctls(0).Enabled Then
+                                             pressed.Add(frm)
+                                             frm.BeginInvoke(New Action(AddressOf DirectCast(ctls(0), Button).PerformClick))
+                                         End If
+                                     Next
+                                 End Sub
+            tmr.Start()
+            vact()
+        End Using
+    End Sub
+
+    ''' <summary>A new tutorial as the menu starts it: the model and the settings confirmed.</summary>
+    Private Sub StartTutorial()
+        Pressing(Sub() gfrmFrame.mmuTutNew_Click(Nothing, Nothing),
+                 New Dictionary(Of String, String) From {{"frmTutModel", "cmdOK"}, {"frmTutStart", "cmdOK"}})
+    End Sub
+
+    ' Job 52: the tutorial starts with its first unit; its files are in the training folder.
+    <Fact>
+    Public Sub NewTutorialShowsItsFirstUnitAndWritesItsFiles()
+        Dim act As clsAct = AnimalsFile("PartD2 Start")
+        StartTutorial()
+        Assert.Equal(genuForm.TutUnit, gfrmFrame.ActiveChildForm())
+        Assert.True(act.mOpt.mblnTutActive)
+        Assert.True(IO.File.Exists(act.TrainPathFile(gstrSUFFIX_TT(genuVersion.V5))))
+        Assert.Equal("6", frmTutUnit.txtSel.Text)
+    End Sub
+
+End Class
