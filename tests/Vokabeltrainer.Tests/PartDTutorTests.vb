@@ -84,6 +84,11 @@ Public Class PartDTutorTests
         End Using
     End Sub
 
+    ''' <summary>A click on a button of the (hidden) main window.</summary>
+    Private Shared Sub Click(ByVal vcmd As Button)
+        GetType(Button).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(vcmd, New Object() {EventArgs.Empty})
+    End Sub
+
     ''' <summary>A new tutorial as the menu starts it: the model and the settings confirmed.</summary>
     Private Sub StartTutorial()
         Pressing(Sub() gfrmFrame.mmuTutNew_Click(Nothing, Nothing),
@@ -99,6 +104,44 @@ Public Class PartDTutorTests
         Assert.True(act.mOpt.mblnTutActive)
         Assert.True(IO.File.Exists(act.TrainPathFile(gstrSUFFIX_TT(genuVersion.V5))))
         Assert.Equal("6", frmTutUnit.txtSel.Text)
+    End Sub
+
+    ' Job 53: the tutorial is continued from the menu; a unit answered right moves every entry
+    ' one box on, and the tutor shows its next unit.
+    <Fact>
+    Public Sub ContinuedTutorialUnitMovesTheEntriesOn()
+        AnimalsFile("PartD2 Cont")
+        StartTutorial()
+        frmTutUnit.CloseForm()
+        gfrmFrame.mmuTutUnit_Click(Nothing, Nothing)
+        Assert.Equal(genuForm.TutUnit, gfrmFrame.ActiveChildForm())
+        Pressing(Sub()
+                     gfrmFrame.mmuUnitStartOfTask_Click(gfrmFrame.mmuUnitStartTrain, EventArgs.Empty)
+                     ' Each entry solved and marked right until the unit ends (its evaluation is
+                     ' confirmed by the timer).
+                     For i As Integer = 1 To 60
+                         If gfrmFrame.ActiveChildForm() <> genuForm.Training Then Exit For
+                         Click(frmTraining.cmdSolve)
+                         Click(frmTraining.cmdRight)
+                         Application.DoEvents()
+                     Next
+                 End Sub, New Dictionary(Of String, String) From {{"frmUnit", "cmdStartUnit"}, {"frmEvaluate", "cmdOK"}})
+        Assert.Equal(genuForm.TutUnit, gfrmFrame.ActiveChildForm())
+        mAct.LoadTutResultsAndTutorial()
+        For intVocID As Integer = 1 To 6
+            Assert.Equal(2, CInt(mAct.mTutResults.ItemOfVocIDOrEmptyItem(intVocID).TutBox))
+        Next
+    End Sub
+
+    ' Job 54: giving the tutorial up (confirmed) ends it and deletes its files.
+    <Fact>
+    Public Sub GivenUpTutorialIsEndedAndItsFilesDeleted()
+        AnimalsFile("PartD2 GiveUp")
+        StartTutorial()
+        Pressing(Sub() gfrmFrame.mmuTutGiveUp.PerformClick(), New Dictionary(Of String, String) From {{"frmTutEnd", "cmdOK"}})
+        Assert.False(mAct.mOpt.mblnTutActive)
+        Assert.False(IO.File.Exists(mAct.TrainPathFile(gstrSUFFIX_TT(genuVersion.V5))))
+        Assert.NotEqual(genuForm.TutUnit, gfrmFrame.ActiveChildForm())
     End Sub
 
 End Class
