@@ -49,7 +49,7 @@ Public Class PartDTutorTests
                                            Return 0
                                        End Function)
         mAct = gfrmFrame.mAct
-        frmFilterNormal(True).cmdSelAll.PerformClick()
+        Click(frmFilterNormal(True).cmdSelAll)
         Return mAct
     End Function
 
@@ -142,6 +142,44 @@ Public Class PartDTutorTests
         Assert.False(mAct.mOpt.mblnTutActive)
         Assert.False(IO.File.Exists(mAct.TrainPathFile(gstrSUFFIX_TT(genuVersion.V5))))
         Assert.NotEqual(genuForm.TutUnit, gfrmFrame.ActiveChildForm())
+    End Sub
+
+    ''' <summary>
+    ''' A puzzle unit started from the menu: the unit window started, the puzzle built and shown,
+    ''' then solved whole (confirmed).
+    ''' </summary>
+    Private Sub SolvedPuzzle(ByVal vmmu As ToolStripMenuItem)
+        AnimalsFile("PartD2 Puzzle")
+        Pressing(Sub() gfrmFrame.mmuUnitStartOfTask_Click(vmmu, EventArgs.Empty),
+                 New Dictionary(Of String, String) From {{"frmUnit", "cmdStartUnit"}, {"frmCrosswordCreate", "cmdStart"}})
+        Assert.Equal(genuForm.Crossword, gfrmFrame.ActiveChildForm())
+        Pressing(Sub() frmCrossword.SolveAll(), New Dictionary(Of String, String))
+    End Sub
+
+    ''' <summary>The puzzle unit ended from its menu, the evaluation confirmed.</summary>
+    Private Sub CancelPuzzle()
+        Pressing(Sub() frmCrossword.mmuCancel_Click(Nothing, Nothing), New Dictionary(Of String, String) From {{"frmEvaluate", "cmdOK"}})
+        Assert.NotEqual(genuForm.Crossword, gfrmFrame.ActiveChildForm())
+    End Sub
+
+    ' Job 46: the crossword is built from the entries and solved; no word is left.
+    <Fact>
+    Public Sub CrosswordIsBuiltAndSolved()
+        ProgramFixture.Start()
+        SolvedPuzzle(gfrmFrame.mmuUnitStartCross)
+        Assert.StartsWith("0 ", frmCrossword.lblWordsLeft_0.Text)
+        Assert.StartsWith("0 ", frmCrossword.lblWordsLeft_1.Text)
+        CancelPuzzle()
+    End Sub
+
+    ' Job 45: the word search holds all six words; solving finds them all.
+    <Fact>
+    Public Sub WordSearchIsBuiltAndSolved()
+        ProgramFixture.Start()
+        SolvedPuzzle(gfrmFrame.mmuUnitStartSearch)
+        Assert.Equal(0, frmCrossword.lstToFind.Items.Count)
+        Assert.Equal(6, frmCrossword.lstFound.Items.Count)
+        CancelPuzzle()
     End Sub
 
 End Class
