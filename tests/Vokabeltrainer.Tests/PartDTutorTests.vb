@@ -54,8 +54,8 @@ Public Class PartDTutorTests
     End Function
 
     ''' <summary>
-    ''' Runs vact while a timer presses, on each window that opens, the button named for its type;
-    ''' a message box gets its Yes or OK.
+    ''' Runs vact while a timer presses, on each window that opens, the buttons named for its type
+    ''' (once the last is shown); a message box gets its Yes or OK.
     ''' </summary>
     Private Shared Sub Pressing(ByVal vact As Action, ByVal vbuttons As Dictionary(Of String, String))
         Dim pressed As New HashSet(Of Form)
@@ -70,12 +70,12 @@ Public Class PartDTutorTests
                                              If cmd Is Nothing Then frm.Close() Else frm.BeginInvoke(New Action(AddressOf cmd.PerformClick))
                                              Continue For
                                          End If
-                                         Dim strButton As String = Nothing
-                                         If Not vbuttons.TryGetValue(frm.GetType.Name, strButton) Then Continue For
-                                         Dim ctls As Control() = frm.Controls.Find(strButton, True)
-                                         If ctls.Length > 0 AndAlso ctls(0).Visible AndAlso ctls(0).Enabled Then
+                                         Dim strButtons As String = Nothing
+                                         If Not vbuttons.TryGetValue(frm.GetType.Name, strButtons) Then Continue For
+                                         Dim cmds As Button() = strButtons.Split(","c).Select(Function(n) DirectCast(frm.Controls.Find(n, True)(0), Button)).ToArray
+                                         If cmds.Last.Visible AndAlso cmds.Last.Enabled Then
                                              pressed.Add(frm)
-                                             frm.BeginInvoke(New Action(AddressOf DirectCast(ctls(0), Button).PerformClick))
+                                             frm.BeginInvoke(New Action(Sub() Array.ForEach(cmds, AddressOf Click)))
                                          End If
                                      Next
                                  End Sub
@@ -180,6 +180,30 @@ Public Class PartDTutorTests
         Assert.Equal(0, frmCrossword.lstToFind.Items.Count)
         Assert.Equal(6, frmCrossword.lstFound.Items.Count)
         CancelPuzzle()
+    End Sub
+
+    ' Job 55: a tutorial due today blinks in the file panel; the tutor of some character has a
+    ' remark on it, shown in its window.
+    <Fact>
+    Public Sub DueTutorialBlinksAndTheTutorRemarks()
+        AnimalsFile("PartD2 Remark")
+        Pressing(Sub() gfrmFrame.mmuTutNew_Click(Nothing, Nothing),
+                 New Dictionary(Of String, String) From {{"frmTutModel", "cmdOK"}, {"frmTutStart", "cmdRandomTrait,cmdOK"}})
+        gTutor.CheckCalendar(gUser.mstrPathTrain, gUser.mstrName)
+        Assert.Equal(1, gTutor.mintNBlink)
+        Assert.Equal(2S, gTutor.mBlink(1).mshoIntensity)
+        ' The blink timer switches the file's entry on and off.
+        Dim entry As clsFileDirEntry = gfrmFrame.mFileDir.FileDirEntry(gstrDemoFolder, "PartD2 Remark")
+        Dim states As New HashSet(Of Boolean)
+        For i As Integer = 1 To 30
+            Threading.Thread.Sleep(50)
+            Application.DoEvents()
+            states.Add(entry.mblnBlink)
+        Next
+        Assert.Equal(2, states.Count)
+        Assert.NotEqual("", gTutor.RemarkOfFile(gstrDemoFolder, "PartD2 Remark"))
+        Pressing(Sub() gfrmFrame.TutShowRemark(), New Dictionary(Of String, String) From {{"frmTutRemark", "cmdCancel"}})
+        Assert.Equal(gUser.mintSessionAtLogin, mAct.mOpt.mintSessionOfLastTutRemark)
     End Sub
 
 End Class
