@@ -1,3 +1,4 @@
+Imports System.Data
 Imports System.Windows.Forms
 Imports Xunit
 Imports Vokabeltrainer
@@ -25,9 +26,9 @@ Public Class PartDTutorTests
 
     ''' <summary>
     ''' A new file with six entries read by the text import, at the beginner's level (so that the
-    ''' unit window has nothing to set), its chapters all selected.
+    ''' unit window has nothing to set) unless another is named, its chapters all selected.
     ''' </summary>
-    Private Function AnimalsFile(ByVal vstrName As String) As clsAct
+    Private Function AnimalsFile(ByVal vstrName As String, Optional ByVal veintLevel As clsShow.menuLevel = clsShow.menuLevel.L1) As clsAct
         mAct = ProgramFixture.ClosingMessages(Function() mFiles.NewFile(vstrName))
         gNotify.TextFile_mblnImport = True
         frmTextFile.CallShow(mAct, False)
@@ -39,9 +40,13 @@ Public Class PartDTutorTests
                             "bird" & vbTab & "Vogel" & vbLf & "fish" & vbTab & "Fisch" & vbLf & "cow" & vbTab & "Kuh" & vbLf)
         imp.Start()
         mAct.mVF.CalcNVoc()
+        ' Every train type ticked, and every content asked in both languages, as in the file's
+        ' info window.
+        mAct.mVF.mstrTrainTypes = New String("1"c, 20)
+        mAct.mVF.mstrTrainCont = New String("3"c, 8)
         mAct.SaveVF(False)
         mAct.mVF.SetReadAccess()
-        gfrmFrame.SetProgramLevel(clsShow.menuLevel.L1)
+        gfrmFrame.SetProgramLevel(veintLevel)
         ' Opened again from the recent files list, as the user opens it.
         gUser.LoadLastAdd(clsFile.menuLocation.Common, gstrDemoFolder, vstrName)
         ProgramFixture.ClosingMessages(Function()
@@ -189,7 +194,8 @@ Public Class PartDTutorTests
         AnimalsFile("PartD2 Remark")
         Pressing(Sub() gfrmFrame.mmuTutNew_Click(Nothing, Nothing),
                  New Dictionary(Of String, String) From {{"frmTutModel", "cmdOK"}, {"frmTutStart", "cmdRandomTrait,cmdOK"}})
-        gTutor.CheckCalendar(gUser.mstrPathTrain, gUser.mstrName)
+        ' The file panel is built again, as after a login; it checks the tutor's calendar.
+        gfrmFrame.RefreshFileDir(False)
         Assert.Equal(1, gTutor.mintNBlink)
         Assert.Equal(2S, gTutor.mBlink(1).mshoIntensity)
         ' The blink timer switches the file's entry on and off.
@@ -204,6 +210,38 @@ Public Class PartDTutorTests
         Assert.NotEqual("", gTutor.RemarkOfFile(gstrDemoFolder, "PartD2 Remark"))
         Pressing(Sub() gfrmFrame.TutShowRemark(), New Dictionary(Of String, String) From {{"frmTutRemark", "cmdCancel"}})
         Assert.Equal(gUser.mintSessionAtLogin, mAct.mOpt.mintSessionOfLastTutRemark)
+    End Sub
+
+    ''' <summary>
+    ''' A unit started from the menu on all six entries, each solved and marked right until the
+    ''' unit ends and its evaluation is confirmed; returns the evaluation's count of trained entries.
+    ''' </summary>
+    Private Function LearnedInUnit(ByVal vstrName As String, ByVal vfncMenu As Func(Of ToolStripMenuItem), ByVal veintLevel As clsShow.menuLevel) As String
+        AnimalsFile(vstrName, veintLevel)
+        Pressing(Sub()
+                     gfrmFrame.mmuUnitStartOfTask_Click(vfncMenu(), EventArgs.Empty)
+                     For i As Integer = 1 To 60
+                         If gfrmFrame.ActiveChildForm() <> genuForm.Training Then Exit For
+                         Click(frmTraining.cmdSolve)
+                         Click(frmTraining.cmdRight)
+                         Application.DoEvents()
+                     Next
+                 End Sub, New Dictionary(Of String, String) From {{"frmUnit", "cmdStartUnit"}, {"frmEvaluate", "cmdOK"}})
+        Assert.NotEqual(genuForm.Training, gfrmFrame.ActiveChildForm())
+        Return Vokabeltrainer.My.MyProject.Forms.frmEvaluate.lblLearned.Text
+    End Function
+
+    ' Job 41: a dictation unit runs through all six entries.
+    <Fact>
+    Public Sub DictationUnitTrainsAllEntries()
+        Assert.Equal("6", LearnedInUnit("PartD2 Dict", Function() gfrmFrame.mmuUnitStartDictation, clsShow.menuLevel.L3))
+    End Sub
+
+    ' Job 43: listen and speak runs through all six entries on the silent microphone (without
+    ' the speech scoring library).
+    <Fact>
+    Public Sub ListenAndSpeakUnitTrainsAllEntries()
+        Assert.Equal("6", LearnedInUnit("PartD2 Speak", Function() gfrmFrame.mmuUnitStartSpeak, clsShow.menuLevel.L1))
     End Sub
 
 End Class
