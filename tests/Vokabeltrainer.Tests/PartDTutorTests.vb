@@ -16,7 +16,7 @@ Public Class PartDTutorTests
     ''' <summary>The unit or tutor form is closed, and the file and its training files deleted.</summary>
     Public Sub Dispose() Implements IDisposable.Dispose
         If mAct IsNot Nothing Then
-            If gfrmFrame.ActiveChildForm() = genuForm.TutUnit Then frmTutUnit.CloseForm()
+            If gfrmFrame.ActiveChildForm() = genuForm.TutUnit Then Pressing(Sub() frmTutUnit.CloseForm(), New Dictionary(Of String, String))
             For Each strSuffix As String In New String() {gstrSUFFIX_TT(genuVersion.V5), gstrSUFFIX_TP(genuVersion.V5), gstrSUFFIX_TF(genuVersion.V5), gstrSUFFIX_TO(genuVersion.V5)}
                 If IO.File.Exists(mAct.TrainPathFile(strSuffix)) Then IO.File.Delete(mAct.TrainPathFile(strSuffix))
             Next
@@ -29,7 +29,12 @@ Public Class PartDTutorTests
     ''' unit window has nothing to set) unless another is named, its chapters all selected.
     ''' </summary>
     Private Function AnimalsFile(ByVal vstrName As String, Optional ByVal veintLevel As clsShow.menuLevel = clsShow.menuLevel.L1) As clsAct
-        mAct = ProgramFixture.ClosingMessages(Function() mFiles.NewFile(vstrName))
+        ' The missing font Arial of the styles is told in a message box, closed by a timer.
+        Return ProgramFixture.ClosingMessages(Function() MadeAnimalsFile(vstrName, veintLevel))
+    End Function
+
+    Private Function MadeAnimalsFile(ByVal vstrName As String, ByVal veintLevel As clsShow.menuLevel) As clsAct
+        mAct = mFiles.NewFile(vstrName)
         gNotify.TextFile_mblnImport = True
         frmTextFile.CallShow(mAct, False)
         Dim fields As clsTextFileFields = DirectCast(GetType(uctTextFile).GetField("mFields", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frmTextFile), clsTextFileFields)
@@ -49,10 +54,7 @@ Public Class PartDTutorTests
         gfrmFrame.SetProgramLevel(veintLevel)
         ' Opened again from the recent files list, as the user opens it.
         gUser.LoadLastAdd(clsFile.menuLocation.Common, gstrDemoFolder, vstrName)
-        ProgramFixture.ClosingMessages(Function()
-                                           gfrmFrame.mmuLoadLast_Click(gfrmFrame.mmuLoadLast_1, EventArgs.Empty)
-                                           Return 0
-                                       End Function)
+        gfrmFrame.mmuLoadLast_Click(gfrmFrame.mmuLoadLast_1, EventArgs.Empty)
         mAct = gfrmFrame.mAct
         Click(frmFilterNormal(True).cmdSelAll)
         Return mAct
@@ -117,8 +119,10 @@ Public Class PartDTutorTests
     Public Sub ContinuedTutorialUnitMovesTheEntriesOn()
         AnimalsFile("PartD2 Cont")
         StartTutorial()
-        frmTutUnit.CloseForm()
-        gfrmFrame.mmuTutUnit_Click(Nothing, Nothing)
+        Pressing(Sub()
+                     frmTutUnit.CloseForm()
+                     gfrmFrame.mmuTutUnit_Click(Nothing, Nothing)
+                 End Sub, New Dictionary(Of String, String))
         Assert.Equal(genuForm.TutUnit, gfrmFrame.ActiveChildForm())
         Pressing(Sub()
                      gfrmFrame.mmuUnitStartOfTask_Click(gfrmFrame.mmuUnitStartTrain, EventArgs.Empty)
@@ -195,7 +199,7 @@ Public Class PartDTutorTests
         Pressing(Sub() gfrmFrame.mmuTutNew_Click(Nothing, Nothing),
                  New Dictionary(Of String, String) From {{"frmTutModel", "cmdOK"}, {"frmTutStart", "cmdRandomTrait,cmdOK"}})
         ' The file panel is built again, as after a login; it checks the tutor's calendar.
-        gfrmFrame.RefreshFileDir(False)
+        Pressing(Sub() gfrmFrame.RefreshFileDir(False), New Dictionary(Of String, String))
         Assert.Equal(1, gTutor.mintNBlink)
         Assert.Equal(2S, gTutor.mBlink(1).mshoIntensity)
         ' The blink timer switches the file's entry on and off.
