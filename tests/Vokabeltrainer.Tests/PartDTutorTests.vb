@@ -62,19 +62,27 @@ Public Class PartDTutorTests
 
     ''' <summary>
     ''' Runs vact while a timer presses, on each window that opens, the buttons named for its type
-    ''' (once the last is shown); a message box gets its Yes or OK.
+    ''' (once the last is shown, after vprepare); a message box gets its Yes or OK.
     ''' </summary>
-    Private Shared Sub Pressing(ByVal vact As Action, ByVal vbuttons As Dictionary(Of String, String))
+    Private Shared Sub Pressing(ByVal vact As Action, ByVal vbuttons As Dictionary(Of String, String), Optional ByVal vprepare As Action(Of Form) = Nothing)
         Dim pressed As New HashSet(Of Form)
+        Dim waited As New Dictionary(Of Form, Integer)
         Using tmr As New Timer With {.Interval = 200}
             AddHandler tmr.Tick, Sub()
                                      For Each frm As Form In Application.OpenForms.Cast(Of Form).ToArray
                                          If Not frm.Visible Then pressed.Remove(frm) : Continue For
                                          If pressed.Contains(frm) Then Continue For
                                          If frm.GetType.Name = "MessageBoxForm" Then
-                                             pressed.Add(frm)
+                                             ' Its buttons may come a tick later; one without Yes or OK is closed.
                                              Dim cmd As Button = frm.Controls.OfType(Of Button).FirstOrDefault(Function(c) c.Text = "Yes" OrElse c.Text = "OK")
-                                             If cmd Is Nothing Then frm.Close() Else frm.BeginInvoke(New Action(AddressOf cmd.PerformClick))
+                                             waited(frm) = If(waited.ContainsKey(frm), waited(frm), 0) + 1
+                                             If cmd IsNot Nothing Then
+                                                 pressed.Add(frm)
+                                                 frm.BeginInvoke(New Action(Sub() Click(cmd)))
+                                             ElseIf waited(frm) > 10 Then
+                                                 pressed.Add(frm)
+                                                 frm.Close()
+                                             End If
                                              Continue For
                                          End If
                                          Dim strButtons As String = Nothing
@@ -82,7 +90,10 @@ Public Class PartDTutorTests
                                          Dim cmds As Button() = strButtons.Split(","c).Select(Function(n) DirectCast(frm.Controls.Find(n, True)(0), Button)).ToArray
                                          If cmds.Last.Visible AndAlso cmds.Last.Enabled Then
                                              pressed.Add(frm)
-                                             frm.BeginInvoke(New Action(Sub() Array.ForEach(cmds, AddressOf Click)))
+                                             frm.BeginInvoke(New Action(Sub()
+                                                                           If vprepare IsNot Nothing Then vprepare(frm)
+                                                                           Array.ForEach(cmds, AddressOf Click)
+                                                                       End Sub))
                                          End If
                                      Next
                                  End Sub
@@ -191,13 +202,14 @@ Public Class PartDTutorTests
         CancelPuzzle()
     End Sub
 
-    ' Job 55: a tutorial due today blinks in the file panel; the tutor of some character has a
-    ' remark on it, shown in its window.
+    ' Job 55: a tutorial due today blinks in the file panel; its encouraging tutor (the second
+    ' character) has a remark on it, shown in its window.
     <Fact>
     Public Sub DueTutorialBlinksAndTheTutorRemarks()
         AnimalsFile("PartD2 Remark")
         Pressing(Sub() gfrmFrame.mmuTutNew_Click(Nothing, Nothing),
-                 New Dictionary(Of String, String) From {{"frmTutModel", "cmdOK"}, {"frmTutStart", "cmdRandomTrait,cmdOK"}})
+                 New Dictionary(Of String, String) From {{"frmTutModel", "cmdOK"}, {"frmTutStart", "cmdOK"}},
+                 Sub(frm) If TypeOf frm Is frmTutStart Then DirectCast(frm, frmTutStart).lstTrait.SetItemChecked(1, True))
         ' The file panel is built again, as after a login; it checks the tutor's calendar.
         Pressing(Sub() gfrmFrame.RefreshFileDir(False), New Dictionary(Of String, String))
         Assert.Equal(1, gTutor.mintNBlink)
