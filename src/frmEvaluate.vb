@@ -850,6 +850,14 @@ Friend Class frmEvaluate
         Next
         gUser.AddToStat(1, mUnitOpt.mintTimeSum, mUnitOpt.mintLearned, 0, mUnitOpt.mintPoints, True, False, mUnitOpt.IsExam, False, mUnitOpt.mblnThisIsTutUnit, mUnitOpt.meintTrainType)
         gUser.SaveTrainResults()
+        ' A tutorial unit hands its evaluation to the tutor (new boxes and dates), unless the same
+        ' entries are to be trained once more; the tutor then builds the next unit.
+        If mUnitOpt.mblnThisIsTutUnit And Not BlnOfChk(chkTutSelRepeat) And Me.Visible Then
+            mAct.mTutorial.WriteToAsk(mAbfEvals, True, 0, False)
+            mAct.mTutorial.EvaluateEnd()
+            mAct.SaveVFOpt(True)
+            gNotify.TutUnit_mblnNextUnit = True
+        End If
         FormHide(Me, genuForm.Evaluate)
     End Sub
 
