@@ -104,7 +104,7 @@ Public Class PartCFileTests
 
     ''' <summary>
     ''' The import that uctTextFile starts, with its default layout "[lang 1]<TAB>[lang 2]<ENTER>",
-    ''' on a text whose lines end in LF (as on Linux) or CR LF.
+    ''' on a text whose lines end in LF (as on Linux) or CR LF, and on an empty text, which adds nothing.
     ''' </summary>
     <Fact>
     Public Sub TextImportReadsLinesEndingInLfOrCrLf()
@@ -114,7 +114,7 @@ Public Class PartCFileTests
         Dim fields As clsTextFileFields = TextFileFields()
         Assert.Equal(genuVFOpenError.None, act.SetWriteAccess())
         For Each strText As String In New String() {"cat" & vbTab & "Katze" & vbLf & "horse" & vbTab & "Pferd" & vbLf,
-                                                    "cow" & vbTab & "Kuh" & vbCrLf & "bird" & vbTab & "Vogel" & vbCrLf}
+                                                    "cow" & vbTab & "Kuh" & vbCrLf & "bird" & vbTab & "Vogel" & vbCrLf, ""}
             Dim imp As New clsTextImport
             Assert.Null(imp.GetFromFrm(frmTextFile, act, fields, New clsSelection))
             imp.SetSourceString(strText)
