@@ -33,7 +33,7 @@ Public Class PartDJobTests
     ''' Runs vact while a timer starts the unit window's unit, confirms the evaluation and gives a
     ''' message box the answer vAnswer.
     ''' </summary>
-    Private Shared Sub Answering(ByVal vact As Action, Optional ByVal vAnswer As DialogResult = DialogResult.Cancel)
+    Friend Shared Sub Answering(ByVal vact As Action, Optional ByVal vAnswer As DialogResult = DialogResult.Cancel)
         Using tmr As New Timer With {.Interval = 100}
             AddHandler tmr.Tick, Sub()
                                      For Each frm As Form In Application.OpenForms.Cast(Of Form).ToArray
@@ -52,7 +52,7 @@ Public Class PartDJobTests
     ''' A click on a button of the main window, which the tests do not show (PerformClick only
     ''' clicks a visible button).
     ''' </summary>
-    Private Shared Sub Click(ByVal vcmd As Button)
+    Friend Shared Sub Click(ByVal vcmd As Button)
         GetType(Button).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(vcmd, {EventArgs.Empty})
     End Sub
 
@@ -60,7 +60,7 @@ Public Class PartDJobTests
     ''' A new file with these entries (English TAB German, a line each), opened from the recent
     ''' files, all its chapters selected, and the unit of this menu item started.
     ''' </summary>
-    Private Function StartUnit(ByVal vmmu As ToolStripMenuItem, ByVal vstrEntries As String) As clsAct
+    Friend Function StartUnit(ByVal vmmu As ToolStripMenuItem, ByVal vstrEntries As String) As clsAct
         Dim act As clsAct = mFiles.NewFile("PartD Unit")
         gNotify.TextFile_mblnImport = True
         frmTextFile.CallShow(act, False)

@@ -1,0 +1,41 @@
+Imports System.Windows.Forms
+Imports Xunit
+Imports Vokabeltrainer
+
+''' <summary>Part C: the current entry of a unit corrected in the editor (job 28).</summary>
+Public Class PartCCorrectTests
+    Implements IDisposable
+
+    Private mUnits As New PartDJobTests
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        mUnits.Dispose()
+    End Sub
+
+    ''' <summary>Raises a control's event as the user's action does (the frame is not shown).</summary>
+    Private Shared Sub Raise(ByVal vctr As Control, ByVal vstrOn As String, ByVal e As EventArgs)
+        GetType(Control).GetMethod(vstrOn, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(vctr, {e})
+    End Sub
+
+    ' Job 28: the frame's correct symbol cancels the training, opens the editor at the entry
+    ' shown; the entry changed there is saved by the editor's OK, and the unit runs on.
+    <Fact>
+    Public Sub CorrectedEntry_IsSavedAndTheUnitRunsOn()
+        Dim act As clsAct = mUnits.StartUnit(gfrmFrame.mmuUnitStartTrain, "dog" & vbTab & "Hund" & vbLf & "cat" & vbTab & "Katze" & vbLf)
+        Dim intID As Integer = gfrmFrame.CorrectVocID
+        PartDJobTests.Answering(Sub() Raise(gfrmFrame.cmdCorrect, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)))
+        Assert.Equal(genuForm.DBEdit, gfrmFrame.ActiveChildForm())
+        ' The entry page is laid out by its Show button, as its Layout event does when it is seen.
+        PartDJobTests.Click(frmDBEdit.cmdShow)
+        Dim rtf As RichTextBox = frmDBEdit.rtfWrd_2_1
+        Assert.Equal("Katze", rtf.Text)
+        Raise(rtf, "OnEnter", EventArgs.Empty)
+        rtf.Text = "Katzen"
+        Raise(rtf, "OnValidating", New System.ComponentModel.CancelEventArgs)
+        PartDJobTests.Answering(Sub() frmDBEdit.mmuOK_Click(frmDBEdit.mmuOK, EventArgs.Empty))
+        Assert.Equal(genuForm.Training, gfrmFrame.ActiveChildForm())
+        Dim vf As clsVF = PartCFileTests.Reopen(act)
+        Assert.Contains("[lin]Katzen[/lin]", vf.VEntry(2, vf.mdtabVoc.Rows.Find(intID)))
+    End Sub
+
+End Class
