@@ -18,7 +18,7 @@ Public Class PartCCorrectTests
     End Sub
 
     ' Job 28: the frame's correct symbol cancels the training, opens the editor at the entry
-    ' shown; the entry changed there is saved by the editor's OK, and the unit runs on.
+    ' shown; the entry changed there (an n added) is saved by the editor's OK, and the unit runs on.
     <Fact>
     Public Sub CorrectedEntry_IsSavedAndTheUnitRunsOn()
         Dim act As clsAct = mUnits.StartUnit(gfrmFrame.mmuUnitStartTrain, "dog" & vbTab & "Hund" & vbLf & "cat" & vbTab & "Katze" & vbLf)
@@ -28,14 +28,15 @@ Public Class PartCCorrectTests
         ' The entry page is laid out by its Show button, as its Layout event does when it is seen.
         PartDJobTests.Click(frmDBEdit.cmdShow)
         Dim rtf As RichTextBox = frmDBEdit.rtfWrd_2_1
-        Assert.Equal("Katze", rtf.Text)
+        Dim strNew As String = rtf.Text & "n"
+        Assert.Contains("[lin]" & rtf.Text & "[/lin]", act.mVF.VEntry(2, act.mVF.mdtabVoc.Rows.Find(intID)))
         Raise(rtf, "OnEnter", EventArgs.Empty)
-        rtf.Text = "Katzen"
+        rtf.Text = strNew
         Raise(rtf, "OnValidating", New System.ComponentModel.CancelEventArgs)
         PartDJobTests.Answering(Sub() frmDBEdit.mmuOK_Click(frmDBEdit.mmuOK, EventArgs.Empty))
         Assert.Equal(genuForm.Training, gfrmFrame.ActiveChildForm())
         Dim vf As clsVF = PartCFileTests.Reopen(act)
-        Assert.Contains("[lin]Katzen[/lin]", vf.VEntry(2, vf.mdtabVoc.Rows.Find(intID)))
+        Assert.Contains("[lin]" & strNew & "[/lin]", vf.VEntry(2, vf.mdtabVoc.Rows.Find(intID)))
     End Sub
 
 End Class
