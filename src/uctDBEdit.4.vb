@@ -780,6 +780,13 @@ Partial Friend Class uctDBEdit
     Private Sub dgvVoc_RowDirtyStateNeeded(ByVal sender As Object, ByVal e As System.Windows.Forms.QuestionEventArgs) Handles dgvVoc.RowDirtyStateNeeded
     End Sub
 
+    Private Sub dgvVoc_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvVoc.CellEndEdit
+        ' Mono's grid keeps an edited value in its cell: it neither pushes it nor raises RowValidated.
+        If Not clsMonoProblem.IsRunningInMono() Then Exit Sub
+        dgvVoc_CellValuePushed(sender, New System.Windows.Forms.DataGridViewCellValueEventArgs(e.ColumnIndex, e.RowIndex) With {.Value = dgvVoc(e.ColumnIndex, e.RowIndex).Value})
+        dgvVoc_RowValidated(sender, e)
+    End Sub
+
     Private Sub dgvVoc_RowValidated(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvVoc.RowValidated
         Dim blnChanged As Boolean
 

@@ -102,6 +102,26 @@ Public Class PartCFileTests
         Assert.Equal(0, sel.Count)
     End Sub
 
+    ''' <summary>A word typed into a cell of the editor's table page is saved by OK (job 27).</summary>
+    <Fact>
+    Public Sub EditorTableCellEditIsSaved()
+        Dim sel As clsSelection = Nothing
+        Dim act As clsAct = PartEPrintTests.NewAct(Me, "PartC Grid", sel)
+        ProgramFixture.ClosingMessages(Function()
+                                           gfrmFrame.mmuEditVoc_Click(Nothing, Nothing)
+                                           frmDBEdit.tabEdit.SelectedTab = frmDBEdit.tpgTable
+                                           Dim dgv As DataGridView = frmDBEdit.dgvVoc
+                                           dgv.CurrentCell = dgv("Englisch", 0)
+                                           dgv.BeginEdit(True)
+                                           dgv.EditingControl.Text = "Wolf"
+                                           dgv.CurrentCell = dgv("Englisch", 1)
+                                           frmDBEdit.mmuOK_Click(Nothing, Nothing)
+                                           Return True
+                                       End Function)
+        Dim vf As clsVF = Reopen(act)
+        Assert.Contains("[lin]Wolf[/lin]", vf.VEntry(1, vf.mdtabVoc.Rows(0)))
+    End Sub
+
     ''' <summary>
     ''' The import that uctTextFile starts, with its default layout "[lang 1]<TAB>[lang 2]<ENTER>",
     ''' on a text whose lines end in LF (as on Linux) or CR LF, and on an empty text, which adds nothing.
