@@ -105,7 +105,10 @@ Partial Friend Class uctCrossword
 		Next i
 
         mUctInfo = New clsUctInfo(Me, genuForm.Crossword, clsUctInfo.menuParentForm.Frame, "", mnsMain)
+		' Mono lays the control out when a menu text changes; before CallShow there is nothing to lay out.
+		SuspendLayout()
 		modMain.Ty(Me, Me.ToolTip1, genuForm.Crossword, clsUserInterface.menuResolveMode.FirstTime)
+		ResumeLayout(False)
 		gColors.NewColors(Me, genuForm.Crossword, clsColors.menuResolveMode.FirstTime)
 
 		picText(0).Cursor = Cursors.Default

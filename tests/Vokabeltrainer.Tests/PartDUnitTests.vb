@@ -109,4 +109,12 @@ Public Class PartDUnitTests
         End Using
     End Sub
 
+    ' Jobs 45 and 46: the crossword's menus get their texts like every window's (Mono lays the
+    ' control out while they are set, before the puzzle is there).
+    <Fact>
+    Public Sub Crossword_MenuTextsAreResolved()
+        ProgramFixture.LoginNewUser("dz")
+        Assert.Equal("&Abbrechen", New uctCrossword().mmuCancel.Text)
+    End Sub
+
 End Class
