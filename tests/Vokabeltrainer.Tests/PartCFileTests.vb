@@ -294,4 +294,35 @@ Public Class PartCFileTests
         End Try
     End Sub
 
+    ' Job 66: the variants by swapping ("* A" and "* B" beside the file) are made of the entries
+    ' whose words have a note (here the word in capitals), the note taking the word's place in A.
+    <Fact>
+    Public Sub SwapVariantsAreWrittenBesideTheFile()
+        Dim sel As clsSelection = Nothing
+        Dim act As clsAct = PartEPrintTests.NewAct(Me, "PartC Swap", sel)
+        For Each drow As Data.DataRow In act.mVF.mdtabVoc.Rows
+            Dim strWord As String = act.mVF.VEntry(1, drow)
+            strWord = strWord.Substring(strWord.IndexOf("[lin]") + 5, strWord.IndexOf("[/lin]") - strWord.IndexOf("[lin]") - 5)
+            act.mVF.VEntrySetBoth(drow, act.mVF.VEntry(1, drow).Replace("[/lin]", "[add][inf]" & strWord.ToUpper & "[/inf][/add][/lin]"), act.mVF.VEntry(2, drow))
+        Next
+        act.mVF.SetWriteAccess(act.meintLocation, act.PathFile, False)
+        act.SaveVF(False)
+        For Each strVariant As String In New String() {" A", " B"}
+            mstrFiles.Add(PathAndFile(act.Path, WithSuffixVTCur(act(False) & strVariant)))
+        Next
+        Answering(Sub() gfrmFrame.ShowOutputFrame(clsTaskOutput.menuType.ExportSwap),
+                  Sub(f)
+                      frmExportSwap.StartExport(sel)
+                      gfrmOutputFrame.mmuClose_Click(Nothing, Nothing)
+                  End Sub)
+        ' A: the note is the word and the word the note; B: the note is the word of language 2.
+        Dim strExpected() As String = {"[lin]DOG[add][inf]dog[/inf]", "[lin]DOG[add][inf]Hund[/inf]"}
+        For i As Integer = 0 To 1
+            Dim vf As New clsVF
+            Assert.Equal(genuVFOpenError.None, vf.LoadFile(mstrFiles(mstrFiles.Count - 2 + i), False, False, gUser))
+            Assert.Equal(5, vf.mdtabVoc.Rows.Count)
+            Assert.Contains(strExpected(i), vf.VEntry(i + 1, vf.mdtabVoc.Rows(0)))
+        Next
+    End Sub
+
 End Class
