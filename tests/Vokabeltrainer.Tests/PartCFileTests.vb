@@ -325,4 +325,23 @@ Public Class PartCFileTests
         Next
     End Sub
 
+    ' Job 34 (shown from the version 6 editions on): a grammar info text added in its window is
+    ' saved by OK.
+    <Fact>
+    Public Sub GrammarInfoAddedIsSaved()
+        ProgramFixture.LoginNewUser("pc")
+        Dim infos As New clsGrammarInfos
+        infos.Load(gUser)
+        Dim intN As Integer = infos.mintNInfo
+        Dim frm As frmGrammarInfo = Global.Vokabeltrainer.My.MyProject.Forms.frmGrammarInfo
+        Answering(Sub() frm.CallShow(),
+                  Sub(f)
+                      frm.cmdAdd.PerformClick()
+                      frm.txtSpeakText.Text = "der Hund"
+                      frm.cmdOK.PerformClick()
+                  End Sub)
+        infos.Load(gUser)
+        Assert.Equal(intN + 1, infos.mintNInfo)
+    End Sub
+
 End Class
