@@ -780,11 +780,18 @@ Partial Friend Class uctDBEdit
     Private Sub dgvVoc_RowDirtyStateNeeded(ByVal sender As Object, ByVal e As System.Windows.Forms.QuestionEventArgs) Handles dgvVoc.RowDirtyStateNeeded
     End Sub
 
-    Private Sub dgvVoc_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvVoc.CellEndEdit
-        ' Mono's grid keeps an edited value in its cell: it neither pushes it nor raises RowValidated.
-        If Not clsMonoProblem.IsRunningInMono() Then Exit Sub
-        dgvVoc_CellValuePushed(sender, New System.Windows.Forms.DataGridViewCellValueEventArgs(e.ColumnIndex, e.RowIndex) With {.Value = dgvVoc(e.ColumnIndex, e.RowIndex).Value})
-        dgvVoc_RowValidated(sender, e)
+    Private Sub dgvVoc_CellValidating(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellValidatingEventArgs) Handles dgvVoc.CellValidating
+        ' Mono's grid pushes no edited value, raises UserAddedRow where it should raise NewRowNeeded
+        ' and RowLeave (after the edit) where it should raise RowValidated: they stand in for these.
+        If clsMonoProblem.IsRunningInMono() AndAlso dgvVoc.IsCurrentCellInEditMode Then dgvVoc_CellValuePushed(sender, New System.Windows.Forms.DataGridViewCellValueEventArgs(e.ColumnIndex, e.RowIndex) With {.Value = e.FormattedValue})
+    End Sub
+
+    Private Sub dgvVoc_UserAddedRow(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowEventArgs) Handles dgvVoc.UserAddedRow
+        If clsMonoProblem.IsRunningInMono() Then dgvVoc_NewRowNeeded(sender, e)
+    End Sub
+
+    Private Sub dgvVoc_RowLeave(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvVoc.RowLeave
+        If clsMonoProblem.IsRunningInMono() Then dgvVoc_RowValidated(sender, e)
     End Sub
 
     Private Sub dgvVoc_RowValidated(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvVoc.RowValidated
