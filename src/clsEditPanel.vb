@@ -1035,8 +1035,9 @@ Friend Class clsEditPanel
     Dim rtf As RichTextBox = sender
     RtfAddRead(rtf, e)
 
-    ' In IME mode the line check is likewise done when the field is left.
-    If mVF.IMESupport(mintPart) Then mCurEntry.InsertAddLineCheck(rtf)
+    ' In IME mode the line check is likewise done when the field is left. The text just read sat
+    ' in the last (blank) line, which is not saved, so it is read again once a line follows it.
+    If mVF.IMESupport(mintPart) AndAlso mCurEntry.InsertAddLineCheck(rtf) Then RtfAddRead(rtf, e)
 
   End Sub
 
