@@ -2522,7 +2522,7 @@ Partial Class frmFrame
         Me.picTutPic.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         Me.picTutPic.BackColor = System.Drawing.Color.Transparent
         Me.picTutPic.Cursor = System.Windows.Forms.Cursors.Default
-        Me.picTutPic.Location = New System.Drawing.Point(24, 908)
+        Me.picTutPic.Location = New System.Drawing.Point(24, 240)
         Me.picTutPic.Name = "picTutPic"
         Me.picTutPic.Size = New System.Drawing.Size(120, 96)
         Me.picTutPic.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
