@@ -260,4 +260,11 @@ Public Class PartDTutorTests
         Assert.Equal("6", LearnedInUnit("PartD2 Speak", Function() gfrmFrame.mmuUnitStartSpeak, clsShow.menuLevel.L1))
     End Sub
 
+    ' Job 55: the tutor picture lies inside its panel, where it is seen and clicked.
+    <Fact>
+    Public Sub TutorPictureLiesInsideItsPanel()
+        ProgramFixture.Start()
+        Assert.InRange(gfrmFrame.picTutPic.Bottom, 0, gfrmFrame.picTrain.ClientSize.Height)
+    End Sub
+
 End Class
