@@ -247,10 +247,6 @@ Friend Class clsPrinter
 
 
     ''' <summary>
-    ''' Left offset in device pixels. Preview, or a left margin of 0 or less, centres the printable
-    ''' area. For example, bounds 850, printable 800 and factor 6 give 50*6/2 = 150.
-    ''' </summary>
-    ''' <summary>
     ''' The printable area of the page settings, in hundredths of an inch for portrait. Mono leaves
     ''' PageSettings.PrintableArea empty; then the paper less the non-printable margins set here.
     ''' </summary>
@@ -275,6 +271,10 @@ Friend Class clsPrinter
         End If
     End Sub
 
+    ''' <summary>
+    ''' Left offset in device pixels. Preview, or a left margin of 0 or less, centres the printable
+    ''' area. For example, bounds 850, printable 800 and factor 6 give 50*6/2 = 150.
+    ''' </summary>
     Friend Function XSub_px(ByVal vblnForPreview As Boolean, ByVal vblnLandscape As Boolean, ByVal vintPageBoundsWidth As Integer, ByVal vsngPrintableWidth As Single, ByVal vsngDpiFacX As Single) As Integer
         '-----------------------------------------------------------------------
         '
