@@ -56,7 +56,7 @@ Public Class PartDTutorTests
         gUser.LoadLastAdd(clsFile.menuLocation.Common, gstrDemoFolder, vstrName)
         gfrmFrame.mmuLoadLast_Click(gfrmFrame.mmuLoadLast_1, EventArgs.Empty)
         mAct = gfrmFrame.mAct
-        Click(frmFilterNormal(True).cmdSelAll)
+        PartDJobTests.Click(frmFilterNormal(True).cmdSelAll)
         Return mAct
     End Function
 
@@ -78,7 +78,7 @@ Public Class PartDTutorTests
                                              waited(frm) = If(waited.ContainsKey(frm), waited(frm), 0) + 1
                                              If cmd IsNot Nothing Then
                                                  pressed.Add(frm)
-                                                 frm.BeginInvoke(New Action(Sub() Click(cmd)))
+                                                 frm.BeginInvoke(New Action(Sub() PartDJobTests.Click(cmd)))
                                              ElseIf waited(frm) > 10 Then
                                                  pressed.Add(frm)
                                                  frm.Close()
@@ -92,7 +92,7 @@ Public Class PartDTutorTests
                                              pressed.Add(frm)
                                              frm.BeginInvoke(New Action(Sub()
                                                                            If vprepare IsNot Nothing Then vprepare(frm)
-                                                                           Array.ForEach(cmds, AddressOf Click)
+                                                                           Array.ForEach(cmds, AddressOf PartDJobTests.Click)
                                                                        End Sub))
                                          End If
                                      Next
@@ -100,11 +100,6 @@ Public Class PartDTutorTests
             tmr.Start()
             vact()
         End Using
-    End Sub
-
-    ''' <summary>A click on a button of the (hidden) main window.</summary>
-    Private Shared Sub Click(ByVal vcmd As Button)
-        GetType(Button).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(vcmd, New Object() {EventArgs.Empty})
     End Sub
 
     ''' <summary>A new tutorial as the menu starts it: the model and the settings confirmed.</summary>
@@ -141,8 +136,8 @@ Public Class PartDTutorTests
                      ' confirmed by the timer).
                      For i As Integer = 1 To 60
                          If gfrmFrame.ActiveChildForm() <> genuForm.Training Then Exit For
-                         Click(frmTraining.cmdSolve)
-                         Click(frmTraining.cmdRight)
+                         PartDJobTests.Click(frmTraining.cmdSolve)
+                         PartDJobTests.Click(frmTraining.cmdRight)
                          Application.DoEvents()
                      Next
                  End Sub, New Dictionary(Of String, String) From {{"frmUnit", "cmdStartUnit"}, {"frmEvaluate", "cmdOK"}})
@@ -238,8 +233,8 @@ Public Class PartDTutorTests
                      gfrmFrame.mmuUnitStartOfTask_Click(vfncMenu(), EventArgs.Empty)
                      For i As Integer = 1 To 60
                          If gfrmFrame.ActiveChildForm() <> genuForm.Training Then Exit For
-                         Click(frmTraining.cmdSolve)
-                         Click(frmTraining.cmdRight)
+                         PartDJobTests.Click(frmTraining.cmdSolve)
+                         PartDJobTests.Click(frmTraining.cmdRight)
                          Application.DoEvents()
                      Next
                  End Sub, New Dictionary(Of String, String) From {{"frmUnit", "cmdStartUnit"}, {"frmEvaluate", "cmdOK"}})
