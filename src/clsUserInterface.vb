@@ -313,7 +313,8 @@ Friend Class clsUserInterface
     Dim intTexts As Integer
 
 
-    ' FileMode.Create truncates any existing file.
+    ' FileMode.Create truncates any existing file; the program folder has no Data\Cfg of its own.
+    CreateDirTree(vstrPathFile, True)
     fil = New FileStream(vstrPathFile, FileMode.Create, FileAccess.Write, FileShare.None)
 
     sw = New StreamWriter(fil, gencIO)
