@@ -45,7 +45,7 @@ Public Class PartAFrameTests
     End Sub
 
     ''' <summary>A file dialog answered with this name (typed into its name box) and its OK button.</summary>
-    Private Shared Sub FileDialogOK(ByVal vfrm As Form, ByVal vstrName As String)
+    Friend Shared Sub FileDialogOK(ByVal vfrm As Form, ByVal vstrName As String)
         Dim ctls As New List(Of Control) From {vfrm}
         Dim i As Integer = 0
         Do While i < ctls.Count
@@ -59,10 +59,10 @@ Public Class PartAFrameTests
     ''' <summary>
     ''' Runs vact while a timer answers the dialogs that it opens as their user would: the answer
     ''' named by the dialog's type sets its controls and clicks OK; a message box is closed. A
-    ''' dialog still open two seconds after it came is hidden, as FormHide ends one, so that no
-    ''' test hangs (closing frmLogin by hand would end the program).
+    ''' dialog still open two seconds (vintTicks tenths) after it came is hidden, as FormHide ends
+    ''' one, so that no test hangs (closing frmLogin by hand would end the program).
     ''' </summary>
-    Private Shared Sub Answering(ByVal vact As Action, ByVal vanswers As Dictionary(Of String, Action(Of Form)))
+    Friend Shared Sub Answering(ByVal vact As Action, ByVal vanswers As Dictionary(Of String, Action(Of Form)), Optional ByVal vintTicks As Integer = 20)
         Dim seen As New Dictionary(Of Form, Integer)
         Using tmr As New Timer With {.Interval = 100}
             AddHandler tmr.Tick, Sub()
@@ -78,7 +78,7 @@ Public Class PartAFrameTests
                                              If vanswers.ContainsKey(frm.GetType.Name) Then frm.BeginInvoke(vanswers(frm.GetType.Name), frm)
                                          Else
                                              seen(frm) += 1
-                                             If seen(frm) > 20 Then frm.Hide() : frm.DialogResult = DialogResult.Cancel
+                                             If seen(frm) > vintTicks Then frm.Hide() : frm.DialogResult = DialogResult.Cancel
                                          End If
                                      Next
                                  End Sub
@@ -95,7 +95,7 @@ Public Class PartAFrameTests
     End Sub
 
     ''' <summary>Answers the program's InputBox calls (a plain Form under Mono) with these names, one a call.</summary>
-    Private Shared Function InputBoxAnswers(ByVal ParamArray vstrNames() As String) As Dictionary(Of String, Action(Of Form))
+    Friend Shared Function InputBoxAnswers(ByVal ParamArray vstrNames() As String) As Dictionary(Of String, Action(Of Form))
         Dim names As New Queue(Of String)(vstrNames)
         Return New Dictionary(Of String, Action(Of Form)) From {{"Form", Sub(f)
                                                                                     f.Controls.OfType(Of TextBox).First.Text = names.Dequeue
@@ -120,7 +120,7 @@ Public Class PartAFrameTests
     End Function
 
     ''' <summary>frmExtract is closed by its OK button once the extraction has ended.</summary>
-    Private Shared ReadOnly ExtractDone As New Dictionary(Of String, Action(Of Form)) From {{"frmExtract", Sub(f)
+    Friend Shared ReadOnly ExtractDone As New Dictionary(Of String, Action(Of Form)) From {{"frmExtract", Sub(f)
                                                                                                                 Dim frm As frmExtract = DirectCast(f, frmExtract)
                                                                                                                 Do Until frm.cmdOK.Visible
                                                                                                                     Application.DoEvents()

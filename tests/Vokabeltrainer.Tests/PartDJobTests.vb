@@ -11,7 +11,7 @@ Public Class PartDJobTests
     Implements IDisposable
 
     Private mFiles As New PartCFileTests
-    Private Const mstrENTRIES As String = "dog" & vbTab & "Hund" & vbLf & "cat" & vbTab & "Katze" & vbLf
+    Friend Const mstrENTRIES As String = "dog" & vbTab & "Hund" & vbLf & "cat" & vbTab & "Katze" & vbLf
 
     Public Sub New()
         ProgramFixture.Start()
@@ -57,10 +57,10 @@ Public Class PartDJobTests
     End Sub
 
     ''' <summary>
-    ''' A new file with these entries (English TAB German, a line each), opened from the recent
-    ''' files, all its chapters selected, and the unit of this menu item started.
+    ''' A new file "PartD Unit" in the public Demo folder with these entries (English TAB German,
+    ''' a line each), opened from the recent files.
     ''' </summary>
-    Friend Function StartUnit(ByVal vmmu As ToolStripMenuItem, ByVal vstrEntries As String) As clsAct
+    Friend Function OpenNewFile(ByVal vstrEntries As String) As clsAct
         Dim act As clsAct = mFiles.NewFile("PartD Unit")
         gNotify.TextFile_mblnImport = True
         frmTextFile.CallShow(act, False)
@@ -78,6 +78,15 @@ Public Class PartDJobTests
                                            gfrmFrame.mmuLoadLast_Click(gfrmFrame.mmuLoadLast_1, EventArgs.Empty)
                                            Return 0
                                        End Function)
+        Return gfrmFrame.mAct
+    End Function
+
+    ''' <summary>
+    ''' A new file with these entries opened (OpenNewFile), all its chapters selected, and the unit
+    ''' of this menu item started.
+    ''' </summary>
+    Friend Function StartUnit(ByVal vmmu As ToolStripMenuItem, ByVal vstrEntries As String) As clsAct
+        OpenNewFile(vstrEntries)
         Click(frmFilterNormal(True).cmdSelAll)
         Answering(Sub() gfrmFrame.mmuUnitStartOfTask_Click(vmmu, EventArgs.Empty))
         Return gfrmFrame.mAct

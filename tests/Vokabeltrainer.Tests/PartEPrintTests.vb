@@ -104,7 +104,7 @@ Public Class PartEPrintTests
     End Sub
 
     ''' <summary>Text rows: lines with dark pixels between x0 and x1, 5 pixels apart or more.</summary>
-    Private Shared Function Rows(ByVal vbmp As Bitmap, ByVal vintX0 As Integer, ByVal vintX1 As Integer) As Integer
+    Friend Shared Function Rows(ByVal vbmp As Bitmap, ByVal vintX0 As Integer, ByVal vintX1 As Integer) As Integer
         Dim intLastInk As Integer = -10
         For y As Integer = 0 To vbmp.Height - 1
             If Ink(vbmp, New Rectangle(vintX0, y, vintX1 - vintX0, 1)) > 0 Then

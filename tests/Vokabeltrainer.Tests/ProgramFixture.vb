@@ -42,11 +42,13 @@ Public NotInheritable Class ProgramFixture
 
     ''' <summary>
     ''' The full edition, set up by the test's own call: the program itself runs as the demo, whose
-    ''' checks refuse some jobs. Give gAccess back to the demo afterwards (Try/Finally).
+    ''' checks refuse some jobs. Give gAccess back to the demo afterwards (Try/Finally). A tools
+    ''' level above T0_None gives the Tools menu's jobs.
     ''' </summary>
-    Friend Shared Function FullEdition() As clsAccess
+    Friend Shared Function FullEdition(Optional ByVal veintToolsLevel As clsAccessConstructor.menuToolsLevel = clsAccessConstructor.menuToolsLevel.T0_None) As clsAccess
         Dim ctor As New clsAccessConstructor
         ctor.meintAccessType = clsAccess.menuType.Full
+        ctor.meintToolsLevel = veintToolsLevel
         Return New clsAccess(ctor, genuVersion.V5)
     End Function
 
