@@ -64,8 +64,8 @@ Friend Class clsAct
         )
         mParentUser = vParentUser
         meintLocation = veintNewLocation
-        mstrPath = PathOf(vstrNewPathFile)
-        mstrFolder = vNewFolder.Caption
+        mstrPath = WithDirSep(PathOf(vstrNewPathFile))
+        mstrFolder = FolderOfPath(mstrPath)
         mstrFileBase = NoSuffixVTCur(FileOf(vstrNewPathFile))
         mVF = New clsVF
         meintVFOpenError = mVF.NewDatabase(veintNewLocation, vstrNewPathFile, vNewFolder, vNewTargetGroup, vstrNewCaption, vLang1, vLang2, vblnAllowDictation, vstrTrainFile)

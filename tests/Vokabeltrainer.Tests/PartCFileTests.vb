@@ -20,14 +20,15 @@ Public Class PartCFileTests
     End Sub
 
     ''' <summary>
-    ''' A new, empty Englisch-Deutsch file in the Common folder "Englisch", as frmFileInfo's OK
+    ''' A new, empty Englisch-Deutsch file with the folder "Englisch" entered, as frmFileInfo's OK
     ''' creates it; the frame holds it as its open file.
     ''' </summary>
     Friend Function NewFile(ByVal vstrName As String) As clsAct
         ProgramFixture.LoginNewUser("pc")
-        ' The demo edition keeps new files in its demo folder, as frmFileInfo does.
-        Dim folder As New clsLanguage(gstrDemoFolder, gLangInfos)
-        Dim strPath As String = PathAndPath(gInstallInfo.Path(clsFile.menuLocation.Common, clsFile.menuFolder.Voc, gUser), folder.Caption)
+        ' The demo edition keeps new files in its demo folder, whatever folder was entered, as
+        ' frmFileInfo does.
+        Dim folder As New clsLanguage("Englisch", gLangInfos)
+        Dim strPath As String = PathAndPath(gInstallInfo.Path(clsFile.menuLocation.Common, clsFile.menuFolder.Voc, gUser), gstrDemoFolder)
         AddDirSep(strPath)
         CreateDirTree(strPath, False)
         Dim strFile As String = WithSuffixVTCur(vstrName)
@@ -63,6 +64,9 @@ Public Class PartCFileTests
         Try
             For Each blnDel As Boolean In New Boolean() {False, True}
                 Dim act As clsAct = NewFile("PartC Edit")
+                ' The act holds the folder and the path where the demo saved the file (job 21).
+                Assert.Equal(gstrDemoFolder, act.mstrFolder)
+                Assert.Equal(gInstallInfo.PathCommonVoc(gstrDemoFolder), act.mstrPath)
                 gWinOpt.mblnEditDelEmptyEntries = blnDel
                 gfrmFrame.mmuEditVoc_Click(Nothing, Nothing)
                 ' An empty file gets its first entry when the editor opens; the menu adds one more.
@@ -244,8 +248,12 @@ Public Class PartCFileTests
     Public Sub NewFileFromTemplateTakesItsLanguages()
         Dim sel As clsSelection = Nothing
         Dim act As clsAct = PartEPrintTests.NewAct(Me, "PartC Source", sel)
+        Dim strPathFile As String = act.PathFile
         gUser.LoadLastAdd(act.meintLocation, act.mstrFolder, act.Name(False))
         Answering(Sub() gfrmFrame.mmuLoadLast_Click(gfrmFrame.mmuLoadLast_1, EventArgs.Empty))
+        ' The new file's entry in the recent list opens it again (job 19).
+        Assert.NotSame(act, gfrmFrame.mAct)
+        Assert.Equal(strPathFile, gfrmFrame.mAct.PathFile)
         Answering(Sub() gfrmFrame.mmuFileNewCopy.PerformClick(),
                   Sub(f)
                       DirectCast(f, frmFileInfo).txtName.Text = "PartC Copy"
