@@ -405,7 +405,7 @@ Partial Friend Class frmAudioMain
     End Sub
     Private Sub cmdOpenFolder_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdOpenFolder.Click
         If String.IsNullOrEmpty(CurAudioListPath()) Then Exit Sub
-        Process.Start(CurAudioListPath())
+        clsURL.Show(CurAudioListPath())
     End Sub
     Private Sub cmdAudioDatabase_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdAudioDatabase.Click
         frmAudioDatabase.CallShow(CurLocation, CurLang, gUser, ForLkg, txtDatabasePath.Text)

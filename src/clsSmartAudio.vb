@@ -1707,7 +1707,7 @@ Friend Class clsSmartAudio
     Next intI
 
     For intI = 1 To 4
-      If Not String.IsNullOrEmpty(strPath(intI)) Then System.Diagnostics.Process.Start(strPath(intI))
+      If Not String.IsNullOrEmpty(strPath(intI)) Then clsURL.Show(strPath(intI))
     Next intI
 
   End Sub

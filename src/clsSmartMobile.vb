@@ -1888,9 +1888,9 @@ Friend Class clsSmartMobile
         ' Opens the one output folder when everything went into it, otherwise the destination
         ' root.
         If Not String.IsNullOrEmpty(mstrPathDestFirst) AndAlso mstrPathDestFirst = mstrPathDestLast Then
-            System.Diagnostics.Process.Start(mstrPathDestFirst)
+            clsURL.Show(mstrPathDestFirst)
         ElseIf Not String.IsNullOrEmpty(mstrPathDest) Then
-            System.Diagnostics.Process.Start(mstrPathDest)
+            clsURL.Show(mstrPathDest)
         End If
 
     End Sub

@@ -890,7 +890,7 @@ Friend Class clsURL
 #End Region
 
     Friend Shared Sub Show(ByVal vstrURL As String)
-        ' Mono's shell execute hands a URL to no opener outside Windows: xdg-open gets it directly.
+        ' Mono's shell execute opens no URL, folder, document or mailto outside Windows: xdg-open gets it directly.
         If clsMonoProblem.IsRunningInMono AndAlso Environment.OSVersion.Platform = PlatformID.Unix Then
             System.Diagnostics.Process.Start("xdg-open", """" & vstrURL & """")
         Else

@@ -855,7 +855,7 @@ Partial Friend Class frmOptions
             Clipboard.SetText(strResult)
 
             '// Open e-Mail client with empty mail,ready for use
-            Diagnostics.Process.Start("mailto:" & clsURL.TestResultEMail)
+            clsURL.Show("mailto:" & clsURL.TestResultEMail)
 
         End If
 
