@@ -2716,7 +2716,7 @@ Friend Class clsMediaColl
   Friend Function KeyRefFirst() As clsMediaCollKeyRef
     mintKeyRefLoop = 1
     If mintKeyRefLoop <= mintNKeyRef Then
-      Return mKeyRef(mintKeyRefLoop)
+      Return GetKeyRef(mintKeyRefLoop)
     Else
       Return Nothing
     End If
@@ -2725,7 +2725,7 @@ Friend Class clsMediaColl
   Friend Function KeyRefNext() As clsMediaCollKeyRef
     If mintKeyRefLoop < mintNKeyRef Then
       mintKeyRefLoop = mintKeyRefLoop + 1
-      Return mKeyRef(mintKeyRefLoop)
+      Return GetKeyRef(mintKeyRefLoop)
     Else
       Return Nothing
     End If

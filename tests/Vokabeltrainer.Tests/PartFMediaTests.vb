@@ -145,9 +145,10 @@ Public Class PartFMediaTests
     End Function
 
     ' Job 32: a collection is composed from a reference table (text -> file) of a folder; with
-    ' "Audio-Dateien nachbearbeiten" the silence around the recording is cut off.
+    ' "Audio-Dateien nachbearbeiten" the silence around the recording is cut off. That collection,
+    ' as source "Bestehende Media-Sammlung(en)", gives a second one with both entries.
     <Fact>
-    Public Sub CreateMediaCollection_FromTableCutsTheSilence()
+    Public Sub CreateMediaCollection_FromTableCutsTheSilenceThenFromThatCollection()
         ProgramFixture.LoginNewUser("fb")
         If Directory.Exists(gUser.mstrPathMedia) Then Directory.Delete(gUser.mstrPathMedia, True)
         Dim strSrc As String = NewFolder("src")
@@ -170,6 +171,13 @@ Public Class PartFMediaTests
         Dim lngCut As Long = New FileInfo(MC.GetMed(genuMT.Aud, "house", gUser.TempPath)).Length
         Assert.InRange(lngCut, 1000, New FileInfo(Path.Combine(strSrc, "haus.wav")).Length * 3 \ 4)
         MC.Close()
+
+        opt.meintSource = frmMediaCompose.menuSource.MedColl
+        opt.mSourceMedColl = {New clsMediaCollInfo(genuVersion.V5, gUser.mstrPathMedia, "Audio_ENG_User_Tiere", clsFile.menuLocation.Personal)}
+        opt.mstrDestFileNew = "Audio_ENG_User_Kopie"
+        stat = New clsCompileMediaStat
+        Assert.Equal(0, opt.Start(gInstallInfo, gUser, stat, gAccess.NewVFAuthorType, log, False))
+        Assert.Equal(2, stat.mintMedFileCount)
     End Sub
 
     ' Job 33: an entry marked as deleted in frmMediaEdit is gone after the collection is compacted,
