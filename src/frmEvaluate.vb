@@ -836,12 +836,14 @@ Friend Class frmEvaluate
         ValidateControls(Me)
         OptionsGet()
         ' The learned entries take their new values into the user's results, which are saved, and
-        ' the unit is counted in the user's statistics.
+        ' the unit is counted in the user's statistics; an entry without a result before (learned
+        ' for the first time) counts as a learned entry of the user, and the session is counted
+        ' as the editor counts it. The user file is saved, as the memo saves it.
         For intI As Integer = 1 To mintNEvalDir
             Dim RowVoc As DataRow = mVF.mdtabVoc.Rows.Find(mEvalDir(intI).mintVocID)
             If mEvalDir(intI).mblnIsLearned AndAlso RowVoc IsNot Nothing Then
                 With gUser.mTrainResults.ItemOfHash(clsVF.Hash(RowVoc), True)
-                    If .Units = 0 Then .FirstLearned = mdtmEvaluateCalled
+                    If .Units = 0 Then .FirstLearned = mdtmEvaluateCalled : gUser.mintVocLearn += 1
                     .LastLearned = mdtmEvaluateCalled
                     .Value = CByte(mEvalDir(intI).mintNewValue)
                     .Units = CShort(.Units + 1)
@@ -849,10 +851,13 @@ Friend Class frmEvaluate
             End If
         Next
         gUser.AddToStat(1, mUnitOpt.mintTimeSum, mUnitOpt.mintLearned, 0, mUnitOpt.mintPoints, True, False, mUnitOpt.IsExam, False, mUnitOpt.mblnThisIsTutUnit, mUnitOpt.meintTrainType)
+        If gUser.mintSession = gUser.mintSessionAtLogin Then gUser.mintSession += 1
         gUser.SaveTrainResults()
-        ' A tutorial unit hands its evaluation to the tutor (new boxes and dates), unless the same
-        ' entries are to be trained once more; the tutor then builds the next unit.
+        SaveUser(gUser)
+        ' A tutorial unit hands its evaluation (new boxes and dates) and its points to the tutor,
+        ' unless the same entries are to be trained once more; the tutor then builds the next unit.
         If mUnitOpt.mblnThisIsTutUnit And Not BlnOfChk(chkTutSelRepeat) And Me.Visible Then
+            mAct.mTutorial.Points += mUnitOpt.mintPoints
             mAct.mTutorial.WriteToAsk(mAbfEvals, True, 0, False)
             mAct.mTutorial.EvaluateEnd()
             mAct.SaveVFOpt(True)

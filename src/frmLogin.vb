@@ -358,9 +358,11 @@ Friend Class frmLogin
         End If
 
         ' Reached with an empty name, or an unknown name outside co-player mode. The dialog closes
-        ' and routes to registration, or in co-player mode to the memo result.
+        ' and routes to registration, or in co-player mode to the memo with an empty result, as
+        ' Escape does.
         HideForm()
         If mblnFromMemo Then
+            mResult = New clsLoginResult("", "")
             meintResult = menuResult.frmMemo
             Return menuEnterUserResult.Memo
         Else

@@ -23,6 +23,7 @@ Public Class PartDJobTests
                       Select Case gfrmFrame.ActiveChildForm()
                           Case genuForm.Training : frmTraining.mmuCancel_Click(Nothing, EventArgs.Empty)
                           Case genuForm.Connect : frmConnect.mmuCancel_Click(Nothing, EventArgs.Empty)
+                          Case genuForm.Memo : frmMemo.mmuCancel_Click(Nothing, EventArgs.Empty)
                       End Select
                       If gfrmFrame.mAct IsNot Nothing Then gfrmFrame.mmuClose_Click(gfrmFrame.mmuClose, EventArgs.Empty)
                   End Sub, DialogResult.No)
@@ -92,12 +93,16 @@ Public Class PartDJobTests
 
     ' Jobs 36 and 39: a unit started from the menu trains the entries: a wrong answer keeps the
     ' card in box 1, a right one moves it to box 2; when all are learned, the evaluation's OK
-    ' writes the new values into the user's results file.
+    ' writes the new values into the user's results file, and into the user file the session,
+    ' the entries learned for the first time and the points.
     <Fact>
     Public Sub TrainUnit_AnswersMoveTheCardsAndTheEvaluationSavesTheResults()
-        Dim act As clsAct = StartUnit(gfrmFrame.mmuUnitStartTrain, mstrENTRIES)
+        ' A new entry each run, so that one is learned for the first time.
+        Dim act As clsAct = StartUnit(gfrmFrame.mmuUnitStartTrain, "dog" & vbTab & "Hund" & vbLf & "cat" & vbTab & "Katze " & Now.Ticks & vbLf)
         Dim intHash As Integer = clsVF.Hash(act.mVF.mdtabVoc.Rows(0))
         Dim intUnits As Integer = SavedResults().ItemOfHashOrEmptyItem(intHash).Units
+        Dim intNew As Integer = act.mVF.mdtabVoc.Rows.Cast(Of DataRow).Count(Function(r) SavedResults().ItemOfHashOrEmptyItem(clsVF.Hash(r)).Units = 0)
+        Dim intVocLearn As Integer = gUser.mintVocLearn
         Assert.Equal(genuForm.Training, gfrmFrame.ActiveChildForm())
         Dim trn As uctTraining = frmTraining
         Dim box() As Integer = trn.mGraphStateLearn.mintVocCount
@@ -113,6 +118,10 @@ Public Class PartDJobTests
         Dim result As clsTrainResult = SavedResults().ItemOfHashOrEmptyItem(intHash)
         Assert.Equal(intUnits + 1, result.Units)
         Assert.True(result.Value > 0)
+        Dim saved As New clsUser(gInstallInfo, gUser.Shortcut, False, False)
+        Assert.Equal(gUser.mintSessionAtLogin + 1, saved.mintSession)
+        Assert.Equal(intVocLearn + intNew, saved.mintVocLearn)
+        Assert.Equal(gUser.mStatOfMode(0).mintPoints, saved.mStatOfMode(0).mintPoints)
     End Sub
 
     ''' <summary>The units of the file's entries in the user's results file on disk.</summary>
@@ -193,6 +202,20 @@ Public Class PartDJobTests
         con.frmConnect_KeyPress(con, New KeyPressEventArgs("1"c))
         Answering(Sub() con.mmuCancel_Click(con.mmuCancel, EventArgs.Empty), DialogResult.No)
         Assert.Equal(intUnits + 1, SavedUnits(act))
+    End Sub
+
+    ' Job 44: in the memo, a co-player's login (Spieler 2) confirmed with an empty name returns
+    ' to the game as Escape does.
+    <Fact>
+    Public Sub MemoCoPlayerLoginWithEmptyName_ReturnsToTheGame()
+        StartUnit(gfrmFrame.mmuUnitStartMemo, mstrENTRIES)
+        Assert.Equal(genuForm.Memo, gfrmFrame.ActiveChildForm())
+        Using tmr As New Timer With {.Interval = 100}
+            AddHandler tmr.Tick, Sub() If Vokabeltrainer.My.MyProject.Forms.frmLogin.Visible Then Click(Vokabeltrainer.My.MyProject.Forms.frmLogin.cmdOK)
+            tmr.Start()
+            Click(frmMemo.cmdPlayer(1))
+        End Using
+        Assert.Equal(genuForm.Memo, gfrmFrame.ActiveChildForm())
     End Sub
 
     ' Job 38: superlearning presents the entries by itself, one after the other.

@@ -120,7 +120,7 @@ Public Class PartDTutorTests
     End Sub
 
     ' Job 53: the tutorial is continued from the menu; a unit answered right moves every entry
-    ' one box on, and the tutor shows its next unit.
+    ' one box on, the tutorial keeps the unit's points, and the tutor shows its next unit.
     <Fact>
     Public Sub ContinuedTutorialUnitMovesTheEntriesOn()
         AnimalsFile("PartD2 Cont")
@@ -146,6 +146,7 @@ Public Class PartDTutorTests
         For intVocID As Integer = 1 To 6
             Assert.Equal(2, CInt(mAct.mTutResults.ItemOfVocIDOrEmptyItem(intVocID).TutBox))
         Next
+        Assert.Equal(Vokabeltrainer.My.MyProject.Forms.frmEvaluate.lblPoints.Text, CultStr(mAct.mTutorial.Points, True))
     End Sub
 
     ' Job 54: giving the tutorial up (confirmed) ends it and deletes its files.
