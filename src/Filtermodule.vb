@@ -127,6 +127,12 @@ Partial Friend Class uctFilter
         Me.lblFilterHelp.Text = strText
     End Sub
 
+    Private Sub dgvFilter_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvFilter.CellEndEdit
+        ' Mono's grid raises CellValidated before it writes the edited value into mdtabFilter, so
+        ' the criterion was neither counted nor kept; its CellEndEdit comes after the write.
+        If clsMonoProblem.IsRunningInMono() Then dgvFilter_CellValidated(sender, e)
+    End Sub
+
     Private Sub dgvFilter_CellValidated(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvFilter.CellValidated
         Dim strColumn As String
         Dim drowNew As DataRow

@@ -123,7 +123,7 @@ Friend Class clsMonoProblem
         Return vstrRtf.Remove(intPos, 4)
     End Function
     Friend Shared Sub RTF_SelectedRtf_set(ByVal vrtf As RichTextBox, ByVal vstrText As String)
-        vrtf.SelectedRtf = RtfEscaped(vstrText)
+        vrtf.SelectedRtf = RtfEscaped(WithoutLastPar(vstrText))
     End Sub
     ''' <summary>
     ''' Mono reads the characters above 127 of an RTF string as "?", so under Mono they go in as

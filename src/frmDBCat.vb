@@ -75,6 +75,10 @@ Friend Class frmDBCat
         CreateDataTable(mdtabCat)
         CreateDataTable(mdtabClip)
 
+        ' Mono's bound grid puts a blank row of the table behind its new-row line and writes it into
+        ' mdtabCat once the current row moves (stored as a row "?"); there rows are added with
+        ' "Leerzeilen einfügen".
+        If clsMonoProblem.IsRunningInMono() Then dgvCat.AllowUserToAddRows = False
         ' Binding raises grid events, and this flag keeps them from counting as user edits.
         mblnChangingDgvCat = True
         dgvCat.DataSource = mdtabCat
@@ -148,6 +152,9 @@ Friend Class frmDBCat
 
         gHelp.SetTopic(Me, gUser, gWinOpt, Nothing, genuVersion.V1, clsSystems.menuType.Learn)
 
+        ' Mono builds the bound grid's columns anew when the form is shown, without ShowCat's
+        ' captions, widths and hidden columns.
+        If clsMonoProblem.IsRunningInMono() Then ShowCat()
         'Fokus anpassen (Default = Name des ersten Tabulatorfeldes)
         modCommonControl.SecureSetFocus(dgvCat)
 

@@ -678,7 +678,7 @@ Partial Friend Class uctDBEdit
             'Die Prüfung wahrscheinlich nicht nötig: Die Editzeile wird spätestens
             'hier und nur hier e1x mit dem Originalwert gefüllt und bleibt danach
             'erhalten.
-            If mVirtualDgvVoc.mintRowInEdit < 0 Then
+            If mVirtualDgvVoc.mintRowInEdit <> e.RowIndex Then
                 mVirtualDgvVoc.ReadEditValues(mVF, mAct, gUser.mTrainResults, mSelection.mItem(e.RowIndex + 1).mintVocID, gGraphStyleTut)
             End If
             mVirtualDgvVoc.mintRowInEdit = e.RowIndex
@@ -780,18 +780,29 @@ Partial Friend Class uctDBEdit
     Private Sub dgvVoc_RowDirtyStateNeeded(ByVal sender As Object, ByVal e As System.Windows.Forms.QuestionEventArgs) Handles dgvVoc.RowDirtyStateNeeded
     End Sub
 
-    Private Sub dgvVoc_CellValidating(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellValidatingEventArgs) Handles dgvVoc.CellValidating
-        ' Mono's grid pushes no edited value, raises UserAddedRow where it should raise NewRowNeeded
-        ' and RowLeave (after the edit) where it should raise RowValidated: they stand in for these.
-        If clsMonoProblem.IsRunningInMono() AndAlso dgvVoc.IsCurrentCellInEditMode Then dgvVoc_CellValuePushed(sender, New System.Windows.Forms.DataGridViewCellValueEventArgs(e.ColumnIndex, e.RowIndex) With {.Value = e.FormattedValue})
+    Private Sub dgv_CellValidating(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellValidatingEventArgs) Handles dgvVoc.CellValidating, dgvCat_1.CellValidating, dgvCat_2.CellValidating, dgvCat_3.CellValidating
+        ' Mono's grids push no edited value (a combo box cell's comes as its DataRowView), raise
+        ' UserAddedRow where they should raise NewRowNeeded, and RowLeave (after the edit) or Leave
+        ' where they should raise RowValidated: they stand in for these, in all four grids.
+        Dim dgv As DataGridView = CType(sender, DataGridView), drv As DataRowView = TryCast(e.FormattedValue, DataRowView)
+        If Not clsMonoProblem.IsRunningInMono() OrElse Not dgv.IsCurrentCellInEditMode Then Exit Sub
+        Dim eValue As New System.Windows.Forms.DataGridViewCellValueEventArgs(e.ColumnIndex, e.RowIndex) With {.Value = If(drv Is Nothing, e.FormattedValue, drv(CType(dgv.Columns(e.ColumnIndex), DataGridViewComboBoxColumn).ValueMember))}
+        If dgv Is dgvVoc Then dgvVoc_CellValuePushed(sender, eValue) Else dgvCat_CellValuePushed(sender, eValue)
     End Sub
 
-    Private Sub dgvVoc_UserAddedRow(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowEventArgs) Handles dgvVoc.UserAddedRow
-        If clsMonoProblem.IsRunningInMono() Then dgvVoc_NewRowNeeded(sender, e)
+    Private Sub dgv_UserAddedRow(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowEventArgs) Handles dgvVoc.UserAddedRow, dgvCat_1.UserAddedRow, dgvCat_2.UserAddedRow, dgvCat_3.UserAddedRow
+        If Not clsMonoProblem.IsRunningInMono() Then Exit Sub
+        If sender Is dgvVoc Then dgvVoc_NewRowNeeded(sender, e) Else dgvCat_NewRowNeeded(sender, e)
     End Sub
 
-    Private Sub dgvVoc_RowLeave(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvVoc.RowLeave
-        If clsMonoProblem.IsRunningInMono() Then dgvVoc_RowValidated(sender, e)
+    Private Sub dgv_RowLeave(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvVoc.RowLeave, dgvCat_1.RowLeave, dgvCat_2.RowLeave, dgvCat_3.RowLeave
+        If Not clsMonoProblem.IsRunningInMono() Then Exit Sub
+        If sender Is dgvVoc Then dgvVoc_RowValidated(sender, e) Else dgvCat_RowValidated(sender, e)
+    End Sub
+
+    Private Sub dgv_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgvVoc.Leave, dgvCat_1.Leave, dgvCat_2.Leave, dgvCat_3.Leave
+        Dim dgv As DataGridView = CType(sender, DataGridView)
+        If dgv.CurrentRow IsNot Nothing Then dgv_RowLeave(sender, New System.Windows.Forms.DataGridViewCellEventArgs(0, dgv.CurrentRow.Index))
     End Sub
 
     Private Sub dgvVoc_RowValidated(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvVoc.RowValidated

@@ -102,7 +102,11 @@ Public Class PartCFileTests
         Assert.Equal(0, sel.Count)
     End Sub
 
-    ''' <summary>A word typed into a cell of the editor's table page is saved by OK (job 27).</summary>
+    ''' <summary>
+    ''' A word typed into a cell of the editor's table page is saved by OK (job 27), and a row is
+    ''' written with its own edit only: after an edit of row 2 that was pushed but not validated,
+    ''' the Eingabe page moves to entry 3, whose edit then keeps its own German word.
+    ''' </summary>
     <Fact>
     Public Sub EditorTableCellEditIsSaved()
         Dim sel As clsSelection = Nothing
@@ -115,11 +119,22 @@ Public Class PartCFileTests
                                            dgv.BeginEdit(True)
                                            dgv.EditingControl.Text = "Wolf"
                                            dgv.CurrentCell = dgv("Englisch", 1)
+                                           dgv.BeginEdit(True)
+                                           dgv.EditingControl.Text = "kitten"
+                                           dgv.EndEdit()
+                                           frmDBEdit.tabEdit.SelectedTab = frmDBEdit.tpgEntry
+                                           dgv.CurrentCell = dgv("Englisch", 2)
+                                           frmDBEdit.tabEdit.SelectedTab = frmDBEdit.tpgTable
+                                           dgv.BeginEdit(True)
+                                           dgv.EditingControl.Text = "eagle"
+                                           dgv.CurrentCell = dgv("Englisch", 0)
                                            frmDBEdit.mmuOK_Click(Nothing, Nothing)
                                            Return True
                                        End Function)
         Dim vf As clsVF = Reopen(act)
         Assert.Contains("[lin]Wolf[/lin]", vf.VEntry(1, vf.mdtabVoc.Rows(0)))
+        Assert.Contains("[lin]eagle[/lin]", vf.VEntry(1, vf.mdtabVoc.Rows(2)))
+        Assert.Contains("[lin]Pferd[/lin]", vf.VEntry(2, vf.mdtabVoc.Rows(2)))
     End Sub
 
     ''' <summary>
