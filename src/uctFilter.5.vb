@@ -81,7 +81,9 @@ Partial Friend Class uctFilter
 			.HeaderText = Ty("Neuer Wert§01572§")
 			.ReadOnly = False
             .Visible = blnRangeColumnVisible
-			.Width = intWidth_Change
+			' A width of 0 (no change column) is below MinimumWidth: the grid throws, and the rows
+			' were never built.
+			If blnRangeColumnVisible Then .Width = intWidth_Change
 			.SortMode = DataGridViewColumnSortMode.NotSortable
 			End With
 			' Stays True while rows are rebuilt. It is reset before FilterRangeCalc runs.

@@ -102,6 +102,13 @@ Public Class PartCFileTests
         Assert.Equal(0, sel.Count)
     End Sub
 
+    ''' <summary>Types the text into the grid's cell as its user does: the cell made current and its edit begun.</summary>
+    Private Shared Sub TypeIntoCell(ByVal vdgv As DataGridView, ByVal vstrColumn As String, ByVal vintRow As Integer, ByVal vstrText As String)
+        vdgv.CurrentCell = vdgv(vstrColumn, vintRow)
+        vdgv.BeginEdit(True)
+        vdgv.EditingControl.Text = vstrText
+    End Sub
+
     ''' <summary>
     ''' A word typed into a cell of the editor's table page is saved by OK (job 27), and a row is
     ''' written with its own edit only: after an edit of row 2 that was pushed but not validated,
@@ -115,18 +122,13 @@ Public Class PartCFileTests
                                            gfrmFrame.mmuEditVoc_Click(Nothing, Nothing)
                                            frmDBEdit.tabEdit.SelectedTab = frmDBEdit.tpgTable
                                            Dim dgv As DataGridView = frmDBEdit.dgvVoc
-                                           dgv.CurrentCell = dgv("Englisch", 0)
-                                           dgv.BeginEdit(True)
-                                           dgv.EditingControl.Text = "Wolf"
-                                           dgv.CurrentCell = dgv("Englisch", 1)
-                                           dgv.BeginEdit(True)
-                                           dgv.EditingControl.Text = "kitten"
+                                           TypeIntoCell(dgv, "Englisch", 0, "Wolf")
+                                           TypeIntoCell(dgv, "Englisch", 1, "kitten")
                                            dgv.EndEdit()
                                            frmDBEdit.tabEdit.SelectedTab = frmDBEdit.tpgEntry
                                            dgv.CurrentCell = dgv("Englisch", 2)
                                            frmDBEdit.tabEdit.SelectedTab = frmDBEdit.tpgTable
-                                           dgv.BeginEdit(True)
-                                           dgv.EditingControl.Text = "eagle"
+                                           TypeIntoCell(dgv, "Englisch", 2, "eagle")
                                            dgv.CurrentCell = dgv("Englisch", 0)
                                            frmDBEdit.mmuOK_Click(Nothing, Nothing)
                                            Return True
@@ -135,6 +137,60 @@ Public Class PartCFileTests
         Assert.Contains("[lin]Wolf[/lin]", vf.VEntry(1, vf.mdtabVoc.Rows(0)))
         Assert.Contains("[lin]eagle[/lin]", vf.VEntry(1, vf.mdtabVoc.Rows(2)))
         Assert.Contains("[lin]Pferd[/lin]", vf.VEntry(2, vf.mdtabVoc.Rows(2)))
+    End Sub
+
+    ''' <summary>
+    ''' The chapter table on the editor's table page (job 27): a chapter typed into the category
+    ''' grid's new row gets the next Nr, and an entry is assigned to it in the entry grid.
+    ''' </summary>
+    <Fact>
+    Public Sub EditorChapterTableTakesChapterAndAssignment()
+        Dim sel As clsSelection = Nothing
+        Dim act As clsAct = PartEPrintTests.NewAct(Me, "PartC Chapters", sel)
+        act.mVF.NewTable("Lektion", genuFT.SelRef, clsVF.menuCatVis.Show, clsVF.menuCatVis.Show, True, act.mOpt)
+        act.mVF.NewTableEntries("Lektion", "Lektion 1")
+        ProgramFixture.ClosingMessages(Function()
+                                           gfrmFrame.mmuEditVoc_Click(Nothing, Nothing)
+                                           frmDBEdit.tabEdit.SelectedTab = frmDBEdit.tpgTable
+                                           Dim dgc As DataGridView = frmDBEdit.dgvCat_1
+                                           TypeIntoCell(dgc, "Lektion", 1, "Lektion 2")
+                                           dgc.CurrentCell = dgc("Lektion", 0)
+                                           Dim dgv As DataGridView = frmDBEdit.dgvVoc
+                                           TypeIntoCell(dgv, "Lektion_Nr", 2, "2")
+                                           dgv.CurrentCell = dgv("Englisch", 0)
+                                           frmDBEdit.mmuOK_Click(Nothing, Nothing)
+                                           Return True
+                                       End Function)
+        Dim vf As clsVF = Reopen(act)
+        Assert.Equal("Lektion 2", vf.mdset.Tables("Lektion").Rows.Find(2)("Lektion"))
+        Assert.Equal(2, vf.mdtabVoc.Rows(2)("Lektion_Nr"))
+    End Sub
+
+    ''' <summary>
+    ''' A criterion typed into the editor's Datenbankauswahl is counted at once and selects
+    ''' (job 27): English "c*" leaves one of the five entries.
+    ''' </summary>
+    <Fact>
+    Public Sub EditorCriterionIsCountedAndSelects()
+        Dim sel As clsSelection = Nothing
+        Dim act As clsAct = PartEPrintTests.NewAct(Me, "PartC Criteria", sel)
+        Dim strCount As String = ""
+        ProgramFixture.ClosingMessages(Function()
+                                           gfrmFrame.mmuEditVoc_Click(Nothing, Nothing)
+                                           Return True
+                                       End Function)
+        Answering(Sub() frmDBEdit.mmuFilter_Click(Nothing, Nothing),
+                  Sub(f)
+                      Dim flt As uctFilter = frmFilterModal(False)
+                      flt.cmdCrit.PerformClick()
+                      Dim dgv As DataGridView = flt.dgvFilter
+                      TypeIntoCell(dgv, "OldValue", 7, "c*")
+                      dgv.CurrentCell = dgv("OldValue", 0)
+                      strCount = flt.lblSel.Text
+                      flt.cmdOK.PerformClick()
+                  End Sub)
+        Assert.Equal("1", strCount)
+        Assert.Equal(2, frmDBEdit.dgvVoc.RowCount)
     End Sub
 
     ''' <summary>
