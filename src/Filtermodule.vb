@@ -129,7 +129,7 @@ Partial Friend Class uctFilter
 
     Private Sub dgvFilter_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvFilter.CellEndEdit
         ' Mono's grid raises CellValidated before it writes the edited value into mdtabFilter, so
-        ' the criterion was neither counted nor kept; its CellEndEdit comes after the write.
+        ' the count did not follow the criterion; its CellEndEdit comes after the write.
         If clsMonoProblem.IsRunningInMono() Then dgvFilter_CellValidated(sender, e)
     End Sub
 

@@ -81,8 +81,8 @@ Partial Friend Class uctFilter
 			.HeaderText = Ty("Neuer Wert§01572§")
 			.ReadOnly = False
             .Visible = blnRangeColumnVisible
-			' A width of 0 (no change column) is below MinimumWidth: the grid throws, and the rows
-			' were never built.
+			' A width of 0 (no change column) is below MinimumWidth and makes the grid throw before
+			' the rows are built.
 			If blnRangeColumnVisible Then .Width = intWidth_Change
 			.SortMode = DataGridViewColumnSortMode.NotSortable
 			End With
