@@ -191,6 +191,9 @@ Public Class PartCFileTests
                   End Sub)
         Assert.Equal("1", strCount)
         Assert.Equal(2, frmDBEdit.dgvVoc.RowCount)
+        ' The filter is switched off again: its option is copied into the user's defaults for new files.
+        frmDBEdit.chkApplyFilter.Checked = False
+        frmDBEdit.mmuOK_Click(Nothing, Nothing)
     End Sub
 
     ''' <summary>
