@@ -13,12 +13,17 @@ Public Class PartDTutorTests
     Private mFiles As New PartCFileTests
     Private mAct As clsAct
 
-    ''' <summary>The unit or tutor form is closed, and the file and its training files deleted.</summary>
+    ''' <summary>
+    ''' The unit or tutor form and the file are closed (closing saves the tutorial), and the file and
+    ''' its training files deleted.
+    ''' </summary>
     Public Sub Dispose() Implements IDisposable.Dispose
         If mAct IsNot Nothing Then
             If gfrmFrame.ActiveChildForm() = genuForm.TutUnit Then Pressing(Sub() frmTutUnit.CloseForm(), New Dictionary(Of String, String))
-            For Each strSuffix As String In New String() {gstrSUFFIX_TT(genuVersion.V5), gstrSUFFIX_TP(genuVersion.V5), gstrSUFFIX_TF(genuVersion.V5), gstrSUFFIX_TO(genuVersion.V5)}
-                If IO.File.Exists(mAct.TrainPathFile(strSuffix)) Then IO.File.Delete(mAct.TrainPathFile(strSuffix))
+            Dim strFiles As String() = New String() {gstrSUFFIX_TT(genuVersion.V5), gstrSUFFIX_TP(genuVersion.V5), gstrSUFFIX_TF(genuVersion.V5), gstrSUFFIX_TO(genuVersion.V5)}.Select(Function(s) mAct.TrainPathFile(s)).ToArray
+            If gfrmFrame.mAct IsNot Nothing Then Pressing(Sub() gfrmFrame.mmuClose_Click(gfrmFrame.mmuClose, EventArgs.Empty), New Dictionary(Of String, String))
+            For Each strFile As String In strFiles
+                If IO.File.Exists(strFile) Then IO.File.Delete(strFile)
             Next
         End If
         mFiles.Dispose()
