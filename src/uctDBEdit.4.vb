@@ -675,9 +675,8 @@ Partial Friend Class uctDBEdit
 
         'Editzeile sichern
         If e.RowIndex < mSelection.Count Then
-            'Die Prüfung wahrscheinlich nicht nötig: Die Editzeile wird spätestens
-            'hier und nur hier e1x mit dem Originalwert gefüllt und bleibt danach
-            'erhalten.
+            ' The edit row is filled here with the row's original values, once a row, and again
+            ' when the snapshot left is another row's (that row was never validated).
             If mVirtualDgvVoc.mintRowInEdit <> e.RowIndex Then
                 mVirtualDgvVoc.ReadEditValues(mVF, mAct, gUser.mTrainResults, mSelection.mItem(e.RowIndex + 1).mintVocID, gGraphStyleTut)
             End If
