@@ -1349,7 +1349,6 @@ Friend Class clsMediaColl
           wrTemp.Write(mbrdDataRead.ReadBytes(.mintLength))
 
           ' flush and close
-          mfstDataRead.Flush()
           wrTemp.Flush()
           fsTemp.Flush()
           SecureClose(wrTemp, fsTemp)
@@ -2324,7 +2323,6 @@ Friend Class clsMediaColl
         ' move, because the old positions are needed until all media are copied.
         SetFileStreamPosition(mfstDataRead, rMedRef.mlngBegin)
         wrtTemp.Write(mbrdDataRead.ReadBytes(rMedRef.mintLength))
-        mfstDataRead.Flush()
         wrtTemp.Flush()
 
       End If

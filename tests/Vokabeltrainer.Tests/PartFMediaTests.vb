@@ -207,6 +207,25 @@ Public Class PartFMediaTests
         MC.Close()
     End Sub
 
+    ' Two small records that lie side by side in the data file are each read back whole: the read
+    ' of the first leaves the stream where the second begins.
+    <Fact>
+    Public Sub MediaCollection_AdjacentSmallRecordsReadBackWhole()
+        ProgramFixture.LoginNewUser("fh")
+        Dim strPF As String = PathAndFile(gUser.mstrPathMedia, "Audio_ENG_User_Small")
+        CreateDirTree(strPF, True)
+        Dim MC As New clsMediaColl(gAccess.NewVFAuthorType, genuVersion.V5, strPF, False)
+        MC.AddMed(NewWav(Path.Combine(gUser.TempPath, "a.wav"), 0, 0.03F), genuMT.Aud, "house", True, False, False)
+        MC.AddMed(NewWav(Path.Combine(gUser.TempPath, "b.wav"), 0, 0.02F), genuMT.Aud, "tree", True, False, False)
+        MC.Save(False)
+        MC.Close()
+
+        MC = New clsMediaColl(gAccess.NewVFAuthorType, genuVersion.V5, strPF, True)
+        Assert.Equal(File.ReadAllBytes(Path.Combine(gUser.TempPath, "a.wav")), File.ReadAllBytes(MC.GetMed(genuMT.Aud, "house", gUser.TempPath)))
+        Assert.Equal(File.ReadAllBytes(Path.Combine(gUser.TempPath, "b.wav")), File.ReadAllBytes(MC.GetMed(genuMT.Aud, "tree", gUser.TempPath)))
+        MC.Close()
+    End Sub
+
     ' Job 60: Smart Audio writes the audio lesson of the entries with audio (WAV and the text to
     ' read along) into the chosen folder.
     <Fact>
