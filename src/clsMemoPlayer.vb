@@ -100,14 +100,15 @@ Friend Class clsMemoPlayer
 
   ''' <summary>
   ''' Writes statistics only for a named player with vintFound above 0, and never for names starting
-  ''' with "$". Each call creates the user and saves it at once.
+  ''' with "$". Each call books the player at once and saves him: the logged-in user on gUser in
+  ''' memory, so that its next save keeps the result, any other player on the user loaded from his file.
   ''' </summary>
   Friend Sub GivePoints(ByVal vintIPlayer As Integer, ByVal vintFound As Integer, ByVal vintPoints As Integer, ByVal vUnitOpt As clsUnitOpt)
     Dim objUser As clsUser
 
     If Not String.IsNullOrEmpty(mstrPlayerName(vintIPlayer)) And vintFound > 0 Then
       If Not StrBeginsWith(mstrPlayerName(vintIPlayer), "$", True) Then
-        objUser = New clsUser(gInstallInfo, mstrPlayerName(vintIPlayer), False, False)
+        If mstrPlayerName(vintIPlayer) = gUser.Shortcut Then objUser = gUser Else objUser = New clsUser(gInstallInfo, mstrPlayerName(vintIPlayer), False, False)
         objUser.AddToStat(1, mintTimeSumUser(vintIPlayer), vintFound, 0, vintPoints, True, _
                           vUnitOpt.mblnHasCont1, vUnitOpt.IsExam, _
                           vUnitOpt.mblnHapiUse, _

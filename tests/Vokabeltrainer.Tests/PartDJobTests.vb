@@ -214,9 +214,10 @@ Public Class PartDJobTests
     End Sub
 
     ' Job 44: in the memo, a co-player's login (Spieler 2) confirmed with an empty name returns
-    ' to the game as Escape does.
+    ' to the game as Escape does; a pair the logged-in user finds is booked on him when the game
+    ' ends, and his next save (as at a change of user) keeps the points.
     <Fact>
-    Public Sub MemoCoPlayerLoginWithEmptyName_ReturnsToTheGame()
+    Public Sub MemoCoPlayerLoginWithEmptyName_ReturnsToTheGame_AndTheUsersPointsOutliveHisNextSave()
         StartUnit(gfrmFrame.mmuUnitStartMemo, mstrENTRIES)
         Assert.Equal(genuForm.Memo, gfrmFrame.ActiveChildForm())
         Using tmr As New Timer With {.Interval = 100}
@@ -225,6 +226,16 @@ Public Class PartDJobTests
             Click(frmMemo.cmdPlayer(1))
         End Using
         Assert.Equal(genuForm.Memo, gfrmFrame.ActiveChildForm())
+        Dim intPoints As Integer = gUser.mStatOfMode(0).mintPoints
+        Dim turn As Reflection.MethodInfo = GetType(uctMemo).GetMethod("TurnCard", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        For intI As Integer = 1 To frmMemo.mCards.mintXYCards
+            If frmMemo.mCards.mCard(intI).mintAbfNum = 1 Then turn.Invoke(frmMemo, {intI})
+        Next
+        Dim intMemo As Integer = CultInt(frmMemo.lblPoints(0).Text, 0)
+        Assert.True(intMemo > 0)
+        Answering(Sub() frmMemo.mmuCancel_Click(Nothing, EventArgs.Empty), DialogResult.No)
+        SaveUser(gUser)
+        Assert.Equal(intPoints + intMemo, New clsUser(gInstallInfo, gUser.Shortcut, False, False).mStatOfMode(0).mintPoints)
     End Sub
 
     ' Job 38: superlearning presents the entries by itself, one after the other.
