@@ -780,12 +780,12 @@ Partial Friend Class uctDBEdit
     End Sub
 
     Private Sub dgv_CellValidating(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellValidatingEventArgs) Handles dgvVoc.CellValidating, dgvCat_1.CellValidating, dgvCat_2.CellValidating, dgvCat_3.CellValidating
-        ' Mono's grids push no edited value (a combo box cell's comes as its DataRowView), raise
-        ' UserAddedRow where they should raise NewRowNeeded, and RowLeave (after the edit) or Leave
-        ' where they should raise RowValidated: they stand in for these, in all four grids.
-        Dim dgv As DataGridView = CType(sender, DataGridView), drv As DataRowView = TryCast(e.FormattedValue, DataRowView)
+        ' Mono's grids push no edited value (a drop-down cell's comes as its Nr, clsMonoCboCell),
+        ' raise UserAddedRow where they should raise NewRowNeeded, and RowLeave (after the edit) or
+        ' Leave where they should raise RowValidated: they stand in for these, in all four grids.
+        Dim dgv As DataGridView = CType(sender, DataGridView)
         If Not clsMonoProblem.IsRunningInMono() OrElse Not dgv.IsCurrentCellInEditMode Then Exit Sub
-        Dim eValue As New System.Windows.Forms.DataGridViewCellValueEventArgs(e.ColumnIndex, e.RowIndex) With {.Value = If(drv Is Nothing, e.FormattedValue, drv(CType(dgv.Columns(e.ColumnIndex), DataGridViewComboBoxColumn).ValueMember))}
+        Dim eValue As New System.Windows.Forms.DataGridViewCellValueEventArgs(e.ColumnIndex, e.RowIndex) With {.Value = e.FormattedValue}
         If dgv Is dgvVoc Then dgvVoc_CellValuePushed(sender, eValue) Else dgvCat_CellValuePushed(sender, eValue)
     End Sub
 

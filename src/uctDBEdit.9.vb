@@ -79,6 +79,7 @@ Partial Friend Class uctDBEdit
 
     Col = New DataGridViewComboBoxColumn
     With Col
+      If clsMonoProblem.IsRunningInMono() Then .CellTemplate = New clsMonoCboCell
       .Name = vstrColumnName
       .HeaderText = vstrColumnName
       .DropDownWidth = intDropDownWidth
@@ -93,6 +94,46 @@ Partial Friend Class uctDBEdit
 
     vVirtualDgvVoc.Add(New clsVirtualDgvVocColumn(vstrColumnName, veintFT, False))
   End Sub
+
+  ''' <summary>
+  ''' The drop-down cell under Mono. Mono's combo box cell shows its value (the Nr) as it is, reads
+  ''' the chosen item's text back as a value of the Nr's type (a FormatException, so the edit never
+  ''' ended) and starts an edit at the list's first item. Here the value and the item's text are
+  ''' found in the list's table, and an edit starts at the cell's own item.
+  ''' </summary>
+  Private Class clsMonoCboCell
+    Inherits DataGridViewComboBoxCell
+
+    Private Function ItemRow(ByVal vstrColumn As String, ByVal vobjValue As Object) As DataRow
+      For Each drow As DataRow In CType(DataSource, DataTable).Rows
+        If ObjStr(drow(vstrColumn)) = ObjStr(vobjValue) Then Return drow
+      Next drow
+      Return Nothing
+    End Function
+
+    Protected Overrides Function GetFormattedValue(ByVal value As Object, ByVal rowIndex As Integer,
+      ByRef cellStyle As DataGridViewCellStyle, ByVal valueTypeConverter As System.ComponentModel.TypeConverter,
+      ByVal formattedValueTypeConverter As System.ComponentModel.TypeConverter, ByVal context As DataGridViewDataErrorContexts) As Object
+      Dim drow As DataRow = ItemRow(ValueMember, value)
+      If drow Is Nothing Then Return "" Else Return ObjStr(drow(DisplayMember))
+    End Function
+
+    Public Overrides Function ParseFormattedValue(ByVal formattedValue As Object, ByVal cellStyle As DataGridViewCellStyle,
+      ByVal formattedValueTypeConverter As System.ComponentModel.TypeConverter, ByVal valueTypeConverter As System.ComponentModel.TypeConverter) As Object
+      Dim drow As DataRow = ItemRow(DisplayMember, formattedValue)
+      If drow Is Nothing Then Return 0 Else Return drow(ValueMember)
+    End Function
+
+    Public Overrides Sub InitializeEditingControl(ByVal rowIndex As Integer, ByVal initialFormattedValue As Object,
+      ByVal dataGridViewCellStyle As DataGridViewCellStyle)
+      ' The list gets a position of its own: a position taken from the form's would come back as
+      ' the selection of a cell without a chapter.
+      DataGridView.EditingControl.BindingContext = New BindingContext
+      MyBase.InitializeEditingControl(rowIndex, initialFormattedValue, dataGridViewCellStyle)
+      Dim cbo As ComboBox = CType(DataGridView.EditingControl, ComboBox)
+      cbo.SelectedIndex = cbo.FindStringExact(ObjStr(initialFormattedValue))
+    End Sub
+  End Class
 
   Private Sub RefreshDgvVocAddChkColumn(ByVal vVirtualDgvVoc As clsVirtualDgvVoc,
     ByVal veintFT As genuFT, ByVal vstrColumnName As String, ByVal vstrHeaderText As String)

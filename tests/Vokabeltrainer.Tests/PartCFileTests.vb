@@ -171,6 +171,37 @@ Public Class PartCFileTests
     End Sub
 
     ''' <summary>
+    ''' A chapter chosen from the entry table's drop-down column is shown by its name and saved
+    ''' (job 27); a drop-down cell entered and left without a choice keeps its entry's chapter.
+    ''' </summary>
+    <Fact>
+    Public Sub EditorChapterDropDownTakesChapter()
+        Dim sel As clsSelection = Nothing
+        Dim act As clsAct = PartEPrintTests.NewAct(Me, "PartC DropDown", sel)
+        act.mVF.NewTable("Lektion", genuFT.SelRef, clsVF.menuCatVis.Show, clsVF.menuCatVis.Show, True, act.mOpt)
+        act.mVF.NewTableEntries("Lektion", "Lektion 1|Lektion 2")
+        Dim strShown As String = ""
+        ProgramFixture.ClosingMessages(Function()
+                                           gfrmFrame.mmuEditVoc_Click(Nothing, Nothing)
+                                           frmDBEdit.tabEdit.SelectedTab = frmDBEdit.tpgTable
+                                           Dim dgv As DataGridView = frmDBEdit.dgvVoc
+                                           dgv.CurrentCell = dgv("Lektion", 1)
+                                           dgv.BeginEdit(True)
+                                           DirectCast(dgv.EditingControl, ComboBox).SelectedIndex = 1
+                                           dgv.CurrentCell = dgv("Lektion", 2)
+                                           dgv.BeginEdit(True)
+                                           dgv.CurrentCell = dgv("Englisch", 0)
+                                           strShown = CStr(dgv("Lektion", 1).FormattedValue)
+                                           frmDBEdit.mmuOK_Click(Nothing, Nothing)
+                                           Return True
+                                       End Function)
+        Assert.Equal("Lektion 2", strShown)
+        Dim vf As clsVF = Reopen(act)
+        Assert.Equal(2, ObjInt(vf.mdtabVoc.Rows(1)("Lektion_Nr")))
+        Assert.Equal(0, ObjInt(vf.mdtabVoc.Rows(2)("Lektion_Nr")))
+    End Sub
+
+    ''' <summary>
     ''' A criterion typed into the editor's Datenbankauswahl is counted at once and selects
     ''' (job 27): English "c*" leaves one of the five entries.
     ''' </summary>
