@@ -186,6 +186,20 @@ Friend Class clsMonoProblem
         Return vintNormalLocation
     End Function
 
+    ''' <summary>
+    ''' Mono's MessageBox makes the running dialog (or the main window) the owner of its box and
+    ''' never disposes the box. Left so, the box is finalized at the latest by the program's End,
+    ''' and Mono's Form.Dispose(False) then lays its owner out from the finalizer thread, where
+    ''' GDI+ fails (the crash at Beenden after Zusatzkategorien › Bearbeiten). Under Mono the forms
+    ''' that vfrm owns are disposed.
+    ''' </summary>
+    Friend Shared Sub FRM_DisposeOwnedForms(ByVal vfrm As Form)
+        If Not IsRunningInMono() Then Exit Sub
+        For Each frmOwned As Form In vfrm.OwnedForms
+            frmOwned.Dispose()
+        Next
+    End Sub
+
     Friend Shared Sub FRM_Focus(ByVal vfrm As Form)
         vfrm.Focus()
     End Sub

@@ -249,6 +249,7 @@ Partial Friend Class frmFrame
 		' End terminates the program without running form closing events, so everything to keep
 		' must be saved before.
 		ExitSave()
+		clsMonoProblem.FRM_DisposeOwnedForms(Me)
 		End
 	End Sub
 	

@@ -525,8 +525,9 @@ Friend Module modForms
                     ' it run their own FormShow and push above this slot.
                     DirectCast(frm, System.Windows.Forms.Form).ShowDialog()
                 End If
-                ' The dialog has closed. Its slot is cleared so the stack keeps no reference
-                ' to it, and the depth is popped.
+                ' The dialog has closed: the message boxes it owns are disposed (Mono), its slot
+                ' is cleared so the stack keeps no reference to it, and the depth is popped.
+                clsMonoProblem.FRM_DisposeOwnedForms(DirectCast(mcctFormStack(mintNFormStack), Form))
                 mcctFormStack(mintNFormStack) = Nothing
 
                 mintNFormStack -= 1

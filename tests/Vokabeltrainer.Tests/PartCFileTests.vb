@@ -202,6 +202,32 @@ Public Class PartCFileTests
     End Sub
 
     ''' <summary>
+    ''' A message box that the dialog of Zusatzkategorien › Bearbeiten showed (as its Übernehmen
+    ''' asks) is disposed when the dialog has closed, so that no finalizer lays the dialog out later
+    ''' (under Mono the box stays owned by the dialog).
+    ''' </summary>
+    <Fact>
+    Public Sub EditorCategoryDialogKeepsNoMessageBox()
+        Dim sel As clsSelection = Nothing
+        Dim act As clsAct = PartEPrintTests.NewAct(Me, "PartC CatEdit", sel)
+        act.mVF.NewTable("Lektion", genuFT.SelRef, clsVF.menuCatVis.Show, clsVF.menuCatVis.Show, True, act.mOpt)
+        act.mVF.NewTableEntries("Lektion", "Lektion 1")
+        Dim frmDialog As Form = Nothing
+        ProgramFixture.ClosingMessages(Function()
+                                           gfrmFrame.mmuEditVoc_Click(Nothing, Nothing)
+                                           Return True
+                                       End Function)
+        Assert.Equal(1, Answering(Sub() frmDBEdit.mmuCatEdit_Click(Nothing, Nothing),
+                                  Sub(f)
+                                      frmDialog = f
+                                      MsgBoxNormal("?", MsgBoxStyle.YesNoCancel)
+                                      DirectCast(f, frmDBCat).cmdOK.PerformClick()
+                                  End Sub))
+        Assert.Empty(frmDialog.OwnedForms)
+        frmDBEdit.mmuOK_Click(Nothing, Nothing)
+    End Sub
+
+    ''' <summary>
     ''' A criterion typed into the editor's Datenbankauswahl is counted at once and selects
     ''' (job 27): English "c*" leaves one of the five entries.
     ''' </summary>
