@@ -122,8 +122,15 @@ Friend Class clsMonoProblem
         If intPos < 0 OrElse vstrRtf.Substring(intPos + 4).Trim(" "c, ControlChars.Cr, ControlChars.Lf, "}"c) <> "" Then Return vstrRtf
         Return vstrRtf.Remove(intPos, 4)
     End Function
+    ''' <summary>
+    ''' Mono's setter leaves the caret before the pasted text's last character when that text ends
+    ''' its line ("Maus" pasted, then "efalle" typed, gave "Mauefalles"); under Mono the caret goes
+    ''' to the end of the pasted text, before what followed the selection.
+    ''' </summary>
     Friend Shared Sub RTF_SelectedRtf_set(ByVal vrtf As RichTextBox, ByVal vstrText As String)
+        Dim intAfter As Integer = vrtf.TextLength - vrtf.SelectionStart - vrtf.SelectionLength
         vrtf.SelectedRtf = RtfEscaped(WithoutLastPar(vstrText))
+        If IsRunningInMono() Then vrtf.Select(vrtf.TextLength - intAfter, 0)
     End Sub
     ''' <summary>
     ''' Mono reads the characters above 127 of an RTF string as "?", so under Mono they go in as

@@ -227,6 +227,17 @@ Public Class PartCFileTests
         frmDBEdit.mmuOK_Click(Nothing, Nothing)
     End Sub
 
+    ''' <summary>A formatted paste leaves the caret after the pasted text: "Maus" pasted, then "efalle" typed.</summary>
+    <Fact>
+    Public Sub FormattedPasteLeavesCaretAfterText()
+        Using rtfSource As New RichTextBox With {.Text = "Maus"}, rtf As New RichTextBox
+            rtfSource.SelectAll()
+            clsMonoProblem.RTF_SelectedRtf_set(rtf, rtfSource.SelectedRtf)
+            rtf.SelectedText = "efalle"
+            Assert.Equal("Mausefalle", rtf.Text)
+        End Using
+    End Sub
+
     ''' <summary>
     ''' A criterion typed into the editor's Datenbankauswahl is counted at once and selects
     ''' (job 27): English "c*" leaves one of the five entries.
