@@ -628,6 +628,10 @@ Partial Friend Class frmFrame
 
     Private Sub Form_Shown(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Shown
 
+        ' The main window is there: the splash screen that Main showed goes, before the trial
+        ' check and the login open their windows.
+        Call frmSplashScreen.Close()
+
         Call ShowSpecialForm()
 
         ' Set before SetMenuStep, which runs next.

@@ -256,6 +256,10 @@ Friend Module modMain
     Friend Sub Main()
         Randomize()
         Try
+            ' The splash screen stays up while the program sets itself up; its first paint measures
+            ' the screen and its DPI (gintEFFECTIVE_SCREEN_WIDTH ...). frmFrame's Form_Shown closes it.
+            frmSplashScreen.Show()
+            Application.DoEvents()
             InitializeGlobals()
             ' The main window registers itself as gfrmFrame; its Form_Shown runs the trial check
             ' (ShowSpecialForm) and the login.
