@@ -850,7 +850,8 @@ Friend Class frmEvaluate
                 End With
             End If
         Next
-        gUser.AddToStat(1, mUnitOpt.mintTimeSum, mUnitOpt.mintLearned, 0, mUnitOpt.mintPoints, True, False, mUnitOpt.IsExam, False, mUnitOpt.mblnThisIsTutUnit, mUnitOpt.meintTrainType)
+        ' A memo's unit and points are booked by clsMemoPlayer.GivePoints, on every seated player.
+        If mUnitOpt.meintTrainType <> genuTT.Memo Then gUser.AddToStat(1, mUnitOpt.mintTimeSum, mUnitOpt.mintLearned, 0, mUnitOpt.mintPoints, True, False, mUnitOpt.IsExam, False, mUnitOpt.mblnThisIsTutUnit, mUnitOpt.meintTrainType)
         If gUser.mintSession = gUser.mintSessionAtLogin Then gUser.mintSession += 1
         gUser.SaveTrainResults()
         SaveUser(gUser)

@@ -940,7 +940,6 @@ Friend Class uctMemo
             End If
         End If
 
-        blnLearnedSth = mUnitOpt.mintLearned > 0 And Not blnSaveUnit
         If Not blnSaveUnit Then
             MousePointerHourglass()
 
@@ -952,6 +951,7 @@ Friend Class uctMemo
             Next
 
             EvaluateMemo()
+            blnLearnedSth = mUnitOpt.mintLearned > 0
 
             For intI = 0 To mintM_PLAYER - 1
                 If mblnPlayerActive(intI) Then

@@ -215,10 +215,11 @@ Public Class PartDJobTests
 
     ' Job 44: in the memo, a co-player's login (Spieler 2) confirmed with an empty name returns
     ' to the game as Escape does; a pair the logged-in user finds is booked on him when the game
-    ' ends, and his next save (as at a change of user) keeps the points.
+    ' ends: the evaluation's OK takes it into his results, the unit and points count once, and
+    ' his next save (as at a change of user) keeps them.
     <Fact>
     Public Sub MemoCoPlayerLoginWithEmptyName_ReturnsToTheGame_AndTheUsersPointsOutliveHisNextSave()
-        StartUnit(gfrmFrame.mmuUnitStartMemo, mstrENTRIES)
+        Dim act As clsAct = StartUnit(gfrmFrame.mmuUnitStartMemo, mstrENTRIES)
         Assert.Equal(genuForm.Memo, gfrmFrame.ActiveChildForm())
         Using tmr As New Timer With {.Interval = 100}
             AddHandler tmr.Tick, Sub() If Vokabeltrainer.My.MyProject.Forms.frmLogin.Visible Then Click(Vokabeltrainer.My.MyProject.Forms.frmLogin.cmdOK)
@@ -226,6 +227,8 @@ Public Class PartDJobTests
             Click(frmMemo.cmdPlayer(1))
         End Using
         Assert.Equal(genuForm.Memo, gfrmFrame.ActiveChildForm())
+        Dim intUnits As Integer = SavedUnits(act)
+        Dim intUnit As Integer = gUser.mStatOfMode(0).mintUnit
         Dim intPoints As Integer = gUser.mStatOfMode(0).mintPoints
         Dim turn As Reflection.MethodInfo = GetType(uctMemo).GetMethod("TurnCard", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
         For intI As Integer = 1 To frmMemo.mCards.mintXYCards
@@ -235,7 +238,9 @@ Public Class PartDJobTests
         Assert.True(intMemo > 0)
         Answering(Sub() frmMemo.mmuCancel_Click(Nothing, EventArgs.Empty), DialogResult.No)
         SaveUser(gUser)
-        Assert.Equal(intPoints + intMemo, New clsUser(gInstallInfo, gUser.Shortcut, False, False).mStatOfMode(0).mintPoints)
+        Assert.Equal(intUnits + 1, SavedUnits(act))
+        Dim saved As New clsUser(gInstallInfo, gUser.Shortcut, False, False)
+        Assert.Equal({intUnit + 1, intPoints + intMemo}, {saved.mStatOfMode(0).mintUnit, saved.mStatOfMode(0).mintPoints})
     End Sub
 
     ' Job 38: superlearning presents the entries by itself, one after the other.
