@@ -798,7 +798,7 @@ Friend Class clsWikiUpload
 
                 objIndex3 = UploadPage(bgw, API, PageNames.mstrPageNameIndex(3), strWTPageText, _
                                        UploadSummaryIndex3(VF, strNewFileBase, BgwArgs.mblnVFIsWikiFile), _
-                                       strNewEditToken, objIndex3.mLastRevision, False, intNewStatusCount, strStatusBase)
+                                       strNewEditToken, objIndex3.mLastRevision, True, intNewStatusCount, strStatusBase)
 
                 ' Don't leave session idle:
 
@@ -912,7 +912,7 @@ Friend Class clsWikiUpload
 
                 objIndex2 = UploadPage(bgw, API, PageNames.mstrPageNameIndex(2), strWTPageText, _
                                        UploadSummaryIndex2(Index2Item, blnIndex2ItemIsNew), _
-                                       strNewEditToken, objIndex2.mLastRevision, False, intNewStatusCount, strStatusBase)
+                                       strNewEditToken, objIndex2.mLastRevision, True, intNewStatusCount, strStatusBase)
 
                 ' Don't leave session idle:
 
@@ -1006,7 +1006,7 @@ Friend Class clsWikiUpload
 
                 objIndex1 = UploadPage(bgw, API, PageNames.mstrPageNameIndex(1), strWTPageText, _
                                        UploadSummaryIndex1(Index1Item, blnIndex1ItemIsNew), _
-                                       strNewEditToken, objIndex1.mLastRevision, False, intNewStatusCount, strStatusBase)
+                                       strNewEditToken, objIndex1.mLastRevision, True, intNewStatusCount, strStatusBase)
 
                 If bgw.CancellationPending Then
 

@@ -167,7 +167,8 @@ Public Class PartHWebTests
     ''' Uploads a new file of five entries (made as part C's tests make one) to the wiki of the wiki
     ''' references, as frmWikiUpload's upload button hands it to clsWikiUpload, in the full edition
     ''' and with the user's account for that wiki. vTest gets the wiki file that the upload saves
-    ''' beside the file (deleted afterwards, with the file).
+    ''' beside the file (deleted afterwards, with the file). The upload shows no message box (each
+    ''' early exit and each failed index page shows one).
     ''' </summary>
     Private Shared Sub WithUploadedFile(ByVal vTest As Action(Of clsAct))
         PartHWeb.Start()
@@ -177,6 +178,7 @@ Public Class PartHWebTests
         Assert.True(clsWikiRefs.Download(True))
         Dim ref As clsWikiRef = gWikiRefs.RefOfURL(clsURL.DownloadRoot & "wiki/", False)
         mintUploads += 1
+        Dim lstMessages As New List(Of String)
         ProgramFixture.ClosingMessages(Function()
             Using files As New PartCFileTests
                 Dim sel As clsSelection = Nothing
@@ -193,8 +195,10 @@ Public Class PartHWebTests
                 Dim demo As clsAccess = gAccess
                 gAccess = ProgramFixture.FullEdition()
                 Try
+                    lstMessages.Clear()
                     clsWikiUpload.bgwUpload_DoWork(New ComponentModel.BackgroundWorker With {.WorkerReportsProgress = True},
                                                    New ComponentModel.DoWorkEventArgs(New clsWikiUploadBgwArgs(ref, vf, act, act.mVF, frm)))
+                    Assert.Empty(lstMessages)
                     vTest(New clsAct(gUser, act.meintLocation, act.Path, act.mstrFolder, strWikiFile, False, gWinOpt))
                 Finally
                     gAccess = demo
@@ -202,7 +206,7 @@ Public Class PartHWebTests
                 End Try
             End Using
             Return True
-        End Function)
+        End Function, lstMessages)
     End Sub
 
     ' Job 81 (the demo refuses it): the uploaded file becomes a wiki page of its entries, listed in

@@ -54,13 +54,16 @@ Public NotInheritable Class ProgramFixture
 
     ''' <summary>
     ''' Runs vfnc while a timer closes each message box that it opens (opening a file tells that
-    ''' the system lacks the font Arial of its styles; a box would stop the test).
+    ''' the system lacks the font Arial of its styles; a box would stop the test). rTexts, where
+    ''' given, gets the text of each box (Mono's MessageBoxForm keeps it in msgbox_text).
     ''' </summary>
-    Friend Shared Function ClosingMessages(Of T)(ByVal vfnc As Func(Of T)) As T
+    Friend Shared Function ClosingMessages(Of T)(ByVal vfnc As Func(Of T), Optional ByVal rTexts As List(Of String) = Nothing) As T
         Using tmr As New System.Windows.Forms.Timer With {.Interval = 100}
             AddHandler tmr.Tick, Sub()
                                      For Each frm As System.Windows.Forms.Form In System.Windows.Forms.Application.OpenForms.Cast(Of System.Windows.Forms.Form).ToArray
-                                         If frm.GetType.Name = "MessageBoxForm" Then frm.Close()
+                                         If frm.GetType.Name <> "MessageBoxForm" Then Continue For
+                                         If rTexts IsNot Nothing Then rTexts.Add(CStr(frm.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frm)))
+                                         frm.Close()
                                      Next
                                  End Sub
             tmr.Start()
