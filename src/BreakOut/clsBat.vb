@@ -139,13 +139,13 @@ Class clsBat
   Friend Sub SetHalfLength(vdblHalfLength As Double, vArgs As clsPaintArgs)
     If vArgs IsNot Nothing Then InvalidateRegion(vArgs)
     ' Without borders, which are set by CalcBatBorders, the half length is unlimited. Otherwise it
-    ' is capped at the distance between the borders on the long axis.
+    ' is capped at half the distance between the borders on the long axis.
     Dim dblMaxHalfLength As Double = Double.MaxValue
     If mBorderMin IsNot Nothing And mBorderMax IsNot Nothing Then
       If meintOrientation = menuOrientation.Horizontal Then
-        dblMaxHalfLength = Math.Abs(mBorderMax.mdblX - mBorderMin.mdblX)
+        dblMaxHalfLength = Math.Abs(mBorderMax.mdblX - mBorderMin.mdblX) / 2.0
       Else
-        dblMaxHalfLength = Math.Abs(mBorderMax.mdblY - mBorderMin.mdblY)
+        dblMaxHalfLength = Math.Abs(mBorderMax.mdblY - mBorderMin.mdblY) / 2.0
       End If
     End If
     mdblHalfLength = MinDbl(vdblHalfLength, dblMaxHalfLength)
