@@ -539,6 +539,7 @@ Friend Class clsGame
         timNextFrame.Enabled = False
         SetCurScreen(Nothing)
         mblnShowMap = False
+        If Not mMap Is Nothing Then mMap.Dispose()
         mMap = Nothing
         Try
             RemoveHandler picScreen.MouseDown, AddressOf picScreen_MouseDown
