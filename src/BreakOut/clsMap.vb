@@ -93,6 +93,7 @@ Namespace BreakOut
       mintSIZE_Y = DataInt(srd.ReadLine, 0)
       ' ReDim without Preserve discards the previous cells; each one is rebuilt from the file.
       ReDim mMapScreen(mintSIZE_X - 1, mintSIZE_Y - 1)
+      ReDim mScreen(mintSIZE_X - 1, mintSIZE_Y - 1)
       For IX = 0 To mintSIZE_X - 1
         For IY = 0 To mintSIZE_Y - 1
           mMapScreen(IX, IY) = New clsMapScreen(Me, IX, IY, srd)
@@ -230,6 +231,7 @@ Namespace BreakOut
           End If
         Next IY
       Next IX
+      penLink.Dispose()
     End Sub
 
     Friend ReadOnly Property CurMapScreen() As clsMapScreen
@@ -320,7 +322,7 @@ Namespace BreakOut
         Dim IX As Integer, IY As Integer
         For IX = 0 To mintSIZE_X - 1
           For IY = 0 To mintSIZE_Y - 1
-            If mMapScreen(IX, IY) Is Nothing Then Continue For
+            If mMapScreen(IX, IY) Is Nothing OrElse Not mMapScreen(IX, IY).mblnExisting Then Continue For
             If mMapScreen(IX, IY).mblnCompleted Then Continue For
             Return False
           Next IY
@@ -335,7 +337,7 @@ Namespace BreakOut
         Dim IX As Integer, IY As Integer
         For IX = 0 To mintSIZE_X - 1
           For IY = 0 To mintSIZE_Y - 1
-            If mMapScreen(IX, IY) IsNot Nothing Then intCount += 1
+            If mMapScreen(IX, IY) IsNot Nothing AndAlso mMapScreen(IX, IY).mblnExisting Then intCount += 1
           Next IY
         Next IX
         Return intCount
