@@ -93,16 +93,16 @@ Friend Class clsMovingObject
         '   ------- other extremes -----
 
         '   maybe in no interval at end point of one edge
-        If Touches(dblMinX, dblMinY) Then
+        If Touches(dblMinX, dblMinY, vdblMyRadius) Then
             Return True
         End If
-        If Touches(dblMaxX, dblMinY) Then
+        If Touches(dblMaxX, dblMinY, vdblMyRadius) Then
             Return True
         End If
-        If Touches(dblMinX, dblMaxY) Then
+        If Touches(dblMinX, dblMaxY, vdblMyRadius) Then
             Return True
         End If
-        If Touches(dblMaxX, dblMaxY) Then
+        If Touches(dblMaxX, dblMaxY, vdblMyRadius) Then
             Return True
         End If
 
@@ -134,7 +134,7 @@ Friend Class clsMovingObject
         Return blnInHorInterval And blnInVerInterval
     End Function
     '----------------------------------------------------------------------------
-    Friend Function Touches(ByVal vdblX As Double, ByVal vdblY As Double) As Boolean
+    Friend Function Touches(ByVal vdblX As Double, ByVal vdblY As Double, ByVal vdblMyRadius As Double) As Boolean
         Dim dblDiffX As Double
         Dim dblDiffY As Double
 
@@ -142,7 +142,7 @@ Friend Class clsMovingObject
         ' touching.
         dblDiffX = vdblX - mCentre.mdblX
         dblDiffY = vdblY - mCentre.mdblY
-        Return (dblDiffX * dblDiffX + dblDiffY * dblDiffY) <= mdblRadius * mdblRadius
+        Return (dblDiffX * dblDiffX + dblDiffY * dblDiffY) <= vdblMyRadius * vdblMyRadius
     End Function
     '----------------------------------------------------------------------------
     Friend Function Touches(ByVal vCircle As clsCircle) As Boolean
