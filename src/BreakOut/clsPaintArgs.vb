@@ -128,7 +128,7 @@ Friend Class clsPaintArgs
         sngR_Y = vdblFacy * vdblRadius * mdblFacX
 
         If vblnForFill Then
-            Return New Rectangle(sngX0 - sngR_X, sngY0 - sngR_X, 2 * sngR_X, 2 * sngR_Y)
+            Return New Rectangle(sngX0 - sngR_X, sngY0 - sngR_Y, 2 * sngR_X, 2 * sngR_Y)
         Else
             ' Outlines get width and height reduced by 1 because Graphics.DrawRectangle covers
             ' width + 1 pixels, so a drawn border ends on the same pixels as the filled area.
