@@ -91,7 +91,7 @@ Namespace BreakOut
         Friend Sub Dispose()
             Dim lintI As Integer
 
-            For lintI = 0 To mintNPlayer - 1
+            For lintI = 0 To mintN_PLAYER_MAX - 1
                 mPlayer(lintI).Dispose()
             Next lintI
             mpicInfo = Nothing
