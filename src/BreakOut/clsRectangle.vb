@@ -105,11 +105,11 @@ Friend Class clsRectangle
             If Math.Abs(Width) > Math.Abs(Height) Then
                 mMerian1 = New clsVector(mEdgeTL.mdblX, mCentre.mdblY)
                 mMerian2 = New clsVector(mEdgeBR.mdblX, mCentre.mdblY)
-                mdblCentreToMerianEnd = Math.Abs((mEdgeTL.mdblX + mEdgeBR.mdblX) / 2)
+                mdblCentreToMerianEnd = Math.Abs((mEdgeBR.mdblX - mEdgeTL.mdblX) / 2)
             Else
                 mMerian1 = New clsVector(mCentre.mdblX, mEdgeTL.mdblY)
                 mMerian2 = New clsVector(mCentre.mdblX, mEdgeBR.mdblY)
-                mdblCentreToMerianEnd = Math.Abs((mEdgeTL.mdblY + mEdgeBR.mdblY) / 2)
+                mdblCentreToMerianEnd = Math.Abs((mEdgeBR.mdblY - mEdgeTL.mdblY) / 2)
             End If
         End If
 
