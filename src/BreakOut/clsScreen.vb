@@ -2738,6 +2738,7 @@ Namespace BreakOut
 
                 Case clsBonus.menuType.BatParalyze
                     'paralyze bat:
+                    DeleteTasks(clsTask.menuType.Bat_Unparalyse, vBat)
                     vBat.mblnParalysed = True
                     dblTime = 3
                     AddTask(New clsTask(vGame, Me, clsTask.menuType.Bat_Unparalyse, vdtmCurrent, dblTime, vBat, Nothing))
