@@ -296,11 +296,10 @@ Friend Class clsVPhonWord
                 End If
             Loop Until intBrackL > intNBrack
             
-            ' intVar rises once here and once more for every emitted variant. When all variants
-            ' are non-empty the loop stops after five passes (intVar 2, 4, 6, 8, 10), so with
-            ' three bracketed parts only five of the eight combinations are produced.
+            ' intVar rises once here and once more for every emitted variant. The limit allows
+            ' two steps for every combination of the segments, so all combinations are produced.
             intVar = intVar + 1 'Very fail safe
-        Loop Until intBrackL > intNBrack Or intVar > 8 'Very fail safe
+        Loop Until intBrackL > intNBrack Or intVar > 2 * 2 ^ intNBrack 'Very fail safe
         
     End Sub
     
