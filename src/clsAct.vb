@@ -450,6 +450,11 @@ Friend Class clsAct
                     Call SecureKill(strPathFile_TR)
 
                 Catch exc
+                    ' Partly imported collections are dropped, so they are neither saved nor block a
+                    ' later import.
+                    If blnImportFilterSort Then mFilterSorts = Nothing
+                    If blnImportTutKeys Then mTutResults = Nothing
+                    ErrorMsg(genuErrorLevel.High, exc, strPathFile_TR)
                 End Try
             End If
         End If
@@ -621,8 +626,8 @@ Friend Class clsAct
         CreateDirTree(strPathFileNew, True)
 
         If FileExists(strPathFileOld) Then
-            If FileExists(strPathFileNew) Then
-                ' An existing file at the target is deleted before the move.
+            If FileExists(strPathFileNew) AndAlso Not IsSamePathFileAs(strPathFileNew) Then
+                ' An existing other file at the target is deleted before the move.
                 Call SecureKill(strPathFileNew)
             End If
 
