@@ -112,6 +112,7 @@ Friend Class clsAudioList
     If mintNItem > mintMItem Then
       mintMItem = CInt(mintNItem * 1.5)
       ReDim Preserve mItem(mintMItem)
+      ReDim Preserve mintSort(mintMItem)
     End If
     mItem(mintNItem) = vItem
 
@@ -338,6 +339,7 @@ Friend Class clsAudioList
           End If
 
         Catch Exception As Exception
+          ErrorMsg(genuErrorLevel.High, Exception, vstrPathFile, "")
         Finally
 
           SecureClose(srd, fs)
@@ -583,7 +585,7 @@ Friend Class clsAudioList
             VNew = vLin.mVMeds.mType(0).mElem(0).mstrText ' neue Datei bzw Ton
 
             If vAudSources.HasFileOrString(VNew) Then ' neue Datei bzw Ton? ja: Ton ist schon in akt Datei vorhanden
-              intN = intN + 1
+              ' Counted by AddText when the line itself is added below.
             Else
               lngID = ItemID(VNew, False)
               If lngID > 0 Then ' nein: Wortkontext wird mit Tonumgeben?
