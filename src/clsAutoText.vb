@@ -600,6 +600,7 @@ Friend Class clsAutoText
                                 intPos1 = intPos + mstrBrack2(I).Length
                             Else
                                 intHlp = intHlp - 1
+                                intPos1 = intPos + mstrBrack2(I).Length
                                 Exit Do
                             End If
                         ElseIf intPos2 > 0 Then
