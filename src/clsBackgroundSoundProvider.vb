@@ -253,6 +253,9 @@ Friend Class clsBackgroundSoundProvider
                         End If
                     Loop
                 End If
+                If mSourceWavFileMusic Is Nothing Then
+                    Exit Do
+                End If
                 dblMusicFileVolume = mdblMusicVolume
                 If Not clsWavFileBackground.MixWith(mSourceWavFileMusic, 0, dblMusicFileVolume, intNSampleAdded, mintSourceWavFileMusicSampleOffset, clsWavFileBackground.mintNSample - intNSampleAdded, intNSampleAdded, mintSourceWavFileMusicSampleOffset) Then
                     ' A failed mix moves the read position to mintNSample instead of retrying from
