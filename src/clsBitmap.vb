@@ -112,8 +112,8 @@ Friend Class clsBitmap
             mintFileSize = vbrd.ReadInt32()
             mshoReserved1 = vbrd.ReadInt16()
             mshoReserved2 = vbrd.ReadInt16()
-            ' The data offset and info header size are stored and written back but not used to
-            ' seek. Pixels are read straight after these 54 bytes.
+            ' The data offset is used to find the pixels. Save writes a 40-byte info header with the
+            ' pixels straight after it, so both values are reset once the header has been read.
             mintDataOffset = vbrd.ReadInt32()
             If (mshoReserved1 <> 0) Or (mshoReserved2 <> 0) Then Exit Sub
             mintInfoHeaderSize = vbrd.ReadInt32()
@@ -137,6 +137,9 @@ Friend Class clsBitmap
             mintPixelsPerMeterY = vbrd.ReadInt32()
             mintColorsUsed = vbrd.ReadInt32()
             mintColorsImportant = vbrd.ReadInt32()
+            vbrd.BaseStream.Position = mintDataOffset
+            mintInfoHeaderSize = 40
+            mintDataOffset = 54
 
             'load pixels
             mintNPixel = mintImageWidth_px * mintImageHeight_px
@@ -197,6 +200,8 @@ Friend Class clsBitmap
             Else
                 mbytEnd = Nothing
             End If
+            mintFileSize = mintDataOffset + ImageDataSize(mshoBitsPerPixel, mintImageWidth_px, mintImageHeight_px)
+            If Not (mbytEnd Is Nothing) Then mintFileSize += mbytEnd.Length
             'everything worked
             mblnLoadSuccess = True
 
@@ -516,6 +521,7 @@ Friend Class clsBitmap
             Me.Save(mbwr)
 
             'assign image
+            mstream.Position = 0
             viml.Images(vintIndex) = Image.FromStream(mstream)
         Catch ex As Exception
         Finally
@@ -540,6 +546,7 @@ Friend Class clsBitmap
             Me.Save(mbwr)
 
             'assign image
+            mstream.Position = 0
             imgCur = Image.FromStream(mstream)
             Return imgCur
         Catch ex As Exception
@@ -567,8 +574,10 @@ Friend Class clsBitmap
             Me.Save(mbwr)
 
             'assign image
+            mstream.Position = 0
             imgCur = Image.FromStream(mstream)
             bmpCur = New Bitmap(imgCur)
+            imgCur.Dispose()
             If mblnUseTransparentColor Then
                 bmpCur.MakeTransparent(mcolTransparent)
             End If
