@@ -251,7 +251,12 @@ NextCatRow:
 						vLog.AppendLineVoc(clsToolsLog.menuType.Err, rowno, vCatColumns.mdcolVocRefID, _
 							Ty("Negative Werte sind in dieser Spalte nicht zulässig! Diese Zeile konnte nicht eingelesen werden.§04249§"))
 					Else
-						If Not mItem(iRefID) Is Nothing Then
+						If iRefID = 0 Then
+							' fehlende ID: vorhandene oder neu vergebene ID eintragen
+							If Not String.IsNullOrEmpty(strVoc) Then
+								row.Item(vCatColumns.mdcolVocRefID) = IndexOfCaption(strVoc, True)
+							End If
+						ElseIf Not mItem(iRefID) Is Nothing Then
 							' Existing Ref with ID
 							' Name muss identisch sein, sonst ID-Konflikt
 							If mItem(iRefID).mstrCaption <> strVoc Then
