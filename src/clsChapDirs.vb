@@ -979,12 +979,12 @@ Friend Class clsChapDirs
 			If mintNExtract > 0 Then
 				For intIndexOfInsertedExtract = 1 To mintNExtract
 					' An extract with no items is a group counter from CreateAddEntry. It sets
-					' mintGroupMax of every group field to its count \ group size (45 entries in
-					' groups of 10 give 4) before the following extracts are entered.
+					' mintGroupMax of every group field to its highest group number (45 entries in
+					' groups of 10 give 5) before the following extracts are entered.
 					If mExtract(intIndexOfInsertedExtract).mintNItem = 0 Then
 						For intFieldIndex = 1 To mintNField
 							If mField(intFieldIndex).IsGroup Then
-								mField(intFieldIndex).mintGroupMax = mExtract(intIndexOfInsertedExtract).mintSumEntry \ mField(intFieldIndex).mintGroupSize
+								mField(intFieldIndex).mintGroupMax = (mExtract(intIndexOfInsertedExtract).mintSumEntry - 1) \ mField(intFieldIndex).mintGroupSize + 1
 							End If
 						Next intFieldIndex
 					Else
@@ -2256,11 +2256,15 @@ Friend Class clsChapDirs
 					intColStart = 1
 					intColEnd = mintDirLeft_Px + intInset_px - ChapDirStyle1.mintInset
 					eBrush = ChapDirStyle.BackgroundColor(clsChapDir.menuSelectionType.None, clsDirStyle.menuFunction.File, False)
-					Call g.FillRectangle(New SolidBrush(eBrush), intColStart, intBoxTop, intColEnd - intColStart + 1, intBoxBottom - intBoxTop + 1)
+					Using brshRow As New SolidBrush(eBrush)
+						Call g.FillRectangle(brshRow, intColStart, intBoxTop, intColEnd - intColStart + 1, intBoxBottom - intBoxTop + 1)
+					End Using
 					intColStart = intColEnd
 					intColEnd = mpic.ClientRectangle.Width - 2
 					eBrush = ChapDirStyle1.BackgroundColor(clsChapDir.menuSelectionType.None, eintCurFunction, False)
-					Call g.FillRectangle(New SolidBrush(eBrush), intColStart, intBoxTop, intColEnd - intColStart + 1, intBoxBottom - intBoxTop + 1)
+					Using brshRow As New SolidBrush(eBrush)
+						Call g.FillRectangle(brshRow, intColStart, intBoxTop, intColEnd - intColStart + 1, intBoxBottom - intBoxTop + 1)
+					End Using
 				End If
 				
 				Select Case meintType
@@ -2861,6 +2865,7 @@ Friend Class clsChapDirs
 		pic = CType(sender, PictureBox)
 		If Not clsMonoProblem.CreateGraphicsProblem() Then
 			g = pic.CreateGraphics
+			g.Dispose()
 		End If
 		
 		If vblnChapUnderline Then
@@ -2949,7 +2954,9 @@ Friend Class clsChapDirs
 				vpic.Invalidate(New Rectangle(vintX_px, vintY_px, vpic.ClientRectangle.Width - vintX_px + 1, 1))
 			End If
 		Else
-			Call DrawLine(vpic.CreateGraphics, vpic, vcolColor, vintX_px, vintY_px, vblnStatsLeft)
+			Using gLine As Graphics = vpic.CreateGraphics
+				Call DrawLine(gLine, vpic, vcolColor, vintX_px, vintY_px, vblnStatsLeft)
+			End Using
 		End If
 	End Function
 	
@@ -3401,7 +3408,7 @@ Friend Class clsChapDirs
 				Do
 					mChapDir(intChapDirSel).SelectAll(blnSelect)
 					intChapDirSel = intChapDirSel + 1
-				Loop While mChapDir(intChapDirSel).mintLevel > intLevel1
+				Loop While mChapDir(intChapDirSel).mintLevel > intLevel
 				intChapDirSel = intChapDirCur
 			End If
 			
