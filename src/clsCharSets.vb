@@ -30,12 +30,12 @@ Friend Class clsCharSets
     End Sub
     
     ''' <summary>
-    ''' Starting at -1 puts the first Add at index 0; the order of these calls fixes each set's
-    ''' index.
+    ''' Starting at 0 puts the first Add at index 1, as the 1-based loops and callers expect; the
+    ''' order of these calls fixes each set's index.
     ''' </summary>
     Private Sub SetPrefs()
         '
-        mintNCharSet = -1
+        mintNCharSet = 0
         With Me
             .Add(mbytCHARSET_ARABIC)
             .Add(mbytCHARSET_BALTIC)
@@ -54,8 +54,8 @@ Friend Class clsCharSets
     End Sub
     
     ''' <summary>
-    ''' mintNCharSet is the highest used index, not a count: after the thirteen calls in SetPrefs it
-    ''' is 12.
+    ''' mintNCharSet is the highest used index; index 0 stays unused, so after the thirteen calls in
+    ''' SetPrefs it is 13.
     ''' </summary>
     Private Sub Add(ByVal vbytCode As Byte)
         mintNCharSet = mintNCharSet + 1
@@ -74,9 +74,9 @@ Friend Class clsCharSets
     End Sub
     
     Friend Function GetCode(ByVal vintIndex As Integer) As Byte
-        ' An index outside 0 to mintNCharSet is clamped to the nearest end instead of raising an
+        ' An index outside 1 to mintNCharSet is clamped to the nearest end instead of raising an
         ' error.
-        Return mCharSet(MinMaxInt(vintIndex, 0, mintNCharSet)).mbytCode
+        Return mCharSet(MinMaxInt(vintIndex, 1, mintNCharSet)).mbytCode
     End Function
     
     ''' <summary>
