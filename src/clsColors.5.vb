@@ -1047,9 +1047,8 @@ Partial Friend Class clsColors
             Me.Item(menuType.HAPIText) = Color.FromKnownColor(KnownColor.WindowText)
             Me.Item(menuType.WavDesk) = Color.FromKnownColor(KnownColor.Window)
             Me.Item(menuType.WavCurve) = Color.FromKnownColor(KnownColor.WindowText)
-            ' WavCurveInvert becomes WindowText like WavCurve, whereas both schemes give it the
-            ' window colour.
-            Me.Item(menuType.WavCurveInvert) = Color.FromKnownColor(KnownColor.WindowText)
+            ' WavCurveInvert takes the window colour, as in both schemes.
+            Me.Item(menuType.WavCurveInvert) = Color.FromKnownColor(KnownColor.Window)
             Me.Item(menuType.WavText) = Color.FromKnownColor(KnownColor.WindowText)
             Me.Item(menuType.WavPeakDesk) = Color.FromKnownColor(KnownColor.Window)
             Me.Item(menuType.WavPeakCurve) = Color.FromKnownColor(KnownColor.WindowText)
