@@ -354,9 +354,9 @@ Friend Class clsCompileMediaOpt
 			Select Case True
 				
 				' Select Case True takes the first matching case, so only one message is shown per
-				' call. This case fires when the current selection is off and either other files
-				' are off or their list is empty.
-				Case Not .mblnSourceVFCur And (Not .mblnSourceVFOther Or String.IsNullOrEmpty(.mstrSourceVF))
+				' call. This case fires when the current selection and other files are both
+				' off.
+				Case Not .mblnSourceVFCur And Not .mblnSourceVFOther
 					
 					frm.tabCreate.SelectedTab = frm.tpgSource
 					Call MsgBoxWithProgramTitle(Ty("Bitte geben Sie an, für welche V+auswahl bzw. welche V+datei(en) Sie eine Media-Sammlung erstellen möchten!§04314§"), MsgBoxStyle.OkOnly)
@@ -585,6 +585,7 @@ Friend Class clsCompileMediaOpt
 		' next file.
 		If vVF.LoadFile(vstrVFPathFile, False, False, vUser) <> genuVFOpenError.None Then 
 			'What?!!
+			Call vVF.Dispose()
 			Exit Sub
 		End If
 		
