@@ -232,7 +232,7 @@ Friend Class clsCrossAbfs
                  (mCAbf(intEntry).mintLen > 1) Then
                     intLongestWordLen = mCAbf(intEntry).mintLen
                     intNOfMostLongWords = 1
-                ElseIf mCAbf(intEntry).mintLen = intLongestWordLen Then
+                ElseIf (mCAbf(intEntry).mintLen = intLongestWordLen) And (intLongestWordLen > 1) Then
                     intNOfMostLongWords += 1
                 End If
             Next intEntry
