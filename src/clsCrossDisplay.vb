@@ -832,7 +832,8 @@ Friend Class clsCrossDisplay
                              vblnDeleteBridge,
                              vUnitOpt)
         Else
-            PaintOrInvalidateField(vpic.CreateGraphics,
+            Using lg As Graphics = vpic.CreateGraphics
+                PaintOrInvalidateField(lg,
                              Nothing,
                              vStys,
                              vField,
@@ -841,6 +842,7 @@ Friend Class clsCrossDisplay
                              vblnShowMistakes,
                              vblnDeleteBridge,
                              vUnitOpt)
+            End Using
         End If
     End Sub
 
@@ -975,7 +977,7 @@ Friend Class clsCrossDisplay
                 lblnIsIncorrect = Not (lchr = vField(vintPx, vintPy))
             End If
 
-            If (lchr <> " "c) Then
+            If (lchr <> " "c) Or lblnIsIncorrect Then
                 Dim lblnHideTextAP As Boolean
 
                 ' Hidden text shows "●" in place of every letter.
