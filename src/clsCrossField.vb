@@ -412,6 +412,7 @@ Friend Class clsCrossField
             Else
                 ' Entries not cut show the ChrW(1) marker as "/".
                 vCAbfs.mCAbf(intCAbf).mstrText = SReplace(vCAbfs.mCAbf(intCAbf).mstrText, ChrW(1), "/", False)
+                vCAbfs.mCAbf(intCAbf).mstrTextR = SReplace(vCAbfs.mCAbf(intCAbf).mstrTextR, ChrW(1), "/", False)
             End If
         Next intCAbf
         '-----
@@ -1893,8 +1894,10 @@ DoKreisrand:
         For z = 0 To 3
             For y = 1 To mintCwDim(z)
                 ' A From of 0 or below marks a row with no known span, so the whole row is
-                ' cleared. An untouched row has From above To and clears nothing.
-                If mintCwFrom(z, y) > 0 Then
+                ' cleared. An untouched row has From above To and clears nothing. When twins are
+                ' avoided in this plane, twin blocks may lie outside the spans, so every row is
+                ' cleared in full.
+                If mintCwFrom(z, y) > 0 And Not mblnAvoidTwins(z) Then
                     If mintCwFrom(z, y) <= mintCwTo(z, y) Then
                         For x = mintCwFrom(z, y) To mintCwTo(z, y)
                             mchrCw(z, y, x) = mchrFIELD_EMPTY
