@@ -1217,7 +1217,7 @@ Friend Class clsCurEntry
         vVAdds = mVAdds(vintIAdd)
         If vVAdds Is Nothing Then Exit Sub
         vVAddElemSequence = AddElemSequence(vVAdds)
-        If vVAddElemSequence.Length > 0 Then
+        If Not vVAddElemSequence Is Nothing AndAlso vVAddElemSequence.Length > 0 Then
             frmDBEdit.FocusSetAway()
             SetFocus(vVAddElemSequence(0), False, True)
         End If
@@ -1720,7 +1720,7 @@ Friend Class clsCurEntry
     Friend Sub SetHsbMeds(Optional ByVal vSetToVMeds As clsVMeds = Nothing)
 
         mPanelMed.mblnChangingHsb = True
-        ScrollBarMinMaxLarge(mPanelMed.mhsbNN, 1, modCommonVar.MaxInt(mintNVMeds, 0), 1)
+        ScrollBarMinMaxLarge(mPanelMed.mhsbNN, 1, modCommonVar.MaxInt(mintNVMeds, 1), 1)
         mPanelMed.mhsbNN.Value = modCommonVar.MaxInt(IndexOf(vSetToVMeds), 1)
         mPanelMed.mblnChangingHsb = False
         ShowHsbMedNum()
@@ -2167,6 +2167,7 @@ Friend Class clsCurEntry
                 Me.SetStyleToSelection(vintISty)
             End If
         Catch exc As Exception
+            ErrorMsg(genuErrorLevel.High, exc)
         End Try
     End Sub
     Friend Sub RemoveGap(ByVal vintISty As Integer)
@@ -2258,6 +2259,7 @@ Friend Class clsCurEntry
                 Me.SetStyleToSelection(vintISty)
             End If
         Catch exc As Exception
+            ErrorMsg(genuErrorLevel.High, exc)
         End Try
     End Sub
 End Class
