@@ -223,6 +223,7 @@ Friend Class clsDataPack
         CreateDirTree(vstrDestPF, True)
         Dim fst As FileStream = New System.IO.FileStream(vstrDestPF, System.IO.FileMode.Create, System.IO.FileAccess.Write, IO.FileShare.None)
         Dim bwr As BinaryWriter = New BinaryWriter(fst, mencENCODING)
+        Try
         ' The format number written is always 30000 or 40008. vintCurVersion only fills the
         ' program-version field.
         bwr.Write(IIfInt(vblnOldFormat, 30000, 40008))
@@ -254,6 +255,7 @@ Friend Class clsDataPack
             If fst.Position <> cdpk.mlngDataStart Then SyntaxError()
             Dim fstSource As FileStream = New FileStream(cdpk.mstrSourcePathFile, FileMode.Open, FileAccess.Read, FileShare.Read)
             Dim brdSource As BinaryReader = New BinaryReader(fstSource)
+            Try
             lngFileLen = fstSource.Length
 
 
@@ -268,12 +270,16 @@ Friend Class clsDataPack
             Loop Until lngFileLen <= 0
 
             fstSource.Flush()
+            Finally
             SecureClose(brdSource, fstSource)
+            End Try
             ' The end position was computed from the size taken when the entry was added. A
             ' source that has changed size since then does not match here.
             If fst.Position <> cdpk.mlngDataEnd Then SyntaxError()
         Next
+        Finally
         SecureClose(bwr, fst)
+        End Try
 
 
     End Sub
@@ -356,7 +362,9 @@ Friend Class clsDataPack
                         Case clsDataPackFile.menuCompressionType.Uncompressed
                             ' Das File braucht nicht dekomprimiert zu werden
 
-                            cdpk.Extract(bwr, strCmpareTemp, vStatus)
+                            If cdpk.Extract(bwr, strCmpareTemp, vStatus) < 0 Then
+                                Throw New IOException("Datei konnte nicht extrahiert werden: " & cdpk.mstrDestFolderFile)
+                            End If
 
                         Case clsDataPackFile.menuCompressionType.Compressed
                             ' Ansonsten die Kompression verwenden
@@ -461,6 +469,10 @@ Friend Class clsDataPack
                                     ' processed, and the result is -2.
                                     If vResultR = MsgBoxResult.Cancel Then
                                         'Importschleife abbrechen
+                                        SecureKill(strCmpareTemp)
+                                        If Not (vStatus Is Nothing) Then
+                                            vStatus.FinishFile(clsExtractStatus.menuResult.Skipped)
+                                        End If
                                         mblnCancelExtract = True : Exit For
                                     End If
 
@@ -757,6 +769,7 @@ Friend Class clsDataPackFile
         Set(ByVal Value As Integer)
             Try
                 ' Wert prüfen, der eingelesen wurde
+                If Not [Enum].IsDefined(GetType(clsDataPackFile.menuFileType), Value) Then Throw New ArgumentOutOfRangeException("Value")
                 meintFileType = CType(Value, clsDataPackFile.menuFileType)
             Catch exc As Exception
                 ' Unknown makes Extract skip the file when the destination already exists.
