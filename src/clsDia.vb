@@ -66,7 +66,7 @@ Friend Class clsDia
         Next i
 
 
-        For i = 1 To mDiaSkalX.mintWidth_Px
+        For i = 0 To mDiaSkalX.mintWidth_Px
             For j = i + mDiaSkalX.mintBlurRight_Px To i + mDiaSkalX.mintBlurLeft_Px
 
                 ' Example: a window from -2 to +2 gives weights 0, 0.5, 1, 0.5, 0. A value of 10
@@ -335,6 +335,10 @@ Friend Class clsDia
             g.DrawLine(PenAverage, mintOffsetX + intOffsetXAxis1, mintOffsetY, _
                                   mintOffsetX + intOffsetXAxis1, mintOffsetY - mDiaSkalY.mintWidth_Px)
         End If
+
+        BrushMis.Dispose()
+        PenKnot.Dispose()
+        PenAverage.Dispose()
 
     End Sub
 
