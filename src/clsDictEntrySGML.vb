@@ -683,6 +683,13 @@ Friend Class clsDictEntrySGML
 				End If
 			Next bytForPosType
 
+			' bytForPosType0 keeps the deepest level that matched a group tag and is not reset per
+			' pass. A pass with it at 3 advances mintNEntry before that block's senses are
+			' stamped.
+			If bytForPosType0 = 3 Then
+				mintNEntry = mintNEntry + 1
+			End If
+
 			intIGroup = intIGroup + 1
 			intINewSensePos = 0
 
@@ -872,12 +879,6 @@ Friend Class clsDictEntrySGML
 				strPreText = strPostText
 			Loop While strI(3) <> vbNullString
 
-			' bytForPosType0 keeps the deepest level that matched a group tag and is not reset per
-			' pass. A pass ending with it at 3 advances mintNEntry after that block's senses were
-			' stamped.
-			If bytForPosType0 = 3 Then
-				mintNEntry = mintNEntry + 1
-			End If
 			strI(3) = ""
 
 			' Resume at the deepest level whose parent still has text. For example, when strI(2)
@@ -913,6 +914,7 @@ Friend Class clsDictEntrySGML
 		Dim blnIsPhrase As Boolean
 		Dim blnStopSearch0 As Boolean
 		Dim strSearchMarker As String
+		Dim strPreMarker As String = ""
 		Dim strString(2) As String
 
 		Dim strText0 As String
@@ -1193,6 +1195,7 @@ Friend Class clsDictEntrySGML
 				For bytPhrase = 1 To 2
 					strSearchMarker = ""
 					Do While strString(bytPhrase) <> vbNullString
+						strPreMarker = strSearchMarker
 						intL1 = 0
 
 						Do
@@ -1219,7 +1222,7 @@ Friend Class clsDictEntrySGML
 							With objSense
 								.mstrPhrase = vbNullString
 								.mstrPhraseAdd = vbNullString
-								.mstrPreText = strSearchMarker
+								.mstrPreText = strPreMarker
 							End With
 							BitToTextAndAdd(strText, objSense.mstrTrans, objSense.mstrTransAdd)
 						End If
@@ -1472,7 +1475,7 @@ Friend Class clsDictEntrySGML
 						inD = 0
 					End If
 				End If
-			Loop While inD <> 0
+			Loop While inD <> 0 Or (inDEnd > 0 And InStr(strRStyle, "{k}") > 0)
 
 			strRAdd = strRAdd & CreateAddFromStyleAdd(strRStyle, True)
 		End If
@@ -1922,9 +1925,9 @@ Friend Class clsDictEntrySGML
 		' found above.
 		Select Case LCase(vstrDictFile)
 			Case "euro_deu_eng.sgml", "euro_deu_eng_demo.sgml" : blnInsertOpeningBracket = True  'before ":" after
-			Case "euro_deu_fra.sgml", "euro_deu_fr_demo.sgml" : blnInsertOpeningBracket = Not blnHasSquareBrackets   'before ":"
-			Case "euro_deu_ita.sgml", "euro_deu_it_demo.sgml" : blnInsertOpeningBracket = Not blnHasSquareBrackets 'before ":"
-			Case "euro_deu_spa.sgml", "euro_deu_es_demo.sgml" : blnInsertOpeningBracket = (blnHasLeadingColon And Not blnHasSquareBrackets)  'in ":"
+			Case "euro_deu_fra.sgml", "euro_deu_fra_demo.sgml" : blnInsertOpeningBracket = Not blnHasSquareBrackets   'before ":"
+			Case "euro_deu_ita.sgml", "euro_deu_ita_demo.sgml" : blnInsertOpeningBracket = Not blnHasSquareBrackets 'before ":"
+			Case "euro_deu_spa.sgml", "euro_deu_spa_demo.sgml" : blnInsertOpeningBracket = (blnHasLeadingColon And Not blnHasSquareBrackets)  'in ":"
 			Case "euro_eng_deu.sgml", "euro_eng_deu_demo.sgml" : blnInsertOpeningBracket = blnHasLeadingColon 'in ":"
 			Case "euro_fra_deu.sgml", "euro_fra_deu_demo.sgml" : blnInsertOpeningBracket = blnHasLeadingColon 'in ":"
 			Case "euro_ita_deu.sgml", "euro_ita_deu_demo.sgml" : blnInsertOpeningBracket = Not blnHasSquareBrackets 'in ":"
