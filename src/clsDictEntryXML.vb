@@ -61,7 +61,7 @@ Friend Class clsDictEntryXML
         CurLinTag = mXMLTag
         If CurLinTag.mstrName <> "entry" Then
             CurLinTag = CurLinTag.NextTag
-            If CurLinTag.mstrName <> "entry" Then
+            If CurLinTag Is Nothing OrElse CurLinTag.mstrName <> "entry" Then
                 UnexpectedCase("")
                 Exit Sub
             End If
