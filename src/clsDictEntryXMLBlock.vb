@@ -177,6 +177,7 @@ Friend Class clsDictEntryXMLBlock
                 blnAppendToLastLin = False
             Else
                 blnTagLinL1OK = curLin.EnterToVoc(vEntryBuilder, lstChoice, vDictOpt, False)
+                If blnTagLinL1OK Then blnCanBeDoubleLined = True
                 blnAppendToLastLin = False
                 For yOtherLin = 1 To vOtherLangBlock.LinCount
                     curOtherLangLin = vOtherLangBlock.Lin(yOtherLin)
