@@ -128,10 +128,9 @@ Friend Class clsDictEntryXMLEntry
                 For yL2 = 1 To mL2Phr.LinCount
                     CorrectTagLin = mL2Phr.Lin(yL2)
                     ' Every L2 line with the same phrase number goes into this entry. All but
-                    ' the first are appended to the previous line.
+                    ' the first entered one are appended to the previous line.
                     If CorrectTagLin.mintPhrNum = curTagLin.mintPhrNum Then
-                        CorrectTagLin.EnterToVoc(vEntryBuilder, lstChoice, vDictOpt, blnOtherLinOK)
-                        blnOtherLinOK = True
+                        If CorrectTagLin.EnterToVoc(vEntryBuilder, lstChoice, vDictOpt, blnOtherLinOK) Then blnOtherLinOK = True
                     End If
                 Next yL2
                 ' A side without an entered line gets a "[par]"/"??" placeholder line.
