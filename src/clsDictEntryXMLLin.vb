@@ -303,7 +303,7 @@ Friend Class clsDictEntryXMLLin
               End If
             End If
 
-            Dim vstrCapt As String = Mid(str1, vintCaptStart, vintCaptEnd - vintCaptStart)
+            Dim vstrCapt As String = Mid(str1, vintCaptStart, Math.Max(vintCaptEnd - vintCaptStart, 0))
             Dim vintLemmaStart As Integer = 0
             Dim vblnIsLetterOrDigit As Boolean = False
             Dim vintChar As Integer
@@ -335,7 +335,7 @@ Friend Class clsDictEntryXMLLin
                   ' The choice start is the first plain, non-italic, normal-sized text.
                   ' lem.formnorm children of the second language never start it.
                   If Not (vobjTag.HasParent AndAlso vobjTag.ParentTag.mstrName = "lem.formnorm" And mParentBlock.LangInDict = 2) Then
-                    If Not vStyle.mblnItalic And vStyle.meintSize = clsDictEntryXMLStyle.menuSize.Normal Then
+                    If vStyle IsNot Nothing AndAlso Not vStyle.mblnItalic AndAlso vStyle.meintSize = clsDictEntryXMLStyle.menuSize.Normal Then
                       vintChoiceStart = vRTFBuilder.Length + vintLemmaStart
                     End If
                   End If
@@ -347,7 +347,7 @@ Friend Class clsDictEntryXMLLin
             ' started, when a line already exists, a label such as Pl or Prät marks this line as a
             ' form line instead. Any collected separators are then replaced with a paragraph and
             ' tab.
-            If vobjTag.meintBlock = clsAbf.menuBlock.Wrd And vStyle.mblnItalic And meintPOS = menuPOS.Unknown Then
+            If vobjTag.meintBlock = clsAbf.menuBlock.Wrd AndAlso vStyle IsNot Nothing AndAlso vStyle.mblnItalic AndAlso meintPOS = menuPOS.Unknown Then
               If vintChoiceStart > 0 Then
                 EnterToVocInferPOS(vstrCapt, vEntryBuilder, vintPOSStart, vRTFBuilder.Length)
               ElseIf Not vblnAppendToLastLin And vEntryBuilder.LastLinN(mParentBlock.LangInDict, mParentBlock.Block) IsNot Nothing Then
