@@ -1853,7 +1853,7 @@ Friend Class clsDictEntryXMLTag
         vstrLine = SReplace(vstrLine, "</italic><normal>: ", "</italic><sep.colon>: </sep.colon><normal>", True)
         vstrLine = SReplace(vstrLine, "</italic><normal>:", "</italic><sep.colon>:</sep.colon><normal>", True)
         vstrLine = SReplace(vstrLine, ":</normal><example.gp>", "</normal><sep.colon>:</sep.colon><example.gp>", True)
-        vstrLine = SReplace(vstrLine, " " & ChrW(&H95) & " </normal>", "</normal>)<sep>; </sep>", True)
+        vstrLine = SReplace(vstrLine, " " & ChrW(&H95) & " </normal>", "</normal><sep>; </sep>", True)
         ' An arrow in a normal of its own acts as a semicolon separator.
         vstrLine = SReplace(vstrLine, "<normal>⇒ </normal>", "<sep>; </sep>", True)
         ' "Abk von" at the end of an italic is split off, so the exact text comparisons in
@@ -2285,7 +2285,7 @@ Friend Class clsDictEntryXMLTag
                 If Not vEDict Is Nothing AndAlso Not vEDict.Lang1 Is Nothing AndAlso vEDict.Lang1.HasValidISOLang AndAlso vEDict.Lang1.ISOLang.IsLatin Then
                     strT = SReplace(strT, "a̅", "ā", False)
                     strT = SReplace(strT, "e̅", "ē", False)
-                    strT = SReplace(strT, "ī", "ī", False)
+                    strT = SReplace(strT, "i" & ChrW(&H305), "ī", False)
                     strT = SReplace(strT, "o̅", "ō", False)
                     strT = SReplace(strT, "u̅", "ū", False)
                     strT = SReplace(strT, "y̅", "y", False)
@@ -2587,6 +2587,7 @@ Friend Class clsDictEntryXMLTag
                         strT = tagNum.TextSum()
                         If Not String.IsNullOrEmpty(strT) Then
                             blnOnlyCharsAreHomonumber = True
+                            blnPrevCharWasLower = False
                             For Each ch As Char In strT
                                 If InStr("0123456789 ,-IVX.", ch) > 0 Then
                                     blnPrevCharWasLower = False
