@@ -139,7 +139,9 @@ Friend Class clsDictScrolls
                 ' The font is replaced only when name, size or character set differ. A new font
                 ' changes ItemHeight, so the line count is recalculated after the height is set.
                 If LCase(lst.Font.Name) <> LCase(strFontName) Or lst.Font.Size <> sngSize Or lst.Font.GdiCharSet <> shoCharSet Then
+                    Dim fntOld As Font = lst.Font
                     lst.Font = NewSecureFont(strFontName, sngSize, lst.Font.Style, GraphicsUnit.Point, CByte(shoCharSet))
+                    If fntOld IsNot Control.DefaultFont AndAlso (lst.Parent Is Nothing OrElse fntOld IsNot lst.Parent.Font) Then fntOld.Dispose()
                     lst.Height = vintLstScrollHeight_Px
                     lst.Visible = True
                     Call CalcScrollLines(lst)
@@ -318,6 +320,7 @@ WeiterPos:
                         lngReadPos = mlngCurReadPos - Len(strReadBit)
 
                     Catch ex As Exception
+                        Throw
                     Finally
                         Call SecureClose(brd, fs)
                     End Try
@@ -550,6 +553,7 @@ WeiterPos1:
 
             ' The lemma tags are given without ">" so attributes may follow. The lemma text starts
             ' after the next ">". Both tags must lie before the entry's end tag.
+            rstrLemma = ""
             intPosLemmaX = InStr(intPos1, rstrReadBuf, vstrTagLemma1X)
 
             If intPosLemmaX > 0 And intPosLemmaX < intPos2 Then
