@@ -333,7 +333,7 @@ Friend Class clsDirStyle
                 ' their previous values.
                 If vblnUseFileDirImages Then
                     mcolTextNone = vColors.Item(clsColors.menuType.FileDirTextOnImages)
-                    mcolTextAll = vColors.Item(clsColors.menuType.FileDirTextOnImages)
+                    mcolTextAll = vColors.Item(clsColors.menuType.FileDirTextSelOnImages)
                     mcolTextPart = vColors.Item(clsColors.menuType.FileDirTextSelOnImages)
 
                     ' Level 0 gets 7 above, deeper levels get 5. There is nothing below because
