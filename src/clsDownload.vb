@@ -23,7 +23,7 @@ Friend Sub Dispose()
 End Sub
 
 ''' <summary>
-''' The result uses one Long for both the size from ContentLength and the negative menuResult codes.
+''' The result uses one Long for both the number of bytes read and the negative menuResult codes.
 ''' With an empty vstrDestPathFile the data is read and discarded, and only the size and progress
 ''' are produced. Exceptions are swallowed and reported only as CancelByError.
 ''' </summary>
@@ -93,7 +93,7 @@ Friend Function DownloadFile( _
             End If
             lngSoFar += mintDataSize
             ' For a 3000-byte file the passes report about 34.1, 68.3, 100 and again 100 percent.
-            Dim dblProgressInPercent As Double = lngSoFar / CDbl(mlngFileSize) * 100
+            Dim dblProgressInPercent As Double = If(mlngFileSize > 0, lngSoFar / CDbl(mlngFileSize) * 100, 0)
             If vProgress IsNot Nothing Then
                 vProgress.Value = dblProgressInPercent
             End If
@@ -108,7 +108,7 @@ Friend Function DownloadFile( _
             ' truncated any earlier content.
             Return clsDownload.menuResult.CancelByUser
         End If
-        Return mlngFileSize
+        Return lngSoFar
     Catch exc As Exception
         Return clsDownload.menuResult.CancelByError
     Finally
