@@ -138,10 +138,6 @@ Friend Class clsEditPanelMed
     mlblIcon(3).Left = Pix(4) + lngHalfW_Px
     mtxtMed(2).Left = Pix(28) + lngHalfW_Px
     mtxtMed(3).Left = Pix(28) + lngHalfW_Px
-    ' Unlike ClearFields, this empties all five boxes even while the panel is hidden.
-    For i = 0 To 4
-      mtxtMed(i).Text = ""
-    Next
     For i = 0 To 3
       mtxtMed(i).Width = lngHalfW_Px - Pix(30)
     Next
