@@ -178,6 +178,12 @@ Friend Class clsExam
 
         mbruTaskCur = New SolidBrush(gColors(clsColors.menuType.ExamTaskCur))
 
+        If Not mbruHighlight Is Nothing Then mbruHighlight.Dispose()
+        If Not mpenPaper Is Nothing Then mpenPaper.Dispose()
+        If Not mpenPaperBorder Is Nothing Then mpenPaperBorder.Dispose()
+        If Not mpenTaskBorder Is Nothing Then mpenTaskBorder.Dispose()
+        If Not mpenTaskBorderCur Is Nothing Then mpenTaskBorderCur.Dispose()
+
         mbruHighlight = New SolidBrush(gColors(clsColors.menuType.SystemHighlight))
 
         mpenPaper = New Pen(gColors(clsColors.menuType.ExamPaper))
@@ -231,6 +237,8 @@ Friend Class clsExam
         '*** Änderung / Erweiterung 11009 {R244}
         PaintOrInvalidateCurTask(mintLastTask, g, pic, vAbfs, ToolTip1)
         PaintOrInvalidateCurTask(mintCurTask, g, pic, vAbfs, ToolTip1)
+
+        If Not g Is Nothing Then g.Dispose()
 
         mintLastTask = mintCurTask
     End Sub
