@@ -235,6 +235,7 @@ Friend Class clsExcel
         ' lines are split at line feeds.
         clsMonoProblem.RTF_Rtf_set(rtbTemp, vVF.mstrAbbrev)
         strLin = Split(rtbTemp.Text, vbLf)
+        rtbTemp.Dispose()
         If Not (strLin Is Nothing) AndAlso strLin.Length > 0 Then
             For Each strLinCont In strLin
                 strLinCont = Trim(strLinCont)
