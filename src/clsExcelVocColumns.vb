@@ -333,10 +333,10 @@ Friend Class clsExcelVocColumns
               lngID2 = CultInt(Trim(ObjStr(vrowCur(udcol.mdcolVocRefID), "", "")), Integer.MinValue)
               ' An unreadable or negative ID is logged and stored as 0.
               If lngID2 = Integer.MinValue Then
-                Call vLog.AppendLineVoc(clsToolsLog.menuType.Err, lngIRow, udcol.mdcolVoc, Ty("Zahlenwert erwartet! Der gegenwärtige Zelleninhalt konnte nicht in eine Zahl umgewandelt werden.§04446§"))
+                Call vLog.AppendLineVoc(clsToolsLog.menuType.Err, lngIRow, udcol.mdcolVocRefID, Ty("Zahlenwert erwartet! Der gegenwärtige Zelleninhalt konnte nicht in eine Zahl umgewandelt werden.§04446§"))
                 lngID2 = 0
               ElseIf lngID2 < 0 Then
-                Call vLog.AppendLineVoc(clsToolsLog.menuType.Err, lngIRow, udcol.mdcolVoc, Ty("Positive Ganzzahl oder Null erwartet!§04447§"))
+                Call vLog.AppendLineVoc(clsToolsLog.menuType.Err, lngIRow, udcol.mdcolVocRefID, Ty("Positive Ganzzahl oder Null erwartet!§04447§"))
                 lngID2 = 0
               End If
               rowNewV(clsVF.IDRefColumn(udcol.mCat.mstrTableName)) = lngID2
