@@ -735,7 +735,8 @@ Friend Class clsExtract
     ''' </summary>
     Friend Sub Cancel()
         mblnCancel = True
-        If Not mCurDataPack Is Nothing Then mCurDataPack.Cancel()
+        Dim curPack As clsDataPack = mCurDataPack
+        If Not curPack Is Nothing Then curPack.Cancel()
     End Sub
     Friend ReadOnly Property WasCancelled() As Boolean
         Get
