@@ -57,6 +57,7 @@ Friend Class clsExtractStatus
 
     Friend Sub FinishDataPack()
         mlngTotalDataPackSizeDone += mlngCurDataPackSize
+        mlngCurDataPackSizeDone = 0
         mstrCurDataPackCaption = ""
         mlngCurDataPackSize = 0
         Refresh()
@@ -85,6 +86,7 @@ Friend Class clsExtractStatus
     Friend Sub FinishFile(ByVal veintResult As menuResult)
         ' The file's full size counts as done for the pack, whatever the result was.
         mlngCurDataPackSizeDone += mlngCurFileSize
+        mlngCurFileSizeDone = 0
         mstrCurFileCaption = ""
         mlngCurFileSize = 0
         Select Case veintResult
