@@ -480,6 +480,9 @@ Friend Class clsFile
             End Select
           End If
 
+        Case menuType.Colors_Win_WELRONOR : If veintVersion >= genuVersion.V2 Then Return "Colors" & gstrSUFFIX_DT(veintVersion)
+        Case menuType.Colors_Win_Theo : If veintVersion >= genuVersion.V2 Then Return "Colors-A" & gstrSUFFIX_DT(veintVersion)
+
         Case menuType.DefaultUILang : If veintVersion >= genuVersion.V3 Then Return "UserInterface" & gstrSUFFIX_DT(veintVersion)
         Case menuType.Dicts : If veintVersion >= genuVersion.V2 Then Return "DicNames" & gstrSUFFIX_DT(veintVersion)
 
