@@ -44,7 +44,7 @@ Friend Class clsFileListBox
     End Sub
 
     Friend Sub Refresh()
-        If Not mlstFile Is Nothing Then FillLstWithFiles(mlstFile, mtxtPath.Text, mstrPattern)
+        If Not mlstFile Is Nothing Then FillLstWithFiles(mlstFile, Path, mstrPattern)
     End Sub
 
     Friend Property Path() As String
@@ -100,6 +100,7 @@ Friend Class clsFileListBox
             MoveNext = False
         Else
             mlstFile.SelectedIndex += 1
+            MoveNext = True
         End If
     End Function
 
@@ -108,6 +109,7 @@ Friend Class clsFileListBox
         ElseIf mlstFile.Items.Count <= 0 Then
         Else
             mlstFile.SelectedIndex = 0
+            MoveFirst = True
         End If
     End Function
 
