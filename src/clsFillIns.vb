@@ -94,15 +94,21 @@ Friend Class clsFillIns
   
     Dim lngI As Integer
     
-    For lngI = 0 To mintMFillIn
-      mFillIn(lngI) = Nothing
-    Next
-    For lngI = 0 To mintMFillChoice
-      mFillChoice(lngI) = Nothing
-    Next
-    For lngI = 0 To mintMFillRight
-      mFillRight(lngI) = Nothing
-    Next
+    If mFillIn IsNot Nothing Then
+      For lngI = 0 To mintMFillIn
+        mFillIn(lngI) = Nothing
+      Next
+    End If
+    If mFillChoice IsNot Nothing Then
+      For lngI = 0 To mintMFillChoice
+        mFillChoice(lngI) = Nothing
+      Next
+    End If
+    If mFillRight IsNot Nothing Then
+      For lngI = 0 To mintMFillRight
+        mFillRight(lngI) = Nothing
+      Next
+    End If
     
   End Sub
   
