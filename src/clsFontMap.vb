@@ -96,6 +96,7 @@ NextPath:
             With frm.picBitmap
                 ' Standard scaling.
                 .Visible = False
+                If .Image IsNot Nothing Then .Image.Dispose()
                 .Image = Img
                 .SizeMode = PictureBoxSizeMode.StretchImage
             End With
