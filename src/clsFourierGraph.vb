@@ -97,10 +97,10 @@ Friend Class clsFourierGraph
     mdblFreqMaxLog = Math.Log(mintShowFreqMax)
 
     For i = 0 To mintFFTResolutionHalf - 1
-      ' Bin i stands for i/(half-1)*FFTFreqMax Hz; the floor of 1 keeps bin 0 out of Log(0). Bins
+      ' Bin i stands for i/(half-1)*FFTFreqMax/2 Hz; the floor of 1 keeps bin 0 out of Log(0). Bins
       ' below ShowFreqMin get negative rows and bins above ShowFreqMax get rows past the range;
       ' CalcIntensity drops both.
-      dtX = Math.Log(MaxDbl(CType(i, Double) / CType(mintFFTResolutionHalf - 1, Double) * mintFFTFreqMax, 1))
+      dtX = Math.Log(MaxDbl(CType(i, Double) / CType(mintFFTResolutionHalf - 1, Double) * (mintFFTFreqMax / 2.0), 1))
       dtY = (dtX - mdblFreqMinLog) / (mdblFreqMaxLog - mdblFreqMinLog)
       mintYOfResultIndex(i) = CType(dtY * mintYRange_px, Integer)
     Next
@@ -236,6 +236,8 @@ Friend Class clsFourierGraph
           g.FillRectangle(br, intXTestFor, intYTestFor, i, i)
         End If
       Next
+      br.Dispose()
+      brTestForBar.Dispose()
     End If
 
   End Sub
@@ -344,7 +346,7 @@ Friend Class clsFourierGraph
     dblFreqDif = 0
     If vblnAdjustPitch And (Not vWavFile.mPitch Is Nothing) Then
       dblFreqY = vWavFile.mPitch.FreqAtSample(intStartSample + mintFFTSampleCount \ 2)
-      dblFreqCorrect = 0
+      dblFreqCorrect = mdblFreqMidLog
       If dblFreqY > 0 Then dblFreqCorrect = Math.Log(dblFreqY)
       dblFreqDif = mdblFreqMidLog - dblFreqCorrect
       ' Shifts every row so the speaker's pitch lands on the mid pitch. Example: 200 px over
@@ -539,8 +541,6 @@ Friend Class clsFourierGraphIntensity
       mdblMaxIntensity = MaxDbl(mdblMaxIntensity, mdblIntensity(i))
       mdblSumIntensity += mdblIntensity(i)
     Next
-
-    mdblSumIntensity += vModel.mdblSumIntensity * vdblFac
 
   End Sub
 
