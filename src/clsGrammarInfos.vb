@@ -166,8 +166,10 @@ Friend Class clsGrammarInfos
 		Dim n As Integer
 		Dim intFileVersion As Integer
 		Dim intDataFileVersion As Integer
+		Dim intNInfoStart As Integer
 
 		If Not FileExists(vstrPathFile) Then Exit Sub
+		intNInfoStart = mintNInfo
 
 		Try
 
@@ -199,7 +201,8 @@ Friend Class clsGrammarInfos
 			End If
 
 		Catch ex As System.Exception
-			mintNInfo = 0
+			mintNInfo = intNInfoStart
+			ErrorMsg(genuErrorLevel.High, ex, vstrPathFile, "")
 			Exit Sub
 		Finally
 			SecureClose(objStreamReader, objFileStream)
@@ -303,6 +306,7 @@ Friend Class clsGrammarInfos
 				Exit Do
 			End If
 		Loop
+		If (i = vRTF.Length) Then rstrText1 = Trim(vRTF.mstrText)
 
 		j = vRTF.Length - 1
 		rstrText2 = ""
