@@ -103,7 +103,7 @@ Optional ByVal vintBoxCountForFullWidth As Integer = 3)
         End If
         msngPicYMin = mintTextVocCountY + vGraphStyle.mfntVocCount.Height + 2
 
-        If vblnShowDelay Then
+        If mblnShowDelay Then
             mintTextDelayY = vintPicHeight_Px - 1 - vGraphStyle.mfntDelay.Height
         Else
             ' With no delay row, its position is the picture height, so no space is reserved at
