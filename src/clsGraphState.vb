@@ -1003,7 +1003,7 @@ Friend Class clsGraphState
 
 		'----------------------------------------------------------------------------------
 		' clear vocs
-		For intNDayAct = 0 To 16
+		For intNDayAct = 0 To 17
 
 			mintVocCount(intNDayAct) = 0
 
