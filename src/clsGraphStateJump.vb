@@ -225,8 +225,9 @@ Friend Class clsGraphStateJump
 
     Friend ReadOnly Property Done() As Boolean
         Get
-            ' True once elapsed time times msngQuotFact reaches msngDuration_s.
-            Return msngQuot >= 1
+            ' True when there is nothing to animate, or once elapsed time times msngQuotFact
+            ' reaches msngDuration_s.
+            Return mblnDone OrElse msngQuot >= 1
         End Get
     End Property
 
