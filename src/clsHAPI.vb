@@ -73,6 +73,7 @@ Friend Class clsHAPI
     ''' that created it. CorrectRTF overwrites its content on every call.
     ''' </summary>
     Private Shared mrtfTemp As New RichTextBox
+    Private Shared mfntTemp As Font
     Private mstrSHAPI As String
     Private mblnIsInitialized As Boolean
     Private mblnHasRecorded As Boolean
@@ -683,6 +684,7 @@ Friend Class clsHAPI
       ' An empty slot gets the first installed, still unused language in menuLang order. Example:
       ' "FR/XX" with GE, UK and FR installed gives FR and GE.
       If eintLang(shoIL) = menuLang.None Then
+        blnLangFound = False
         For intIL = 0 To mintN_LANG - 1
           If blnLangInstalledCopy(intIL) Then
             eintLang(shoIL) = CType(intIL, menuLang)
@@ -1316,6 +1318,7 @@ Friend Class clsHAPI
       Record.AddWord(strITx1, intWord, intRecSeq, intVar, intScore, intTimeStart, intTimeEnd, _
                      CType(nextIntRecSeq + 1, Int16), CType(nextIntRecSeq + interrNC, Int16) + 1 _
       )
+      nextIntRecSeq += interrNC + 1
 
       ' The expected match is kept only if it holds at least interrNC + 1 phonemes and every
       ' recognised phone equals the expected HAPI phoneme at the same place. Recogniser indices
@@ -1793,7 +1796,8 @@ Friend Class clsHAPI
     strPhons = CorrectPho(veintLang, strTextComplete, rstrRedText)
 
     mrtfTemp.Text = ""
-    mrtfTemp.Font = NewSecureFont("MS Sans Serif", 8, FontStyle.Regular, GraphicsUnit.Point, 0)
+    If mfntTemp Is Nothing Then mfntTemp = NewSecureFont("MS Sans Serif", 8, FontStyle.Regular, GraphicsUnit.Point, 0)
+    mrtfTemp.Font = mfntTemp
     intIC = 0
     ' Each pass writes one run of equal mask characters. Example, mask "  xx ": characters 1-2 in
     ' the normal colour, 3-4 in TextWrong, 5 normal. Empty text writes nothing.
@@ -2624,7 +2628,7 @@ Friend Class clsHAPI
 
     eintHAPILang1 = menuLang.None
     eintHAPILang2 = menuLang.None
-    eintHAPILang1 = menuLang.GE
+    If mblnLangInstalled(menuLang.GE) Then eintHAPILang1 = menuLang.GE
     ' Starts at 1, so GE is never the second language; the first other installed language is
     ' taken.
     For intIL = 1 To mintN_LANG - 1
