@@ -368,16 +368,20 @@ Friend Class clsHAPIResult
             Else
                 ' No full clear here, so other content drawn on the same Graphics outside this
                 ' area is kept.
-                g.FillRectangle(New SolidBrush(gColors(clsColors.menuType.HAPI)), vArgs.PaintXMin_px, vArgs.PaintYMin_px, vArgs.PaintWidth_px, vArgs.PaintHeight_px)
+                Using lbrClear As New SolidBrush(gColors(clsColors.menuType.HAPI))
+                    g.FillRectangle(lbrClear, vArgs.PaintXMin_px, vArgs.PaintYMin_px, vArgs.PaintWidth_px, vArgs.PaintHeight_px)
+                End Using
             End If
 
             'If no valid speech detected
             If mintNPhon < 1 Then
 
                 'Print text -> error message
-                mTextRenderer.Font = NewSecureFont("Arial", 10, FontStyle.Bold)
-                mTextRenderer.Text = Ty("Der erwartete Text wurde nicht erkannt.§04573§")
-                mTextRenderer.DrawText(g, vArgs.PaintXMin_px + ((vArgs.CanvasWidth_px - mTextRenderer.Width()) \ 2), (vArgs.CanvasHeight_px - mTextRenderer.Height()) \ 2, gColors(clsColors.menuType.HAPITextErr))
+                Using lFontErr As Font = NewSecureFont("Arial", 10, FontStyle.Bold)
+                    mTextRenderer.Font = lFontErr
+                    mTextRenderer.Text = Ty("Der erwartete Text wurde nicht erkannt.§04573§")
+                    mTextRenderer.DrawText(g, vArgs.PaintXMin_px + ((vArgs.CanvasWidth_px - mTextRenderer.Width()) \ 2), (vArgs.CanvasHeight_px - mTextRenderer.Height()) \ 2, gColors(clsColors.menuType.HAPITextErr))
+                End Using
                 Exit Sub
 
             End If
@@ -583,6 +587,9 @@ Friend Class clsHAPIResult
             pn_2.Dispose()
 
         Catch lexc As Exception
+        Finally
+            lFontF.Dispose()
+            lFontL.Dispose()
         End Try
 
     End Sub
