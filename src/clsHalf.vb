@@ -283,6 +283,7 @@ Friend Class clsHalf
                             intGHB = InStr(intGHW, strText1, "]")
                             If intGHB = 0 Then Exit Do
                             intGHE = InStr(intGHB, strText1, "[/gap]")
+                            If intGHE = 0 Then Exit Do
                             strPhrase1 = Mid(strText1, intGHB + 1, intGHE - intGHB - 1)
                             If .Length > 0 Then
                                 .Append("" & vbNewLine & "  [lin][sep] / [/sep]" & clsSty.TagOfStandardStyle)
