@@ -41,7 +41,7 @@ Friend Class clsHelp
                 Case menuTopic.CompileMedia, menuTopic.CompileMediaInfo _
                                     , menuTopic.TextFile_OLD, menuTopic.TextExport, menuTopic.TextImport  'Export in Textdatei
                     Site = "index.htm"
-                Case menuTopic.Export, menuTopic.ExportInfo 'Dateifunktionen
+                Case menuTopic.Export, menuTopic.ExportInfo, menuTopic.ExportSwap 'Dateifunktionen
                     Site = "index.htm"
                 Case menuTopic.Sort _
                                     , menuTopic.SaveAs, menuTopic.Adopt, menuTopic.Colors, menuTopic.VFileCopy, menuTopic.Extract  'Dateifunktionen
@@ -113,7 +113,8 @@ Friend Class clsHelp
                                     menuTopic.Edit_Overview_OLD
                     Site = "FirstSteps_Editing.htm"
                 Case menuTopic.AudioMain, menuTopic.AudioList, menuTopic.AudioPrint, menuTopic.AudioCut, _
-                        menuTopic.AudioCutInfo, menuTopic.AudioCutOpt, menuTopic.AudioConvert, menuTopic.AudioConvertOpt
+                        menuTopic.AudioCutInfo, menuTopic.AudioCutOpt, menuTopic.AudioConvert, menuTopic.AudioConvertOpt, _
+                        menuTopic.AudioDatabase
                     Site = "FirstSteps_Editing.htm"
                 Case menuTopic.Edit_Table, menuTopic.Edit_Entry, menuTopic.EditSettings, _
                                     menuTopic.EditView, _
@@ -295,7 +296,7 @@ Friend Class clsHelp
                     Site = "PrintList.htm"
                 Case menuTopic.PrintListInfo
                     Site = "PrintListInfo.htm"
-                Case menuTopic.PrintCross
+                Case menuTopic.PrintCross, menuTopic.PrintCrossInfo
                     Site = "PrintCrossword.htm"
                 Case menuTopic.PrintSearch
                     ' Crossword and search-puzzle printing share one page.
@@ -738,13 +739,13 @@ Friend Class clsHelp
                 Return menuTopic.EditCategory
             Case "uctDBEdit"
                 ' Reads the selected tab of the default instance frmDBEdit, not of the control
-                ' passed to SetTopic. Only tab 0 has its own topic; every other index gives the
+                ' passed to SetTopic. Tabs 0 and 1 have their own topics; every other index gives the
                 ' old overview topic.
                 Select Case frmDBEdit.tabEdit.SelectedIndex
                     Case 0
                         Return menuTopic.Edit_Table
                     Case 1
-                        Return menuTopic.Edit_Overview_OLD
+                        Return menuTopic.Edit_Entry
                     Case Else
                         Return menuTopic.Edit_Overview_OLD
                 End Select
