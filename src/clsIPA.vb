@@ -865,7 +865,9 @@ Friend Shared Function CorrectPho(ByVal veintLang As menuLang, _
   strIPA = New StringBuilder(vstrText.Length)
   strCompare = New StringBuilder(vstrText.Length)
   For i = 0 To vstrText.Length - 1
-    If IsValidIPA(vstrText.Chars(i), veintLang) Then
+    If InStr(mstrCOMMON_CHARS_IPA_AND_LSPHON, vstrText.Chars(i)) > 0 OrElse _
+       vstrText.Chars(i) = "ˈ"c OrElse vstrText.Chars(i) = "ˌ"c OrElse _
+       IsValidIPA(vstrText.Chars(i), veintLang) Then
       strCompare.Append(" ")
       strIPA.Append(vstrText.Chars(i))
     Else
