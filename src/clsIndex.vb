@@ -367,7 +367,7 @@ Friend Class clsIndex
                                    ByVal vDict As clsDict, _
                                    ByVal vStatus As clsBackgroundWorkerStatus) _
                                As menuIndexCreateResult
-        Dim fsm As FileStream
+        Dim fsm As FileStream = Nothing
         Dim srd As StreamReader
         Dim bld As System.Text.StringBuilder
         Dim strText, strBuffer As String
@@ -430,6 +430,7 @@ Friend Class clsIndex
 
             Return menuIndexCreateResult.OK
         Catch ex As Exception
+            If fsm IsNot Nothing Then fsm.Close()
             Return menuIndexCreateResult.OtherError
         End Try
     End Function
@@ -681,6 +682,7 @@ Friend Class clsIndex
             Catch ex As Exception
 
                 ErrorMsg(genuErrorLevel.High, ex, strTempPathFile, "")
+                Throw
             Finally
                 SecureClose(bwt, fst)
             End Try
