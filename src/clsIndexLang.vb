@@ -39,7 +39,7 @@ Friend Class clsIndexLang
         mintWordIndexStart = 0
         mintDataStart = 0
         mintDataEnd = 0
-        mbytCharSetUsed = 0
+        mbytCharSetUsed = vbytCharSetUsed
         mCompareInfo = New clsCompareInfo(vISOLang)
         mintNEntry = 0
         mintNWord = 0
@@ -280,8 +280,8 @@ Friend Class clsIndexLang
                     If (Char.IsLetterOrDigit(strKey.Chars(intSelEnd - 2))) Then Exit Do
                     intSelEnd = intSelEnd - 1
                 Loop
-                If intSelEnd < strKey.Length Then
-                    If strKey.Chars(intSelEnd) = ")"c Then
+                If intSelEnd <= strKey.Length Then
+                    If strKey.Chars(intSelEnd - 1) = ")"c Then
                         intSelEnd = intSelEnd + 1
                     End If
                 End If
