@@ -725,7 +725,6 @@ Friend Class clsInstallInfo
 					Case 4          ' SP
 						pathFiles.Add(PathAndFile(mstrPathInstVoc, WithSuffixVT("E", meintVersion)))
 				End Select
-				Continue For
 
 			Else
 				Select Case intPRODUCT
@@ -1290,6 +1289,7 @@ Friend Class clsInstallInfo
 			FileClose(intHilfsFile)
 		Catch exc As Exception
 			' if installation path file could not be accessed:
+			FileClose(intHilfsFile)
 			SetPrefsInstallPath(genuVersion.V2)
 		End Try
 
@@ -1359,6 +1359,7 @@ Friend Class clsInstallInfo
 			Input(ioFile, mintPrgID(2))                 'Identifikationsdaten
 			FileClose(ioFile)
 		Catch exc As Exception
+			FileClose(ioFile)
 			mintPrgID(1) = 0             'PrgID, Verschlüsselungskonstante
 			mintPrgID(2) = 0             'PrgID, Verschlüsselungskonstante
 		End Try
