@@ -376,7 +376,7 @@ Friend Class clsLangInfoNames
 	
 	Friend ReadOnly Property FirstName() As String
 		Get
-			If mName Is Nothing Then
+			If mName Is Nothing OrElse mName.Length = 0 Then
 				FirstName = ""
 			Else
 				FirstName = mName(0).mstrName
