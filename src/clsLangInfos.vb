@@ -643,9 +643,10 @@ Friend Class clsLangInfos
         End Select
 
         ' Any insert makes both lookup indexes stale; the next LangInfo call rebuilds them.
-        ' The current-language pick-list order is not reset here.
+        ' The current-language pick-list order is reset as well.
         mblnSortISOIsValid = False
         mblnSortNameIsValid = False
+        mSortCurrentISOLang = Nothing
 
         ' The catalogue is 1-based. Slot 0 of mLangInfo is never used, and entries sit at
         ' 1..mintNLangInfo. Every loop, the sort calls and LangInfo(index) rely on this.
@@ -936,6 +937,7 @@ Friend Class clsLangInfos
             ' stale.
             mblnSortISOIsValid = False
             mblnSortNameIsValid = False
+            mSortCurrentISOLang = Nothing
 
             mintNLangInfo = DataInt(voSR.ReadLine, 0)
             If mintNLangInfo > 0 Then
@@ -1360,7 +1362,8 @@ Friend Class clsLangInfos
         Dim vSortCurrentISOLang As clsISOLang
         ' The pick-list order is kept in mintSortCurrent together with the sort language it
         ' was built for. It is sorted again only when the resolved sort language differs from
-        ' the last one, so repeated fills in the same display language reuse it.
+        ' the last one or the catalogue has changed, so repeated fills in the same display
+        ' language reuse it.
         vSortCurrentISOLang = clsISOLang.FromDisplayLang(veintDisplayLang, Me.mSortCurrentISOLang)
         If (Me.mSortCurrentISOLang IsNot Nothing) AndAlso Me.mSortCurrentISOLang.IsEqual(vSortCurrentISOLang, True) Then
             'Already sorted correctly.
