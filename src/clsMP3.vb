@@ -339,7 +339,10 @@ Friend Class clsMP3
         ' fails, returns -2 before any process is started.
         If Not String.IsNullOrEmpty(vstrOutputPathFile) Then
             SecureKill(vstrOutputPathFile)
-            If FileExists(vstrOutputPathFile) Then Return -2
+            If FileExists(vstrOutputPathFile) Then
+                If Not String.IsNullOrEmpty(lstrTempPathFile) Then SecureKill(lstrTempPathFile)
+                Return -2
+            End If
             vstrOutputPathFile = " " & """" & vstrOutputPathFile & """"
         End If
 
@@ -410,7 +413,7 @@ Friend Class clsMP3
                 Case 144, 157 'CP-1252 undefined ~~~> but not explicitly un-acceptable by LAME
                 Case 160 To 255  'CP-1252 definitions
                  '2012-09-11: AFAIU these are acceptable (if wav-file is named "12 é.wav", the output will be "12 é.mp3")
-                Case 338, 339, 352, 353, 376, 381, 382, 401, 402 'CP-1252 definitions
+                Case 338, 339, 352, 353, 376, 381, 382, 402 'CP-1252 definitions
                 Case 710, 732  'CP-1252 definitions
                 Case 8211, 8212, 8216, 8217, 8218, 8220, 8221, 8222, 8224, 8225, 8226, 8230, 8240, 8249, 8250, 8364, 8482 'CP-1252 definitions
                 Case Else
