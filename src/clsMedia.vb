@@ -1080,7 +1080,9 @@ PlayIt:
         ' The bitmap is hidden while its image and bounds change, and shown only after it has been
         ' sized to the box.
         .Visible = False
+        Dim OldImage As System.Drawing.Image = .Image
         .Image = vImage
+        If OldImage IsNot Nothing AndAlso OldImage IsNot vImage Then OldImage.Dispose()
         .SizeMode = PictureBoxSizeMode.StretchImage
       End With
       If vblnOnFrmMedShow Then
