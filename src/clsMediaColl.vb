@@ -20,7 +20,8 @@ Friend Class clsMediaColl
     Public Function Compare(x As clsMediaCollKeyRef, y As clsMediaCollKeyRef) As Integer _
     Implements System.Collections.Generic.IComparer(Of clsMediaCollKeyRef).Compare
 
-      ' Binary comparison of the key string only; the media type is not compared.
+      ' Media type first, then binary comparison of the key string.
+      If x.meintMT <> y.meintMT Then Return CInt(x.meintMT) - CInt(y.meintMT)
       Return StrComp(x.mstrKey, y.mstrKey, vbBinaryCompare)
 
     End Function
@@ -664,8 +665,8 @@ Friend Class clsMediaColl
     For intIKeyRef = 1 To mintNKeyRef
       mKeyRef(intIKeyRef).mshoLength = CShort(mencINDEX_ENCODING.GetByteCount(mKeyRef(intIKeyRef).mstrKey))
     Next
-    ' Key refs are written to the file in the order of intIKeyRefSorted; the comparer looks at the
-    ' key string only.
+    ' Key refs are written to the file in the order of intIKeyRefSorted; the comparer orders by
+    ' media type, then key string.
     clsSort(Of clsMediaCollKeyRef).Sort(intIKeyRefSorted, _
         1, mKeyRef, 1, mintNKeyRef, New clsCompareByKeyRefKey, True, Nothing, 0, 100)
 
@@ -677,8 +678,9 @@ Friend Class clsMediaColl
     intILastKeyRef = 0
     intNKeyCharsStored = 0
     rKeyRefLast = Nothing
-    ' Equal keys are adjacent in sorted order, so each distinct key string is stored once and
-    ' every key ref with that key gets the same start. Example: sorted keys "ab", "ab", "cd" get
+    ' Equal keys of one media type are adjacent in sorted order, so each distinct key string is
+    ' stored once per media type and every key ref with that key and type gets the same start.
+    ' Example: sorted keys "ab", "ab", "cd" get
     ' starts 0, 0 and 4, and 8 bytes of key strings are stored.
     For intISorted = 1 To mintNKeyRef
 
@@ -1779,7 +1781,7 @@ Friend Class clsMediaColl
   ''' <summary>
   ''' Returns a key ref of this key whose media equals vstrCompareMed: text for format 1, file
   ''' content for format 2, and the bytes in the data file for other formats. Returns Nothing if
-  ''' vstrCompareMed is empty or names no existing file, and on any exception.
+  ''' vstrCompareMed is empty, and on any exception.
   ''' </summary>
   Friend Function GetKeyRef(ByVal veintMT As genuMT, _
        ByVal vstrKey As String, ByVal vstrCompareMed As String) As clsMediaCollKeyRef
@@ -1794,7 +1796,7 @@ Friend Class clsMediaColl
     Dim rMedRef As clsMediaCollMedRef
 
     ' Shortcut
-    If String.IsNullOrEmpty(vstrCompareMed) OrElse Not FileExists(vstrCompareMed) Then Return Nothing
+    If String.IsNullOrEmpty(vstrCompareMed) Then Return Nothing
 
     ' Get first key reference
     rKeyRef = GetFirstKeyRef( _
@@ -1804,7 +1806,7 @@ Friend Class clsMediaColl
     If rKeyRef Is Nothing Then Return Nothing
 
     ' Get file len
-    lngFileLen = SecureFileSize(vstrCompareMed)
+    If FileExists(vstrCompareMed) Then lngFileLen = SecureFileSize(vstrCompareMed) Else lngFileLen = -1
 
     Try
 
@@ -1856,7 +1858,7 @@ Friend Class clsMediaColl
                 Dim strName As String
                 ' GetMed resolves the stored relative path.
                 strName = GetMed(rMedRef, "")
-                If modCommonFile.FilesAreEqual(strName, vstrCompareMed, lngFileLen) Then
+                If lngFileLen >= 0 AndAlso modCommonFile.FilesAreEqual(strName, vstrCompareMed, lngFileLen) Then
                   ' file matches the compare file
                   blnFound = True
                   Exit For
@@ -2140,6 +2142,8 @@ Friend Class clsMediaColl
 
       blnResult = False
 
+      SecureClose(rdrMedSrc, fsMedSrc)
+
     Else
 
       ' use binary layer to copy
@@ -2174,6 +2178,8 @@ Friend Class clsMediaColl
       Optional ByVal vblnKeepStreamOpen As Boolean = False) As Boolean
 
     Dim blnResult As Boolean
+
+    rintLength = mencDATA_ENCODING.GetByteCount(vstrString)
 
     ' Ensure that our data stream is open
     If Not mblnDataWriteStreamOpen Then OpenDataWriteStream()
@@ -2235,6 +2241,7 @@ Friend Class clsMediaColl
 
     ' Flag which media are referred to by keys
 
+    If Not mblnIndexLoaded Then LoadIndex()
     ReDim blnDeleted(mintNMedRef)
     Dim intIMedRef As Integer, intIKeyRef As Integer
 
@@ -2651,7 +2658,7 @@ Friend Class clsMediaColl
 
   ''' <summary>
   ''' With vblnOnlyTwins, only entries whose key equals a neighbour's are listed, ignoring the media
-  ''' type; this relies on equal keys being adjacent, as they are after loading a saved index.
+  ''' type; this finds equal keys only where they are adjacent, as they are within one media type.
   ''' </summary>
   Friend Sub FillLst(ByVal lst As ListBox, _
       Optional ByVal vblnOnlyTwins As Boolean = False)
@@ -2782,7 +2789,7 @@ Friend Class clsMediaColl
     Dim intIKeyRef As Integer, rKeyRef As clsMediaCollKeyRef
     KeyOfMedRef = ""
     For intIKeyRef = 1 To mintNKeyRef
-      rKeyRef = mKeyRef(intIKeyRef)
+      rKeyRef = GetKeyRef(intIKeyRef)
       If mMedRef(rKeyRef.mintMedID) Is vMedRef Then
         If Not mblnIndexLoaded And rKeyRef.mstrKey = "" Then
           If Not mblnIndexReadStreamOpen Then OpenIndexReadStream()
@@ -2837,10 +2844,12 @@ Friend Class clsMediaColl
     ' Sets the date of the key reference and of the media reference it refers to
 
     Dim rKeyRef As clsMediaCollKeyRef
+    If Not mblnIndexLoaded Then LoadIndex()
     rKeyRef = GetKeyRef(veintMT, vstrKey, False, False)
     If Not rKeyRef Is Nothing Then
       rKeyRef.mlngKeyChangedDate = vlngKeyChangedDate
       mMedRef(rKeyRef.mintMedID).mlngMedFileChangedDate = vlngMedFileChangedDate
+      mblnChanged = True
     End If
 
   End Sub
