@@ -143,6 +143,10 @@ Friend Class clsMediaCollList
           vlblStatus.Refresh()
         End If
       Catch ex As Exception
+        If Me.mItem Is Nothing OrElse Me.mintNItem > Me.mItem.GetUpperBound(0) _
+        OrElse Me.mItem(Me.mintNItem) Is Nothing Then
+          Me.mintNItem -= 1
+        End If
       End Try
     Next
   End Sub
