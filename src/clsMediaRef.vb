@@ -536,9 +536,13 @@ Friend Class clsMediaRef
 
                 End Select
             End If
-            ' Caption and replace flag switch whenever an old key exists; only the selection
-            ' depends on the flags.
-            ShowOptReplace(lblnOptReplace And Not lblnOptRef)
+            ' Caption and replace flag switch only when replace applies; otherwise the keep
+            ' caption is shown. Only the selection depends on the reference flag.
+            If lblnOptReplace Then
+                ShowOptReplace(Not lblnOptRef)
+            Else
+                ShowOptOld(False)
+            End If
         End If
 
         If lblnOptRef Then
