@@ -547,6 +547,7 @@ Friend Class clsMediaSourceControls
             Select Case lSource.meintSourceType
                 Case clsMediaTypeSource.menuType.Folder
                     strPathSet = GetFolder(lSource.mstrSource, Ty("Ordner ändern§04968§"))
+                    If Not String.IsNullOrEmpty(strPathSet) Then AddDirSep(strPathSet)
 
                 Case clsMediaTypeSource.menuType.MediaColl
                     Dim lMedCollInfo As clsMediaCollInfo = GetColl(lSource.ParentSources.MedType, vISOLang, vblnAllowInstalled, vblnOnlyUserGenerated, blnResult)
