@@ -116,6 +116,8 @@ Friend Class clsMediaTypeSources
                 intNewI = intNewI + 1
                 mSource(intNewI) = mSource(intSourceI)
                 If mintDestForNew = intSourceI Then mintDestForNew = intNewI
+            ElseIf mintDestForNew = intSourceI Then
+                mintDestForNew = 0
             End If
             ' A slot whose entry was moved or dropped is cleared. For example, with A and C at
             ' the removed location and B elsewhere, B moves to slot 1 and slots 2 and 3 are
@@ -188,6 +190,8 @@ Friend Class clsMediaTypeSources
                 intNewI = intNewI + 1
                 mSource(intNewI) = mSource(intSourceI)
                 If mintDestForNew = intSourceI Then mintDestForNew = intNewI
+            ElseIf mintDestForNew = intSourceI Then
+                mintDestForNew = 0
             End If
         Next
         mintNSource = intNewI
@@ -520,15 +524,16 @@ Friend Class clsMediaTypeSources
         ' stay Nothing when dynamic sources are skipped.
         ReDim mSource(vSource.mintNSource)
         mintNSource = 0
+        mintDestForNew = 0
         For intI = 1 To vSource.mintNSource
             objTheSource = vSource.mSource(intI)
             If vblnAlsoDynamicSources Or Not objTheSource.mblnIsDynamic Then
                 mintNSource = mintNSource + 1
                 mSource(mintNSource) = New clsMediaTypeSource(Me, objTheSource.meintSourceType, objTheSource.mstrSource, objTheSource.mblnIsDynamic)
                 mSource(mintNSource).CopyFrom(objTheSource)
+                If intI = vSource.mintDestForNew Then mintDestForNew = mintNSource
             End If
         Next intI
-        mintDestForNew = vSource.mintDestForNew
     End Sub
 
     Friend Function IsEqualTo(ByVal vComp As clsMediaTypeSources, _
@@ -564,6 +569,14 @@ Friend Class clsMediaTypeSources
                     End If
                 End If
             Next intI
+            If blnEqual Then
+                For intI = intJ + 1 To vComp.mintNSource
+                    If vblnAlsoDynamicSources Or Not vComp.mSource(intI).mblnIsDynamic Then
+                        blnEqual = False
+                        Exit For
+                    End If
+                Next intI
+            End If
         End If
         Return blnEqual
     End Function
