@@ -73,7 +73,7 @@ Friend Class clsMemoPlayer
 
     Dim I As Integer
     For I = 0 To mintMPlayerInFile - 1
-      If I <= mintM_PLAYER Then
+      If I < mintM_PLAYER Then
         'off screen frm values
         frm.lblName(I).Text = mstrLblNameText(I)
         frm.lblFound(I).Text = mstrLblFoundText(I)
@@ -161,7 +161,7 @@ Friend Class clsMemoPlayer
       Input(vintNFile, intSeconds)
       Input(vintNFile, strCmdPlayerVis)
 
-      If I <= mintM_PLAYER Then
+      If I < mintM_PLAYER Then
         mstrPlayerName(I) = IOTextVT2Restore(strPlayerName)
         mstrLblNameText(I) = IOTextVT2Restore(strLblNameText)
         mstrLblFoundText(I) = IOTextVT2Restore(strLblFoundText)
@@ -193,7 +193,7 @@ Friend Class clsMemoPlayer
         mintMPlayerInFile = DataSho(srd.ReadLine(), 0)
         For I = 0 To mintMPlayerInFile - 1
 
-          If I <= mintM_PLAYER Then
+          If I < mintM_PLAYER Then
             mstrPlayerName(I) = IOTextRestore(srd.ReadLine())
             mstrLblNameText(I) = IOTextRestore(srd.ReadLine())
             mstrLblFoundText(I) = IOTextRestore(srd.ReadLine())
