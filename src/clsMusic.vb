@@ -160,8 +160,8 @@ Friend Class clsMusic
                             strSuffix = "." & LCase(coll.Format(medref.mshoFormatID))
                         End If
                         ' Collection entries are checked against the disabled list by key
-                        ' alone, without the suffix added to the name.
-                        Call Add(New clsMusicFile(clsMusicFile.menuSourceType.MedColl, eLocation, strColl, kref.mstrKey & strSuffix, InStr(strDsbl, "*" & kref.mstrKey & "*") = 0))
+                        ' together with the suffix added to the name.
+                        Call Add(New clsMusicFile(clsMusicFile.menuSourceType.MedColl, eLocation, strColl, kref.mstrKey & strSuffix, InStr(strDsbl, "*" & kref.mstrKey & strSuffix & "*") = 0))
                         kref = coll.KeyRefNext
                     Loop
                     coll.Dispose()
@@ -501,6 +501,7 @@ Friend Class clsMusic
             ' half-started track stays current.
             Call mAudioQueue.Clear(True)
             Call CurMusicClear()
+            If crsvOld IsNot Nothing Then MousePointerCurrent = crsvOld
         End Try
 
     End Sub
