@@ -19,11 +19,11 @@ Friend Class clsOscillation
 
         ' Any previous file is closed and disposed before the next one is opened.
         Call Clear()
-        mblnInitialized = True
 
         mWavFile = New clsWavFile(vstrPathFile, False, False)
         ' True only when the WAV header could be read.
         ReadFromWavFilePCM = mWavFile.mblnHeaderLoaded
+        mblnInitialized = ReadFromWavFilePCM
 
     End Function
     Friend Sub Paint(g As Graphics, pic As PictureBox, vshoStyle As Short,
