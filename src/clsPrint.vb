@@ -347,9 +347,14 @@ Friend Class clsPrinSty
         Dim lintScaleAdd As Integer
         Dim lintIUseStyAdd As Integer
         ' Returns early when the mask already holds this piece's style index and its three
-        ' additions. This return comes before the apply step, so vPrin then keeps whatever style
-        ' it already had.
-        If vCurMask.Matches(vPrePrin) Then Exit Sub
+        ' additions. The style already computed is then applied to vPrin before returning.
+        If vCurMask.Matches(vPrePrin) Then
+            If Not vPrin Is Nothing Then
+                vPrin.mPrinSty.CopyFrom(Me)
+                vPrin.mintISty = vPrePrin.mintISty
+            End If
+            Exit Sub
+        End If
         ' The mask is updated before the style is computed, so the next call with the same
         ' combination returns at the check above.
         vCurMask.CopyFrom(vPrePrin)
