@@ -400,7 +400,7 @@ Friend Class clsPrintCard
                                 Else
 
                                     If Not vProgress Is Nothing Then
-                                        vProgress.Value = CDbl(lintRowI * vOpt.mintXDiv + lintColumn) / vOpt.mintVocsPerPage * 100#
+                                        vProgress.Value = CDbl((lintRowI - 1) * vOpt.mintXDiv + lintColumn) / vOpt.mintVocsPerPage * 100#
                                     End If
 
                                     lintSection = 4
@@ -627,6 +627,8 @@ Friend Class clsPrintCard
                 ErrorMsg(1, lex, "", Tx(Ty("Fehler{{error}} beim Drucken (Abschnitt ~1)§05422§"), CultStr(lintSection)))
                 lRow = Nothing
                 PrintPage = -2
+            Finally
+                lPen3.Dispose()
             End Try
         End If
 
