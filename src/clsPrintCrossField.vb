@@ -300,7 +300,7 @@ Friend Class clsPrintCrossField
             If mblnCancel Then
                 MousePointerHourglass()
                 e.Cancel = True
-                Exit Sub
+                Exit Do
             End If
 
         Loop Until vField.PositionAdvance(intX, intY)
@@ -318,6 +318,8 @@ Friend Class clsPrintCrossField
                 vField.FieldBridges(clsCAbf.mintPosX, clsCAbf.mintPosY) = lngN
             Next lngI
         End If
+
+        If e.Cancel Then Exit Sub
 
         ' display numbers for numeric fields
 
