@@ -210,9 +210,8 @@ Friend Class clsPrintCrossOpt : Inherits clsOpt
             Call SetCboText(.cboBorderSoft, msngBorderSoft)
             Call SetCboText(.cboHatch, msngHatch)
 
-            ' The Integer widens to Single, so the hatch line count is matched against the item
-            ' texts as a number.
-            Call SetCboText(.cboHatchLines, mintHatchLines)
+            ' The hatch line count is the index of the item, as GetFromFrm reads it back.
+            SetCbo(.cboHatchLines, mintHatchLines)
 
 
             SetCbo(.cboSearchText, mintSearchText)
@@ -300,7 +299,7 @@ Friend Class clsPrintCrossOpt : Inherits clsOpt
 
         'Jetzt eventuell Value passend als Text einsetzen
         Try
-            For i As Integer = 0 To cbo.Items.Count
+            For i As Integer = 0 To cbo.Items.Count - 1
                 If DataSng(ObjStr(cbo.Items(i), "", ""), 0.0!) = vsngValue Then
                     cbo.Text = ObjStr(cbo.Items(i), "", "")
                     Exit Sub
