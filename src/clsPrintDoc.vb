@@ -296,6 +296,7 @@ Class clsPrintDoc
         Case menuPrintPageResult.Completed
           ' The column area starts below the header.
           mintColumnYEnd_px += mHeader.mintHeightSum_px
+          mintColumnYStart_px = mintColumnYEnd_px
         Case menuPrintPageResult.Cancelled
           Return menuPrintDocResult.Cancelled
         Case Else
