@@ -112,7 +112,7 @@ Friend Class clsPrintDocCell
   Private Function IconAndGapWidth() As Int32
     
     If mimgIcon IsNot Nothing AndAlso mimgIcon.Height > 0 Then
-      Return CInt(mimgIcon.Width / mimgIcon.Height * mStyle.mintFontAscent_px) + mParentDoc.mPageInfo.PixOfCmY(msngIconGap_cm)
+      Return CInt(mimgIcon.Width / mimgIcon.Height * mStyle.mintFontAscent_px) + mParentDoc.mPageInfo.PixOfCmX(msngIconGap_cm)
     
     Else
       Return 0
