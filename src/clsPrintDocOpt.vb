@@ -318,12 +318,17 @@ Friend Class clsPrintDocOpt
     
     Try
     
+    Dim brdLine As SolidBrush = Nothing
+    Dim brdPaper As SolidBrush = Nothing
+    Dim brdText As SolidBrush = Nothing
+    Dim penLines As Pen = Nothing
+    
     Try
     
-    Dim brdLine As SolidBrush = New SolidBrush(gColors(clsColors.menuType.PrintListDraftBorder))
-    Dim brdPaper As SolidBrush = New SolidBrush(gColors(clsColors.menuType.PrintListDraftPaper))
-    Dim brdText As SolidBrush = New SolidBrush(gColors(clsColors.menuType.PrintListDraftText))
-    Dim penLines As Pen = New Pen(gColors(clsColors.menuType.PrintListDraftLines))
+    brdLine = New SolidBrush(gColors(clsColors.menuType.PrintListDraftBorder))
+    brdPaper = New SolidBrush(gColors(clsColors.menuType.PrintListDraftPaper))
+    brdText = New SolidBrush(gColors(clsColors.menuType.PrintListDraftText))
+    penLines = New Pen(gColors(clsColors.menuType.PrintListDraftLines))
     
     Dim fntText As Font
     Dim intClientWidth As Int32
@@ -419,12 +424,12 @@ Friend Class clsPrintDocOpt
       
     Next
     
-    brdLine.Dispose()
-    brdPaper.Dispose()
-    brdText.Dispose()
-    penLines.Dispose()
-    
     Catch exc As Exception
+    Finally
+    If brdLine IsNot Nothing Then brdLine.Dispose()
+    If brdPaper IsNot Nothing Then brdPaper.Dispose()
+    If brdText IsNot Nothing Then brdText.Dispose()
+    If penLines IsNot Nothing Then penLines.Dispose()
     End Try
     
     Finally
