@@ -49,7 +49,7 @@ Friend Class clsPrintDocStyle
         Dim fntFam As System.Drawing.FontFamily
         ' Font info
         Dim lngEmHeight As Integer
-        Dim lngLineSpacing As Integer
+        Dim lngLineSpacing As Single
         Dim sngFontEmSize As Single
         Dim lngCellAscent As Integer
         Dim sngScaleFactor As Single
@@ -71,8 +71,8 @@ Friend Class clsPrintDocStyle
         mintFontHeight_px = mTextRendererML.FontHeight
         sngFontEmSize = mTextRendererML.Font.Size
         ' Converts line spacing from design units to font size units. Example: em 2048, spacing
-        ' 2355, size 10 gives 11.5, which rounds to 11.
-        lngLineSpacing = CInt(fntFam.GetLineSpacing(fntStyle) / lngEmHeight * sngFontEmSize)
+        ' 2355, size 10 gives 11.5.
+        lngLineSpacing = CSng(fntFam.GetLineSpacing(fntStyle) / lngEmHeight * sngFontEmSize)
 
         lngCellAscent = fntFam.GetCellAscent(fntStyle)
 
