@@ -573,6 +573,7 @@ Friend Class clsPrintList
                     If blnPrintThisPage And vOpt.mblnAdjustPhrYPos And mVP(1).mintNPrin > 0 And mVP(2).mintNPrin > 0 Then
                         clsVP.AdjustPhrYPos(mVP(1), mVP(2), Nothing)
                         If mVP(1).mblnTooSmall Or mVP(2).mblnTooSmall Then
+                            rintISelItem -= 1
                             Exit Do
                         End If
                         maxHigh = MaxInt(maxHigh, mVP(1).mintYEnd_Px)
