@@ -437,8 +437,8 @@ Friend Class clsPrintListOpt
         End With
         ' Selection index counts from 1, like the visible elements.
         mintElemSel = 1
-        For lintEle = 1 To mintNElem
-            mElem(lintEle).mOutSimple.CopyFrom(mElem(0).mOutSimple)
+        For lintEle = 2 To mintNElem
+            mElem(lintEle).mOutSimple.CopyFrom(mElem(1).mOutSimple)
         Next lintEle
 
         mstrFileDescription = ""
@@ -734,6 +734,7 @@ Friend Class clsPrintListOpt
         lbrsText.Dispose()
         lbrsTextTooSmall.Dispose()
         lpenLines.Dispose()
+        lfntText.Dispose()
         blnAlreadyRunning = False
 
     End Sub
@@ -754,7 +755,7 @@ Friend Class clsPrintListOpt
         lintEleWidth = vintPicClientWidth - mintPIC_ROW_BRD_L_PX - mintPIC_ROW_BRD_R_PX
 
         ' Usable column width in cm. For example, page 21, borders 3 and 2, one column: 16 cm.
-        Dim llngWidthCol As Single = (CInt(vsngPageWidth_cm) - msngBrdLeft_cm - msngBrdRight_cm - (mintCols - 1) * msngColGapWidth_cm) / mintCols
+        Dim llngWidthCol As Single = (vsngPageWidth_cm - msngBrdLeft_cm - msngBrdRight_cm - (mintCols - 1) * msngColGapWidth_cm) / mintCols
         llngClearWidthCol = CInt(CinOfCm(llngWidthCol))
 
         mintPicRowWidth_cin = llngClearWidthCol
@@ -836,7 +837,7 @@ Friend Class clsPrintListOpt
 
         Dim lsngRowWidth_cm As Single
 
-        lsngRowWidth_cm = (CInt(vsngPageWidth_cm) - msngBrdLeft_cm - msngBrdRight_cm - (mintCols - 1) * msngColGapWidth_cm) / mintCols
+        lsngRowWidth_cm = (vsngPageWidth_cm - msngBrdLeft_cm - msngBrdRight_cm - (mintCols - 1) * msngColGapWidth_cm) / mintCols
 
         Dim lstrCols1 As String = Ty("Breite: ~1 cm§05465§")
 
@@ -858,7 +859,9 @@ Friend Class clsPrintListOpt
         If vblnAllowClear Then
             g.Clear(gColors(clsColors.menuType.PrintListRow))
         Else
-            g.FillRectangle(New SolidBrush(gColors(clsColors.menuType.PrintListRow)), 0, 0, vintPicClientWidth - 1, vintPicClientHeight - 1)
+            Using lbrsRow As New SolidBrush(gColors(clsColors.menuType.PrintListRow))
+                g.FillRectangle(lbrsRow, 0, 0, vintPicClientWidth - 1, vintPicClientHeight - 1)
+            End Using
         End If
 
 
