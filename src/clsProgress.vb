@@ -40,6 +40,7 @@ Friend Class clsProgress
 		mblnAllowPaint = False
 		RemoveHandler mpic.Layout, AddressOf pic_Layout
 		RemoveHandler mpic.Paint, AddressOf pic_Paint
+		mbruRect.Dispose()
 	End Sub
 	
 	Private Sub pic_Layout(ByVal sender As Object, ByVal e As System.Windows.Forms.LayoutEventArgs)
