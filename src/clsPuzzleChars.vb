@@ -56,6 +56,7 @@ Friend Class clsPuzzleChars
 			Next 
 			
 		Catch exc As Exception
+			ErrorMsg(genuErrorLevel.High, exc, vFile.PathFile)
 		Finally
 			SecureClose(swr, stm)
 		End Try
