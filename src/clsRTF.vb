@@ -853,8 +853,7 @@ Friend Class clsRTF
     If vblnDenyInput Then
       clsAudio.PlayErrorSound()
       e.Handled = True
-      ' Denied input plays the error sound and clears the whole control.
-      clsMonoProblem.RTF_Rtf_set(rtf, "")
+      ' Denied input only plays the error sound.
       Exit Sub
 
     Else
@@ -1013,7 +1012,7 @@ Friend Class clsRTF
       InsertIntoRTF(intCPos + 1, vstrNewText, ChrW(vintISty), ChrW(0), veintMeta)
 
       ToControl(rtf, vsngSizeFac, vintScaleAdd, "", vStys, vbytMainCS, vColors, False)
-      rtf.SelectionStart = intCPos + 1
+      rtf.SelectionStart = intCPos + Len(vstrNewText)
       rtf.SelectionLength = 0
 
     Catch ex As Exception
@@ -1264,6 +1263,7 @@ Friend Class clsRTF
       intStart = intNewPos + vstrDelimiter.Length
     Loop Until intStart > Length() + 1
 
+    ReDim Preserve arrRTF(intArrayIndex - 1)
     Return arrRTF
   End Function
 
@@ -1568,7 +1568,7 @@ Friend Class clsRTF
       If TurnedPosStyIsReverse(intTurnedPos, vStys) Then
 
         intChr = intTurnedPos
-        intIdx = 0
+        intIdx = intTurnedPos
         Do
           blnFound = False
           If intChr > 1 Then
