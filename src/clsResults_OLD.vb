@@ -280,7 +280,10 @@ Friend Class clsResults_OLD
 				If String.IsNullOrEmpty(vstrPathFile) = False Then
 					If FileExists(vstrPathFile) Then
 						' A failed Load does not fall through to creating a new file.
-						Load(veintVersion, vstrPathFile, vintVocIDMax)
+						If Load(veintVersion, vstrPathFile, vintVocIDMax) <> 0 Then
+							mblnActive = False
+							Exit Sub
+						End If
 						blnCreateNew = False
 					End If
 				End If
@@ -316,12 +319,14 @@ Friend Class clsResults_OLD
         Dim lngFileSize As Long
         Dim bytBuffer() As Byte
         Dim intBuffer As Integer
+        Dim stm As IO.FileStream = Nothing
+        Dim rdr As IO.BinaryReader = Nothing
 
 		Try
 			lngFileSize = SecureFileSize(vstrPathFile)
 			ReDimResult(MaxInt(CInt(lngFileSize / 12), vintIVocIDMax))
-            Dim stm As New IO.FileStream(vstrPathFile, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.Read)
-			Dim rdr As New IO.BinaryReader(stm, gencBINARY_READER)
+            stm = New IO.FileStream(vstrPathFile, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.Read)
+			rdr = New IO.BinaryReader(stm, gencBINARY_READER)
 				
 			mintNResult = 0
 			' PeekChar returns -1 at the end of the stream.
@@ -333,7 +338,6 @@ Friend Class clsResults_OLD
 					mResult(mintNResult).LoadVT2(rdr, mintNResult)
 				End While
 			End If
-			SecureClose(rdr, stm)
 			
 			mblnActive = True
 			
@@ -342,6 +346,9 @@ Friend Class clsResults_OLD
 		Catch exc As Exception
 			
 			LoadVT2 = - 1
+			
+		Finally
+			SecureClose(rdr, stm)
 			
 		End Try
 	End Function
