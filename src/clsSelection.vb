@@ -200,6 +200,7 @@ NextItem:
         Dim i As Int32
 
         'Set lblnVocIDFound...
+        mintNItem = 0
         vVF.CalcVocIDMax()
         intVocIDMax = vVF.mintVocIDMax
         ' One flag per possible VocID removes duplicates among the Abfs.
@@ -240,6 +241,7 @@ NextItem:
         Dim i As Int32
 
         'Reset...
+        mintNItem = 0
         vVF.CalcVocIDMax()
         ' This is only an initial size. Add grows the array further if more CAbfs are used.
         ReDimItem(vVF.mintVocIDMax)
