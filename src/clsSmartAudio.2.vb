@@ -133,6 +133,10 @@ Friend Class clsSmartAudioSeqSystem
         mSeqsWrd2.SetPrefs()
         mSeqsPhr1.SetPrefs()
         mSeqsPhr2.SetPrefs()
+        mSeqsWrd1.FillCbo()
+        mSeqsWrd2.FillCbo()
+        mSeqsPhr1.FillCbo()
+        mSeqsPhr2.FillCbo()
 
     End Sub
 
