@@ -74,11 +74,11 @@ Friend Class clsSmartAudio
     End Sub
 
     ''' <summary>
-    ''' True only while neither language has been measured.
+    ''' True while at least one language has not been measured yet.
     ''' </summary>
     Friend ReadOnly Property DurationUnknown() As Boolean
       Get
-        Return (msngDuration_sec(1) = msngDURATION_UNKNOWN) And _
+        Return (msngDuration_sec(1) = msngDURATION_UNKNOWN) Or _
                (msngDuration_sec(2) = msngDURATION_UNKNOWN)
       End Get
     End Property
@@ -376,7 +376,7 @@ Friend Class clsSmartAudio
     Dim msg As String
 
     Try
-      If Not (BlnOfChk(frm.chkWrd) Or BlnOfChk(frm.chkPhr)) Then
+      If gShow.SmartAudioComplex AndAlso Not (BlnOfChk(frm.chkWrd) Or BlnOfChk(frm.chkPhr)) Then
         frm.tabSmartAudio.SelectedTab = frm.tpgContent
         MsgBoxWithProgramTitle(Ty("Bitte aktivieren Sie mindestens eine der Optionen 'V+n{{keywords}}' und 'Sätze'!§05466§"))
         Return False
@@ -1484,6 +1484,9 @@ Friend Class clsSmartAudio
         mStatus.msngTotalDuration_sec = mStatus.msngTotalDuration_sec + vWavFile.Duration
         mStatus.mlngOutputWavFileLength = mOutputWavFile.mlngDataEnd
         mStatus.Refresh()
+      ElseIf Not vPreview Is Nothing Then
+        mStatus.msngOutputWavFileDuration_sec = mStatus.msngOutputWavFileDuration_sec + vWavFile.Duration
+        mStatus.msngTotalDuration_sec = mStatus.msngTotalDuration_sec + vWavFile.Duration
       End If
 
       If mblnFormatTXT Or mblnFormatLRC Or Not vPreview Is Nothing Then
