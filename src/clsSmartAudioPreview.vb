@@ -110,9 +110,9 @@ Friend Class clsSmartAudioPreviewElem
       Dim sngSec As Single
       ' For example, a file starting at 60.0 plus 5.5 in the file gives 1 minute and 5.5 seconds.
       ' Seconds below 10 get a leading zero.
-      sngStartTimeTotal_sec = mFile.msngStartTimeInTotal_sec + msngStartTimeInFile_sec
+      sngStartTimeTotal_sec = CSng(Math.Round(mFile.msngStartTimeInTotal_sec + msngStartTimeInFile_sec, 1))
       intMin = CInt(Int(sngStartTimeTotal_sec / 60))
-      sngSec = sngStartTimeTotal_sec - intMin * 60
+      sngSec = CSng(Math.Round(sngStartTimeTotal_sec - intMin * 60, 1))
       StartTimeTotal = CultStr(intMin, True) & ":" & IIfStr(sngSec < 10, "0", "") & CultStr(sngSec, 1, False)
     End Get
   End Property
