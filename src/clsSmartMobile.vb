@@ -535,7 +535,7 @@ Friend Class clsSmartMobile
         'Check input Data and take necessary measures
 
         Try
-            If String.IsNullOrEmpty(frm.txtPathPIC.Text) Then
+            If String.IsNullOrEmpty(If(IsVideo, frm.txtPathVID.Text, frm.txtPathPIC.Text)) Then
                 frm.tabSmartMobile.SelectedTab = frm.tpgFormat
                 MsgBoxWithProgramTitle(Ty("Bitte geben Sie den Ausgabeordner an!§08795§"), MsgBoxStyle.OkOnly)
                 Return False
@@ -1246,7 +1246,9 @@ Friend Class clsSmartMobile
                     ' DrawToBitmap raises the canvas Paint event, so PicCanvas_Paint renders the
                     ' page into the bitmap. The page is saved as an image for video too, in the
                     ' temporary folder, so it can be reused.
-                    bmpCanvas = New Bitmap(mpicCanvas.Width, mpicCanvas.Height, mpicCanvas.CreateGraphics())
+                    Using gCanvas As Graphics = mpicCanvas.CreateGraphics()
+                        bmpCanvas = New Bitmap(mpicCanvas.Width, mpicCanvas.Height, gCanvas)
+                    End Using
                     mpicCanvas.DrawToBitmap(bmpCanvas, New System.Drawing.Rectangle(0, 0, mpicCanvas.Width, mpicCanvas.Height))
                     bmpCanvas.Save(strFilePF, meintImageFormat)
 
@@ -1292,9 +1294,12 @@ Friend Class clsSmartMobile
                 ' files.
                 vAbf.mintOffsetCount(mintCurPic) = IIfInt(intNAreaOffset > 1, intNAreaOffset, 0)
                 vAbf.mstrPFAudio(mintCurPic) = strPFAudio
+                vAbf.msngDuration(mintCurPic) = sngDuration * intNAreaOffset
             End If
         Catch ex As Exception
             ErrorMsg(genuErrorLevel.OnlyForDeveloper, ex, strFilePF, "")
+            mblnAllowPaint = False
+            Return False
         End Try
 
         mblnAllowPaint = False
@@ -1373,7 +1378,9 @@ Friend Class clsSmartMobile
         Try
             If vPreview Is Nothing Then
                 Dim bmpCanvas As Bitmap
-                bmpCanvas = New Bitmap(mpicCanvas.Width, mpicCanvas.Height, mpicCanvas.CreateGraphics())
+                Using gCanvas As Graphics = mpicCanvas.CreateGraphics()
+                    bmpCanvas = New Bitmap(mpicCanvas.Width, mpicCanvas.Height, gCanvas)
+                End Using
                 mpicCanvas.DrawToBitmap(bmpCanvas, New System.Drawing.Rectangle(0, 0, mpicCanvas.Width, mpicCanvas.Height))
                 If IsVideo Then
                     sngDurationWav = StartTreatPicAddBmpToVideo(bmpCanvas, mstrOutputAviPF, msngDurationPause, vUser)
@@ -1881,7 +1888,7 @@ Friend Class clsSmartMobile
             clsVPPA = clsVPPaintArgs.menuOutOfCanvasAction.PrintIfClipable
         End If
 
-        vIArea.mVP.Paint(genuCT.QU, False, e.Graphics, Nothing, vIArea.mintOffsetX, vIArea.mintOffsetY, mVPLayoutArgs, clsVPPA, vIArea.mintSizeX, vIArea.mintSizeY, True, "", "", mOutSimple(mintCurPic).GapContEmpty, False, False, False, 1, mpicCanvas.BackColor, Nothing, -1, Nothing, vIArea.mintPaintOffsetY_px, 1, 1, Nothing)
+        vIArea.mVP.Paint(genuCT.QU, False, e.Graphics, Nothing, vIArea.mintOffsetX, vIArea.mintOffsetY, clsVPLayoutArgs, clsVPPA, vIArea.mintSizeX, vIArea.mintSizeY, True, "", "", mOutSimple(mintCurPic).GapContEmpty, False, False, False, 1, mpicCanvas.BackColor, Nothing, -1, Nothing, vIArea.mintPaintOffsetY_px, 1, 1, Nothing)
     End Sub
 
     Friend Sub OpenFolder()
