@@ -543,10 +543,10 @@ Friend Class clsSmartMobileOpt
 
                     lngIdentifier = DataInt(srText.ReadLine(), 0)
                     intVersion = DataInt(srText.ReadLine(), 0)
-                    ' A file whose first number exceeds 40050 is reported and not parsed; the
+                    ' A file whose version number exceeds 40050 is reported and not parsed; the
                     ' defaults stay.
-                    If 40050 < lngIdentifier Then
-                        VersionError(vstrPathFile, lngIdentifier)
+                    If 40050 < intVersion Then
+                        VersionError(vstrPathFile, intVersion)
                         SetPrefs()
                     Else
                         strOptLine = IOTextRestore(srText.ReadLine())
