@@ -38,7 +38,7 @@ Friend Class clsSort(Of clsType)
         pintIPass = 0
         ' Last index, clamped by the array size: min 1, count 5 and length 8 give min(5, 7) =
         ' 5.
-        intItemMaX = MinInt(vintItemMin + vintItemCount - 1, vArray.Length - vintItemMin)
+        intItemMaX = MinInt(vintItemMin + vintItemCount - 1, vArray.Length - 1)
         pclsSource = vArray
         ' The scratch buffer uses the same indexes as the source, so its slots below
         ' vintItemMin stay unused.
