@@ -299,7 +299,7 @@ Friend Class clsSortFields
 				End Select
 				
 				' For example, a descending random choice becomes "[Rnd-Var] DESC".
-				If BlnOfChk(frm.chkDesc(i)) Then
+				If BlnOfChk(frm.chkDesc(i)) AndAlso strCaptchoice <> "" Then
 					strCaptchoice = strCaptchoice & clsSortFields.mstrDESC
 				End If
 				
@@ -393,6 +393,7 @@ Friend Class clsSortFields
 				.Add(gstrSortUserUnitsCapt)
 				.Add(gstrSortUserTutBoxCapt)
 				.Add(gstrSortUserTutPosCapt)
+				.Add(gstrSortUserTutNextDateCapt)
 			End With
 		Next 
 		
