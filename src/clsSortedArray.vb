@@ -612,7 +612,7 @@ Friend Class clsSortedArray(Of clsSortType, clsItem As {Class, ISortedArrayItem(
                     'merge
                     pintIFrom = .mParentItems.mintNItem
                     pintITo = .mintNItem
-                    ' A parent item moves back only when it compares as exactly 1. On equal
+                    ' A parent item moves back only when it compares as greater. On equal
                     ' values the child item takes the higher slot.
                     For pintI = .mParentItems.mintNItem + .mintNItem To 1 Step -1
                         If pintITo = 0 Then
@@ -624,7 +624,7 @@ Friend Class clsSortedArray(Of clsSortType, clsItem As {Class, ISortedArrayItem(
                             ' Clearing each moved slot leaves the child holding no references.
                             .mItem(pintITo) = Nothing
                             pintITo -= 1
-                        ElseIf pcmpItem.Compare(.mParentItems.mItem(pintIFrom), .mItem(pintITo)) = 1 Then
+                        ElseIf pcmpItem.Compare(.mParentItems.mItem(pintIFrom), .mItem(pintITo)) > 0 Then
                             .mParentItems.mItem(pintI) = .mParentItems.mItem(pintIFrom)
                             pintIFrom -= 1
                         Else
