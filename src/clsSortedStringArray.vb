@@ -260,9 +260,9 @@ Friend Class clsSortedStringArray
         If ItemCount = 0 OrElse vssaSource.ItemCount > (2 * CInt(Math.Sqrt(ItemCount))) Then
             'if added item are many: put items quick and sort finally
             Call BuildAddUnsorted(vssaSource)
-            ' Sorts without removing twins and without shrinking the array, leaving room for
-            ' later inserts.
-            Call BuildFinish(False, False)
+            ' Sorts and removes twins without shrinking the array, leaving room for later
+            ' inserts.
+            Call BuildFinish(True, False)
         Else
             'if added items are few: insert items one by one to sorted array
             Do
