@@ -323,7 +323,9 @@ Friend Class clsSpecialChar
                 ' Separator before the first character of set 2. It is not drawn when set 1 is
                 ' empty, or when set 2 was merged or cut away.
                 If Not String.IsNullOrEmpty(mstrSpecialChar(1)) AndAlso intISpecial = mstrSpecialChar(1).Length + 1 Then
-                    g.DrawLine(New Pen(mpic.ForeColor), (intISpecial - 1) * mintMWidth_Px, 0, (intISpecial - 1) * mintMWidth_Px, mpic.Height)
+                    Using penSep As New Pen(mpic.ForeColor)
+                        g.DrawLine(penSep, (intISpecial - 1) * mintMWidth_Px, 0, (intISpecial - 1) * mintMWidth_Px, mpic.Height)
+                    End Using
                 End If
             Next intISpecial
 
@@ -344,11 +346,11 @@ Friend Class clsSpecialChar
         ' Tested before index 1, so an empty set 1 makes index 1 use the font of set 2. A negative
         ' style index falls back to Arial.
         If vintISpecial = vstrSpecialChar1.Length + 1 Then
-            strFontName = IIfStr(vintDefSty2 >= 0, vStys.mSty(vintDefSty2).mstrName, "Arial")
+            strFontName = If(vintDefSty2 >= 0, vStys.mSty(vintDefSty2).mstrName, "Arial")
             mTextRenderer.Font = NewSecureFont(strFontName, vsngFontSize, FontStyle.Regular,
                                                GraphicsUnit.Point, vintMainCS2)
         ElseIf vintISpecial = 1 Then
-            strFontName = IIfStr(vintDefSty1 >= 0, vStys.mSty(vintDefSty1).mstrName, "Arial")
+            strFontName = If(vintDefSty1 >= 0, vStys.mSty(vintDefSty1).mstrName, "Arial")
             mTextRenderer.Font = NewSecureFont(strFontName, vsngFontSize, FontStyle.Regular,
                                                GraphicsUnit.Point, vintMainCS1)
         End If
