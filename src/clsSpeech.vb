@@ -167,11 +167,11 @@ Friend Class clsSpeech
                         End If
                     Else
                         ' Given times are in seconds on the chained timeline (bit offset plus the
-                        ' phoneme time); user times are in seconds of the user file. Phoneme times
-                        ' are milliseconds.
-                        mMatch.Add(dblOffsetGiven_sec + objHAPIResultPhonGiven.mintMSecMin / 1000 - objHAPIResultGiven.FileTimeMax_sec(-1),
+                        ' phoneme time from the bit's first phoneme); user times are in seconds of
+                        ' the user file. Phoneme times are milliseconds.
+                        mMatch.Add(dblOffsetGiven_sec + objHAPIResultPhonGiven.mintMSecMin / 1000 - objHAPIResultGiven.FileTimeMin_sec(-1),
                                    objHAPIResultPhonUser.mintMSecMin / 1000)
-                        mMatch.Add(dblOffsetGiven_sec + objHAPIResultPhonGiven.mintMSecMax / 1000 - objHAPIResultGiven.FileTimeMax_sec(-1),
+                        mMatch.Add(dblOffsetGiven_sec + objHAPIResultPhonGiven.mintMSecMax / 1000 - objHAPIResultGiven.FileTimeMin_sec(-1),
                                    objHAPIResultPhonUser.mintMSecMax / 1000)
                     End If
 
