@@ -658,6 +658,7 @@ Friend Class clsSpellWrong
 					ReDim mintSWFrom(mintSWLevelMax, mintSWLangMax)
 					ReDim mintSWTo(mintSWLevelMax, mintSWLangMax)
 					ReDim mstrSWLangVar(mintSWLangMax)
+					ReDim mstrSWISOVar(mintSWLangMax)
 					ReDim mstrSWSearch(mintMSW)
 					ReDim mstrSWModify(mintMSW)
 					
