@@ -138,7 +138,7 @@ Friend Class clsSpelling
             ' Only one trailing space is removed.
             If StrEndsWith(vstrTxt, " ", True) Then vstrTxt = Left(vstrTxt, Len(vstrTxt) - 1)
 
-            vstrTxt = CheckSpace(vstrTxt, mblnCS_Accents, mblnShiftSensitive, vblnRateAccents, vblnRateCapitals)
+            vstrTxt = CheckSpace(vstrTxt, mblnShiftSensitive, mblnCS_Accents, vblnRateAccents, vblnRateCapitals)
 
             '-----------------------------------------------------------------------------------
 
@@ -258,7 +258,7 @@ Friend Class clsSpelling
 
             For lngTJ = lngTJMin To lngTJMax
 
-                Dim mstrTxtN As String = CheckSpace(aRights(lngTJ).mstrText, mblnCS_Accents, mblnShiftSensitive, vblnRateAccents, vblnRateCapitals)
+                Dim mstrTxtN As String = CheckSpace(aRights(lngTJ).mstrText, mblnShiftSensitive, mblnCS_Accents, vblnRateAccents, vblnRateCapitals)
                 Dim lngTextLen As Integer = Len(mstrTxtN)
 
 
@@ -660,7 +660,7 @@ ALSO_KONK:
 
                         lngILen = Len(aRights(lngTJ).mstrText)
 
-                        If Mid(vstrTxt, intSYMB_BIT, lngILen) = CheckSpace(aRights(lngTJ).mstrText, mblnCS_Accents, mblnShiftSensitive, vblnRateAccents, vblnRateCapitals) Then
+                        If Mid(vstrTxt, intSYMB_BIT, lngILen) = CheckSpace(aRights(lngTJ).mstrText, mblnShiftSensitive, mblnCS_Accents, vblnRateAccents, vblnRateCapitals) Then
                             If lngILen > lngIYmax Then lngIYmax = lngILen
                             If (intSYMB_BIT + lngILen > lngLen) Or (InStr(mstrPUNCTUATION, Mid(vstrTxt, intSYMB_BIT + lngILen, 1)) > 0) Then        '  at punctuation
                                 If lngILen > mintLenMax Then
@@ -703,7 +703,7 @@ ALSO_KONK:
 
                             If aRights(lngTJ).meintUsage = clsSpellCheckVariant.menuUsage.IsUsed Then
 
-                                If Left(CheckSpace(aRights(lngTJ).mstrText, mblnCS_Accents, mblnShiftSensitive, vblnRateAccents, vblnRateCapitals), lngLenQQ) = mstrYPiece Then
+                                If Left(CheckSpace(aRights(lngTJ).mstrText, mblnShiftSensitive, mblnCS_Accents, vblnRateAccents, vblnRateCapitals), lngLenQQ) = mstrYPiece Then
                                     mblnEqualFound = True
                                     Exit For
                                 End If
