@@ -474,7 +474,7 @@ Friend Class clsStyString
     '-----Anzahl der benötigten Strings ermitteln---------------------
     'Anzahl der Stellen, wo vstrDelimiter auftritt, zählen
     'und um 1 hochzählen
-    ReDim strString(InstrCount(mstrText, vstrDelimiter, 0, 0, False) + 1)
+    ReDim strString(InstrCount(mstrText, vstrDelimiter, 0, 0, False))
     '-----Variablen für die Strings festsetzen------------------------
     intSplitP = 0
     intStartP = 1
@@ -887,6 +887,10 @@ Friend Class clsStyString
           Exit Do
         Else
           ' The backward search continues one position before the rejected match.
+          If intPartPos = 1 Then
+            intResult = 0
+            Exit Do
+          End If
           intPartPos = intPartPos - 1
         End If
       End If
