@@ -543,10 +543,11 @@ Friend Class clsStys
 		' main styles may be passed.
 		If vintISty >= mintNSty - 1 Then Exit Sub
 		
+		Dim styDel As clsSty = mSty(vintISty)
 		For i As Integer = vintISty To mintNSty - 2
 			mSty(i) = mSty(i + 1)
 		Next 
-		mSty(mintNSty - 1).Dispose()
+		styDel.Dispose()
 		mSty(mintNSty - 1) = New clsSty
 		mintNSty = mintNSty - 1
 		mintStyAdd1 = mintStyAdd1 - 1
