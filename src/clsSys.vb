@@ -596,7 +596,7 @@ Friend Class clsSys
 
         ' Box 0 is allowed only with vblnAllowSupply, otherwise the lowest box is 1.
         intSupply = IIfInt(vblnAllowSupply, 0, 1)
-        intLearned = IIfInt(vblnAllowLearned, Me.mintNBox, Me.mintNBox + 1)
+        intLearned = IIfInt(vblnAllowLearned, Me.mintNBox + 1, Me.mintNBox)
         ValidBox = MinMaxInt(vintIBox, intSupply, intLearned)
 
     End Function
