@@ -527,7 +527,7 @@ Friend Class clsSystems
                 .Add(mSys(intISys))
                 ' Separators come after preset groups; they are plain strings, so selection code
                 ' has to skip them.
-                If clsSysList.SysIsFollowedBySep(clsSystems.menuType.Learn, intISys) Then
+                If clsSysList.SysIsFollowedBySep(meintType, intISys) Then
                     .Add(clsSys.mstrListSeparator)
                 End If
             Next intISys
