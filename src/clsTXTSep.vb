@@ -73,6 +73,7 @@ Friend Class clsTXTSep
 
     Friend Shared Sub TxtSepKeyPress(ByVal txt As TextBox, ByVal e As KeyPressEventArgs, ByVal vblnDenyInput As Boolean, ByVal vblnForMain As Boolean)
         'Sonderzeichen konvertieren
+        If vblnDenyInput Then e.Handled = True
 
         Select Case e.KeyChar
             ' Changing KeyChar makes the text box insert the visible mark instead of the typed
