@@ -91,7 +91,9 @@ Friend Class clsTasks
       mimgGroup(0) = gInstallInfo.LoadImage(clsFile.menuType.Tas_Group, "", "")
       mimgSep(0) = gInstallInfo.LoadImage(clsFile.menuType.Tas_Sep, "", "")
       mimgClosed(0) = gInstallInfo.LoadImage(clsFile.menuType.Tas_ClosedProg, "", "")
+      mimgClosed2(0) = mimgClosed(0)
       mimgOpen(0) = gInstallInfo.LoadImage(clsFile.menuType.Tas_OpenProg, "", "")
+      mimgOpen2(0) = mimgOpen(0)
       mimgGray(0) = gInstallInfo.LoadImage(clsFile.menuType.Tas_GrayProg, "", "")
 
       mimgGroup(1) = gInstallInfo.LoadImage(clsFile.menuType.Tas_Group_Right, "", "")
