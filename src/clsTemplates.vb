@@ -179,9 +179,9 @@ Friend Class clsTemplates
           lstrmPrimaryVokabulary = New StreamReader(lstrmFile, gencIO)
           lintVersion = DataInt(lstrmPrimaryVokabulary.ReadLine(), 0)
           lintTimeStamp = DataInt(lstrmPrimaryVokabulary.ReadLine(), 0)
-          ' Exit Function still runs the Finally block, so both streams are closed.
+          ' Return still runs the Finally block, so both streams are closed.
           If lintVersion > 40050 Then
-            VersionError(vFile.PathFile, lintVersion) : Exit Function
+            VersionError(vFile.PathFile, lintVersion) : Return lintRC
           End If
 
           ' The array is rebuilt without Preserve only when it is too small. Every slot 1 To
