@@ -548,6 +548,8 @@ Friend Class clsTextExport
     Catch ex As Exception
       ' Only a plain text file has an open stream to close here.
       If meintDest = menuExportDest.File And meintDestFormat = menuDestFormat.PlainText Then SecureClose(sw, FS)
+      If Not rtfTemp Is Nothing Then rtfTemp.Dispose()
+      If Not rtfResult Is Nothing Then rtfResult.Dispose()
       ErrorMsg(genuErrorLevel.High, ex, mstrDestPF, "")
       Return Nothing
     End Try
@@ -885,7 +887,7 @@ Friend Class clsTextExport
     tssbPrePrinRev = New clsStyStringBuilder
     tssbResult = New clsStyStringBuilder
 
-    Do While intIVP(1) < mVP(1).mintNPrePrin And intIVP(2) < mVP(2).mintNPrePrin
+    Do While intIVP(1) < mVP(1).mintNPrePrin Or intIVP(2) < mVP(2).mintNPrePrin
       For i = 1 To 2
 
         With mVP(i)
