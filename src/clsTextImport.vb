@@ -755,7 +755,7 @@ Friend Class clsTextImport
         Dim sr As IO.StreamReader = Nothing
         Dim blnHasBOM As Boolean
 
-        meintSource = menuSource.Text
+        meintSource = menuSource.File
         mstrSourcePF = vstrTextPF
         meintSourceFormat = veintFormat
         mblnEnforcePlainText = vblnEnforcePlainText
@@ -939,7 +939,7 @@ Friend Class clsTextImport
                             vDestElem.AddSearch(New clsTextImportSearch(.mstrPrefix, j2, j = mintNElem))
                             If .mintGroupLevel <= intLevelMin2 Then Exit Do
                             intHighestLevel = .mintGroupLevel
-                            Do While .mintGroupLevel >= intHighestLevel And j2 <= intLevelMin
+                            Do While j2 <= intLevelMin AndAlso mElem(j2).mintGroupLevel >= intHighestLevel
                                 j2 += 1
                             Loop
                             j2 -= 1
@@ -1165,6 +1165,7 @@ Friend Class clsTextImport
             Return New clsTextImportResult(intStartTextLen, _
                                           objFlags.mintReadCount, objFlags.mintTwinCount, meintSource, mstrSourcePF)
         Catch ex As Exception
+            DisposeRTF()
             Return Nothing
         End Try
 
@@ -1355,7 +1356,7 @@ Friend Class clsTextImport
 
                 Dim i As Integer = rstsCurText.Length
                 ' Trailing placeholders are passed over so the end test sees real text.
-                While i > 1 And Mid(rstsCurText.Text, i, 1) = mchrMED_TEMP Or Mid(rstsCurText.Text, i, 1) = mchrADD_TEMP
+                While i > 1 AndAlso (Mid(rstsCurText.Text, i, 1) = mchrMED_TEMP OrElse Mid(rstsCurText.Text, i, 1) = mchrADD_TEMP)
                     i -= 1
                 End While
                 ' Splitting is skipped only for text that reads as a sentence: it does not
