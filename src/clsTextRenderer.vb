@@ -126,7 +126,7 @@ Friend Class clsTextRenderer
     Friend Function Size() As Size
         ' The stored text is re-measured when the font changed after the last Text assignment, so
         ' the size never reflects the previous font.
-        If mblnFontChanged Then Me.Text = mstrText
+        If mblnFontChanged Then Me.Text = SReplace(mstrText, "&&", "&", False)
         Return msizReal
     End Function
 
@@ -143,7 +143,7 @@ Friend Class clsTextRenderer
     End Function
 
     Friend Function Width() As Integer
-        If mblnFontChanged Then Me.Text = mstrText
+        If mblnFontChanged Then Me.Text = SReplace(mstrText, "&&", "&", False)
         Return msizReal.Width
     End Function
 
@@ -159,7 +159,7 @@ Friend Class clsTextRenderer
     End Function
 
     Friend Function Height() As Integer
-        If mblnFontChanged Then Me.Text = mstrText
+        If mblnFontChanged Then Me.Text = SReplace(mstrText, "&&", "&", False)
         Return msizReal.Height
     End Function
 
@@ -260,7 +260,7 @@ End Class
 
 ''' <summary>
 ''' Wraps text into lines within WidthMax, with the first line starting FirstLineOffset pixels
-''' further right. Each line is stored as a 1-based character range into the escaped text. Changing
+''' further right. Each line is stored as a 1-based character range into the text. Changing
 ''' the font, width or offset marks the layout stale, and SetData re-wraps it.
 ''' </summary>
 Friend Class clsTextRendererMultiLine
@@ -348,9 +348,9 @@ Friend Class clsTextRendererMultiLine
             If String.IsNullOrEmpty(value) Then
                 mstrText = ""
             Else
-                ' The character ranges stored below index this escaped string, not the caller's
-                ' text.
-                mstrText = SReplace(value, "&", "&&", False)
+                ' The character ranges stored below index the caller's text. The single-line
+                ' renderer escapes each piece itself.
+                mstrText = value
             End If
             mintNLine = 0
             Dim lngStartCharOfLine As Integer
