@@ -479,7 +479,7 @@ Friend Class clsTheoFonts
         SetCapital(8139, menuVowel.Eta, menuAccent.Akut, menuSpiritus.None, False)              ' 1FCB GREEK CAPITAL LETTER ETA WITH OXIA
         SetCapital(8140, menuVowel.Eta, menuAccent.None, menuSpiritus.None, True)               ' 1FCC GREEK CAPITAL LETTER ETA WITH PROSGEGRAMMENI
         SetSign(8141, menuAccent.Grav, menuSpiritus.Lenis, False)                               ' 1FCD GREEK PSILI AND VARIA
-        SetSign(8142, menuAccent.Akut, menuSpiritus.Lenis, True)                                ' 1FCE GREEK PSILI AND OXIA
+        SetSign(8142, menuAccent.Akut, menuSpiritus.Lenis, False)                               ' 1FCE GREEK PSILI AND OXIA
         SetSign(8143, menuAccent.Circ, menuSpiritus.Lenis, False)                               ' 1FCF GREEK PSILI AND PERISPOMENI
         SetSmall(8144, menuVowel.Iota, menuAccent.Vrachy, menuSpiritus.None, False)             ' 1FD0 GREEK SMALL LETTER IOTA WITH VRACHY
         SetSmall(8145, menuVowel.Iota, menuAccent.Macron, menuSpiritus.None, False)             ' 1FD1 GREEK SMALL LETTER IOTA WITH MACRON
@@ -507,9 +507,9 @@ Friend Class clsTheoFonts
         SetCapital(8170, menuVowel.Upsilon, menuAccent.Grav, menuSpiritus.None, False)          ' 1FEA GREEK CAPITAL LETTER UPSILON WITH VARIA
         SetCapital(8171, menuVowel.Upsilon, menuAccent.Akut, menuSpiritus.None, False)          ' 1FEB GREEK CAPITAL LETTER UPSILON WITH OXIA
         SetCapital(8172, menuVowel.Rho, menuAccent.None, menuSpiritus.Asper, False)             ' 1FEC GREEK CAPITAL LETTER RHO WITH DASIA
-        SetSign(8173, menuAccent.Grav, menuSpiritus.Lenis, True)                                ' 1FED GREEK DIALYTIKA AND VARIA
+        SetSign(8173, menuAccent.Grav, menuSpiritus.None, True)                                 ' 1FED GREEK DIALYTIKA AND VARIA
         SetSign(8174, menuAccent.Akut, menuSpiritus.None, True)                                 ' 1FEE GREEK DIALYTIKA AND OXIA
-        SetSign(8175, menuAccent.Grav, menuSpiritus.Lenis, False)                               ' 1FEF GREEK VARIA
+        SetSign(8175, menuAccent.Grav, menuSpiritus.None, False)                                ' 1FEF GREEK VARIA
         SetSmall(8178, menuVowel.Omega, menuAccent.Grav, menuSpiritus.None, True)               ' 1FF2 GREEK SMALL LETTER OMEGA WITH VARIA AND YPOGEGRAMMENI
         SetSmall(8179, menuVowel.Omega, menuAccent.None, menuSpiritus.None, True)               ' 1FF3 GREEK SMALL LETTER OMEGA WITH YPOGEGRAMMENI
         SetSmall(8180, menuVowel.Omega, menuAccent.Akut, menuSpiritus.None, True)               ' 1FF4 GREEK SMALL LETTER OMEGA WITH OXIA AND YPOGEGRAMMENI
@@ -520,7 +520,7 @@ Friend Class clsTheoFonts
         SetCapital(8186, menuVowel.Omega, menuAccent.Grav, menuSpiritus.None, False)            ' 1FFA GREEK CAPITAL LETTER OMEGA WITH VARIA
         SetCapital(8187, menuVowel.Omega, menuAccent.Akut, menuSpiritus.None, False)            ' 1FFB GREEK CAPITAL LETTER OMEGA WITH OXIA
         SetCapital(8188, menuVowel.Omega, menuAccent.None, menuSpiritus.None, True)             ' 1FFC GREEK CAPITAL LETTER OMEGA WITH PROSGEGRAMMENI
-        SetSign(8189, menuAccent.Grav, menuSpiritus.None, False)                                ' 1FFD GREEK OXIA
+        SetSign(8189, menuAccent.Akut, menuSpiritus.None, False)                                ' 1FFD GREEK OXIA
         SetSign(8190, menuAccent.None, menuSpiritus.Asper, False)                               ' 1FFE GREEK DASIA
     End Sub
 
@@ -583,7 +583,7 @@ Friend Class clsTheoFonts
             Exit Function
         End If
         ' Reached only when even the plain form is empty, which is the case for menuVowel.None
-        ' with no mark at all. ChrW(0) is then returned, and the callers append it as it is.
+        ' with no mark at all. ChrW(0) is then returned, and the converters skip it.
         Call UnexpectedCase("")
         GreekVowel = ChrW(&H0)
     End Function
@@ -2323,7 +2323,8 @@ Friend Class clsTheoFonts
                 ' menuVowel.None row. It is appended before lstrChr here, so after StrReverse it
                 ' stands after that character, where the marks were in the input.
                 If lintAccent <> menuAccent.None Or lintSpiritus <> menuSpiritus.None Or lintAdd <> menuAdd.None Then
-                    sbText.Append(GreekVowel(menuSize.Small, menuVowel.None, lintAccent, lintSpiritus, lintAdd))
+                    Dim lchrSign As Char = GreekVowel(menuSize.Small, menuVowel.None, lintAccent, lintSpiritus, lintAdd)
+                    If lchrSign <> Nothing Then sbText.Append(lchrSign)
                 End If
                 sbText.Append(lstrChr)
                 lblnAppended = True
@@ -2817,7 +2818,8 @@ Friend Class clsTheoFonts
                 lblnAppended = True
             ElseIf Not String.IsNullOrEmpty(lstrChr) Then
                 If lintAccent <> menuAccent.None Or lintSpiritus <> menuSpiritus.None Or lintAdd <> menuAdd.None Then
-                    sbText.Append(GreekVowel(menuSize.Small, menuVowel.None, lintAccent, lintSpiritus, lintAdd))
+                    Dim lchrSign As Char = GreekVowel(menuSize.Small, menuVowel.None, lintAccent, lintSpiritus, lintAdd)
+                    If lchrSign <> Nothing Then sbText.Append(lchrSign)
                 End If
                 sbText.Append(lstrChr)
                 lblnAppended = True
@@ -3666,7 +3668,8 @@ Friend Class clsTheoFonts
                 lblnAppended = True
             ElseIf Not String.IsNullOrEmpty(lstrChr) Then
                 If lintAccent <> menuAccent.None Or lintSpiritus <> menuSpiritus.None Or lintAdd <> menuAdd.None Then
-                    sbText.Append(GreekVowel(menuSize.Small, menuVowel.None, lintAccent, lintSpiritus, lintAdd))
+                    Dim lchrSign As Char = GreekVowel(menuSize.Small, menuVowel.None, lintAccent, lintSpiritus, lintAdd)
+                    If lchrSign <> Nothing Then sbText.Append(lchrSign)
                 End If
                 sbText.Append(lstrChr)
                 lblnAppended = True
