@@ -82,7 +82,7 @@ Friend Class clsToolTip
     Friend Sub New(ByVal vstrText As String, ByVal vintLeft As Integer, ByVal vintRight As Integer, ByVal vintTop As Integer, ByVal vintBottom As Integer)
 
         mstrText = vstrText
-        mrecPosition = System.Drawing.Rectangle.FromLTRB(vintLeft, vintTop, vintRight, vintBottom)
+        mrecPosition = System.Drawing.Rectangle.FromLTRB(vintLeft, vintTop, vintRight + 1, vintBottom + 1)
 
     End Sub
 
