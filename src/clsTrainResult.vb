@@ -83,7 +83,7 @@ Friend Class clsTrainResult
                     mlngLastLearned = mlngDATE_ZERO
                 Case Else
                     Dim intValue As Integer
-                    intValue = MaxInt(CultInt(Value, -1), 0)
+                    intValue = CultInt(Value, -1)
                     If intValue >= 0 Then
                         ' Converts the age back to a date, counting days back from IntOfDtm(Now).
                         ' An age of 3 gives the OA date three days before that value.
