@@ -287,7 +287,7 @@ Friend Class clsTutor
 
             sTrait = Ty(mstrT_SPIESSIG)
             LoadCharacterAdd(sTrait, Ty("Guten Tag, [NA]. Heute ist der [HT]. Tag des Tutoriums. Vergiss nicht: Du lernst nicht für mich, sondern für dein Leben.§05660§"))
-            LoadCharacterAdd(sTrait, mstrC_SHORTLY_OVERDUE & Ty("Sie sind im Plan - was ja auch von einem anständigen Menschen zu erwarten ist.§05661§"))
+            LoadCharacterAdd(sTrait, mstrC_TODAY & Ty("Sie sind im Plan - was ja auch von einem anständigen Menschen zu erwarten ist.§05661§"))
             LoadCharacterAdd(sTrait, mstrC_IN_TIME & Ty("Sie entsprechen dem Zeitplan. Ich erwarte Sie wieder zum nächsten Termin. Pünktlich.§05662§"))
 
             sTrait = Ty(mstrT_SPOETTISCH)
@@ -299,7 +299,7 @@ Friend Class clsTutor
             LoadCharacterAdd(sTrait, mstrC_IN_TIME & Ty("Exzellent. Du entsprichst aber im Genauesten dem Zeitplan, [NA].§05668§"))
 
             sTrait = Ty(mstrT_ZYNISCH)
-            LoadCharacterAdd(sTrait, mstrC_OVERDUE & "{ÜT < 10} {ET >30} " & Ty("Wenn du Schwierigkeiten hast, den Zeitplan des Tutoriums einzuhalten, weil die V+n{{vocabulary}} dir zu schwer sind, würde ich dir raten, noch einmal ganz von vorne zu lernen.§05670§"))
+            LoadCharacterAdd(sTrait, mstrC_OVERDUE & "{ÜT < 10} {ET > 30} " & Ty("Wenn du Schwierigkeiten hast, den Zeitplan des Tutoriums einzuhalten, weil die V+n{{vocabulary}} dir zu schwer sind, würde ich dir raten, noch einmal ganz von vorne zu lernen.§05670§"))
 
         Catch ex As Exception
             ' With both counts at zero, CheckCalendar finds no trait and no remark, even though
@@ -729,7 +729,7 @@ Friend Class clsTutor
                 strRemarkFMT = Tx(Ty("Der Tutor von ~1, ~2:: ~3§05672§"),
                                   New String() {vFileTU.mstrFolder, NoSuffixVTCur(vFileTU.mstrFile), strTutStr})
 
-                If strRemarkFMT <> "" Then
+                If strTutStr <> "" Then
                     mBlink(mintNBlink).mstrRemark = strRemarkFMT
 
                     mintNCurRemark = mintNCurRemark + 1
@@ -882,7 +882,9 @@ Friend Class clsTutor
     Friend Shared Function TutOwnPicShow(ByVal vInstallInfo As clsInstallInfo, ByVal vUser As clsUser, ByVal vstrPicName As String,
   ByVal pic As System.Windows.Forms.PictureBox, ByVal vrecPicBounds As System.Drawing.Rectangle) As Boolean
         ' Cleared first, so any failure below leaves the box empty.
+        Dim imgOld As System.Drawing.Image = pic.Image
         pic.Image = Nothing
+        If imgOld IsNot Nothing Then imgOld.Dispose()
         Try
             Dim bmpNew As System.Drawing.Bitmap
             Dim strPathFile As String
