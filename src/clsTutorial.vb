@@ -281,6 +281,7 @@ Friend Class clsTutorial
         ' The trait count takes the larger of both. ClearTrait sets all traits to False, and
         ' only the traits both share are copied, so extra traits stay off.
         mintNTraitUsed = MaxInt(mintNTraitUsed, vSource.mintNTraitUsed)
+        Call RedimTraitOn(mintNTraitUsed)
         Call ClearTrait()
         For intI = 1 To MinInt(mintNTraitUsed, vSource.mintNTraitUsed)
             mblnTraitOn(intI) = vSource.mblnTraitOn(intI)
