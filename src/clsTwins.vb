@@ -497,7 +497,7 @@ Friend Class clsTwinsLins
     If mintNLin = 0 Then Return False
 
     Dim blnMatch As Boolean = False
-    For i As Integer = 1 To mintNLin - 1
+    For i As Integer = 1 To mintNLin
       If mLin(i).Matches(vComp) Then
         blnMatch = True
         Exit For
