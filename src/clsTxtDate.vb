@@ -155,7 +155,7 @@ Friend Class clsTxtDate
             ' replaced by the error value.
             If IsDate(mctr.Text) Then
                 'Eingabe gültig -> Daten übernehmen
-                Call FromDate(CultDtm(mctr.Text).Date)
+                Call FromDate(If(mblnDateWithoutTime, CultDtm(mctr.Text).Date, CultDtm(mctr.Text)))
             Else
                 'Fehlertolerant -> Fehlerwert
                 Call FromDate(mdtmErrorValue.Date)
