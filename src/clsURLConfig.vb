@@ -175,9 +175,10 @@ Friend Class clsURLConfigs
       Next gintC
 
     Catch ex As Exception
-      ' Any read or parse failure leaves the collection empty without a message. Entries already
+      ' Any read or parse failure is reported and leaves the collection empty. Entries already
       ' built stay in the array, but they lie beyond the count.
       mintNConfig = 0
+      Call modMain.ErrorMsg(genuErrorLevel.High, ex, vstrPathFile, "")
 
     Finally
       Call SecureClose(rd, fs)
