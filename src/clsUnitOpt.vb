@@ -394,6 +394,7 @@ Friend Class clsUnitOpt
             mintTimeLimit_sec = CInt(MinMaxDbl(dblDummy, 0, Integer.MaxValue))
             intReturn = 0
         Catch Exc As Exception
+            FileClose(New Integer() {intNFile})
             ErrorMsg(genuErrorLevel.High, Exc, vstrPathFile, "")
             intReturn = -1
         End Try
