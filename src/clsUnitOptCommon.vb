@@ -482,7 +482,7 @@ Friend Class clsUnitOptCommon
                     Me.mblnSuperKeepQu = A.BlnOfChk(frm.chkSuperKeepQu)
                     For sho = 0 To clsUnitOptCommon.mintN_SUPER_TIME - 1
                         ' Stored in hundredths, so 2.5 becomes 250; inputs above 327.67 make
-                        ' CShort throw, which ends in the reset in the Catch block.
+                        ' CShort throw, which is passed on to the caller from the Catch block.
                         Me.mshoSuperTime(sho) = CShort(frm.mTxtSuperTime(sho).ToSng * 100)
                     Next
                 Case genuTT.Train
@@ -580,11 +580,9 @@ Friend Class clsUnitOptCommon
 
         Catch ex As Exception
 
-            ' Any exception above, such as a CShort overflow, resets the settings of every train
-            ' type to the SetPrefs defaults, not only the current one. Values already taken from
-            ' the form are lost, and the object still ends up active.
-            Me.SetPrefs()
-            Me.mblnIsActive = True
+            ' Any exception above, such as a CShort overflow, is passed on to the caller. The
+            ' stored settings of the other train types are kept as they were.
+            Throw
 
         End Try
 
