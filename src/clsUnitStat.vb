@@ -78,6 +78,7 @@ Friend Class clsUnitStat
   Friend Sub Clear()
 
     Call Reset()
+    mshoNLbl = -1S
     For intI As Integer = 0 To 5
       Me.mlblInfo(intI) = Nothing
       Me.mlblImgInfoCapt(intI) = Nothing
