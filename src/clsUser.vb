@@ -615,6 +615,7 @@ Friend Class clsUser
                 Dim Rs1 As StreamReader = Nothing
                 Dim strUCS As String = ""
                 Dim strToCheck As String = ""
+                Dim blnSaveAfterLoad As Boolean = False
                 Dim intReturnErrorLevel As Integer
 
                 intReturnErrorLevel = 0
@@ -746,7 +747,7 @@ Friend Class clsUser
                         If vblnCheckIntegrity Then
                             If Not Me.CheckStringMatchVT3b(strToCheck) Then
                                 Call Me.BadIntegrity()
-                                Call Save()
+                                blnSaveAfterLoad = True
                             End If
                         End If
                     Else
@@ -827,6 +828,8 @@ Friend Class clsUser
                 Finally
                     Call SecureClose(Rs1, fs1)
                 End Try
+
+                If blnSaveAfterLoad AndAlso intReturnErrorLevel = 0 Then Call Save()
 
                 Load = intReturnErrorLevel
         End Select
