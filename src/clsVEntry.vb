@@ -90,7 +90,8 @@ Friend Class clsVEntry
         mMediaSources = vMediaSources
         meintHAPILang = veintHAPILAng
 
-        ' Empty input becomes an entry with no lines. Blank lines are still added if asked.
+        ' Empty input becomes an entry with one word line in the default style. Blank lines are
+        ' still added if asked.
         If String.IsNullOrEmpty(vstrText) Then
             vstrText = EmptyEntryText(mstrDefStyWrd)
         End If
@@ -624,7 +625,7 @@ Friend Class clsVEntry
         If vstrPreStyForMain = "" Then
             vstrPreStyForMain = clsSty.TagOfStandardStyle()
         End If
-        Return vbNewLine & "[ent]" & vbNewLine & "[/ent]"
+        Return vbNewLine & "[ent]" & vbNewLine & " [wrd]" & vbNewLine & "  [lin]" & vstrPreStyForMain & "[/lin]" & vbNewLine & " [/wrd]" & vbNewLine & "[/ent]"
 
     End Function
 
