@@ -369,6 +369,7 @@ Partial Friend Class clsVF
                 Dim vLinAddInf2New As clsVLin
                 Dim intVLinLang1IdxMin As Integer = -1
                 Dim intVLinLang1IdxMax As Integer = -1
+                Dim blnTgt2LinInserted As Boolean = False
 
                 For intVLin As Integer = 0 To vocTgt1.mintNVLin - 1
                     vLinTgt2 = vocTgt1.mVLin(intVLin)
@@ -438,6 +439,7 @@ Partial Friend Class clsVF
                         End If
 
                         vLinAddInf2New = vocTgt2.InsertEmptyLin((intIdx > 0), intVLinTgt2IdxMax, eintType)
+                        blnTgt2LinInserted = True
                         vLinAddInf2New.mstrSepText = strNewSepText
                         vLinAddInf2New.mstrText = vValAddInfElem2New.mstrText
                         vLinAddInf2New.mVMeds.Dispose()
@@ -472,6 +474,10 @@ Partial Friend Class clsVF
 
                     If vOpt.mintF2Lang2Dest = 2 Or vOpt.mintF2Lang2Dest = 3 Then
                         'in Lang2
+                        If Not blnTgt2LinInserted Then
+                            intVLinTgt2IdxMax = intVLinTgt2IdxMin
+                            vocTgt2.InsertEmptyLin((intIdx > 0), intVLinTgt2IdxMax, clsVLin.menuType.Normal)
+                        End If
                         If intVLinTgt2IdxMax >= 0 Then
                             Dim vLinTgt2Last As clsVLin = vocTgt2.mVLin(intVLinTgt2IdxMax)
                             Dim vAddInfTgt2Last As clsVAddType = vLinTgt2Last.mVAdds.mType(3)
