@@ -184,6 +184,8 @@ Partial Friend Class clsVF
                 cmtRichText.Font = NewSecureFont("Arial", 8.0F, FontStyle.Regular)
                 cmtRichText.Text = biAbbrevs.ToString
                 mstrAbbrev = cmtRichText.Rtf
+                cmtRichText.Font.Dispose()
+                cmtRichText.Dispose()
             End If
 
             ' Sortierung
