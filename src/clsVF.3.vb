@@ -438,8 +438,8 @@ Partial Friend Class clsVF
 
                 ' Data row in the table
                 Dim drwProp As DataRow     ' new row in the table
-                Dim fsInput As System.IO.FileStream
-                Dim xtrInput As System.Xml.XmlReader
+                Dim fsInput As System.IO.FileStream = Nothing
+                Dim xtrInput As System.Xml.XmlReader = Nothing
 
                 Try
                     fsInput = New System.IO.FileStream(vstrPathFile, System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.Read)
@@ -515,6 +515,8 @@ Partial Friend Class clsVF
                     Return 0
 
                 Catch ex As Exception
+                    If xtrInput IsNot Nothing Then xtrInput.Close()
+                    If fsInput IsNot Nothing Then fsInput.Close()
                     Return -1
                 End Try
         End Select
