@@ -154,6 +154,7 @@ Partial Friend Class clsVF
         mdset = New DataSet(mstrDATA_SET_NAME)
         objCdbVT = New OleDbConnection("Provider=Microsoft.JET.OLEDB.4.0;data source = " & vstrVFPathFile)
         objCdbVT.Open()
+        Try
 
         CreateTableProp()
         If Not vProgress Is Nothing Then vProgress.Value = 8
@@ -214,8 +215,10 @@ Partial Friend Class clsVF
         mdtabVoc = objdtaVoc
         If Not vProgress Is Nothing Then vProgress.Value = 25
 
-        ' All tables are filled by now, and nothing later reads the connection.
-        objCdbVT.Close()
+        Finally
+            ' The connection is closed here on every path, and nothing later reads it.
+            objCdbVT.Close()
+        End Try
 
         'read field types
         mFieldTypes = New clsVFFieldTypes
