@@ -364,7 +364,7 @@ Partial Friend Class clsVF
         Dim strEntry As String
         Dim eintFT As modMain.genuFT
 
-        ' Exceptions are dropped here. Entries added before a failure stay in the table.
+        ' An exception ends the loop and is reported. Entries added before a failure stay in the table.
         Try
             'Typ abfragen
             If InStr(vstrEntrySum, "=") > 0 Then
@@ -391,6 +391,10 @@ Partial Friend Class clsVF
             Loop
 
         Catch ex As Exception
+            Call modMain.ErrorMsg(modMain.genuErrorLevel.High,
+                                  ex,
+                                  vstrTableName,
+                                  "")
         End Try
     End Sub
 
