@@ -379,6 +379,7 @@ Partial Friend Class clsVF
 
         Catch ex As Exception
             'System ensures, that both entries of the language are always unique
+            MsgBoxWithProgramTitle(ex.Message, MsgBoxStyle.OkOnly)
         End Try
 
     End Sub
