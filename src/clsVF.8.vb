@@ -418,6 +418,7 @@ Partial Friend Class clsVF
         Dim vEntry As clsVEntry
         Dim vblnEntryChanged As Boolean, intLangLoop As Int32
         For intLangLoop = 1 To 2
+            vblnEntryChanged = False
 
             'Exclude current VocLine?
             If intLangLoop = 1 Then
