@@ -123,6 +123,7 @@ Partial Friend Class clsVF
 		' FileMode.Create overwrites an existing file, and FileShare.None keeps others out while
 		' writing.
 		Dim fs As FileStream = New FileStream(vstrDestPathFile, FileMode.Create, FileAccess.Write, FileShare.None)
+		Try
 		Dim settings As XmlWriterSettings = New XmlWriterSettings()
 		With settings
 			.Encoding = System.Text.Encoding.UTF8
@@ -387,7 +388,9 @@ Partial Friend Class clsVF
 			w.WriteEndElement()
 		Next objVocRow
 		w.Close()
+		Finally
 		fs.Close()
+		End Try
 	End Sub
 
     Private Sub WriteXMLVLin(ByVal vxwrNN As XmlWriter, ByVal vVLin As clsVLin, ByVal vintILang As Integer)
@@ -638,7 +641,7 @@ Partial Friend Class clsVF
     End Sub
     Private Function WriteXmlCatRemoveAliasQuots(ByVal vstrText As String) As String
         If String.IsNullOrEmpty(vstrText) Then Return ""
-        If StrBeginsWith(vstrText, """", True) AndAlso StrEndsWith(vstrText, """", True) Then
+        If vstrText.Length >= 2 * """".Length AndAlso StrBeginsWith(vstrText, """", True) AndAlso StrEndsWith(vstrText, """", True) Then
             ' One quote is removed from each end, so "\"abc\"" becomes abc. Text not both starting
             ' and ending with a quote is returned as is.
             Return Mid(vstrText, """".Length + 1, vstrText.Length - 2 * """".Length)
