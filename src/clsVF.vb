@@ -571,7 +571,7 @@ Partial Class clsVF
             'Take the last row if it exists
             dtabMeta = mdset.Tables(vstrTableName)
             If dtabMeta.Rows.Count > 0 Then
-                intID = CType(dtabMeta.Rows(dtabMeta.Rows.Count - 1).Item(strID), Integer)
+                intID = ObjInt(dtabMeta.Rows(dtabMeta.Rows.Count - 1).Item(strID), 0, 0)
 
                 'Check all rows
                 For Each drowTab In dtabMeta.Rows
