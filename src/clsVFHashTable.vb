@@ -223,10 +223,10 @@ Friend Class clsVFHashTable
                     'BinaryReader
                     intFingerPrint = objBRStream.ReadInt32
                     intFileVersion = objBRStream.ReadInt32
-                    ' Files whose first Int32 is above 40050 are refused before any further
+                    ' Files whose file version is above 40050 are refused before any further
                     ' field is read.
-                    If 40050 < intFingerPrint Then
-                        VersionError(vstrPathFile, intFingerPrint)
+                    If 40050 < intFileVersion Then
+                        VersionError(vstrPathFile, intFileVersion)
                         Return conLOAD_ERROR
                     End If
                     ' The file version is passed down so each part can read its own layout.
