@@ -182,6 +182,10 @@ Friend Class clsVFPropsVT2
             LoadVT2 = 0
 
         Catch ex As Exception
+            Try
+                If intFreeFile <> 0 Then FileClose(intFreeFile)
+            Catch ex2 As Exception
+            End Try
             Return -1
         End Try
 
@@ -284,6 +288,10 @@ Friend Class clsVFPropsVT2
 
                 Catch ex As Exception
                     If vblnShowErrorMsg Then ErrorMsg(genuErrorLevel.High, ex, vstrVFPathFile, "")
+                    Try
+                        dbs.Close()
+                    Catch ex2 As Exception
+                    End Try
                     Return genuVFOpenError.NoRead
                 End Try
 
@@ -293,6 +301,7 @@ Friend Class clsVFPropsVT2
                     tdf = dbs.TableDefs.Item(mstrTABLE_VOC_VT2)
 
                     mintNField = 0
+                    mintNTable = 0
                     For Each fldLoop In tdf.Fields
                         Try
                             Dim intFieldType As Integer
