@@ -859,6 +859,7 @@ Friend Class clsVFUserOpt
     meintSelectionTab_OutputFrame = menuSelectionTab.ChapDir
     meintSelectionTab_DBEdit = menuSelectionTab.Crit
     meintSelectionTab_TutStart = menuSelectionTab.ChapDir
+    mshoPrevZoomDocResults = 100
     mintPrintCardHeaderNum = 1
     mblnFiltShowFilter = False
     mblnFiltShowChapter = True
