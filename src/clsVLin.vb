@@ -1320,7 +1320,7 @@ Friend Class clsVLin
             UnexpectedCase("")
             Exit Do
           End If
-          intPos = intFoundPos + 1
+          intPos = intFoundPos
           blnInsideWord = False
 
         ElseIf Not Char.IsLetterOrDigit(strText.Chars(intPos)) Then
