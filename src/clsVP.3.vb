@@ -432,6 +432,7 @@ NoLangenCalc:
                         vLayoutLTr.Initialize(vClsVPLayoutLinYRange.MaxYEnd)
                         vClsVPLayoutLinYRange.Initialize(vLayoutLTr.YPos)
                         vclsVPLayoutParYRange.Maximize(vClsVPLayoutLinYRange)
+                        GoTo NoLineCalcNeeded                                 'in der neuen Zeile neu auswerten
                     End If
                     If vstrCode = " " And lPrePrin.mintFillIn > 0 Then 'Leerzeichen bei FillIn-Text
                         vintLastSpa = 0
