@@ -115,6 +115,8 @@ Partial Friend Class clsVP
                 End If
                 '* If there is a space-character at the end of the previous text, then decrease the left Mark X-Position. *
                 If blnSearchRangeColOK Then vPrinGap.mintXPosMark = vPrinGap.mintXPosMark - vPrin1st.ExtraGapMarkSpace
+                '* If there is a space or an NBSP at the beginning of the next text, then increase the right Mark X-End. *
+                If blnSearchRangeColNextOK Then vPrinGap.mintXEndMark = vPrinGap.mintXEndMark + vPrinLast.ExtraGapMarkSpace
 
                 '* If it is in a table, then set the Text-X-positions in the way to see the gap in the middle of the cell. *
                 If vPrin1st.mintCol > 0 Then
