@@ -512,6 +512,7 @@ Partial Friend Class clsVP
 					If blnBefore Or blnAfter Then
 						If mPrePrin(intIPrePrin).meintCont = menuCont.SymbolMed And mPrePrin(intIPrePrin).meintMedTypeView = genuMTView.Aud Then
 							intIPrePrin2 = IIfInt(blnAfter, intIPrePrin2, intLastText)
+							blnBefore = Not blnAfter
 						Else
 							intIPrePrin2 = IIfInt(blnBefore, intLastText, intIPrePrin2)
 						End If
