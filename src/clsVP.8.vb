@@ -146,6 +146,7 @@ Partial Friend Class clsVP
                     ' that produced output.
                     If mintNPrePrin >= lFormatLinAdd.mintMidPos2 Then
                         lFormatLinAdd.mintMidPos1 = mintNPrePrin
+                        lFormatLinAdd.mintMidPos1Par = vParCol.mintPar : lFormatLinAdd.mintMidPos1Col = vParCol.mintCol
                         If lFormatLinAdd.mstrMid <> "" Then ComposeText(vFormat, vFillIns, _
                             lFormatLinAdd.mstrMid, "", _
                            veintStyAdd0, veintStyAdd1, clsVP.menuStyAdd.Sep, vParCol, _
@@ -233,7 +234,6 @@ Partial Friend Class clsVP
             vLinAddType.SetLoopMinMax(lintNAdd)
             For vLinAddType.mintILoop = vLinAddType.mintLoopMin To vLinAddType.mintLoopMax
                 lVAddElem = lVAddType.mElem(vLinAddType.mintILoop - 1)
-                lblnAnyAddPerAType = False
                 ' With a matrix, the show mode of element i is read from character i of
                 ' mstrInfoMx. Without one, every element is shown as given.
                 If vLinAddType.mblnUseMatrix Then leintShowAdd = DataSho(Mid(vIVAdds.mstrInfoMx, vLinAddType.mintILoop, 1), 0) Else leintShowAdd = clsVP.ecintAdd.ShowGiven
@@ -418,10 +418,9 @@ Partial Friend Class clsVP
                 Dim lintIFill As Integer
                 For lintIFill = 0 To lDict.mResult.Length - 1
                     Dim lSearchRes As clsDictSearchResult = lDict.mResult(lintIFill)
-                    ' The loop stops rather than skips: at the asked entry, at a missing row, or
-                    ' at the first result that doesn't match. Only results before that point are
-                    ' used.
-                    If lSearchRes.mintVocID = vintVocID Then Exit For
+                    ' The asked entry is skipped. The loop stops at a missing row or at the first
+                    ' result that doesn't match. Only results before that point are used.
+                    If lSearchRes.mintVocID = vintVocID Then Continue For
                     Dim lrowArtist As DataRow = vVF.mdtabVoc.Rows.Find(lSearchRes.mintVocID)
                     If lrowArtist Is Nothing Then Exit For
                     Dim lVEntry As New clsVEntry(lSearchRes.mintLang, vVF.VEntry(lSearchRes.mintLang, lrowArtist), _
