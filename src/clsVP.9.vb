@@ -449,7 +449,7 @@ Partial Class clsVP
                     Next iVal
                     '
                     .mintTotalHeight += intYPos(iVP, intMaxPhr) - intYPos(iVP, 0)
-                    .mintYEnd_Px += intYPos(iVP, 0) + intYPos(iVP, intMaxPhr)
+                    .mintYEnd_Px += intYPos(iVP, intMaxPhr)
                     'Vsb?
                     .mblnUseVsb = intMaxPrinYEnd(iVP) > .mintPicHeight
                     '
