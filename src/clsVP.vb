@@ -585,8 +585,8 @@ Partial Friend Class clsVP
 
                 ' The offset is recomputed after painting with the same formula and CInt
                 ' rounding as the assignment above. If the scrollbar moved while painting, the
-                ' loop paints again at the new offset. It ends only once both values agree.
-                If mblnUseVsb And Not vsb Is Nothing _
+                ' loop paints again at the new offset. On screen it ends only once both values agree.
+                If mblnUseVsb And Not vblnOnPrinter And Not vsb Is Nothing _
                         AndAlso mintCurTop <> CInt(vsb.Value / (vsb.Maximum - vsb.LargeChange + 1) * (mintTotalHeight - mintPicHeight)) Then
                     'Remedy for a strange problem: Pic_Paint exits with same curtop and different value of vsb.Value...
                 Else
