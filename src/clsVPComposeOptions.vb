@@ -40,6 +40,7 @@ Friend Class clsVPComposeOptions
         mshoUnGapFixAltNum = 0
         mblnUnGapFixAltNumUse = False
 
+        mblnUnAltWrong = False
         mblnUnAltMisGen = False
         mblnUnAltMisGenIfNec = False
 
