@@ -167,7 +167,7 @@ Friend Class clsVPLayoutYRange
         'max yendtext
         If Not vPrePrin.IsPic(vLayoutPicStyle) Then
             'text or med symbol
-            mintYEndText = MaxInt(mintYEndText, mintYEnd)
+            mintYEndText = MaxInt(mintYEndText, mintYPos + vPrePrin.mintLayoutHeight_px + vintADD_TO_YEND)
         Else
             'pic
             mintYEndText = MaxInt(mintYEndText, mintYPos + vintADD_TO_YEND)
