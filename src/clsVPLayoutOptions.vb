@@ -10,6 +10,7 @@ Friend Class clsVPLayoutOptions
         mblnOpAlignSent = False
         mblnVFAlignMirror(1) = False
         mblnVFAlignMirror(2) = False
+        mblnAvoidLineBreaksInVLin = False
     End Sub
 
     Friend Sub Initialize(ByVal vVF As clsVF, ByVal vOptionsOpt As clsOptionsOpt)
