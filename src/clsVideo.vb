@@ -39,6 +39,10 @@ Friend Class clsVideo
         Catch ex As System.Exception
             ' A file that cannot be loaded or played leaves no clip, so Playing is False and no
             ' exception reaches the caller.
+            Try
+                If Not mvidPlayback Is Nothing Then mvidPlayback.Dispose()
+            Catch
+            End Try
             mvidPlayback = Nothing
         End Try
     End Sub  'PlayFile
@@ -63,9 +67,12 @@ Friend Class clsVideo
                 Try
                     ' Percent is mapped logarithmically and clamped to -10000..0 (hundredths of a
                     ' decibel): 100 gives 0, 10 gives -5000, 1 gives -10000, and above 100 clamps
-                    ' to 0. For 0 or a negative value Log10 is not finite, CInt throws, and the
-                    ' clip keeps its previous volume.
-                    mvidPlayback.Audio.Volume = MinMaxInt(CInt(Math.Log10(mintVolume) * 5000) - 10000, -10000, 0)
+                    ' to 0. 0 or a negative value mutes the clip at -10000.
+                    If mintVolume <= 0 Then
+                        mvidPlayback.Audio.Volume = -10000
+                    Else
+                        mvidPlayback.Audio.Volume = MinMaxInt(CInt(Math.Log10(mintVolume) * 5000) - 10000, -10000, 0)
+                    End If
                 Catch ex As Exception
                     'Nur ignorieren!!!!
                 End Try
