@@ -2061,7 +2061,9 @@ Friend Class clsChapDirs
 				intBoxTop = 1
 				intBoxBottom = ChapDirStyle1.mintHeight - 2
 				eBrush = ChapDirStyle1.BackgroundColor(clsChapDir.menuSelectionType.None, clsDirStyle.menuFunction.Folder, False)
-				Call g.FillRectangle(New SolidBrush(eBrush), intColStart, intBoxTop, intColEnd - intColStart + 1, intBoxBottom - intBoxTop + 1)
+				Using brshRow As New SolidBrush(eBrush)
+					Call g.FillRectangle(brshRow, intColStart, intBoxTop, intColEnd - intColStart + 1, intBoxBottom - intBoxTop + 1)
+				End Using
 				For intCol = 0 To mintN_STATS_COL - 1
 					If StatColType(intCol, vWinOpt) <> menuStatColType.Hidden Then
 						intColIndex = intColIndex + 1
@@ -2249,7 +2251,9 @@ Friend Class clsChapDirs
 						intColEnd = mpic.ClientRectangle.Width - 2
 						eBrush = ChapDirStyle.BackgroundColor(clsChapDir.menuSelectionType.None, eintCurFunction, False)
 						If meintType = menuDirType.ChapDir Then
-							Call g.FillRectangle(New SolidBrush(eBrush), intColStart, intBoxTop, intColEnd - intColStart + 1, intBoxBottom - intBoxTop + 1)
+							Using brshRow As New SolidBrush(eBrush)
+								Call g.FillRectangle(brshRow, intColStart, intBoxTop, intColEnd - intColStart + 1, intBoxBottom - intBoxTop + 1)
+							End Using
 						End If
 					End If
 				Else
@@ -2297,11 +2301,15 @@ Friend Class clsChapDirs
 							If vWinOpt.mblnFiltStatsLeft Then
 								intColStart = 0
 								intColEnd = mintDirLeft_Px
-								Call g.FillRectangle(New SolidBrush(eBrush), intColStart, intBoxTop, intColEnd - intColStart + 1, intBoxBottom - intBoxTop + 1)
+								Using brshRow As New SolidBrush(eBrush)
+									Call g.FillRectangle(brshRow, intColStart, intBoxTop, intColEnd - intColStart + 1, intBoxBottom - intBoxTop + 1)
+								End Using
 							End If
 							intColStart = ChapDir.mintCurX
 							intColEnd = mpic.ClientRectangle.Width - 2
-							Call g.FillRectangle(New SolidBrush(eBrush), intColStart, intBoxTop, intColEnd - intColStart + 1, intBoxBottom - intBoxTop + 1)
+							Using brshRow As New SolidBrush(eBrush)
+								Call g.FillRectangle(brshRow, intColStart, intBoxTop, intColEnd - intColStart + 1, intBoxBottom - intBoxTop + 1)
+							End Using
 						End If
 				End Select
 				
@@ -2367,7 +2375,9 @@ Friend Class clsChapDirs
 						End If
 						mTextRenderer.Text = strText
 						If meintType = menuDirType.FileDir And Not blnFileDirImages Then
-							Call g.FillRectangle(New SolidBrush(eBrush), intLineX - 1, intBoxTop, mTextRenderer.Width() + 2, intBoxBottom - intBoxTop + 1)
+							Using brshRow As New SolidBrush(eBrush)
+								Call g.FillRectangle(brshRow, intLineX - 1, intBoxTop, mTextRenderer.Width() + 2, intBoxBottom - intBoxTop + 1)
+							End Using
 						End If
 						
 						'Findung eines @ im angezeigten Text:
@@ -2499,7 +2509,9 @@ Friend Class clsChapDirs
 								End If
 								intStatWidth = intIconWidth_px - 5
 								intStatHeight = ChapDirStyle1.mintHeight - ChapDirStyle1.mintDistAfter + IIfInt(Not StatColType(eintCol, vWinOpt) = menuStatColType.Color, 1, 0)
-								Call g.FillRectangle(New SolidBrush(colBack), intColStart, intBoxTop, intStatWidth, intStatHeight)
+								Using brshRow As New SolidBrush(colBack)
+									Call g.FillRectangle(brshRow, intColStart, intBoxTop, intStatWidth, intStatHeight)
+								End Using
 							End If
 							If StatColType(eintCol, vWinOpt) <> menuStatColType.Color Then
 								intTextLeft_px = intColLeft_px
@@ -2536,7 +2548,9 @@ Friend Class clsChapDirs
 		
 		'Hintergrund unterhalb der Kapiteleinträge zeichnen
 		If meintType = menuDirType.ChapDir Then
-			Call g.FillRectangle(New SolidBrush(vDirStyles.mcolBackground), intColStart, intBoxTop, intColEnd - intColStart + 1, intBoxBottom - intBoxTop + 1)
+			Using brshRow As New SolidBrush(vDirStyles.mcolBackground)
+				Call g.FillRectangle(brshRow, intColStart, intBoxTop, intColEnd - intColStart + 1, intBoxBottom - intBoxTop + 1)
+			End Using
 		End If
 		
 		If meintType = menuDirType.ChapDir Then
