@@ -240,6 +240,17 @@ Public Class PartHWebTests
                          End Sub)
     End Sub
 
+    ' Job 80: after a redirect the refreshed file is moved to the folder and name of the final page;
+    ' when that is the path it already has, the file stays.
+    <Fact>
+    Public Sub WikiRefreshKeepsAFileMovedToItsOwnPath()
+        Using files As New PartCFileTests
+            Dim act As clsAct = files.NewFile("PartH Own Path")
+            act.MoveVF(act.meintLocation, gstrDemoFolder, Path.GetFileName(act.PathFile))
+            Assert.True(File.Exists(act.PathFile))
+        End Using
+    End Sub
+
     ' Job 68: the premium link of the URL configuration opens its redirect page in the browser.
     <Fact>
     Public Sub PremiumDownloadLinkOpensTheRedirectPage()
