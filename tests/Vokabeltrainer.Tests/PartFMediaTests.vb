@@ -258,6 +258,27 @@ Public Class PartFMediaTests
         act.SaveVFOptAndDispose(True)
     End Sub
 
+    ' Job 60: Smart Audio's background music leaves out a tune that cannot be read; with no tune
+    ' left the background is made without music.
+    <Fact>
+    Public Sub SmartAudio_UnreadableBackgroundTuneIsLeftOut()
+        ProgramFixture.LoginNewUser("fm")
+        Dim strMid As String = gUser.Path(clsFile.menuFolder.Data_Mid)
+        CreateDirTree(strMid, False)
+        File.WriteAllText(PathAndFile(strMid, "kaputt.wav"), "no tune")
+        gMusic.CreateFileList(gUser, "", "")
+        Dim uct As New uctSmartAudio
+        uct.chkBackgroundMusic.Checked = True
+        uct.mTxtBackgroundMusicVolume.FromInt(20, True)
+        Dim Provider As New clsBackgroundSoundProvider
+        Provider.GetFromFrm(uct)
+        Provider.Start(Nothing, gMusic, gInstallInfo, gUser)
+        Dim Model As New clsWavFile(NewWav(Path.Combine(gUser.TempPath, "model.wav"), 0, 0.1F), False, True)
+        Assert.Equal(Model.mintNSample, Provider.CreateSound(Model.mintNSample, Model).mintNSample)
+        File.Delete(PathAndFile(strMid, "kaputt.wav"))
+        gMusic.CreateFileList(gUser, "", "")
+    End Sub
+
     ' Job 61: Smart Mobile renders the entries to picture files in the chosen folder.
     <Fact>
     Public Sub SmartMobile_RendersTheEntriesToPictures()
