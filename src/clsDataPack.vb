@@ -369,7 +369,9 @@ Friend Class clsDataPack
                         Case clsDataPackFile.menuCompressionType.Compressed
                             ' Ansonsten die Kompression verwenden
                             If cdpk.mlngUncompressedFileSize <= 0 Then                                                  '<=0 ist eine Rückwärtskompatibilität.
-                                cdpk.Extract(bwr, strTempPathFile, vStatus)                                             ' Die komprimierte Datei wird temporär extrahiert und dann dekomprimiert
+                                If cdpk.Extract(bwr, strTempPathFile, vStatus) < 0 Then                                ' Die komprimierte Datei wird temporär extrahiert und dann dekomprimiert
+                                    Throw New IOException("Datei konnte nicht extrahiert werden: " & cdpk.mstrDestFolderFile)
+                                End If
                                 clsCompression.DecompressFile(strTempPathFile, strCmpareTemp)
                                 SecureKill(strTempPathFile)
                             Else
