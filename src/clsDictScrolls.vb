@@ -237,9 +237,10 @@ WeiterMitI:
                         End If
                         'ENDE HomNum ------------------
                     Catch ex As Exception
+                        Throw
                     Finally
-                        ' A read error ends the fill quietly and keeps the lines filled so far.
-                        ' The file is closed either way.
+                        ' A read error goes on to the outer handler, which empties the list. The
+                        ' file is closed either way.
                         Call SecureClose(brd, fs)
                     End Try
 
