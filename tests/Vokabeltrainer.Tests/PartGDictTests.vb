@@ -160,6 +160,27 @@ Public Class PartGDictTests
     End Sub
 
     ''' <summary>
+    ''' An SGML entry with sub-groups is taken in per sub-group, and the first entry gets the
+    ''' translations of the first sub-group.
+    ''' </summary>
+    <Fact>
+    Public Sub SgmlSubGroupsKeepTheirTranslations()
+        Dim act As clsAct = NewVF("PartGSgmlGroups")
+        Dim strPathFile As String = PathAndFile(gInstallInfo.PathInstalled(clsFile.menuFolder.Data_Dic), "Euro_ENG_DEU_Demo.sgml")
+        System.IO.File.WriteAllText(strPathFile, "<!-- sample -->" & vbCrLf & "<entry><lemma.grp><lemma>bank</lemma> <pos>n</pos></lemma.grp> <sense.grp><sense.a.grp><trans>Bank</trans></sense.a.grp><sense.a.grp><trans>Ufer</trans></sense.a.grp></sense.grp></entry>" & vbCrLf, System.Text.Encoding.ASCII)
+        Try
+            Dim frm As frmDict = Dict(act)
+            CheckOnly(frm, "Eurowörterbuch Englisch -> Deutsch")
+            Search(frm, "bank")
+            frm.cmdEnterToVoc.PerformClick()
+            frm.Close()
+            Assert.Contains("[lin]Bank[/lin]", act.mVF.VEntry2(act.mVF.mdtabVoc.Rows(0)))
+        Finally
+            System.IO.File.Delete(strPathFile)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' The list of a folder comes in its saved order, each file an entry of its own.
     ''' </summary>
     <Fact>
