@@ -176,7 +176,7 @@ Friend Function DownloadMemoryStream(
                 mobjMemoryStream.Write(mbytData, 0, mintDataSize)
             End If
             lngSoFarInBytes += mintDataSize
-            Dim dblProgressInPercent As Double = lngSoFarInBytes / CDbl(mlngFileSize) * 100
+            Dim dblProgressInPercent As Double = If(mlngFileSize > 0, lngSoFarInBytes / CDbl(mlngFileSize) * 100, 0)
             If vProgress IsNot Nothing Then
                 vProgress.Value = dblProgressInPercent
             End If
