@@ -131,6 +131,37 @@ Public Class PartHWebTests
         Assert.Equal(40070, infos.SuggestedUpdate.UpdateVersion)
     End Sub
 
+    ' Job 77: update information that the server sends in chunks (no content length) is loaded,
+    ' not taken for a cancel by the user.
+    <Fact>
+    Public Sub UpdateInformationSentInChunksIsLoaded()
+        PartHWeb.Start()
+        Dim lst As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        lst.Start()
+        Dim thr As New Threading.Thread(Sub()
+                                            Using cli As Net.Sockets.TcpClient = lst.AcceptTcpClient()
+                                                Dim stm As Net.Sockets.NetworkStream = cli.GetStream()
+                                                Dim rdr As New StreamReader(stm)
+                                                Do While rdr.ReadLine() <> ""
+                                                Loop
+                                                Dim bytes() As Byte = Text.Encoding.ASCII.GetBytes("HTTP/1.1 200 OK" & vbCrLf & "Transfer-Encoding: chunked" & vbCrLf & "Connection: close" & vbCrLf & vbCrLf & "5" & vbCrLf & "40050" & vbCrLf & "0" & vbCrLf & vbCrLf)
+                                                stm.Write(bytes, 0, bytes.Length)
+                                            End Using
+                                        End Sub)
+        thr.IsBackground = True
+        thr.Start()
+        Dim proxy As Net.IWebProxy = Net.WebRequest.DefaultWebProxy
+        Try
+            Net.WebRequest.DefaultWebProxy = New Net.WebProxy("http://127.0.0.1:" & CType(lst.LocalEndpoint, Net.IPEndPoint).Port)
+            Dim strInfo As String = Path.Combine(gUser.TempPath, "UpdateInfoChunked.tmp")
+            Assert.Equal(5L, New clsDownload().DownloadFile(clsURL.UpdateIndex(genuVersion.V5), strInfo))
+            Assert.Equal("40050", File.ReadAllText(strInfo))
+        Finally
+            Net.WebRequest.DefaultWebProxy = proxy
+            lst.Stop()
+        End Try
+    End Sub
+
     ' Job 78: the version history window navigates to a page that the site serves.
     <Fact>
     Public Sub VersionHistoryPageIsServed()
