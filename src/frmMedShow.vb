@@ -300,7 +300,9 @@ Partial Friend Class frmMedShow
 		
 		Text = "" 'kein krankbaft-roter Dauerschimmer der grossen Form !
 		clsMonoProblem.RTF_Rtf_set(rtfDisplay, "")
+		Dim OldImage As System.Drawing.Image = picBitmap.Image
 		picBitmap.Image = Nothing
+		If OldImage IsNot Nothing Then OldImage.Dispose()
 		picAvi.Invalidate()
 	End Sub
 	
