@@ -23,6 +23,7 @@ Private mCurPhonEx As clsIPAPhonExamples
 ''' and renderer on every call.
 ''' </summary>
 Private Shared mrtfTemp As New RichTextBox
+Private Shared mfntTemp As Font
 Private Shared mTextRenderer As New clsTextRenderer(1, 1)
 
 Friend Enum menuLang
@@ -801,7 +802,8 @@ Friend Shared Sub CorrectRTF(ByVal rtf As RichTextBox, _
 
   ' Einfärbung durchführen
   mrtfTemp.Text = ""
-  mrtfTemp.Font = NewSecureFont("Arial", 8.25F, FontStyle.Regular, GraphicsUnit.Point, 0)
+  If mfntTemp Is Nothing Then mfntTemp = NewSecureFont("Arial", 8.25F, FontStyle.Regular, GraphicsUnit.Point, 0)
+  mrtfTemp.Font = mfntTemp
   i = 0
   ' Each pass appends one run of equal flags in a single colour. For example, the flags "  xx "
   ' give three runs: characters 1 to 2, 3 to 4, and 5.
