@@ -226,6 +226,27 @@ Public Class PartFMediaTests
         MC.Close()
     End Sub
 
+    ' A collection that holds a recording and a picture keeps both findable after it is saved and
+    ' opened again (the key refs are stored by media type, then key).
+    <Fact>
+    Public Sub MediaCollection_AudioAndPictureAreFoundAfterReopening()
+        ProgramFixture.LoginNewUser("fi")
+        Dim strPF As String = PathAndFile(gUser.mstrPathMedia, "Media_ENG_User_Mixed")
+        CreateDirTree(strPF, True)
+        Dim strPic As String = Path.Combine(gUser.TempPath, "apple.png")
+        Using bmp As New Drawing.Bitmap(8, 8) : bmp.Save(strPic, Drawing.Imaging.ImageFormat.Png) : End Using
+        Dim MC As New clsMediaColl(gAccess.NewVFAuthorType, genuVersion.V5, strPF, False)
+        MC.AddMed(NewWav(Path.Combine(gUser.TempPath, "zebra.wav"), 0, 0.02F), genuMT.Aud, "zebra", True, False, False)
+        MC.AddMed(strPic, genuMT.Pic, "apple", True, False, False)
+        MC.Save(False)
+        MC.Close()
+
+        MC = New clsMediaColl(gAccess.NewVFAuthorType, genuVersion.V5, strPF, True)
+        Assert.True(MC.HasMed(genuMT.Aud, "zebra"))
+        Assert.True(MC.HasMed(genuMT.Pic, "apple"))
+        MC.Close()
+    End Sub
+
     ' Job 60: Smart Audio writes the audio lesson of the entries with audio (WAV and the text to
     ' read along) into the chosen folder.
     <Fact>
