@@ -143,6 +143,7 @@ Public Class PartGDictTests
     <InlineData("TW_DEU_ENG_Demo.xml", "<dict>|<entry><lemma>Buch</lemma><normal> book</normal></entry>|<entry><lemma>Tisch</lemma><normal> table</normal></entry>|</dict>", "Taschenwörterbuch", "Tisch", "table")>
     <InlineData("FachK-Wi_DEU_ENG_Demo.lfg", "<!-- sample -->|<DE id=1><FG>Bilanz</FG><SG><TR>balance sheet</TR></SG></DE>|<DE id=2><FG>Kosten</FG><SG><TR>costs</TR><TR>expenses</TR></SG></DE>|<DE id=3><FG>Umsatz</FG><SG><TR>turnover</TR></SG></DE>", "Fachwörterbuch", "Kosten", "costs")>
     <InlineData("FachK-Wi_DEU_ENG_Demo.lfg", "<!-- sample -->|<DE id=1><FG>Kosten</FG><SG><TR>costs</TR><TR>expenses</TR><TRSUB>charges</TRSUB></SG></DE>", "Fachwörterbuch", "Kosten", "[lin][sep], [/sep]expenses")>
+    <InlineData("FachK-Wi_DEU_ENG_Demo.lfg", "<!-- sample -->|<DE id=1><FG>Bilanz</FG><SG><TR>balance sheet</TR></SG></DE>|<DE id=2><FG>Lambda</FG><SG><TR>&lambda;</TR></SG></DE>|<DE id=3><FG>Umsatz</FG><SG><TR>turnover</TR></SG></DE>", "Fachwörterbuch", "Lambda", "λ")>
     Public Sub LooksUpInXmlAndLfgDictionaries(ByVal vstrFile As String, ByVal vstrLines As String, ByVal vstrName As String, ByVal vstrWord As String, ByVal vstrTrans As String)
         Dim act As clsAct = NewVF("PartGFormats")
         Dim strPathFile As String = PathAndFile(gInstallInfo.PathInstalled(clsFile.menuFolder.Data_Dic), vstrFile)
