@@ -26,16 +26,20 @@ Public Class PartEPrintTests
     End Function
 
     ''' <summary>
-    ''' A new file (as frmFileInfo makes it) with five entries as the editor stores them, all of
-    ''' them selected.
+    ''' A new file (as frmFileInfo makes it) with five entries, or the given ones ("/" begins a
+    ''' phrase), as the editor stores them, all of them selected.
     ''' </summary>
-    Friend Shared Function NewAct(ByVal vFiles As PartCFileTests, ByVal vstrName As String, ByRef rSelection As clsSelection) As clsAct
+    Friend Shared Function NewAct(ByVal vFiles As PartCFileTests, ByVal vstrName As String, ByRef rSelection As clsSelection, Optional ByVal vstrEntries() As String = Nothing) As clsAct
         Dim act As clsAct = vFiles.NewFile(vstrName)
-        For Each strPair As String In mstrENTRIES
+        For Each strPair As String In If(vstrEntries, mstrENTRIES)
             Dim vEntry(2) As clsVEntry
             For i As Integer = 1 To 2
                 vEntry(i) = New clsVEntry(i)
-                vEntry(i).BuildAddWrd(clsVLin.menuType.Normal, "", Split(strPair, "|")(i - 1))
+                Dim strLins() As String = Split(Split(strPair, "|")(i - 1), "/")
+                vEntry(i).BuildAddWrd(clsVLin.menuType.Normal, "", strLins(0))
+                For j As Integer = 1 To UBound(strLins)
+                    vEntry(i).BuildAddPhr(clsVLin.menuType.Normal, "", strLins(j))
+                Next
             Next
             act.mVF.CalcVocIDMax()
             Dim drow As DataRow = act.mVF.mdtabVoc.NewRow
@@ -134,6 +138,39 @@ Public Class PartEPrintTests
         Assert.Equal(5, Rows(page, w * 20 \ 100, w * 45 \ 100))
         Assert.Equal(5, Rows(page, w * 55 \ 100, w * 85 \ 100))
         Assert.Equal(1, gNotify.PrintList_mintNPages)
+    End Sub
+
+    ' Job 57 over several pages: phrases aligned across the two languages (the standard) make an
+    ' entry taller than either language alone; every entry is printed on one of the pages, also
+    ' the one that then no longer fits at the bottom of a page, whatever the bottom border.
+    <Fact>
+    Public Sub ListPagesHoldEveryEntryWithAlignedPhrases()
+        If Not HasPrinter() Then Return
+        Dim strLong As String = "the little dog runs over the wide green field to the old house by the river and back again"
+        Dim strEntries(19) As String
+        For i As Integer = 0 To 19
+            strEntries(i) = "dog" & i & "/" & strLong & "/a dog|Hund" & i & "/ein Hund/" & strLong
+        Next
+        Dim sel As clsSelection = Nothing
+        Dim act As clsAct = NewAct(mFiles, "PartE Saetze", sel, strEntries)
+        Dim opt As clsPrintListOpt = frmPrintList.mOpt
+        opt.SetPrefs(act.mVF)
+        opt.mblnInitialized = True
+        For Each sngBorder As Single In New Single() {0.6, 0.8, 1, 1.2, 1.4}
+            opt.msngBrdBottom_cm = sngBorder
+            Dim list As New clsPrintList
+            list.Initialize(act.mVF, gOptionsOpt, gColors, gUser)
+            Pages(Sub(s, e) list.BeginPrint(s, e, opt),
+                  Sub(s, e) list.PrintPage(s, e, opt, act.mVF, sel, gPrinter, 99, clsPrintList.menuTask.Preview, Nothing, Nothing, Nothing, Nothing, gColors))
+            Dim intNRows As Integer = 0
+            For intP As Integer = 1 To gNotify.PrintList_mintNPages
+                Dim intPage As Integer = intP
+                Dim page As Bitmap = Pages(Sub(s, e) list.BeginPrint(s, e, opt),
+                                           Sub(s, e) list.PrintPage(s, e, opt, act.mVF, sel, gPrinter, intPage, clsPrintList.menuTask.Preview, Nothing, Nothing, Nothing, Nothing, gColors))(0)
+                intNRows += Rows(page, page.Width * 10 \ 100, page.Width * 19 \ 100)
+            Next
+            Assert.Equal(20, intNRows)
+        Next
     End Sub
 
     ' Job 58: a word search made of the five entries as frmCrosswordCreate makes it (one attempt,
