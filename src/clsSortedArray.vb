@@ -179,12 +179,11 @@ Friend Class clsSortedArray(Of clsSortType, clsItem As {Class, ISortedArrayItem(
 
         With Me
             ' Bulk path when the source is large relative to this array. With 100 items here
-            ' the limit is 20, so 21 or more source items are appended and sorted once. This
-            ' path keeps equal sort values, while the item-by-item path below drops items
-            ' whose value already exists.
+            ' the limit is 20, so 21 or more source items are appended and sorted once. Like
+            ' the item-by-item path below, it drops items whose value already exists.
             If .ItemCount = 0 OrElse vsosaSource.ItemCount > 2 * Math.Sqrt(.ItemCount) Then
                 .BuildAddUnsorted(vsosaSource)
-                .BuildFinish(False)
+                .BuildFinish(True)
             Else
                 Do
                     If vsosaSource.mintNItem > 0 Then
