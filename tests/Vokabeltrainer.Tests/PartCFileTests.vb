@@ -291,6 +291,29 @@ Public Class PartCFileTests
         Assert.Equal("Pferd", CStr(act.mVF.mdtabVoc.Rows(1)("Deutsch")))
     End Sub
 
+    ''' <summary>
+    ''' The same import with add texts read: a line whose foreign keyword is only an add text in
+    ''' brackets is imported with the others, and the import does not fail.
+    ''' </summary>
+    <Fact>
+    Public Sub TextImportReadsAWordThatIsOnlyAnAddText()
+        Dim act As clsAct = NewFile("PartC Import Add")
+        gNotify.TextFile_mblnImport = True
+        frmTextFile.CallShow(act, False)
+        Assert.Equal(genuVFOpenError.None, act.SetWriteAccess())
+        frmTextFile.chkShowAddAdd.Checked = True
+        Try
+            Dim imp As New clsTextImport
+            Assert.Null(imp.GetFromFrm(frmTextFile, act, TextFileFields(), New clsSelection))
+            imp.SetSourceString("cat" & vbTab & "Katze" & vbLf & " (small)" & vbTab & "klein" & vbLf)
+            Assert.NotNull(imp.Start())
+        Finally
+            frmTextFile.chkShowAddAdd.Checked = False
+        End Try
+        act.mVF.CalcNVoc()
+        Assert.Equal(2, act.mVF.mintNVoc)
+    End Sub
+
     Private Shared Function TextFileFields() As clsTextFileFields
         Return DirectCast(GetType(uctTextFile).GetField("mFields", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frmTextFile), clsTextFileFields)
     End Function
