@@ -207,7 +207,9 @@ Partial Friend Class frmFrame
         Try
             ' The old image is cleared first, so a failed load leaves an empty picture rather than
             ' the previous one.
+            Dim imgOld As System.Drawing.Image = picTutPic.Image
             picTutPic.Image = Nothing
+            If imgOld IsNot Nothing Then imgOld.Dispose()
             If vTutorial Is Nothing Then picTutPic.Visible = False : Exit Sub
 
             strTutPicPathFile = vTutorial.TutPic
