@@ -30,7 +30,9 @@ Partial Friend Class frmTutRemark
 		Try
 
 			txtTutRemark.Text = ""
+			Dim imgOld As System.Drawing.Image = picTutPic.Image
 			picTutPic.Image = Nothing
+			If imgOld IsNot Nothing Then imgOld.Dispose()
 
 			lblnNoPicTutPic = True
 
