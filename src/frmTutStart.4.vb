@@ -851,7 +851,9 @@ Partial Friend Class frmTutStart
         End If
         ' After the list is refilled no picture is selected and the preview is cleared.
         SetLst(lstTutPic, -1)
+        Dim imgOld As System.Drawing.Image = picTutPic.Image
         picTutPic.Image = Nothing
+        If imgOld IsNot Nothing Then imgOld.Dispose()
     End Sub
 
 End Class
