@@ -141,7 +141,9 @@ Friend Class clsPicColl
                                 ByVal vstrTempPathFile As String, ByVal pic As PictureBox, _
                                 ByVal vrecBounds As Rectangle) As Integer
         Dim intI As Integer = PicIndex(vstrFileName, vstrComment)
+        Dim imgOld As System.Drawing.Image = pic.Image
         pic.Image = Nothing
+        If imgOld IsNot Nothing Then imgOld.Dispose()
         If intI < 1 Then Return -1
 
         Dim fst As FileStream = Nothing
