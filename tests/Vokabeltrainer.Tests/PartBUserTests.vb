@@ -32,6 +32,20 @@ Public Class PartBUserTests
         Assert.Equal(dtmFail.ToString("s"), New clsUser(gInstallInfo, "b1", True, True).mdtmLastLoginFail.ToString("s"))
     End Sub
 
+    ' Job 1: a login whose user file fails the integrity check resets the statistics, and the
+    ' file saved then keeps the user's other settings.
+    <Fact>
+    Public Sub LoginWithBadIntegrityKeepsTheSettings()
+        ProgramFixture.Start()
+        SaveUser(New clsUser(gInstallInfo, "b1i", "Bea", "Geheim1", gInstallInfo.mUIDefaultISOLang, clsShow.menuLevel.L3, "ell"))
+        Dim strFile As String = clsUser.DataPathFile(gInstallInfo, "b1i")
+        Dim strLines() As String = File.ReadAllLines(strFile)
+        strLines(11) = "7" ' the session count, part of the check string
+        File.WriteAllLines(strFile, strLines)
+        ProgramFixture.ClosingMessages(Function() New clsUser(gInstallInfo, "b1i", True, True))
+        Assert.Equal("ell", New clsUser(gInstallInfo, "b1i", False, False).mstrKeyboardLang)
+    End Sub
+
     ' Job 3: a user who picks another interface language gets the main menu in it (frmNewUser
     ' stores the language in the user, its CallShow hands it to SetUserInterfaceLang).
     <Fact>
