@@ -229,6 +229,19 @@ Public Class PartDTutorTests
         Assert.Equal(gUser.mintSessionAtLogin, mAct.mOpt.mintSessionOfLastTutRemark)
     End Sub
 
+    ' Job 55: a tutorial due today whose tutor's character (the nasty one, the eighth) has no
+    ' remark for a learner in time blinks without a remark.
+    <Fact>
+    Public Sub DueTutorialWithoutFittingRemarkHasNoRemark()
+        AnimalsFile("PartD2 NoRemark")
+        Pressing(Sub() gfrmFrame.mmuTutNew_Click(Nothing, Nothing),
+                 New Dictionary(Of String, String) From {{"frmTutModel", "cmdOK"}, {"frmTutStart", "cmdOK"}},
+                 Sub(frm) If TypeOf frm Is frmTutStart Then DirectCast(frm, frmTutStart).lstTrait.SetItemChecked(7, True))
+        Pressing(Sub() gfrmFrame.RefreshFileDir(False), New Dictionary(Of String, String))
+        Assert.Equal(1, gTutor.mintNBlink)
+        Assert.Equal("", gTutor.RemarkOfFile(gstrDemoFolder, "PartD2 NoRemark"))
+    End Sub
+
     ''' <summary>
     ''' A unit started from the menu on all six entries, each solved and marked right until the
     ''' unit ends and its evaluation is confirmed; returns the evaluation's count of trained entries.
