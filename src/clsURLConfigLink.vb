@@ -108,7 +108,7 @@ Friend Class clsURLConfigLink
 
         Dim intTextType As Integer = DataInt(srd.ReadLine, conSettingNumber)
         Try
-          meintTextType = intTextType
+          If [Enum].IsDefined(GetType(menuTextType), intTextType) Then meintTextType = intTextType Else meintTextType = menuTextType.Plain
         Catch ex As Exception
           meintTextType = menuTextType.Plain
         End Try
