@@ -498,6 +498,39 @@ Public Class PartCFileTests
         Next
     End Sub
 
+    ' Job 66: a phrase without a note in language 1 keeps the old phrase of language 2 as a note in
+    ' its own phrase of variant B, not on the word line before it.
+    <Fact>
+    Public Sub SwapVariantKeepsThePhraseOfLanguage2WithItsPhrase()
+        Dim sel As clsSelection = Nothing
+        Dim act As clsAct = PartEPrintTests.NewAct(Me, "PartC SwapPhr", sel)
+        Dim drow As Data.DataRow = act.mVF.mdtabVoc.Rows(0)
+        Dim vEntry(2) As clsVEntry
+        For i As Integer = 1 To 2
+            vEntry(i) = New clsVEntry(i)
+            vEntry(i).BuildAddWrd(clsVLin.menuType.Normal, "", Choose(i, "dog", "Hund"))
+            vEntry(i).BuildAddPhr(clsVLin.menuType.Normal, "", Choose(i, "the dog barks", "der Hund bellt"))
+        Next
+        Dim strEntry1 As String = vEntry(1).ToStringV(False)
+        strEntry1 = strEntry1.Insert(strEntry1.IndexOf("[/lin]"), "[add][inf]DOG[/inf][/add]")
+        act.mVF.VEntrySetBoth(drow, strEntry1, vEntry(2).ToStringV(False))
+        act.mVF.SetWriteAccess(act.meintLocation, act.PathFile, False)
+        act.SaveVF(False)
+        For Each strVariant As String In New String() {" A", " B"}
+            mstrFiles.Add(PathAndFile(act.Path, WithSuffixVTCur(act(False) & strVariant)))
+        Next
+        Answering(Sub() gfrmFrame.ShowOutputFrame(clsTaskOutput.menuType.ExportSwap),
+                  Sub(f)
+                      frmExportSwap.StartExport(sel)
+                      gfrmOutputFrame.mmuClose_Click(Nothing, Nothing)
+                  End Sub)
+        Dim vf As New clsVF
+        Assert.Equal(genuVFOpenError.None, vf.LoadFile(mstrFiles(mstrFiles.Count - 1), False, False, gUser))
+        Dim strB As String = vf.VEntry(2, vf.mdtabVoc.Rows(0))
+        Assert.Contains("[lin]DOG[add][inf]Hund[/inf][/add][/lin]", strB)
+        Assert.Contains("der Hund bellt", strB.Substring(strB.IndexOf("[/lin]")))
+    End Sub
+
     ' Job 34 (shown from the version 6 editions on): a grammar info text added in its window is
     ' saved by OK.
     <Fact>
