@@ -90,6 +90,18 @@ Public Class PartGDictTests
         Assert.Contains("[lin]Haus ", act.mVF.VEntry2(row))
     End Sub
 
+    ' Job 76: a taken entry gets gaps guessed in its phrases; a key word right after a style tag
+    ' gets its gap as well as the same word elsewhere.
+    <Fact>
+    Public Sub GapIsGuessedForKeyWordAfterStyleTag()
+        Dim act As clsAct = NewVF("PartGGap")
+        Dim vEntry As New clsVEntry(1)
+        vEntry.BuildAddWrd(clsVLin.menuType.Normal, "", "house")
+        vEntry.BuildAddPhr(clsVLin.menuType.Normal, "", "my [sty 1]house is your house")
+        vEntry.GuessGaps(act.mVF, New String() {"house"}, clsZGapGuessing.menuCertainty.High)
+        Assert.Equal("my [sty 1][gap0]house[/gap] is your [gap1]house[/gap]", vEntry.mVLin(1).mstrText)
+    End Sub
+
     <Fact>
     Public Sub LooksUpInFolderFiles()
         Dim act As clsAct = NewVF("PartGFind")
