@@ -2841,7 +2841,6 @@ Friend Class clsChapDirs
 		Dim intLeft_px As Integer
 		Dim intTop_px As Integer
 		Dim pic As PictureBox
-		Dim g As Graphics = Nothing
 		Dim blnFolderHint As Boolean
 		Dim blnHand As Boolean
 		
@@ -2877,10 +2876,6 @@ Friend Class clsChapDirs
 		End If
 		
 		pic = CType(sender, PictureBox)
-		If Not clsMonoProblem.CreateGraphicsProblem() Then
-			g = pic.CreateGraphics
-			g.Dispose()
-		End If
 		
 		If vblnChapUnderline Then
 			For intIndex = 1 To mintNIcon
