@@ -106,7 +106,7 @@ Friend Class clsVMeds
               ' takes the entry's language and, when the entry has them, its phonetic media
               ' sources.
               If Me.ParentEntry Is Nothing OrElse Me.ParentEntry.mMediaSources Is Nothing Then
-                Me.mType(inti).AddElem(Mid(vstrText, lngStart, lngEnd - lngStart), False, Me.ParentEntry.meintHAPILang, CType(Nothing, clsMediaTypeSources), False)
+                Me.mType(inti).AddElem(Mid(vstrText, lngStart, lngEnd - lngStart), False, If(Me.ParentEntry Is Nothing, clsHAPI.menuLang.None, Me.ParentEntry.meintHAPILang), CType(Nothing, clsMediaTypeSources), False)
               Else
                 Me.mType(inti).AddElem(Mid(vstrText, lngStart, lngEnd - lngStart), False, Me.ParentEntry.meintHAPILang, Me.ParentEntry.mMediaSources(modMain.genuMT.Pho), False)
               End If
