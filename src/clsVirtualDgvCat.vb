@@ -280,6 +280,7 @@ Friend Class clsVirtualDgvCat
                                 intColWidth = CInt(intRemainingColWidth * 0.7)
                             Case Else
                                 'auszulassen, wird bereits auf Zellenebene zugewiesen
+                                Continue For
                         End Select
                 End Select
                 '
