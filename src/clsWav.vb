@@ -87,6 +87,9 @@ Friend Class clsWavSects
 
 
     ' Needs at least one section in mSect(1).
+    If mintNSect = 0 Then
+      Return False   ' No selection is within the track
+    End If
     If vintSampleMax < mSect(1).mintSampleMin Then
       Return False   ' No selection is within the track
     End If
@@ -166,6 +169,9 @@ Friend Class clsWavSects
     Dim lblnModified As Boolean
 
 
+    If mintNSect = 0 Then
+      Return False   ' No selection is within the track
+    End If
     If vintSampleMax < mSect(1).mintSampleMin Then
       Return False   ' No selection is within the track
     End If
@@ -204,7 +210,7 @@ Friend Class clsWavSects
         Else
           ' A part in the middle of the section is to be removed:
 
-          InsertSect(lintSect, New clsWavSect(lSect.mintSampleMin, vintSampleMin - 1, True, False))
+          InsertSect(lintSect, New clsWavSect(lSect.mintSampleMin, vintSampleMin - 1, True, lSect.mblnSubtractSharpenedCurve))
           ' Example: removing 200..300 from section 100..500 leaves 100..199, marked to overlap
           ' with the next, and 301..500.
           lSect.mintSampleMin = vintSampleMax + 1
