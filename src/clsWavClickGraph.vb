@@ -571,6 +571,7 @@ Friend Class clsWavClickCutHistory
 
             If 40050 < intVersion Then
                 Call VersionError(vstrPathFile, intVersion)
+                Load = -1
                 GoTo FAILED
             End If
 
