@@ -494,7 +494,7 @@ Friend Class clsWavClickView
                 For intClick = 0 To grpClicks.mClick.Length - 1
                     ' Each click is marked at the middle of its test width.
                     intStart_pxl = (grpClicks.mClick(intClick).mdblStart_s + mdblTestWidth_s / 2) * dblPxlPerFileSec
-                    g.DrawLine(penCutSuggestedOrConfirmed, intStart_pxl, (intHeight_pxl - intBarHeight_pxl) \ 2, intStart_pxl, intBarHeight_pxl)
+                    g.DrawLine(penCutSuggestedOrConfirmed, intStart_pxl, (intHeight_pxl - intBarHeight_pxl) \ 2, intStart_pxl, (intHeight_pxl - intBarHeight_pxl) \ 2 + intBarHeight_pxl)
                 Next intClick
             Next intGroup
         End With
