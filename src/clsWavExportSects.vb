@@ -123,7 +123,7 @@ Friend Class clsWavExportSects
                 End If
 
                 'this is the overlap part
-                If objNextSect Is Nothing = False Then
+                If objNextSect Is Nothing = False AndAlso objSect.mblnOverlapWithNext Then
                     intSampleMin = intSampleMax + 1
                     intSampleMax = objSect.mintSampleMax
                     ' Overlap part: the tail of this section, paired with the first
