@@ -682,8 +682,12 @@ Friend Class clsWavFile
             If WavBit.mintGateCloseBegin_smp <= lngISampleMin + j Then
                 For i = MaxInt(0, WavBit.mintGateCloseBegin_smp - lngISampleMin) To j
                     ' The factor falls from 1 at mintGateCloseBegin_smp to 0 at
-                    ' mintGateCloseEnd_smp.
-                    dblFac = 1 - (lngISampleMin + i - WavBit.mintGateCloseBegin_smp) / (WavBit.mintGateCloseEnd_smp - WavBit.mintGateCloseBegin_smp)
+                    ' mintGateCloseEnd_smp. A zero-length ramp uses 1.
+                    If WavBit.mintGateCloseEnd_smp - WavBit.mintGateCloseBegin_smp <> 0 Then
+                        dblFac = 1 - (lngISampleMin + i - WavBit.mintGateCloseBegin_smp) / (WavBit.mintGateCloseEnd_smp - WavBit.mintGateCloseBegin_smp)
+                    Else
+                        dblFac = 1
+                    End If
                     shoL(i) = dblFac * shoL(i)
                     If mblnStereo Then shoR(i) = dblFac * shoR(i)
                 Next i
@@ -1310,7 +1314,7 @@ Friend Class clsWavFile
                         Optional ByVal vblnSharpen As Boolean = False)
         ' An interval of ±500/f ms spans one period of f. At 1000 Hz that is ±0.5 ms, which at
         ' 44100 Hz is ±22.05, rounded to ±22: a 45-sample moving average.
-        Smoothen(-500 / vdblSmoothFreq, 500 / vdblSmoothFreq, False)
+        Smoothen(-500 / vdblSmoothFreq, 500 / vdblSmoothFreq, vblnSharpen)
     End Sub
     Friend Sub Sharpen(ByVal vdblSharpenFreq As Double)
         Smoothen(-500 / vdblSharpenFreq, 500 / vdblSharpenFreq, True)
@@ -1441,6 +1445,8 @@ Friend Class clsWavFile
         '
         'Pens:
         '
+        Dim blnDisposePenGraph As Boolean = (vpenGraph Is Nothing)
+        Dim blnDisposePenGraphInvert As Boolean = (vpenGraphInvert Is Nothing)
         If vpenGraph Is Nothing Then vpenGraph = New Pen(gColors(clsColors.menuType.WavCurve))
         If vpenGraphInvert Is Nothing Then vpenGraphInvert = New Pen(gColors(clsColors.menuType.WavCurveInvert))
         Try
@@ -1568,6 +1574,9 @@ Friend Class clsWavFile
                 fontCapt.Dispose()
             End If
         Catch ex As Exception
+        Finally
+            If blnDisposePenGraph Then vpenGraph.Dispose()
+            If blnDisposePenGraphInvert Then vpenGraphInvert.Dispose()
         End Try
     End Sub
     ''' <summary>
@@ -1772,7 +1781,7 @@ Friend Class clsWavFile
             If Not mblnSamplesLoaded Then LoadSamples()
             ' Both bounds are inclusive.
             vintSampleMin = MinMaxInt(vintSampleMin, 0, mintNSample)
-            vintSampleMax = MinMaxInt(vintSampleMax, 0, mintNSample)
+            vintSampleMax = MinInt(vintSampleMax, mintSampleMax)
             shtMax = 0
             shtMin = 0
             For lngI = vintSampleMin To vintSampleMax
@@ -2057,6 +2066,7 @@ Friend Class clsWavFile
             mintFilLen += lngDataLen_byte
             Return SaveHeader() 'Return 0, if okay.
         End If
+        Return -1
     End Function
     Friend Function AppendSilence(ByVal vsngTime_sec As Single) As Integer
         'Exceptions:        If file header could not be saved.
@@ -2532,7 +2542,7 @@ Friend Class clsWavFile
         InfoTextFormat = Tx(Ty("~1 Hz, ~2 Bit, ~3§08020§"), CultStr(mintSamplesPerSec, True), CultStr(mshoBitsPerSample, True), IIfStr(mblnStereo, "Stereo", "Mono"))
     End Function
     Friend Function InfoText() As String
-        Return Tx(Ty("~1; Dauer ~2 Sek.; Samplezahl ~3; max. Amplitude (inkl. Einschwingzeit) ~4; erstes Sample nach Einschwingzeit ~5; max. Amplitude (ohne Einschwingzeit) ~6; RMS ~5§09271§"), _
+        Return Tx(Ty("~1; Dauer ~2 Sek.; Samplezahl ~3; max. Amplitude (inkl. Einschwingzeit) ~4; erstes Sample nach Einschwingzeit ~5; max. Amplitude (ohne Einschwingzeit) ~6; RMS ~7§09271§"), _
                                InfoTextFormat(), _
                                CultStr(Duration, 3, True), _
                                CultStr(mintNSample, True), _
