@@ -84,7 +84,7 @@ Friend Class clsWavPaintArgs
     mintCanvasHeight_px = mintClientHeight_px - mintBrdT_px - mintBrdB_px
 
     mintPaintYMin_px = mintBrdT_px
-    mintPaintYMax_px = mintCanvasHeight_px - mintBrdB_px
+    mintPaintYMax_px = mintBrdT_px + mintCanvasHeight_px
 
     mdblTotalDuration_sec = vdblTotalDuration_sec
     mdblOffset_sec = vdblOffset_sec
