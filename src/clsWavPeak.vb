@@ -90,6 +90,7 @@ Friend Class clsWavPeak
 
     penMinMax.Dispose()
     penSkal.Dispose()
+    penCurve.Dispose()
 
   End Sub
 
