@@ -170,7 +170,7 @@ Friend Class clsWavPitch
     intCum = CInt(vsngPos * dblMid)
 
     intElem1 = 1
-    intElem2 = 1
+    intElem2 = 0
 
     intElem = mintFreqInd(1)
     dblCurWidth = mFreq(intElem).SampleCount
