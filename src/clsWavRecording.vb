@@ -83,6 +83,7 @@ Partial Friend Class clsWavRecording
     Private msngCurrentNoise As Single
     Private WithEvents mtimTimer As System.Windows.Forms.Timer
     Private mbufCapture As Microsoft.DirectX.DirectSound.CaptureBuffer = Nothing
+    Private mcapSoundCard As Microsoft.DirectX.DirectSound.Capture = Nothing
     Private mdviDeviceInfo As Microsoft.DirectX.DirectSound.DeviceInformation
     Private mfstOutput As System.IO.FileStream = Nothing
     ''' <summary>
@@ -233,6 +234,10 @@ Partial Friend Class clsWavRecording
             If Not (mbufCapture Is Nothing) Then
                 mbufCapture.Dispose()
                 mbufCapture = Nothing
+            End If
+            If Not (mcapSoundCard Is Nothing) Then
+                mcapSoundCard.Dispose()
+                mcapSoundCard = Nothing
             End If
             If Not (mtimTimer Is Nothing) Then
                 mtimTimer.Dispose()
@@ -414,11 +419,12 @@ Partial Friend Class clsWavRecording
                 If lcdcDeviceColl.Count > 0 Then
                     mdviDeviceInfo = lcdcDeviceColl(0)
                 Else
-                    Exit Try
+                    Return -1
                 End If
             End If
             '
             lcapSoundCard = New Microsoft.DirectX.DirectSound.Capture(mdviDeviceInfo.DriverGuid)
+            mcapSoundCard = lcapSoundCard
             mbufCapture = New Microsoft.DirectX.DirectSound.CaptureBuffer(lbufdesc, lcapSoundCard)
             mintCurChunk = 1
             '
@@ -672,8 +678,8 @@ Partial Friend Class clsWavRecording
         Call Me.StopRecording(False)
         If (veintStopReason = menuStopReason.OutOfTime) And mblnShowOutOfTimeInfo Then
             lstrDescription = ""
-            ' Device is still readable after Dispose because only the buffer, timer and file are
-            ' released.
+            ' Device is still readable after Dispose because only the capture device, buffer,
+            ' timer and file are released, not the device information.
             lstrDescription = Device.Description
             lstrInfo = Ty("Die maximale Aufnahmedauer von ~1 Sekunden ist abgelaufen, es wurde aber keine Spracheingabe registriert. Mögliche Ursachen:§08022§")
             lstrInfo = Tx(lstrInfo, CultStr(mdblMaxDuration_sec, 0, True))
