@@ -253,8 +253,8 @@ Friend Class clsWebDir
           lfio = New IO.FileStream(vstrPathFile, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.Read)
           lsrd = New IO.StreamReader(lfio, gencIO)
 
-          lintVTVersion = DataInt(lsrd.ReadLine)
           lintFVersion = DataInt(lsrd.ReadLine)
+          lintVTVersion = DataInt(lsrd.ReadLine)
 
           ' A version value above 40050 is rejected. The list is cleared and the function returns
           ' False.
