@@ -299,7 +299,7 @@ Friend Class clsWikiRef
     mstrBaseURL = frm.CurBaseURL
     mstrOldBaseURL = Nothing
     mstrCaption = frm.CurCaption
-    mstrFileSuffix = mstrCaption
+    mstrFileSuffix = FileNameOfStr(mstrCaption, False, -1, True)
     mstrDescription = frm.txtDescription.Text
 
     Dim strFileName As String
