@@ -1117,6 +1117,7 @@ Friend Class clsWiki
                                    vVF.mstrAbbrev)
         lstrLine = Split(lrich.Text,
                          vbLf)
+        lrich.Dispose()
         ' Split returns at least one element even for empty text, so the heading and table header
         ' are written whenever this point is reached.
         If Not lstrLine Is Nothing Then
@@ -2104,6 +2105,7 @@ Friend Class clsWiki
                                      lLog)
         If Not lPage.IsValid Then
             vIndex1.mblnAllowWrite = False
+            lPage.Dispose()
             Return lLog.ToText
         End If
 
@@ -2147,6 +2149,7 @@ Friend Class clsWiki
                                      lLog)
         If Not lPage.IsValid Then
             vIndex2.mblnAllowWrite = False
+            lPage.Dispose()
             Return lLog.ToText
         End If
 
@@ -2194,6 +2197,7 @@ Friend Class clsWiki
 
         If Not lPage.IsValid Then
             vIndex3.mblnAllowWrite = False
+            lPage.Dispose()
             Return lLog.ToText
         End If
 
@@ -2291,6 +2295,8 @@ Friend Class clsWiki
                                 vstrText,
                                 lLog)
         If Not lPage.IsValid Then
+            lPage.Dispose()
+            MousePointerDefault()
             Return lLog.ToText
         End If
         ' When complex data is present it replaces the whole import from the visible tables, and
@@ -2434,11 +2440,11 @@ Friend Class clsWiki
         ldtm = Now.Subtract(New TimeSpan(1, 0, 0, 0)).Date
         For Each lRow In vVF.mdtabVoc.Rows
             ldtmDateCreated = ObjDtm(lRow(mstrINDEX3_KEY_DATE_CREATED))
-            If ldtmDateCreated.Date >= ldtm Then
+            If ldtmDateCreated.Date > ldtm Then
                 lRow(mstrINDEX3_KEY_DATE_CREATED) = ldtm
             End If
             ldtmDateTimeChanged = ObjDtm(lRow.Item("DateChanged"))
-            If ldtmDateTimeChanged.Date >= ldtm Then
+            If ldtmDateTimeChanged.Date > ldtm Then
                 lRow.Item("DateChanged") = ldtm
             End If
         Next
