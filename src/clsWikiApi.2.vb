@@ -418,7 +418,7 @@ Friend Class clsWikiApiRevisionInfo
             ElseIf StrContainsAt(Me.mstrWTContent, intCtrl, strAmp, True, 0) Then
                 strNew.Append("&") : intChar = (intCtrl + strAmp.Length())
             Else
-                intChar = intCtrl + "&".Length
+                strNew.Append("&") : intChar = intCtrl + "&".Length
             End If
 
         Loop While (intChar <= Me.mstrWTContent.Length())
@@ -511,7 +511,7 @@ Friend Class clsWikiApiEditResult
 
 
     'Data
-    Friend meintResult As menuResult
+    Friend meintResult As menuResult = menuResult.Unknown
     Friend mstrPageID As String = ""
     Friend mstrTitle As String = ""
     Friend mstrOldRevID As String = ""
