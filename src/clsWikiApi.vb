@@ -397,7 +397,7 @@ Friend Class clsWikiApi
             .Add(mstrWP_EDITTOKEN, vstrEditToken, clsWebReqParameter.menuType.Input)
         End With
 
-        strURL = mstrWikiIndexURL & "?title=" & vstrTitle & "&action=submit"
+        strURL = mstrWikiIndexURL & "?title=" & System.Uri.EscapeDataString(vstrTitle) & "&action=submit"
 
         strPostResult = ""
         If Not bgwUpload Is Nothing Then
@@ -499,12 +499,14 @@ Friend Class clsWikiApi
         ReqPar = New clsWebReqParameters
 
         With ReqPar
+            .Add("action", "edit", clsWebReqParameter.menuType.Input)
             .Add("title", vstrTitle, clsWebReqParameter.menuType.Input)
             .Add("section", vstrSection, clsWebReqParameter.menuType.Input)
             .Add("text", vstrText, clsWebReqParameter.menuType.Input)
             .Add("token", vstrEditToken, clsWebReqParameter.menuType.Input)
             .Add("summary", vstrSummary, clsWebReqParameter.menuType.Input)
             .Add("basetimestamp", vstrBaseTimeStamp, clsWebReqParameter.menuType.Input)
+            .Add("format", mstrFORMAT, clsWebReqParameter.menuType.Input)
         End With
 
 
