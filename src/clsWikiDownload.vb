@@ -93,11 +93,13 @@ Friend Class clsWikiDownload
         If tarbgw.CancellationPending Then
             tvntResult.meintRetVal = menuResult.Cancelled
             tvntResult.mstrMsg = Ty("Vorgang abgebrochen§08993§")
+            If tWikiRef.mblnLoginRequiredForRead Then tWikiApi.Logout()
             Exit Sub
         End If
 
         Dim tstrMsg As String = ""
         Dim tapiPageInfo As clsWikiApiPageInfo
+        Dim tlstVisitedPages As New System.Collections.Generic.List(Of String)
 
         ' Each pass handles one page name. A redirect replaces tstrPageName and loops again, so
         ' the final page name can differ from the one stored in the file. The loop ends with
@@ -162,7 +164,8 @@ Friend Class clsWikiDownload
 
             If tapiPageInfo.mblnRedirect Then
                 Dim tstrRedirectPage As String = tapiPageInfo.mLastRevision.RedirectToPage
-                If String.IsNullOrEmpty(tstrRedirectPage) Then
+                tlstVisitedPages.Add(tstrPageName)
+                If String.IsNullOrEmpty(tstrRedirectPage) OrElse tlstVisitedPages.Contains(tstrRedirectPage) Then
                     tstrMsg = Tx(Ty("Fehler{{error}} beim Lesen der Weiterleitungs-Seite '~1'. Die V+datei konnte nicht aktualisiert werden.§09149§"), tstrPageName)
                     UnexpectedCase("")
                     tvntResult.meintRetVal = menuResult.RedirectError
@@ -211,7 +214,7 @@ Friend Class clsWikiDownload
             If tVF.SetWriteAccess(tudtArgs.mAct.meintLocation, tudtArgs.mAct.PathFile, False) <> genuVFOpenError.None Then
                 tVF.Dispose()
                 tvntResult.meintRetVal = menuResult.NoWriteAccess
-                tvntResult.mstrMsg = Tx(Ty("Schreibzugriff auf die Datei '~1' verweigert§09003§"), tudtArgs.mAct.PathFile)
+                tstrMsg = Tx(Ty("Schreibzugriff auf die Datei '~1' verweigert§09003§"), tudtArgs.mAct.PathFile)
             Else
                 tVF.SaveFile(tudtArgs.mAct.meintLocation, tudtArgs.mAct.PathFile, gUser, False, False)
                 tVF.SetReadAccess()
