@@ -86,6 +86,7 @@ Friend Class clsWikiPage
         Dim udtTitle As clsWikiTitle
         Dim udtTable As clsWikiTable
         Dim blnFound As Boolean
+        Dim blnTableIncomplete As Boolean
 
 
         'Art der Wiki-Seite:
@@ -181,6 +182,7 @@ Friend Class clsWikiPage
             If i >= strLines.Length Then
                 vLog.AppendLine(clsWikiLog.menuType.Err, iTable, _
                                 Tx(Ty("Tabellenende ~1 fehlt!§07287§"), New String() {"|}"}))
+                blnTableIncomplete = True
                 Exit While
             End If
 
@@ -217,7 +219,7 @@ NextLoop:
         'Aus den Tabellen der Wiki-Seite
         'die Tabellen für Kategorien oder Vokabeln aussortieren:
         '###################################################################################
-        mblnIsValid = True
+        mblnIsValid = Not blnTableIncomplete
         mintNCatTable = 0
         For iTable = 0 To mintNTable - 1
             mTable(iTable).CalcCols(vLog, meintType)
@@ -662,7 +664,7 @@ NextLoop:
                     strAttrName = Trim(Left(strAttr, intEq - 1))
                     strAttrValue = Trim(Mid(strAttr, intEq + "=".Length))
                     '"  ignorieren:
-                    If StrBeginsWith(strAttrValue, """", True) And StrEndsWith(strAttrValue, """", True) Then
+                    If Len(strAttrValue) >= 2 AndAlso StrBeginsWith(strAttrValue, """", True) And StrEndsWith(strAttrValue, """", True) Then
                         strAttrValue = Mid(strAttrValue, 2, Len(strAttrValue) - 2)
                     End If
 
@@ -918,6 +920,7 @@ NextLoop:
                     If strSort.Length > 0 Then
                         For Each strColName In strSort
                             strColName = Trim(strColName)
+                            If String.IsNullOrEmpty(strColName) Then Continue For
 
 
                             'Spalten der Vokabeltabelle:
