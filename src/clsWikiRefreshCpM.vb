@@ -24,8 +24,8 @@ Friend Class clsWikiRefreshCpM
         Dim Result As clsWikiRefreshCpMResult
 
         ' e.Result is set before any early exit, so the completion handler always receives a
-        ' result object. Its message is set only on a failed account lookup or at the very
-        ' end.
+        ' result object. Its message is set only on a failed account lookup, a failed login or
+        ' at the very end.
         Result = New clsWikiRefreshCpMResult()
 
         e.Result = Result
@@ -48,6 +48,7 @@ Friend Class clsWikiRefreshCpM
 
         API = New clsWikiApi(Wiki.mstrBaseURL)
 
+        Try
         If (Not (UploadLogin(bgw, Wiki, API, Result))) Then
             strMessage = Ty("Login fehlgeschlagen.§§§§")
             bgw.ReportProgress(0, _
@@ -209,7 +210,7 @@ Friend Class clsWikiRefreshCpM
 
                     ' When the first revision of the file's page could not be read, the date
                     ' stays at DtmMinValue, no rate is computed and the old value is kept.
-                    If (dtmHomepageCreated > DtmMinValue()) Then
+                    If ((dtmHomepageCreated > DtmMinValue()) AndAlso (Not (PI Is Nothing))) Then
                         sngCpM = _
                             clsWikiIndex3.CpM(PI.mintCounter, _
                                                    dtmHomepageCreated, _
@@ -243,7 +244,7 @@ Friend Class clsWikiRefreshCpM
                 ' The file index is uploaded only if its revision on the server is still the
                 ' one downloaded above; if someone else edited it meanwhile, it is skipped
                 ' with an edit conflict so their change is not overwritten.
-                If (PageInfoCurrent3.mstrLastRevID <> Page3.mstrLastRevID) Then
+                If ((PageInfoCurrent3 Is Nothing) OrElse (PageInfoCurrent3.mstrLastRevID <> Page3.mstrLastRevID)) Then
                     strMessage = Ty("Bearbeitungskonflikt beim Upload des Datei-Index '~1'!§§§§")
                     strMessage = Tx(strMessage, New String() {Title(3)})
                     ReportError(strMessage, strbError, bgw)
@@ -319,7 +320,7 @@ no3:
 
             ' Same conflict check for the foreign-language index: a newer server revision
             ' means no upload, and the native-language row keeps its old totals.
-            If (PageInfoCurrent2.mstrLastRevID <> Page2.mstrLastRevID) Then
+            If ((PageInfoCurrent2 Is Nothing) OrElse (PageInfoCurrent2.mstrLastRevID <> Page2.mstrLastRevID)) Then
                 strMessage = Ty("Bearbeitungskonflikt beim Upload des Fremdsprachen-Index '~1'!§§§§")
                 strMessage = Tx(strMessage, New String() {Title(2)})
                 ReportError(strMessage, strbError, bgw)
@@ -386,7 +387,7 @@ no1:
 
         ' Same conflict check for the native-language index, which is downloaded once at the
         ' start and so is the page most likely to have changed on the server.
-        If (PageInfoCurrent1.mstrLastRevID <> Page1.mstrLastRevID) Then
+        If ((PageInfoCurrent1 Is Nothing) OrElse (PageInfoCurrent1.mstrLastRevID <> Page1.mstrLastRevID)) Then
             strMessage = Ty("Bearbeitungskonflikt beim Upload des Muttersprachen-Index '~1'!§§§§")
             strMessage = Tx(strMessage, New String() {Title(1)})
             ReportError(strMessage, strbError, bgw)
@@ -419,7 +420,6 @@ no1:
 no2:
 
         API.Logout()
-        API.Dispose()
 
         ' The final state is reported as successful only when no error was collected during
         ' the run.
@@ -434,6 +434,9 @@ no2:
                     New clsWikiUploadBgwUserState(strbError.ToString(), _
                                                     False))
         End If
+        Finally
+            API.Dispose()
+        End Try
     End Sub
 
     ''' <summary>
@@ -484,7 +487,7 @@ no2:
 
     ''' <summary>
     ''' Returns False without contacting the wiki when there is no account or the user name or
-    ''' password is empty. Only that case sets a message on the result.
+    ''' password is empty. That case and a failed login set a message on the result.
     ''' </summary>
     Private Shared Function UploadLogin(ByVal bgw As BackgroundWorker, _
                                         ByVal vWikiRef As clsWikiRef, _
@@ -501,7 +504,7 @@ no2:
 
         WikiAccount = gUser.WikiAccount(vWikiRef)
         If (WikiAccount Is Nothing OrElse _
-            (String.IsNullOrEmpty(WikiAccount.mstrUserName)) Or _
+            (String.IsNullOrEmpty(WikiAccount.mstrUserName)) OrElse _
             (String.IsNullOrEmpty(WikiAccount.mstrPassword))) Then
             vResult.mstrMessage = Ty("Noch kein Benutzerkonto§§§§")
             Return (False)
@@ -525,6 +528,7 @@ no2:
             If (Not (Ex Is Nothing)) Then
                 strErrorDetail = vbCrLf & vbCrLf & Ex.Message
             End If
+            vResult.mstrMessage = strError & strErrorDetail
             Return (False)
         End If
 
