@@ -128,7 +128,7 @@ Friend Class clsWikiTable
         For i = vintTableStart + 1 To vintTableEnd
             If (i < vintTableEnd) And (Not StrBeginsWith(vstrWTLine(i), "|-", True)) Then
                 Continue For
-            ElseIf i <= intIFrom + 1 Then
+            ElseIf i <= intIFrom Then
                 vLog.AppendLine(clsWikiLog.menuType.Warning, intIFrom, Ty("Leere Tabellenzeile§07299§"))
             ElseIf intIFrom >= 0 Then
                 objRow = New clsWikiTableRow(Me, vstrWTLine, intIFrom, i - 1, blnIsHeader, vLog)
@@ -290,7 +290,7 @@ Friend Class clsWikiTable
                             blnTestValid = False
                             If Not String.IsNullOrEmpty(colCur.mstrRefTable) Then
                                 For j = 0 To mintNColRef - 1
-                                    If mColRef(j).mstrRefTable.ToUpper = colCur.mstrRefTable.ToUpper Then
+                                    If UCase(mColRef(j).mstrRefTable) = UCase(colCur.mstrRefTable) Then
                                         blnTestValid = True
                                     End If
                                 Next
@@ -1306,6 +1306,7 @@ Next_intIEnd:
                         lngINext = InStr(lngEndWith, vstrWT, ">")
                         If lngINext = 0 Then
                             'no closing '>'
+                            sbW.Append(clsWiki.ReadText(Mid(vstrWT, lngI), False, False))
                             Exit Do
                         End If
                         ' Tags the style does not accept are copied as text and change no
@@ -1382,7 +1383,7 @@ Next_intIEnd:
                         vLog.AppendLineVoc(clsWikiLog.menuType.Err, vRow, vColMain, Tx(Ty("Sinneinheiten, die mit ~1 als Formen gekennzeichnet sind, können keine Lücken (~2...~3) enthalten!§07334§"), "<FORM>", "[", "]"))
                         Exit Do
                     Case clsVLin.menuType.Comment, clsVLin.menuType.GeneralComment
-                        vLog.AppendLineVoc(clsWikiLog.menuType.Err, vRow, vColMain, Tx(Ty("Sinneinheiten, die mit ~1...~2 als Kommentare gekennzeichnet sind, können keine Lücken (~2...~3) enthalten!§07335§"), "<!>", "</!>", "[", "]"))
+                        vLog.AppendLineVoc(clsWikiLog.menuType.Err, vRow, vColMain, Tx(Ty("Sinneinheiten, die mit ~1...~2 als Kommentare gekennzeichnet sind, können keine Lücken (~3...~4) enthalten!§07335§"), "<!>", "</!>", "[", "]"))
                         Exit Do
                     Case clsVLin.menuType.Normal
                 End Select
