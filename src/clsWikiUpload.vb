@@ -267,7 +267,8 @@ Friend Class clsWikiUpload
                     ' wiki file is next refreshed.
                     Do
                         intTry += 1
-                        strNewFile = Tx("~1 (~2)", New String() {strNewFileBase, DataStr(intTry)})
+                        strNewFile = WithSuffix(Tx("~1 (~2)", New String() {strNewFileBase, DataStr(intTry)}), _
+                                                gstrSUFFIX_VT(genuVersion.V5))
                     Loop While FileExists(strNewPath, strNewFile)
 
                     Dim strPathFile As String
@@ -526,6 +527,7 @@ Friend Class clsWikiUpload
                         strTitle = Tx(Ty("Fehler{{error}} beim Upload der V+datei '~1'!§09039§"), New String() {PageNames.mstrPageNameVF})
                         bgw.ReportProgress(0, _
                                            New clsWikiUploadBgwUserState(strTitle, False))
+                        API.Dispose()
                         Exit Sub
 
                     End If
@@ -536,6 +538,7 @@ Friend Class clsWikiUpload
                         API.Logout()
 
                         ' Main:
+                        API.Dispose()
                         Exit Sub
 
                     ElseIf BgwArgs.mblnVFIsWikiFile AndAlso _
@@ -554,6 +557,7 @@ Friend Class clsWikiUpload
                                                 "Wiki übernommen.§09042§"), New String() {PageNames.mstrPageNameVF})
                             bgw.ReportProgress(0, _
                                                New clsWikiUploadBgwUserState(strTitle, False))
+                            API.Dispose()
                             Exit Sub
 
                         End If
@@ -749,6 +753,7 @@ Friend Class clsWikiUpload
                 End If
 
                 With i3Item
+                    Dim sngPrevDpM As Single = .msngDpM
                     .Clear()
 
                     ' Angaben des neuen Satzes in den Index 3 übernehmen:
@@ -771,7 +776,7 @@ Friend Class clsWikiUpload
                         dtmFirstRevisionTimeStamp > DtmMinValue() Then
                         .mdtmDateCreated = dtmFirstRevisionTimeStamp
                         .mdtmDateChanged = MaxDtm(VF.mdtmDateTimeChanged, dtmFirstRevisionTimeStamp)
-                        .msngDpM = clsWikiIndex3.CpM(objNewArticleInfo.mintCounter, dtmFirstRevisionTimeStamp, WikiRef, .msngDpM)
+                        .msngDpM = clsWikiIndex3.CpM(objNewArticleInfo.mintCounter, dtmFirstRevisionTimeStamp, WikiRef, sngPrevDpM)
                     Else
                         .mdtmDateCreated = Now
                         .mdtmDateChanged = Now
@@ -1072,12 +1077,13 @@ Friend Class clsWikiUpload
                 bgw.ReportProgress(0, _
                                    New clsWikiUploadBgwUserState(strTitle, True))
 
-                ' Reached only on the full success path.
-                API.Dispose()
-
             End If
 
         Loop While False
+
+        If Not API Is Nothing Then
+            API.Dispose()
+        End If
 
     End Sub
 
