@@ -431,7 +431,7 @@ Partial Friend Class clsWinOpt
         ' empty, so SetToFrm then clears every check instead of skipping the loop.
         sbAccounts.Append(vbNullChar)
         Dim i As Integer
-        For i = 1 To frm.lstAccounts.Items.Count - 1
+        For i = 0 To frm.lstAccounts.Items.Count - 1
             If frm.lstAccounts.GetItemChecked(i) Then
                 sbAccounts.Append(ObjStr(frm.lstAccounts.Items(i), "", ""))
                 sbAccounts.Append(vbNullChar)
@@ -508,7 +508,7 @@ Partial Friend Class clsWinOpt
         Dim sbAccounts As New System.Text.StringBuilder
         sbAccounts.Append(vbNullChar)
         Dim i As Integer
-        For i = 1 To frm.lstAccounts.Items.Count - 1
+        For i = 0 To frm.lstAccounts.Items.Count - 1
             If frm.lstAccounts.GetItemChecked(i) Then
                 sbAccounts.Append(ObjStr(frm.lstAccounts.Items(i), "", ""))
                 sbAccounts.Append(vbNullChar)
