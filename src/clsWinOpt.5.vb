@@ -142,7 +142,7 @@ Partial Friend Class clsWinOpt
         ' entry checked. For example, a stored font size of 9 checks entry 5, and -2 checks entry
         ' 0.
         shoPos = MinMaxSho(mshoCrwdTextPos(intType), 0, 3)
-        shoVertSize = MinMaxSho(mshoCrwdTextSize(intType), 0, 3)
+        shoVertSize = MinMaxSho(mshoCrwdTextSize(intType), 0, 4)
 
         shoSize = MinMaxSho(mshoCrwdFontSize(intType), 0, 5)
         ' Each loop checks the one matching entry and clears all others. shoHoriSize is only a
