@@ -613,7 +613,7 @@ ExitHere:
 
       mcolMediColor = frm.lblColor.BackColor
 
-      msngMediSize = frmMedia.mTxtSize.ToSng
+      msngMediSize = frm.mTxtSize.ToSng
 
     Catch ex As Exception
 
