@@ -17,6 +17,6 @@ Friend Class clsXMLAttribute
     End Sub
 
     Public Overrides Function ToString() As String
-        Return mstrName & """" & mstrValue & """"
+        Return mstrName & "=""" & mstrValue & """"
     End Function
 End Class
