@@ -134,6 +134,7 @@ Friend Class clsXMLTag
                 blnIsARemark = StrContainsAt(.ToString, intStartPos + 1, mstrDOCTYPE_TAG_LCASE, False)
                 ' Inside a comment only "-->" ends it, so a ">" in the comment text is skipped.
                 strEndBedingung = IIfStr(StrContainsAt(.ToString, intStartPos, "<!--", True), "-->", ">")
+                blnNoQuotation = (strEndBedingung = "-->")
                 Do
                     intPos = InStr(intPos + 1, .ToString, strEndBedingung, CompareMethod.Binary)
                     If intPos = 0 Then Exit Do
@@ -145,7 +146,7 @@ Friend Class clsXMLTag
                                          <> InstrCount(.ToString, "]", intStartPos, intPos, False) Then
                         Continue Do 'Bei einer DOCTYPE-Deklaration (ein Tag, das nicht XML ist) das nächste ">" nehmen, falls dieses in einem geschachtelten Block steht
                     End If
-                    ' A ">" ends the tag only when the double quotes seen since "<" are even in
+                    ' Outside a comment, a ">" ends the tag only when the double quotes seen since "<" are even in
                     ' number, so a ">" inside a quoted value, as in title="a>b", is read as part
                     ' of the tag.
                     If blnNoQuotation OrElse InstrCount(.ToString, """", intStartPos, intPos, False) Mod 2 = 0 Then _
@@ -222,8 +223,8 @@ Friend Class clsXMLTag
                                                                          Tx("</~1>", {strTagName})}))
                                 End If
                                 ' Brother links are set only when a closing tag is met, so
-                                ' children of the root and of tags never closed have no previous
-                                ' or next brother.
+                                ' children of tags never closed have no previous or next brother,
+                                ' nor do children of the root unless a stray closing tag is met there.
                                 If tagCurrent.mChildTag IsNot Nothing Then
                                     For Ziffer As Integer = 0 To tagCurrent.mChildTag.Length - 1
                                         If Ziffer > 0 Then
@@ -234,7 +235,7 @@ Friend Class clsXMLTag
                                         End If
                                     Next
                                 End If
-                                tagCurrent = tagCurrent.mParentTag
+                                If tagCurrent.mParentTag IsNot Nothing Then tagCurrent = tagCurrent.mParentTag
                             End If
                             intSearchFromPos = intPos + 1
 
