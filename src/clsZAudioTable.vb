@@ -532,8 +532,10 @@ Friend Class clsZAudioTable
 
 
                     Catch excError As Exception
-                        ' Any read error, including a truncated file, empties the table without a
-                        ' message, and entries already read are discarded.
+                        ' Any read error, including a truncated file, is reported, the data file is
+                        ' backed up and the table is emptied, and entries already read are discarded.
+                        ErrorMsg(genuErrorLevel.High, excError, vstrPathFile, "")
+                        Call CreateBackup()
                         Clear()
                     Finally
                         SecureClose(sioFile, filFile)
@@ -1037,6 +1039,9 @@ Hash1:
                                       MsgBoxStyle.OkOnly)
                 End If
                 Return Nothing
+            Else
+                Audio = NewFile()
+                intExistingAudioFile = mintNFile
             End If
         ElseIf vblnOverwriteIfExists Then
             'overwrite if exists
