@@ -368,6 +368,7 @@ Partial Friend Class uctDBEdit
             strText = Ty("Diese V+datei enthält noch keine Zusatzkategorien!§00706§")
             strText &= vbNewLine & Ty("Bitte verwenden Sie zunächst das Menü 'Zusatzkategorien / Erstellen', um eine neue Zusatzkategorie für diese V+datei zu erstellen!§00707§")
             modMain.MsgBoxWithProgramTitle(strText, MsgBoxStyle.OkOnly)
+            Cats.Dispose()
             Exit Sub
         End If
         ' Cats only served the count check above.
