@@ -238,7 +238,7 @@ chkGroupRemote_ComVoc.CheckStateChanged
                 ' yet.
                 .SelectedPath = IIfStr(gWinOpt.mstrAccoRemotePath <> "", gWinOpt.mstrAccoRemotePath, gInstallInfo.mstrPathUser)
             End With
-            gfrmFrame.dlgFolder.ShowDialog()
+            If gfrmFrame.dlgFolder.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
 
             ' übernehmen:
             gWinOpt.mstrAccoRemotePath = gfrmFrame.dlgFolder.SelectedPath
@@ -246,6 +246,7 @@ chkGroupRemote_ComVoc.CheckStateChanged
             AccountShow(menuAccount.Remote)
 
         Catch ex As System.Exception
+            ErrorMsg(genuErrorLevel.High, ex)
         End Try
 
     End Sub
