@@ -165,6 +165,7 @@ Partial Friend Class frmAccount
                 TotalSizeRefresh()
 
             Catch objException As System.Exception
+                ErrorMsg(genuErrorLevel.High, objException, strPath, "")
             End Try
         Else
             lblName(veintAccount).Visible = False
