@@ -140,7 +140,7 @@ Friend Class frmAskConvert
         ' When the user closes the dialog, Yes ends the whole program. Otherwise closing is
         ' cancelled, so only the two buttons leave the dialog.
         If UserIsClosing(Me, e) Then
-            If MsgBoxWithProgramTitle(Ty("Wollen Sie das Programm wirklich beenden?§00078§"), MsgBoxStyle.YesNo Or MsgBoxStyle.DefaultButton3) = MsgBoxResult.Yes Then
+            If MsgBoxWithProgramTitle(Ty("Wollen Sie das Programm wirklich beenden?§00078§"), MsgBoxStyle.YesNo Or MsgBoxStyle.DefaultButton2) = MsgBoxResult.Yes Then
                 End
             End If
             e.Cancel = True
