@@ -307,7 +307,7 @@ Friend Class frmAudioConvert
                     ' files are still deleted below.
                     If gMP3.CodeToMP3ForPublishing(strWavPathFileTemp, strDestPathFileTemp, gUser, mCall_Language.ISOLang, objKeyRef.mstrKey) = 0 Then '5.4.0(2) ISOLang
                         status.mlngTotalSizeMP3_By += SecureFileSize(strDestPathFileTemp)
-                        If AudioColl1.AddMed(strDestPathFileTemp, genuMT.Aud, objKeyRef.mstrKey, False, False, True) Is Nothing Then Exit For
+                        If AudioColl1.AddMed(strDestPathFileTemp, genuMT.Aud, objKeyRef.mstrKey, False, False, True) Is Nothing Then SecureKill(strWavPathFileTemp) : SecureKill(strDestPathFileTemp) : Exit For
                         AudioColl1.SetKeyAndMedDate(genuMT.Aud, objKeyRef.mstrKey, objKeyRef.mlngKeyChangedDate, objMedRef.mlngMedFileChangedDate)
                     End If
                     ' Both temporary files are removed whether or not encoding succeeded.
@@ -315,6 +315,7 @@ Friend Class frmAudioConvert
                     SecureKill(strDestPathFileTemp)
                 End If
             Next
+            mcSourceColl.Close() : mcSourceColl.Dispose()
         Next
         If Not AudioColl2 Is Nothing Then
             ' The old collection must be closed before its "-tmp" files can be deleted.
