@@ -117,9 +117,9 @@ Friend Class frmAudioDatabase
         'M R Year
         txtYear.Text = CultStr(Now.Year, False)
         'M R Copyright
-        txtCopyright.Text = Tx(mstrWAV_INFO_COPYRIGHT_PREF_WELRONOR, CultStr(Now.Year, False))
+        txtCopyright.Text = Tx(If(mblnCall_WELRONOR, mstrWAV_INFO_COPYRIGHT_PREF_WELRONOR, mstrWAV_INFO_COPYRIGHT_PREF_THEO), CultStr(Now.Year, False))
 
-        mstrWAV_INFO_SOFTWARE = mstrWAV_INFO_SOFTWARE_WELRONOR
+        mstrWAV_INFO_SOFTWARE = If(mblnCall_WELRONOR, mstrWAV_INFO_SOFTWARE_WELRONOR, mstrWAV_INFO_SOFTWARE_THEO)
 
         SetSpeaker()
         OptionsSet()
@@ -372,6 +372,9 @@ Friend Class frmAudioDatabase
 
                 If objZAudioTable.HasFile(strEntry, strWavFolderFile) Then
                     ldbxDummy.mintTwinCount += 1
+                    If UCase(WithDirSep(PathOf(strWavFolderFile))) = UCase(WithDirSep(mstrTempPath)) Then
+                        SecureKill(strWavFolderFile)
+                    End If
                 Else
                     blnFirstFolder = (UCase(WithDirSep(PathOf(strWavFolderFile))) _
                                       = UCase(WithDirSep(mstrTempPath)))
@@ -429,6 +432,8 @@ Friend Class frmAudioDatabase
                 End If
 
             Next
+            objMediaColl.Close()
+            objMediaColl.Dispose()
         Next
 
         objZAudioTable.Save()
@@ -717,6 +722,8 @@ Friend Class frmAudioDatabase
                     objZAudioTable1.SaveTable()
                     'Master.xml abspeichern  
                     objZAudioTable1.SaveXML()
+                    objZAudioTable1.Dispose()
+                    objZAudioTable0.Dispose()
                 End If
 
             Next
