@@ -280,7 +280,11 @@ Friend Class frmAudioList
 
     vobjCurLanguage = CurLanguage()
     vobjVFItems = clsVFList.GetSelectedItems(lstVFile)
-    If vobjVFItems Is Nothing Then Exit Sub
+    If vobjVFItems Is Nothing Then
+      MousePointerDefault()
+      EnableControls(True)
+      Exit Sub
+    End If
 
     vobjCurAudioListInstance = New clsAudioListInstance()
     vintTotalFoundInMediaColl = 0
@@ -308,7 +312,7 @@ Friend Class frmAudioList
 
         lblStatus.Text = Tx(Ty("V+datei: ~1§06228§"), New String() {objVFItem.ToString})
         lblStatus.Refresh()
-        vintTotalFoundInMediaColl = objAudioList.AddVF(True, objVF, objVFItem.ToString, objVFItem.ShortCaption, vintMediaSource, vobjCurAudioListInstance, vobjLinType, vobjMedia, Nothing, lblStatus)
+        vintTotalFoundInMediaColl += objAudioList.AddVF(True, objVF, objVFItem.ToString, objVFItem.ShortCaption, vintMediaSource, vobjCurAudioListInstance, vobjLinType, vobjMedia, Nothing, lblStatus)
 
         objVF.Clear()
         objVF.Dispose()
@@ -431,6 +435,7 @@ Friend Class frmAudioList
             If vobjNewAudioList Is Nothing OrElse (vdblCurPercent >= 1 And vintSpeakerKey <> vintEqualPosition) Then
               If Not vobjNewAudioList Is Nothing Then
                 vobjNewAudioList.Save()
+                vobjNewAudioList.Dispose()
               End If
               Do
                 vintAudioListFoundCounter = vintAudioListFoundCounter + 1
