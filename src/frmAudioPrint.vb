@@ -188,7 +188,7 @@ Friend Class frmAudioPrint
 		' Page and item counters are zero-based, so both are shown plus one.
 		lblStatusCur.Text = Tx(Ty("Seite ~1 (Text ~2 von ~3) ... {{Statusanzeige}}§06281§"), New String() {CultStr(mPrintAudioList.mintPageOfFile+1), CultStr(intICur+1, True), CultStr(intNx, True)})
 		lblStatusCur.Refresh()
-		mProgressCur.Value = ((intICur-1) / intNx) * 100
+		mProgressCur.Value = (intICur / intNx) * 100
 		DoEvents(genuDoEventsReason.LongLoopGetCancel)
 		' A negative return from PrintPage means cancel; clearing HasMorePages and setting Cancel
 		' together end the whole job.
