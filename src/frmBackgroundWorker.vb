@@ -339,6 +339,14 @@ Friend Partial Class frmBackgroundWorker
 
     Private Sub bgwIndex_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgwIndex.RunWorkerCompleted
 
+        ' A failed job reports failure, not the preset OK or an earlier run's result.
+        If e.Error IsNot Nothing Then
+            ErrorMsg(genuErrorLevel.High, e.Error)
+            meintResultCreateIndex = clsIndex.menuIndexCreateResult.OtherError
+            mTextImportResult = Nothing
+            mTextExportResult = Nothing
+        End If
+
         OptionsGet()
 
         HideForm()
