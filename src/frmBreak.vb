@@ -106,10 +106,10 @@ Friend Class frmBreak
         tmrBreak.Interval = 100
         tmrBreak.Enabled = True
 
-        ' Seeds the flag the tick waits on when the music must finish, before the break music
-        ' starts.
-        gNotify.Break_mblnMusicDone = gMusic.Done
+        ' Seeds the flag the tick waits on when the music must finish, after the break music
+        ' starts; it is True only when no music plays.
         gMusic.Play(clsMusic.menuEvent.Break, gOptionsOpt, gUser, genuTT.None)
+        gNotify.Break_mblnMusicDone = gMusic.Done
 
         SecureSetFocus(cmdCancel)
 
