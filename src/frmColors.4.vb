@@ -561,6 +561,9 @@ Partial Friend Class frmColors
             End If
 		End If
 		
+		' Releases the temporary clsColors.
+		iColors.Dispose()
+		
 		RefreshExample()
 	End Sub
 	
@@ -702,6 +705,7 @@ Partial Friend Class frmColors
 			End With
 			Me.mintIUndo = Me.mintIUndo - 1
         Loop While (Me.mintIUndo <> 0)
+		Me.mblnCurFileChanged = True
 
 			
 		EnableControls()
@@ -731,6 +735,7 @@ Partial Friend Class frmColors
 			End With
 			Me.mintIUndo = Me.mintIUndo + 1
         Loop While (Me.mintIUndo <> Me.mintNUndo)
+		Me.mblnCurFileChanged = True
 
 			
 		EnableControls()
