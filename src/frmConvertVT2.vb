@@ -1115,6 +1115,7 @@ NextVoc:
                     If Not vocFil Is Nothing Then
                         vocFil.Clear()
                         vocFil.Dispose()                                  'setzt Speicher frei; wird anschlieﬂend im Code automatisch gemacht
+                        vocFil = Nothing
                     End If
                 End If
                 ' Tested after every list item, checked or not; the item in progress is always
