@@ -229,6 +229,8 @@ Partial Friend Class frmConvertVT3
 
         End If
 
+        If mblnCancelConvertData Then GoTo ConvertDataEnd
+
         ' Öffentliche Vokabeldateien konvertieren:
         If BlnOfChk(chkPublicVF) Then
 
