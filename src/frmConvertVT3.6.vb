@@ -370,6 +370,7 @@ Partial Friend Class frmConvertVT3
         Dim lngVFUser As Integer
         Dim objVF As clsVF = Nothing
         Dim i As Integer
+        Dim intProgressDone As Integer = 0
         Dim strVF As String, strExist As String
         Dim strVocPath As String, strPathFile As String, strImportPathFile As String
         Dim blnVFLoaded As Boolean
@@ -384,9 +385,10 @@ Partial Friend Class frmConvertVT3
             If Not lstVoc.GetItemChecked(i) Then Continue For
             ' Display text, still with the folder separator, is used for the status line.
             strVF = ObjStr(lstVoc.Items(i), "", "")
+            intProgressDone = intProgressDone + 1
             mStatus.SetFile(Tx("~1 (~2 / ~3)", _
                                New String() {strVF, _
-                                             CultStr(lngVFImported + 1), _
+                                             CultStr(intProgressDone), _
                                              CultStr(intProgressToDo)}))
             ' Name der V+datei
             strVF = SReplace(strVF, mstrVOC_FOLDER_FILE_SEP, DirSep, False)
