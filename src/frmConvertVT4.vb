@@ -345,8 +345,7 @@ Friend Class frmConvertVT4
         End If
         If mblnCancelConvertData Then GoTo ConvertDataExit
 
-        ' No cancel check follows this section. A cancel made during it takes effect only after
-        ' the public VFs.
+        ' A cancel made during this section takes effect when the section ends.
         If BlnOfChk(chkInstalledData) Then
           'Word lists
             mStatus.SetTask(modMain.Ty("Mitgelieferte Dateien: Wörterbücher§08613§"), "")
@@ -356,6 +355,7 @@ Friend Class frmConvertVT4
             mStatus.SetTask(modMain.Ty("Mitgelieferte Dateien: Spracherkenner§08614§"), "")
             modCommonFile.FolderCopy(mInstallInfoSource.PathInstalled(clsFile.menuFolder.Data_Hapi), gInstallInfo.PathInstalled(clsFile.menuFolder.Data_Hapi), False, True, genuOverwriteMode.NeverOverwrite, mStatus.mlblStatus, mStatus.StatusWithoutFile, False, genuFileListMode.None, Nothing)
         End If
+        If mblnCancelConvertData Then GoTo ConvertDataExit
 
         If BlnOfChk(chkPublicVF) Then
             mStatus.SetTask(modMain.Ty("Öffentliche V+dateien§08615§"), "")
@@ -1245,6 +1245,7 @@ VocContinue:
                 End If
             Else
                 blnData = False : mstrDataPath = "" : objInstallInfo = Nothing
+                mInstallInfoSource = Nothing
             End If
 
             'Is there a V+ folder in the new path?
