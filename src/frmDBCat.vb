@@ -739,6 +739,7 @@ Friend Class frmDBCat
     Private Sub cmdCount_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdCount.Click
 
         CountCat()
+        ShowCountChanged()
 
     End Sub
 
@@ -1653,7 +1654,6 @@ Friend Class frmDBCat
 
         Try
 
-            If ObjStr(dgvCat.Rows(eventArgs.RowIndex).Cells(eventArgs.ColumnIndex).Value, "", "") = "" Then Exit Sub
             ' Only edits made with a single selected cell mark the category as changed.
             If dgvCat.SelectedCells.Count <> 1 Then Exit Sub
             Select Case CellType(dgvCat.Columns(eventArgs.ColumnIndex).Name)
