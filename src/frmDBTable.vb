@@ -86,6 +86,7 @@ Friend Class frmDBTable
 		mVPLayoutScale.CalcExpEdit(mVF, gWinOpt)
 
 		' A new clsVP is needed here because HideForm leaves mVPPreview as Nothing.
+		If Not mVPPreview Is Nothing Then mVPPreview.Dispose()
 		mVPPreview = New clsVP
 		mVPPreview.Initialize(mVF, Nothing, gOptionsOpt, gColors, gSpellWrong, gUser, clsPicStyle.menuType.Edit)
 
