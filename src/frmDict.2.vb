@@ -284,7 +284,7 @@ Partial Friend Class frmDict
         If mintChanging > 0 Then
             Exit Sub
         End If
-        mblnLastEntryWasRtf = (Trim(cboSearch.Text) = " ") And mRtfSearch.mblnShowRtfSearch
+        mblnLastEntryWasRtf = (Trim(cboSearch.Text) = "") And mRtfSearch.mblnShowRtfSearch
         cmdSearch_Click(cmdSearch, New System.EventArgs())
     End Sub
 
