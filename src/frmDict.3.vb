@@ -566,6 +566,7 @@ Partial Friend Class frmDict
         Catch exc As Exception
             MousePointerDefault()
             lvwResult.Items.Clear()
+            MsgBoxWithProgramTitle(exc.Message, MsgBoxStyle.OkOnly)
         End Try
     End Sub
 
@@ -717,8 +718,9 @@ Partial Friend Class frmDict
             ' Any failure while opening or searching gives Nothing, which the caller treats as no
             ' results.
             objDictSearchResults = SearchDict(vstrDictPath, vstrDictFile, veintDDT, vstrSearch, vblnCaseSensitive, fsin, brin)
-            SecureClose(brin, fsin)
         Catch exc As Exception
+        Finally
+            SecureClose(brin, fsin)
         End Try
         Return objDictSearchResults ' SearchDict
     End Function
