@@ -170,6 +170,7 @@ Partial Friend Class frmDict
         Try
             If Not mCall_Act Is Nothing Then
                 If mCall_Act.IsSamePathFileAs(vstrPathFile) Then
+                    VFTempDispose()
                     ' This object is borrowed from the caller, so VFTempDispose must not dispose
                     ' it.
                     mVFTemp = mCall_Act.mVF
