@@ -623,6 +623,7 @@ NextLemma2:
                         RTFFontSize(), _
                         gWinOpt.mblnDictMedSymbol, gColors)
         Catch lex
+            MsgBoxWithProgramTitle(lex.Message, MsgBoxStyle.OkOnly)
         Finally
             lrowSourceVoc = Nothing
         End Try
