@@ -384,6 +384,11 @@ EnterNewChapterEntry:
                 End Select
             End With
 
+            If objCatItem Is Nothing Then
+                SetCbo(cboChapter, 0)
+                Exit Sub
+            End If
+
             mblnChangingCboChapter = True
             ' The "add" item is replaced by the new entry and then appended again, so it stays the
             ' last item.
