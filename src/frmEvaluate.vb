@@ -1122,7 +1122,9 @@ Friend Class frmEvaluate
                                     Dim intColBoxWidth_Px As Integer = intStatColWidth_Px - 5
                                     Dim intColBoxHeight_Px As Integer = mDirStyle.mintHeight - mDirStyle.mintDistAfter + IIfInt(gWinOpt.meintFiltStatColType(4) <> clsChapDirs.menuStatColType.Color, 1, 0)
 
-                                    g.FillRectangle(New SolidBrush(intColor), intColBoxX_Px, intColBoxY_Px, intColBoxWidth_Px, intColBoxHeight_Px)
+                                    Using brsColBox As New SolidBrush(intColor)
+                                        g.FillRectangle(brsColBox, intColBoxX_Px, intColBoxY_Px, intColBoxWidth_Px, intColBoxHeight_Px)
+                                    End Using
 
                                     colTextToShow = gColors(clsColors.menuType.ChapDirText)
                                 Else
@@ -1456,7 +1458,7 @@ ContinueFor:
             mDirStyle.msngSizeUse = gFontSizes.Size(gFontSizes.IndexOfSize(mDirStyle.msngSize) + 2 * gWinOpt.mshoFiltDirStyleSizeAdd)
 
             mTextRenderer.Font = mDirStyle.mfntText
-            mDirStyle.mintHeight = mDirStyle.mintDistBefore + mTextRenderer.Height("M") + mDirStyle.mintDistBefore
+            mDirStyle.mintHeight = mDirStyle.mintDistBefore + mTextRenderer.Height("M") + mDirStyle.mintDistAfter
 
             mintNEvalDir = 0
             For intColumn = 1 To mAbfEvals.mintNAbfEval
