@@ -167,10 +167,13 @@ Friend Class frmExportDBInfo
             mExportDB = New clsExportDB(lblStatus, mSelection, frmExportDB.mOpt, mProgress)
             lstrError = mExportDB.Start(mAct, frmExportDB.txtNewFile, frmExportDB.lstVFile, gUser)
             lblStatus.Text = lstrError
-            mExportDB.Dispose()
-            mExportDB = Nothing
         Catch ex As Exception
             ErrorMsg(genuErrorLevel.Medium, ex, "", "")
+        Finally
+            If Not mExportDB Is Nothing Then
+                mExportDB.Dispose()
+                mExportDB = Nothing
+            End If
         End Try
 
         ' Reached whether Start returned or threw, so the buttons are always re-enabled.
