@@ -206,7 +206,9 @@ Friend Class frmExtract
         Me.cmdCancel.Enabled = True
         Me.picFiles.Visible = False
         SecureSetFocus(Me.cmdOK)
-        If mCall_Extract.WasCancelled Then
+        If e.Error IsNot Nothing Then
+            Me.lblTask.Text = e.Error.Message
+        ElseIf mCall_Extract.WasCancelled Then
             Me.lblTask.Text = Ty("Vorgang abgebrochen.§08105§")
         Else
             Me.lblTask.Text = Ty("Die Downloads wurden extrahiert. Bitte klicken Sie auf 'Schließen'!§08106§")
