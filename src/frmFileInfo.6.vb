@@ -162,6 +162,7 @@ Partial Friend Class frmFileInfo
             MousePointerDefault()
 
         Catch ex As Exception
+            MousePointerDefault()
             ErrorMsg(genuErrorLevel.Medium, ex, "", "")
         End Try
     End Sub
