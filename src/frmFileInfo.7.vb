@@ -149,6 +149,8 @@ Partial Friend Class frmFileInfo
                             End If
                         End If
                     Catch exc As Exception
+                        MsgBoxWithProgramTitle(exc.Message, MsgBoxStyle.OkOnly)
+                        GoTo CloseForm
                     End Try
                 End If
 
