@@ -829,7 +829,7 @@ Friend Class clsFileInfoStat
                 intPosStart = intPosEnd
             End If
         Loop
-        intTextLen = vstrText.Length
+        intTextLen = intStart
 
         ' The maximum and sum are kept per tag. FinishVFCalcSums later folds them into the group
         ' tags.
