@@ -537,7 +537,7 @@ Partial Friend Class frmFrame
         'Datei öffnen und anhand Dateiinfo neue Datei erstellen.
         objVF = New clsVF
         ' If loading fails, the method ends with the lesson file already closed.
-        If objVF.LoadFile(strPathFileSource, True, False, gUser) <> genuVFOpenError.None Then Exit Sub
+        If objVF.LoadFile(strPathFileSource, True, False, gUser) <> genuVFOpenError.None Then objVF.Dispose() : Exit Sub
 
         frmFileInfo.CallShowNewFileCopy(objVF, intLocation, strFolderDest, strFileDest, True, True)
 
@@ -642,7 +642,7 @@ Partial Friend Class frmFrame
         If FileExists(strPathFileDest) Then
             ' Any answer but Yes keeps the existing file and ends the import.
             If MsgBoxWithProgramTitle(Tx(Ty("Die V+datei '~1' besteht bereits. Soll sie mit der neu erstellten Datei überschrieben werden?§08526§"), _
-                        New String() {strPathFileDest}), MsgBoxStyle.YesNoCancel) <> MsgBoxResult.Yes Then Exit Sub
+                        New String() {strPathFileDest}), MsgBoxStyle.YesNoCancel) <> MsgBoxResult.Yes Then objVF.Dispose() : SecureKill(strPathFileTemp) : Exit Sub
 
             SecureKill(strPathFileDest)
         End If
@@ -873,6 +873,7 @@ Partial Friend Class frmFrame
             End If
 
         Catch ex
+            MsgBoxWithProgramTitle(ex.Message, MsgBoxStyle.OkOnly)
         End Try
     End Sub
 
