@@ -536,7 +536,7 @@ Partial Friend Class frmFrame
         'Online:
         mmuOnlineUpdateCheck.Visible = gShow.UpdateCheck
         mmuOnlineUpdateHistory.Visible = gShow.UpdateHistory
-        mmuSepOnlineInternet.Visible = gShow.Internet Or gShow.Folders
+        mmuSepOnlineInternet.Visible = gShow.Internet Or gShow.HelpForum
         mmuOnlineInternet.Visible = gShow.Internet
         mmuOnlineForum.Visible = gShow.HelpForum
         mmuOnlineOrderFull.Visible = gShow.Order And gAccess.OrderMore And Not gAccess.UserLevelsRestricted
