@@ -75,18 +75,19 @@ Partial Friend Class frmFrame
         Try
             'Get event arg -------------------------
             Dim eGen As menuGen = menuGen.Cont
+            Dim blnFound As Boolean = False
             ' Both cmdGen and mmuGenSymbol are indexed by menuGen value, so each needs at least 18
             ' entries in the same order. The index found is cast straight to menuGen, so button i
             ' and menu item i must stand for the same command.
             For i As Integer = 0 To 17
                 If sender Is cmdGen(i) OrElse sender Is mmuGenSymbol(i) Then
                     eGen = CType(i, menuGen)
+                    blnFound = True
                     Exit For
                 End If
             Next
-            ' eGen starts as Cont and keeps it when no sender matches, so Cont doubles as the
-            ' not-found value. A match on index Cont also ends here and is never dispatched.
-            If eGen = menuGen.Cont Then
+            ' blnFound stays False when no sender matches, and only that case ends here.
+            If Not blnFound Then
                 UnexpectedCase("")
                 ResetFocus()
                 Exit Sub
