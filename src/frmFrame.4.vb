@@ -393,6 +393,9 @@ Partial Friend Class frmFrame
                     If SecureFileCopy(mAct.PathFile, strDestFile) < 0 Then
                         Call ErrorMsg(genuErrorLevel.High, New ApplicationException(Ty("Fehler{{error}} beim Kopieren der Datei§01803§")), _
                             mAct.PathFile & " / " & strDestFile, "")
+                        MousePointerDefault()
+                        Call RefreshFileDir()
+                        Call ShowMenu(3, 3)
                         Exit Sub
                     End If
                     MousePointerDefault()
@@ -561,6 +564,7 @@ Partial Friend Class frmFrame
             oVFNew.PeekProp(genuVersion.V5, mPopupFileDirEntry.PathFile)
             Call ShowInfoFile(mPopupFileDirEntry.mstrFile, mPopupFileDirEntry.mstrPath, oVFNew)
         Catch Exp As Exception
+            Call ErrorMsg(genuErrorLevel.High, Exp, strPathFileVF, "")
         Finally
             ' The temporary file object is cleared and disposed even when reading fails, and the
             ' cursor is always reset.
