@@ -100,7 +100,7 @@ Partial Friend Class frmFrame
 					.FilterIndex = 0
 					.InitialDirectory = strPathCopyDir
 				End With
-				dlgSave.ShowDialog()
+				If dlgSave.ShowDialog() = Windows.Forms.DialogResult.Cancel Then Exit Sub
 				Dim strPathAndTargetFile As String = dlgSave.FileName
 				SplitPathFile(strPathAndTargetFile, strPathCopyDir, strFolderCopy)
 				' An empty name ends the import without copying.
@@ -120,14 +120,19 @@ Partial Friend Class frmFrame
 				ShowMenu(1, 4)
 			Else
 				Dim objVF_Cur As New clsVF
-				' A load failure jumps to the outer Catch, which only resets the menu.
-				If objVF_Cur.LoadFile(strPathCopy, True, False, gUser) <> genuVFOpenError.None Then
-					Throw New ApplicationException()
-				End If
-				' The vocabulary count is recalculated and the copy is saved again under the
-				' chosen location.
-				objVF_Cur.CalcNVoc()
-				objVF_Cur.SaveFile(menuLocation, strPathCopy, gUser, False, False)
+				Try
+					' A load failure jumps to the outer Catch, which resets the menu and reports the error.
+					If objVF_Cur.LoadFile(strPathCopy, True, False, gUser) <> genuVFOpenError.None Then
+						Throw New ApplicationException()
+					End If
+					' The vocabulary count is recalculated and the copy is saved again under the
+					' chosen location.
+					objVF_Cur.CalcNVoc()
+					objVF_Cur.SaveFile(menuLocation, strPathCopy, gUser, False, False)
+				Finally
+					objVF_Cur.Clear()
+					objVF_Cur.Dispose()
+				End Try
 				gUser.LoadLastAdd(menuLocation, strSOrder, strFolderCopy)
 				MousePointerDefault()
 				MsgBoxNormal(Tx(Ty("Die Datei '~1' wurde erfolgreich in den S+ordner '~2' kopiert.§01851§"), strFolder, strSOrder), MsgBoxStyle.OkOnly, Ty("V+datei aus Version 3 importieren§01852§"))
@@ -143,6 +148,8 @@ Partial Friend Class frmFrame
 			End If
 			
 		Catch exc As Exception
+			MousePointerDefault()
+			ErrorMsg(genuErrorLevel.Medium, exc, "", "")
 			ShowMenu(1, 4)
 			
 		End Try
@@ -168,6 +175,7 @@ Partial Friend Class frmFrame
 		If mAct.mVF.IsWikiFile And gShow.WikiDownload Then
 			Select Case frmWikiDownload.CallShow(mAct, False, False)
 				Case clsWikiDownload.menuResult.FileRefreshed
+					blnDownloadWiki = True
 					Me.Refresh()
 					mAct.Reload(False, gWinOpt, True)
 				Case Else
@@ -196,6 +204,7 @@ Partial Friend Class frmFrame
 		' The media editor needs at least one entry.
 		If objSelection.IsEmpty Then
 			MsgBoxWithProgramTitle(Ty("Diese Funktion kann erst ausgeführt werden, wenn die V+datei mindestens einen V+eintrag enthält!§08293§"), MsgBoxStyle.OkOnly)
+			objSelection.Dispose()
 			Exit Sub
 		ElseIf mAct.mVF.SetWriteAccess(mAct.meintLocation, mAct.PathFile, False) <> genuVFOpenError.None Then
 			objSelection.Dispose()
