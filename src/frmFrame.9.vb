@@ -210,7 +210,7 @@ Partial Friend Class frmFrame
             Dim imgOld As System.Drawing.Image = picTutPic.Image
             picTutPic.Image = Nothing
             If imgOld IsNot Nothing Then imgOld.Dispose()
-            If vTutorial Is Nothing Then picTutPic.Visible = False : Exit Sub
+            If vTutorial Is Nothing Then picTutPic.Visible = False : Exit Try
 
             strTutPicPathFile = vTutorial.TutPic
             If String.IsNullOrEmpty(strTutPicPathFile) Then
@@ -413,6 +413,8 @@ Partial Friend Class frmFrame
             If FileExists(strPathFileNew) Then
                 If MsgBoxWithProgramTitle(Tx(Ty("Die V+datei ~1 besteht bereits. Soll sie mit der neu erstellten Datei überschrieben werden?§01913§"), strPathFileNew), _
                                           MsgBoxStyle.YesNoCancel) <> MsgBoxResult.Yes Then
+                    oVF.Dispose()
+                    SecureKill(strTmpPathFile)
                     Exit Sub
                 End If
                 SecureKill(strPathFileNew)
