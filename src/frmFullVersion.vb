@@ -310,8 +310,8 @@ Friend Class frmFullVersion
             ' hidden.
             pnlLinks.Top = lblPar1.Bottom + Pix(24)
 
-            lblPar2.Top = lblFullVersion.Bottom + Pix(32)
             lblFullVersion.Text = Ty("Download Vollversion§07111§")
+            lblPar2.Top = lblFullVersion.Bottom + Pix(32)
             lblPar2.Text = Ty("Viel Erfolg beim Lernen!§07112§") & vbNewLine & Ty("Ihr Wellerel Verlag§07113§")
             lblWellerel.Text = ""
             lblPar3.Text = ""
