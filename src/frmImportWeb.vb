@@ -884,7 +884,7 @@ Friend Class frmImportWeb
 
                     Else
 
-                        blnShow = InStr(strGroup, "*" & WebDirFile.mstrGroup) > 0
+                        blnShow = InStr(strGroup, "*" & WebDirFile.mstrGroup & "*") > 0
 
                     End If
 
