@@ -266,7 +266,7 @@ Friend Class frmInfoUser
 			' example, 450000 gives 1 hour and (450000 - 360000) / 6000 = 15 minutes, shown as
 			' 1:15.
 			intHours = Int(gUser.mStatOfTrain(intType).mintTime / intHours)
-			intMinutes = (gUser.mStatOfTrain(intType).mintTime - intHours * 3600 * 100) / 6000
+			intMinutes = Int((gUser.mStatOfTrain(intType).mintTime - intHours * 3600 * 100) / 6000)
 			lblTime2.Text = CultStr(intHours) & ":" & CultStrDigits(intMinutes, 2, True)
 			
 		Catch exc As Exception
@@ -431,7 +431,7 @@ Friend Class frmInfoUser
 				intHours = 3600 * 100
 				' Same hundredths-of-a-second split as for the train type; 450000 shows 1:15.
 				intHours = Int(.mintTime / intHours)
-				intMinutes = (.mintTime - intHours * 3600 * 100) / 6000
+				intMinutes = Int((.mintTime - intHours * 3600 * 100) / 6000)
 				lblTime.Text = CultStr(intHours) & ":" & CultStrDigits(intMinutes, 2, True)
 			End With
 			
