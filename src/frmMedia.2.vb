@@ -369,7 +369,8 @@ Partial Friend Class frmMedia
         End If
         ' An empty font name is ignored. Size and style are taken from the current selection font.
         If cboFont.Text <> "" Then
-            rtfInput.SelectionFont = modCommonVar.NewSecureFont(cboFont.Text, rtfInput.SelectionFont.SizeInPoints, rtfInput.SelectionFont.Style)
+            Dim fntSel As System.Drawing.Font = If(rtfInput.SelectionFont, rtfInput.Font)
+            rtfInput.SelectionFont = modCommonVar.NewSecureFont(cboFont.Text, fntSel.SizeInPoints, fntSel.Style)
         End If
         SetFocusToRtfInput(True)
     End Sub
