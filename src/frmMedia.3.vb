@@ -555,12 +555,16 @@ Partial Friend Class frmMedia
         Dim sngHeightRatio As Single
 
         Try
-            lobjImg = Image.FromFile(vstrPathFile)
+            Using lobjFileImg As System.Drawing.Image = Image.FromFile(vstrPathFile)
+                lobjImg = New System.Drawing.Bitmap(lobjFileImg)
+            End Using
             lngImgWidth = lobjImg.Width
             lngImgHeight = lobjImg.Height
             With picDisplay
                 .Visible = False
+                Dim lobjOldImg As System.Drawing.Image = .Image
                 .Image = lobjImg
+                If lobjOldImg IsNot Nothing Then lobjOldImg.Dispose()
                 .SizeMode = PictureBoxSizeMode.StretchImage
             End With
 
@@ -569,6 +573,8 @@ Partial Friend Class frmMedia
             ' the top. Smaller images grow only when mblnPlayPicStretch is set.
             sngWidthRatio = pnlPic.Width / lngImgWidth
             sngHeightRatio = pnlPic.Height / lngImgHeight
+            picDisplay.Width = lngImgWidth
+            picDisplay.Height = lngImgHeight
             If sngWidthRatio < sngHeightRatio Then
                 If sngWidthRatio < 1 Or gOptionsOpt.mblnPlayPicStretch Then
                     picDisplay.Width = pnlPic.Width
