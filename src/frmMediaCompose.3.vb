@@ -529,7 +529,7 @@ Partial Friend Class frmMediaCompose
 
         If Not mblnInitializeDone Then Exit Sub  'Issues if this Sub is executed before the constructor has finished running
         ' Layout can fire before the columns have been added.
-        If lvwRefTable.Columns.Count < 6 Then Exit Sub  'skip if columns do not exist yet
+        If lvwRefTable.Columns.Count < 2 Then Exit Sub  'skip if columns do not exist yet
         Dim intWidth As Integer
 
         intWidth = lvwRefTable.ClientRectangle.Width - Pix(mintWIDTH_VSB_px)
@@ -570,13 +570,13 @@ Partial Friend Class frmMediaCompose
         Dim strLine() As String
 
         LINE = Split(vstrText, vbCrLf)
-        If LINE Is Nothing OrElse LINE.Length = 0 Then Return -1
+        If String.IsNullOrEmpty(vstrText) OrElse LINE Is Nothing OrElse LINE.Length = 0 Then Return -1
 
         RefTableAdd = 0
         For I = 0 To LINE.Length - 1
             ' Lines without a tab are skipped and fields after the second are ignored, so the
             ' result counts only usable lines. It is 0 when nothing matched and -1 only when Split
-            ' returns no lines at all.
+            ' returns no lines at all or the text is empty.
             strLine = Split(LINE(I), vbTab)
             If strLine IsNot Nothing AndAlso strLine.Length >= 2 Then
                 mintNRefItem = mintNRefItem + 1
