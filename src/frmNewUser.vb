@@ -478,7 +478,7 @@ Friend Class frmNewUser
             Exit Sub
         End If
 
-        If LCase(strShortcut) = " galvazo " Then
+        If meintCall_Type <> menuCall_Type.ChangeUser AndAlso LCase(strShortcut) = "galvazo" Then
             strMsg = Ty("Dieses Kürzel ist leider nicht erlaubt! Bitte verwenden Sie ein anderes Kürzel.§02425§")
             MsgBoxNormal(strMsg, MsgBoxStyle.Exclamation, Ty("Neuer Anwender§02426§"))
             Exit Sub
