@@ -279,6 +279,8 @@ Friend Class frmOutputFrame
         Call frmPrintList.CallShow(mAct)
       Case clsTaskOutput.menuType.PrintCross
         Call frmPrintCross.CallShow(mAct, mUnitOpt)
+      Case clsTaskOutput.menuType.PrintSearch
+        Call frmPrintCross.CallShow(mAct, mUnitOpt)
       Case clsTaskOutput.menuType.PrintDoc_Results
         Call frmPrintDoc.CallShow(uctPrintDoc.menuType.Results, mAct)
       Case clsTaskOutput.menuType.SmartAudio
