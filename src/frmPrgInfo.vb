@@ -386,9 +386,9 @@ Friend Class frmPrgInfo
         txtCopyright.Left = lngRight
         If mblnLANMETO Then
             ' Same limits as in New, but keeping 16 px above cmdOK.
-            txtCopyright.Height = MinMaxInt(cmdOK.Top - Pix(16) - txtCopyright.Top, Pix(16), Pix(410))
+            txtCopyright.Height = MinMaxInt(Me.ClientRectangle.Height - Pix(16) - cmdOK.Height - Pix(16) - txtCopyright.Top, Pix(16), Pix(410))
         Else
-            txtCopyright.Height = MaxInt(cmdOK.Top - Pix(16) - txtCopyright.Top, Pix(16))
+            txtCopyright.Height = MaxInt(Me.ClientRectangle.Height - Pix(16) - cmdOK.Height - Pix(16) - txtCopyright.Top, Pix(16))
         End If
 
         Dim lngFramePosCX As Integer = lngRight
