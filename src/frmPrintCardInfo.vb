@@ -396,7 +396,7 @@ Friend Class frmPrintCardInfo
                 If InStr(vstrToolTip, ",") = 0 Then
                     vstrToolTip = Tx(Ty("Seite: ~1§02882§"), vstrToolTip)
                 Else
-                    vstrToolTip = Tx(Ty("Seite: ~1§02883§"), vstrToolTip)
+                    vstrToolTip = Tx(Ty("Seiten: ~1§02883§"), vstrToolTip)
                 End If
             End If
             ToolTip1.SetToolTip(lblSwallowed, vstrToolTip)
@@ -444,8 +444,7 @@ Friend Class frmPrintCardInfo
             e.HasMorePages = (mintIPage <= mintPageMax)
         End If
 
-        ' Cleanup also runs when the page itself cancels the job.
-        If e.Cancel Then Call EndPrint()
+        ' Cleanup runs in the EndPrint event, which also follows when the page itself cancels the job.
     End Sub
     Private Sub pdocCard_EndPrint(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs) Handles pdocCard.EndPrint
         mPrintCard.EndPrint(sender, e, frmPrintCard.mOpt)
