@@ -201,9 +201,9 @@ Friend Class frmPrintCrossInfo
                             ' are always evaluated.
                             If CAbf.mintCPosX <> 0 And CAbf.mintCPosY <> 0 Then
                                 'Eintrag war eingezeichnet:
-                                Call frmCrossword.mField.WriteBridge(CAbf, True)
                             Else
                                 'Eintrag war nicht eingezeichnet
+                                Call frmCrossword.mField.WriteBridge(CAbf, False)
                             End If
                         Case 3 'alle
                             Call frmCrossword.mField.WriteBridge(CAbf, False)
