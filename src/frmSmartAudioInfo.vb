@@ -302,8 +302,10 @@ Friend Class frmSmartAudioInfo
         cmdCancel.Enabled = True
         SecureSetFocus(cmdOK)
 
-        ' The same completion path serves finished and cancelled runs; only the message differs.
-        If mCall_SmartAudio.WasCancelled Then
+        ' The same completion path serves finished, failed and cancelled runs; only the message differs.
+        If e.Error IsNot Nothing Then
+            lblTask.Text = e.Error.Message
+        ElseIf mCall_SmartAudio.WasCancelled Then
             lblTask.Text = Ty("Vorgang abgebrochen.§03142§")
         Else
             lblTask.Text = Ty("Die Dateien wurden erstellt. Bitte klicken Sie auf 'Schließen'!§03143§")
