@@ -329,6 +329,8 @@ Friend Class frmSmartMobileInfo
 
         If mCall_SmartMobile.WasCancelled Then
             lblTask.Text = modMain.Ty("Vorgang abgebrochen.§08764§")
+        ElseIf e.Error IsNot Nothing Then
+            lblTask.Text = e.Error.Message
         Else
             lblTask.Text = modMain.Ty("Die Dateien wurden erstellt. Bitte klicken Sie auf 'Schließen'!§08765§")
         End If
