@@ -135,6 +135,7 @@ Partial Friend Class frmStyle
             '-potentiell gefährliche Zeichen ausschließen
             Select Case e.KeyChar.ToString()
                 Case "0", "[", "]"
+                    e.Handled = True
                     Exit Sub
                 Case Else
 
@@ -239,6 +240,7 @@ Partial Friend Class frmStyle
                                         Exit Sub
                                     Case Else
                                         cmdCancel_Click(Nothing, Nothing)
+                                        Exit Sub
                                 End Select
 
                                 ' Entries are rewritten first, then the dialog's working copy of
@@ -248,6 +250,7 @@ Partial Friend Class frmStyle
                                 MousePointerHourglass()
                                 '   Verweis auf mstysCommon aktualisieren
                                 mVF.ChangeStyleShortcut(strOldShortcut, strNewShortcut)
+                                mCurSty.mstrShortcut = strNewShortcut
                                 mVF.StysCommon.CopyFrom(mStysCommon)
                                 mVF.SaveSty()
                                 mAct.SaveVF(False)
@@ -282,6 +285,8 @@ Partial Friend Class frmStyle
             End Select
 
         Catch ex As Exception
+            MousePointerDefault()
+            MsgBoxNormal(ex.Message, MsgBoxStyle.OkOnly, Ty("Menü-Kürzel ändern§03252§"))
         End Try
         ' Also runs after an exception, so the hourglass set inside the loop is always reset.
         mDtaRow = Nothing
