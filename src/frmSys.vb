@@ -1070,9 +1070,9 @@ Friend Class frmSys
                 SysHasChanged = True
             Else
                 For intVoc = 1 To mCurSys.mintNBox
-                    If Int(mCurSys.msngRDelay(intVoc)) <> Int(mSys2.msngRDelay(intVoc)) Then
+                    If mCurSys.msngRDelay(intVoc) <> mSys2.msngRDelay(intVoc) Then
                         SysHasChanged = True
-                    ElseIf Int(mCurSys.msngWDelay(intVoc)) <> Int(mSys2.msngWDelay(intVoc)) Then
+                    ElseIf mCurSys.msngWDelay(intVoc) <> mSys2.msngWDelay(intVoc) Then
                         SysHasChanged = True
                     ElseIf Int(mCurSys.mintRBox(intVoc)) <> Int(mSys2.mintRBox(intVoc)) Then
                         SysHasChanged = True
@@ -1480,9 +1480,11 @@ Friend Class frmSys
                 Case Else
                     colBase = CurGraphStyle().ColBaseSide(clsGraphStyle.menuCardPos.Boxes)
             End Select
-            g.FillRectangle((New SolidBrush(colBase)) _
+            Using brBase As New SolidBrush(colBase)
+                g.FillRectangle(brBase _
                                         , _
                                         intBoxLX_Px, intBoxCY_Px, mintBoxW_Px, mintBoxH_Px)
+            End Using
 
             ' Schrift laden
             fntText = NewSecureFont( _
@@ -1577,6 +1579,7 @@ Friend Class frmSys
                 If mintMidNum = 1 Then
                     intArrowWrongY_Px = intBoxCY_Px + mintBoxH_Px + 2 * mintGapH_Px + mintNumH_Px
                 End If
+                fntText.Dispose()
 
             End If
 
