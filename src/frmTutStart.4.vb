@@ -633,7 +633,8 @@ Partial Friend Class frmTutStart
                 ' Keep/adapt is offered only when the old and the chosen system have the same
                 ' mintNBox and today is still before the planned end. Otherwise only the info
                 ' label is shown.
-                blnP = (.TutSys.mintNBox = CurTutSys.mintNBox)
+                blnP = (.TutSys IsNot Nothing AndAlso _
+                        .TutSys.mintNBox = CurTutSys.mintNBox)
             End With
             blnP = (blnP And _
                       mintTodayDate < mAct.mTutorial.EndDateInt)
@@ -796,7 +797,7 @@ Partial Friend Class frmTutStart
             End If
             If .KeyCode = System.Windows.Forms.Keys.Down Then
                 Dim intTutSys As Int32 = clsSysList.SysOfListIndex _
-                    (clsSystems.menuType.Learn, cboTutSys.SelectedIndex)
+                    (clsSystems.menuType.Tut, cboTutSys.SelectedIndex)
                 If intTutSys < gTutSystems.Count Then
                     SetCbo(cboTutSys, clsSysList.ListIndexOfSys _
                              (clsSystems.menuType.Tut, intTutSys + 1))
