@@ -8,7 +8,7 @@ Partial Friend Class frmTutStart
 	
 	Private Sub cboTutUnitSize_SelectedIndexChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles cboVocsPerDay.SelectedIndexChanged
 		If Not mblnInitializeDone Then Exit Sub
-		If mblnChangingCboTutUnitSize Then Exit Sub
+		If mblnChangingCboVocsPerDay Then Exit Sub
 		' A cleared selection (-1) leaves the text unchanged.
 		If cboVocsPerDay.SelectedIndex = -1 Then Exit Sub
 		' List indexes start at 0 and the unit-size table starts at 1.
@@ -381,7 +381,8 @@ Partial Friend Class frmTutStart
 			End If
 
 		Catch excExc As Exception
-
+			mTutorialTemp.TutPic = ""
+			ErrorMsg(genuErrorLevel.Medium, excExc, "", "")
 		End Try
 	End Sub
 	
