@@ -107,12 +107,13 @@ Public Class frmTutStartSimple
         mSelection = New clsSelection
         mSelection.CopyFrom(mCall_Selection)
 
-        CurModel = veintModelOld
-
-        mblnAllowEvents = True
         ' Estimate stays off until RefreshPlan has set today's date, the plan offset and the
         ' end-date bounds. RefreshPlan turns it back on.
         mblnAllowEstimate = False
+
+        CurModel = veintModelOld
+
+        mblnAllowEvents = True
 
         Call SetFrmTitle(Me, genuForm.TutStartSimple, Tx(Ty("~1 - ~2§§§§"), mAct.mstrFolder, mAct.Title))
 
@@ -228,8 +229,8 @@ Public Class frmTutStartSimple
         txtEndDate.Visible = (CurModel = clsTutorial.menuModel.EndDate)
         txtVocsPerDay.Visible = (CurModel = clsTutorial.menuModel.VocsPerDay)
         lblVocsPerDayUnit.Visible = (CurModel = clsTutorial.menuModel.VocsPerDay)
-        pnlNewVocsPerDay.Visible = False
-        lblNewVocsPerDayUnit.Visible = False
+        pnlNewVocsPerDay.Visible = (CurModel = clsTutorial.menuModel.Leitner)
+        lblNewVocsPerDayUnit.Visible = (CurModel = clsTutorial.menuModel.Leitner)
         Select Case CurModel
             Case clsTutorial.menuModel.EndDate
                 Call SecureSetFocus(txtEndDate)
@@ -283,17 +284,17 @@ Public Class frmTutStartSimple
     ''' <summary>
     ''' Also reached by Esc, by the close box, and after errors in cmdOK_Click and
     ''' txtEndDate_Validating. Exceptions in the body are swallowed. The Finally block always hides
-    ''' and closes the form, leaving meintResult at its previous value if the body failed early; the
-    ''' default 0 means frmTutUnit.
+    ''' and closes the form, leaving meintResult at its previous value if the body failed early for
+    ''' an existing tutorial; the default 0 means frmTutUnit.
     ''' </summary>
     Private Sub cmdCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
         Call ValidateControls(Me)
         Try
             If mblnCall_NewTut Then
+                meintResult = menuResult.MenuStep_1_2
                 mVF.CalcVocIDMax()
                 mAct.mOpt.mblnTutActive = False
                 Call mAct.SaveVFOpt(False, True)
-                meintResult = menuResult.MenuStep_1_2
             Else
                 gNotify.TutUnit_mblnNextUnit = True
                 mAct.mOpt.SelectionForm = clsVFUserOpt.menuSelectionForm.Tut
