@@ -291,6 +291,8 @@ Partial Friend Class frmUnit
             If mblnTutUnit = False Then gNotify.Training_mblnCheat = False 'Möglicherweise angefallenes Lektionsende-genuTraining (mblnCheat) kann nun abgeschlossen werden.
 
         Catch exp As Exception
+            ErrorMsg(genuErrorLevel.Medium, exp, "", Ty("Fehler{{error}} bei der Vorbereitung der Lektion§03965§"))
+            Return Nothing
         End Try
 
         '--- Fenster anzeigen.
