@@ -59,8 +59,7 @@ Partial Friend Class frmUnit
 		
 		If mbnContBlock = menuContBlock.None Then
 			UnexpectedCase("")
-			mintChanging = mintChanging - 1
-			Exit Sub
+			GoTo ResumeAll
 		End If
 		
 		' A single choice is shown as a plain label instead of a combo.
@@ -716,7 +715,9 @@ Partial Friend Class frmUnit
 				blnTabDelete = True
 			End If
 		Next intTab
+		tabUnit.ResumeLayout(False)
 		
+ResumeAll:
 		' Layout is resumed in the reverse order of suspension.
 		tpgSettings.ResumeLayout()
 		tpgLimit.ResumeLayout()
