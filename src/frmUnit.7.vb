@@ -119,6 +119,7 @@ Partial Friend Class frmUnit
             ' With an empty selection, nothing is built or sorted and the function returns False.
             If sel.Count = 0 Then
                 MsgBoxNormal(Ty("Es wurden keine V+einträge für die Lektion ausgewählt.§03952§"), MsgBoxStyle.Exclamation, Ty("V+training§03953§"))
+                MousePointerDefault()
                 StartUnit = False
                 Exit Function
             Else
