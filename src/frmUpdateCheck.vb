@@ -57,6 +57,8 @@ Friend Class frmUpdateCheck
     Friend Sub CallShow(ByVal vblnAutoActivation As Boolean)
         Dim lngDaysSinceLastChecked As Integer
 
+        meintResult = menuResult.Hide
+
 
         modForms.SetFrmTitle(Me, modForms.genuForm.UpdateCheck, modMain.Ty("V+trainer-Update suchen§04021§"))
         lblTitle.Text = modMain.Ty("Info: V+trainer-Updates§04022§")
