@@ -198,7 +198,7 @@ Friend Class frmUserLevel
 	Private Sub OptionsGet()
 	End Sub
 	
-	Private Sub ctrMisc_Click(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles lblUserLevel_1.Click, lblUserLevel_2.Click, lblUserLevel_3.Click, cmdUserLevel_0.Click, cmdUserLevel_1.Click, cmdUserLevel_2.Click, cmdUserLevel_3.Click
+	Private Sub ctrMisc_Click(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles lblUserLevel_0.Click, lblUserLevel_1.Click, lblUserLevel_2.Click, lblUserLevel_3.Click, cmdUserLevel_0.Click, cmdUserLevel_1.Click, cmdUserLevel_2.Click, cmdUserLevel_3.Click
         ' The mode index comes from the control's name, so the names must keep their _0 to _3
         ' suffix.
         Dim i As Integer = IndexOfName(CType(eventSender, System.Windows.Forms.Control).Name)
