@@ -65,7 +65,7 @@ Friend Class frmVFileSelect
         mblnCall_AllowInstalled = vblnAllowInstalled
         ' Cleared so that cancelling returns Nothing instead of a result from an earlier call.
         mAct = Nothing
-        gfrmFrame.ShowWithCmdGen(Me, genuForm.VFileSelect)
+        CallShow()
         Return mAct
     End Function
 
