@@ -356,6 +356,8 @@ Friend Class frmWikiDownload
                     ' lblStatus shows one line, so line breaks become spaces.
                     lblStatus.Text = SReplace(bgwRes.mstrMsg, vbCrLf, " ")
                     lblStatus.Refresh()
+                    ' The form stays open so the status line can be read; OK hides it.
+                    Return
 
                 Case clsWikiDownload.menuResult.FileRefreshed
                     MsgBoxWithProgramTitle(bgwRes.mstrMsg, MsgBoxStyle.OkOnly)
