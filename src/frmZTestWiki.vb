@@ -54,8 +54,8 @@ Friend Class frmZTestWiki
     
     Private Sub DisplayPage(ByVal vstrText As String)
         
-        ' The title is appended unescaped after a slash, so Englisch opens index.php/Englisch.
-        wbbVoki.Url = New System.Uri(mstrWIKI_INDEX_URL & "/" & vstrText)
+        ' The title is appended escaped after a slash, so Englisch opens index.php/Englisch.
+        wbbVoki.Url = New System.Uri(mstrWIKI_INDEX_URL & "/" & System.Uri.EscapeDataString(vstrText).Replace("%2F", "/"))
     End Sub
     
     ''' <summary>
