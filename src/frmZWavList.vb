@@ -121,6 +121,7 @@ Friend Class frmZWavList
 		
         ' Pass 1 counts entries, sums record lengths and collects keys. Pass 2 writes the file.
         ' Both passes must use the same line filter, or the offsets will not match the records.
+        Try
         For intStep As Short = 1 To 2
             Select Case intStep
                 Case 1
@@ -174,9 +175,11 @@ Friend Class frmZWavList
             ' The source is reopened for each pass and read again from the start.
             Dim intFileNumSrc As Integer = FreeFile()
             FileOpen(intFileNumSrc, srcPathFile, OpenMode.Binary, OpenAccess.Read, OpenShare.Shared)
+            Try
             Do
                 FileGet(intFileNumSrc, strRecord)
                 str = str & strRecord
+                If EOF(intFileNumSrc) AndAlso str <> "" AndAlso Not str.EndsWith(intCh) Then str = str & intCh
                 Do
                     pos = InStr(str, intCh)
                     If pos > 0 Then
@@ -206,7 +209,7 @@ Friend Class frmZWavList
                             Else : strToken(intToken) = ""
                             End If
                             pos0 = posTab
-                        Loop While posTab <= Len(ch2)
+                        Loop While posTab <= Len(ch2) AndAlso intToken < 3
 
                         ' Lines with a blank first field are skipped in both passes.
                         If Trim(strToken(1)) <> "" Then
@@ -231,7 +234,7 @@ Friend Class frmZWavList
                     End If
                 Loop While pos <> 0
                 ' Labels are only redrawn when the whole percentage changes.
-                intPerc = CShort(Int(Seek(intFileNumSrc) / lngSrcFileLen * 100))
+                intPerc = CShort(If(lngSrcFileLen > 0, Int(Seek(intFileNumSrc) / lngSrcFileLen * 100), 100))
                 If intPerc <> intOldPerc Then
                     lblStatus.Text = CultStr(Seek(intFileNumSrc), True)
                     lblStatus.Refresh()
@@ -240,9 +243,13 @@ Friend Class frmZWavList
                     intOldPerc = intPerc
                 End If
             Loop While Not EOF(intFileNumSrc)
+            Finally
             FileClose(intFileNumSrc)
+            End Try
         Next intStep
-		FileClose(intFileNumDest)
+        Finally
+		If intFileNumDest <> 0 Then FileClose(intFileNumDest)
+        End Try
         lblTask.Text = Ty("Bereit.§§§§")
         lblTask.Refresh()
         lblStatus.Text = ""
