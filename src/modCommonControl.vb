@@ -280,7 +280,7 @@ Friend Module modCommonControl
 
     ' An existing current cell keeps its column; only the row changes to the first data row. The
     ' visible column is searched only when there is no current cell.
-    If Not dgv.CurrentCell Is Nothing Then
+    If intRowCount > 0 AndAlso Not dgv.CurrentCell Is Nothing Then
       dgv.CurrentCell = dgv.Rows(0).Cells(dgv.CurrentCell.ColumnIndex)
       Return dgv.CurrentCell.RowIndex
     End If
@@ -323,7 +323,7 @@ Friend Module modCommonControl
     End If
 
     ' An existing current cell keeps its column and moves to the last data row.
-    If Not dgv.CurrentCell Is Nothing Then
+    If intRowCount > 0 AndAlso Not dgv.CurrentCell Is Nothing Then
       dgv.CurrentCell = dgv.Rows(intRowCount - 1).Cells(dgv.CurrentCell.ColumnIndex)
       Return dgv.CurrentCell.RowIndex
     End If
