@@ -328,11 +328,11 @@ Module modCommonFile
     '------------------------------------------------------------------------------------------------------------------
     Const lngREADCHUNKLEN As Long = 1024
     Dim l_bytFile1() As Byte, l_bytFile2() As Byte
-    Dim l_objBinaryReader1 As BinaryReader, l_objBinaryReader2 As BinaryReader
+    Dim l_objBinaryReader1 As BinaryReader = Nothing, l_objBinaryReader2 As BinaryReader = Nothing
     Dim l_bytI As Integer
     Dim l_blnGleich As Boolean
     Dim l_lngBytesToRead As Long
-    Dim l_fstFile1 As FileStream, l_fstFile2 As FileStream
+    Dim l_fstFile1 As FileStream = Nothing, l_fstFile2 As FileStream = Nothing
     Dim l_lngFile1Size As Long
 
     If vstrPathFile1.ToUpper = vstrPathFile2.ToUpper Then Return True
@@ -353,6 +353,7 @@ Module modCommonFile
     If l_lngFile1Size <> vlngPathFile2Size Then
       Return False
     Else
+      Try
       l_fstFile1 = New FileStream(vstrPathFile1, FileMode.Open, FileAccess.Read, FileShare.Read)
       l_fstFile2 = New FileStream(vstrPathFile2, FileMode.Open, FileAccess.Read, FileShare.Read)
       l_objBinaryReader1 = New BinaryReader(l_fstFile1, gencBINARY_READER)
@@ -379,8 +380,10 @@ Module modCommonFile
           End If
         Next
       Loop While l_blnGleich
+      Finally
       SecureClose(l_objBinaryReader2, l_fstFile2)
       SecureClose(l_objBinaryReader1, l_fstFile1)
+      End Try
       Return l_blnGleich
     End If
   End Function
@@ -887,7 +890,7 @@ Module modCommonFile
       ' Die Stelle ist wie bei der Hexadezimalschreibweise zu verstehen: Die nieder-wertige steht hinten.
       rbytArray(vintIndex + l_intK) = CByte(vintNum And &HFF)
       ' Arithmetische Stell-Verschiebung um 1 Byte (=8 Bit)
-      vintNum = vintNum \ &H100
+      vintNum = vintNum >> 8
     Next
 
   End Sub
@@ -1680,7 +1683,7 @@ Module modCommonFile
     If vblnReturnDot Then
       ' Path.GetExtension takes the text from the last dot of the file name, so "a.b.txt" gives
       ' "txt", or ".txt" with the dot.
-      Return "." & Mid(Path.GetExtension(vstrFile), 2)
+      Return Path.GetExtension(vstrFile)
     Else
       Return Mid(Path.GetExtension(vstrFile), 2)
     End If
@@ -1788,7 +1791,7 @@ Module modCommonFile
       End If
       If l_intI > vintIndex Then
         ' arithmetisch um 1 Byte-Stelle weiterschieben.
-        l_intZahl = l_intZahl * 256
+        l_intZahl = l_intZahl << 8
       End If
     Next
 
@@ -2047,7 +2050,7 @@ Module modCommonFile
     If PathExists(vstrPath) Then
       Try
         ' Any listing error gives 0, the same as an empty folder.
-        Return Directory.GetFiles(vstrPath, vstrSearchPattern).Length
+        Return Directory.GetFiles(vstrPath, IIfStr(String.IsNullOrEmpty(vstrSearchPattern), "*", vstrSearchPattern)).Length
       Catch Exception As Exception
         Return 0
       End Try
@@ -2118,9 +2121,9 @@ Module modCommonFile
       l_tblExcel = Nothing
 
     Finally
-      l_cnnExcel.Close()
-      l_dadExcel.Dispose()
-      l_cnnExcel.Dispose()
+      If l_cnnExcel IsNot Nothing Then l_cnnExcel.Close()
+      If l_dadExcel IsNot Nothing Then l_dadExcel.Dispose()
+      If l_cnnExcel IsNot Nothing Then l_cnnExcel.Dispose()
 
     End Try
 
@@ -2271,9 +2274,9 @@ Module modCommonFile
       l_tblAccess = Nothing
 
     Finally
-      l_cnnAccess.Close()
-      l_dadAccess.Dispose()
-      l_cnnAccess.Dispose()
+      If l_cnnAccess IsNot Nothing Then l_cnnAccess.Close()
+      If l_dadAccess IsNot Nothing Then l_dadAccess.Dispose()
+      If l_cnnAccess IsNot Nothing Then l_cnnAccess.Dispose()
     End Try
 
     Return l_tblAccess
