@@ -276,7 +276,7 @@ Module modEntry
                     vstrText = StrWithoutMid(vstrText, lngStartPos, lngEndPos + Len(Vokabeltrainer.modEntry.gstrSfMedsE) - 1)
                 End If
             End If
-        Loop While lngStartPos <> 0
+        Loop While lngStartPos <> 0 And lngEndPos > 0
 
         NoMedCont = vstrText
     End Function
@@ -355,7 +355,7 @@ NextBr1:
                     vstrText = StrWithoutMid(vstrText, lngStartPos, lngEndPos + Len(Vokabeltrainer.modEntry.gstrSfAddsE) - 1)
                 End If
             End If
-        Loop While lngStartPos <> 0
+        Loop While lngStartPos <> 0 And lngEndPos > 0
 
         NoAddCont = vstrText
     End Function
