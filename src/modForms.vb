@@ -863,6 +863,8 @@ Friend Module modForms
                 Return frmAudioList
             Case genuForm.AudioMain
                 Return frmAudioMain
+            Case genuForm.AudioPrint
+                Return frmAudioPrint
             Case genuForm.BackgroundWorker
                 Return frmBackgroundWorker
             Case genuForm.Break
@@ -1672,9 +1674,9 @@ Friend Module modForms
         End If
 
         ' The form is centered using integer division, so a 750 x 500 form in a 1920 x 1040
-        ' area goes to 585, 270. After the clamping above, the offsets are never negative.
-        Call frm.SetBounds((intAreaWidth_px - vintWidth_px) \ 2,
-                           (intAreaHeight_px - vintHeight_px) \ 2,
+        ' area at 0, 0 goes to 585, 270. After the clamping above, the offsets are never negative.
+        Call frm.SetBounds(Screen.PrimaryScreen.WorkingArea.Left + (intAreaWidth_px - vintWidth_px) \ 2,
+                           Screen.PrimaryScreen.WorkingArea.Top + (intAreaHeight_px - vintHeight_px) \ 2,
                            vintWidth_px,
                            vintHeight_px)
 
