@@ -486,7 +486,7 @@ Partial Friend Class uctConnect
                         End If
                         If (intHelp <= mintThisConAn) Then
                             With mHalfAN(intHelp)
-                                clsMedia.PlayFirstMx3(mAct, mVF, .mVP, .mshoLang, genuCT.QU, .mstrVocMx, .mstrSentMx, False, False, True, .meintCont, False, mUnitOpt, gOptionsOpt, genuCT.Irrelevant, Nothing, TriState.UseDefault, False, Nothing)
+                                clsMedia.PlayFirstMx3(mAct, mVF, .mVP, .mshoLang, genuCT.AN, .mstrVocMx, .mstrSentMx, False, False, True, .meintCont, False, mUnitOpt, gOptionsOpt, genuCT.Irrelevant, Nothing, TriState.UseDefault, False, Nothing)
                             End With
                         End If
                     Next
@@ -706,7 +706,9 @@ Partial Friend Class uctConnect
         End If
         ' Subtracting picConnect.Left and picConnect.Top turns box coordinates into coordinates
         ' inside picConnect.
-        g.DrawLine(New Pen(lngColLink, sngLineWidth), x1 - picConnect.Left, y1 - picConnect.Top, x2 - picConnect.Left, y2 - picConnect.Top)
+        Using objPen As New Pen(lngColLink, sngLineWidth)
+            g.DrawLine(objPen, x1 - picConnect.Left, y1 - picConnect.Top, x2 - picConnect.Left, y2 - picConnect.Top)
+        End Using
     End Sub
 
 #End Region 'Drawing in picConnect
