@@ -222,10 +222,16 @@ Partial Friend Class uctConnect
 		gHAPI.PreRecording(gMusic, gOptionsOpt)
 		Me.mControlBlock.SetHighlight(clsControlBlock.menuType.Record, True)
 
-		Me.mWavRecording = New clsWavRecording(gUser.RecRawPathFile, gOptionsOpt, clsWavRecording.menuTimerAction.None, clsWavRecording.menuAutoStopAction.FrmConnect_StopRecording, clsWavRecording.menuOverflowAction.FrmConnect_StopRecording)
-		' Unlike the plain overload, this start has no Try/Catch, so its exceptions reach the
-		' caller.
-		Me.mWavRecording.StartRecordingInTraining(gOptionsOpt, 20, True) ' Call this after import
+		Try
+			Me.mWavRecording = New clsWavRecording(gUser.RecRawPathFile, gOptionsOpt, clsWavRecording.menuTimerAction.None, clsWavRecording.menuAutoStopAction.FrmConnect_StopRecording, clsWavRecording.menuOverflowAction.FrmConnect_StopRecording)
+			' Like the plain overload, errors on start are reported here, and the highlight
+			' and audio state are restored.
+			Me.mWavRecording.StartRecordingInTraining(gOptionsOpt, 20, True) ' Call this after import
+		Catch ex As Exception
+			Me.mControlBlock.SetHighlight(clsControlBlock.menuType.Record, False)
+			gHAPI.PostRecording(gMusic)
+			ErrorMsg(genuErrorLevel.Medium, ex, gUser.RecRawPathFile, Ty("Fehler{{error}} bei der Aufnahme§00228§"))
+		End Try
 	End Sub
 
 	''' <summary>
