@@ -513,6 +513,7 @@ Partial Friend Class uctCrossword
                 intEnableInfoCount = intEnableInfoCount + 1
             End If
         Next i
+        rintEnableInfoCount = intEnableInfoCount
     End Sub
 
     Friend Sub cmdAutoFind_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAutoFind.Click
