@@ -242,6 +242,8 @@ Partial Friend Class uctCrossword
 
         End With
 
+        If Not grpHalf Is Nothing Then grpHalf.Dispose()
+
         ' In Search mode the text panes, media query and word counts below are skipped, so the
         ' busy flag is cleared here.
         If mUnitOpt.meintTrainType = genuTT.Search Then mblnShowPositionBusy = False : Exit Sub  'Following is not used because not visible
@@ -646,7 +648,6 @@ Partial Friend Class uctCrossword
             Next
             If Not (blnFound) Then
                 'Not found, too many words selected
-                mAbfs.mAbf(objCAbf.mintIAbf).mintBox = 0
             Else
                 buffer1 = objCAbf.mstrText
                 buffer = ""
