@@ -67,6 +67,7 @@ Partial Friend Class uctDBEdit
 					clsMonoProblem.RTF_SelectedText_set(rtf, rtfPaste.Text)
 				ElseIf Clipboard.ContainsImage Then 
 					PasteImage()
+					Exit Sub
 				End If
 				CutOrPastePerformed(rtf)
 				
@@ -238,6 +239,7 @@ Partial Friend Class uctDBEdit
 			If MediaColl.AuthorType = clsVF.menuAuthorType.Publisher Then
                 MsgBoxWithProgramTitle(Tx(Ty("Die Media-Sammlung ~1 kann nicht verändert werden!§09751§"), NoSuffix(FileOf(MediaColl.IndexPathFile), gstrSUFFIX_MI(genuVersion.V5), False)), MsgBoxStyle.OkOnly)
                 blnSaveCollManager = False
+                Exit Sub
             Else
                 MediaColl.AddMed(strSourceTempPathFile, genuMT.Pic, strSourceName, True, False, False)
                 ' Drops any cached picture under this name so a later lookup uses the image just
