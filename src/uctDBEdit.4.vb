@@ -121,7 +121,11 @@ Partial Friend Class uctDBEdit
         blnError = False
 
         Dim vCurEntry As clsCurEntry = clsCurEntry.mFocEntry
-        Dim vCurVEntry As clsVEntry = clsCurEntry.mFocEntry.VEntry
+        If vCurEntry Is Nothing Then
+            clsAudio.PlayErrorSound()
+            Exit Sub
+        End If
+        Dim vCurVEntry As clsVEntry = vCurEntry.VEntry
         Dim mPart As Integer = clsCurEntry.mintFocPart
 
         Select Case vCurEntry.Focus.Type
