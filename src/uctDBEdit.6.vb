@@ -160,7 +160,8 @@ Partial Friend Class uctDBEdit
             txtSearch.SelectionStart = 0
             txtSearch.SelectionLength = Len(txtSearch.Text)
         Catch ex As Exception
-
+            ShowSearchControls(False)
+            ErrorMsg(genuErrorLevel.Medium, ex)
         End Try
     End Sub
 
@@ -414,6 +415,7 @@ Partial Friend Class uctDBEdit
 
             mintChanging = intChanging
         Catch ex As Exception
+            mblnChangingCboCatEntry = False
             mintChanging = intChanging
         End Try
     End Sub
