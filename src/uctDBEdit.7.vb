@@ -46,6 +46,7 @@ Partial Friend Class uctDBEdit
 
         Catch ex As Exception
             rowVoc = Nothing
+            ErrorMsg(genuErrorLevel.Medium, ex, "", "")
         End Try
     End Sub
 
@@ -375,8 +376,8 @@ Partial Friend Class uctDBEdit
         If tabEdit.SelectedTab Is tpgEntry Then
             mmuStyleEdit.Visible = gShow.Edit_Styles : mmuSepStyleEdit.Visible = gShow.Edit_Styles
         End If
-        ' The bookmark menu appears only when both setting and moving are allowed.
-        mmuBook.Visible = gShow.Edit_BookSet And gShow.Edit_BookMove
+        ' The bookmark menu appears when setting or moving is allowed.
+        mmuBook.Visible = gShow.Edit_BookSet Or gShow.Edit_BookMove
         mmuSepBook.Visible = gShow.Edit_BookSet And gShow.Edit_BookMove
         mmuBookSet.Visible = gShow.Edit_BookSet : mmuBookClear.Visible = gShow.Edit_BookSet
         mmuBookPrev.Visible = gShow.Edit_BookMove : mmuBookNext.Visible = gShow.Edit_BookMove
