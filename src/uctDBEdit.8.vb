@@ -240,6 +240,7 @@ Partial Friend Class uctDBEdit
         Dim dc As DataColumn, drwInsert As DataRow = Nothing, drwOrig As DataRow
         Dim intIDNew As Int32
         Dim intNewEntry As Int32 = -1
+        Dim blnCounted As Boolean = False
 
         Try
 
@@ -254,6 +255,7 @@ Partial Friend Class uctDBEdit
             SaveShared(drwInsert, True)
             mVF.mintVocIDMax = MaxInt(mVF.mintVocIDMax, intIDNew)
             mVF.mintNVoc += 1
+            blnCounted = True
             ' Both sides start as empty entry text in the default word style of their
             ' language. They are overwritten below when copying is requested.
             mVF.VEntrySetBoth(drwInsert, _
@@ -287,6 +289,13 @@ Partial Friend Class uctDBEdit
 
         Catch ex As Exception
 
+            If drwInsert IsNot Nothing AndAlso drwInsert.RowState <> DataRowState.Detached Then
+                mVF.mdtabVoc.Rows.Remove(drwInsert)
+                mVF.CalcVocIDMax()
+                If mSelection.Remove(intIDNew) Then clsMonoProblem.DGV_RowCount_set(dgvVoc, mSelection.Count + 1)
+            End If
+            If blnCounted Then mVF.mintNVoc -= 1
+            ErrorMsg(genuErrorLevel.Medium, ex)
             drwInsert = Nothing : intNewEntry = -1
 
         End Try
@@ -728,8 +737,11 @@ Partial Friend Class uctDBEdit
                 ' mintChanging is a counter rather than a flag so nested programmatic changes
                 ' can be marked. It must go back to its old value on every path.
                 mintChanging += 1
-                SetChk(chkApplyFilter, mAct.mOpt.mblnApplyFilter)
-                mintChanging -= 1
+                Try
+                    SetChk(chkApplyFilter, mAct.mOpt.mblnApplyFilter)
+                Finally
+                    mintChanging -= 1
+                End Try
             Catch ex1 As Exception
                 If mAct.mOpt.mblnApplyFilter Then
                     mAct.mOpt.mblnApplyFilter = False
@@ -763,6 +775,7 @@ Partial Friend Class uctDBEdit
 
         Catch ex
 
+            dgvVoc.ResumeLayout()
             ErrorMsg(genuErrorLevel.Medium, ex)
 
         End Try
