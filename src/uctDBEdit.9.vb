@@ -574,7 +574,7 @@ Partial Friend Class uctDBEdit
     End If
     If vblnContinueProgram Then
       FormHide(Me, genuForm.DBEdit)
-      ' After an open error, or with no entries, no active tutorial and the normal filter, menu
+      ' After an open error, or with no entries, no active tutorial and no normal filter, menu
       ' 1,2 is shown; otherwise menu 3,3.
       If eintVFOpenError <> genuVFOpenError.None Then
         gfrmFrame.ShowMenu(1, 2)
@@ -688,7 +688,7 @@ Partial Friend Class uctDBEdit
           mAct, gUser.mTrainResults, vocid_base, gGraphStyleTut)
     For Each dgc In seldgc
       Dim row_vocid As Int32 = mSelection.mItem(dgc.RowIndex + 1).mintVocID
-      If (row_vocid >= 0) And (row_vocid <> vocid_base) Then
+      If (row_vocid > 0) And (row_vocid <> vocid_base) Then
         mVirtualDgvVoc.ColumnValue(strColName, mVF, mAct, gUser.mTrainResults,
             row_vocid, gGraphStyleTut) = cellvalue
         Select Case uFT
