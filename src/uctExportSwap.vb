@@ -243,7 +243,8 @@ Friend Class uctExportSwap
         modMain.UnexpectedCase("")
 
       Case Else
-        mOpt.Load(veintVersion, vstrPathFile)
+        Dim intResult As Integer = mOpt.Load(veintVersion, vstrPathFile)
+        If intResult <> 0 Then Return intResult
         rstrSettingsDescription = mOpt.mstrFileDescription
         mOpt.SetToFrm(Me)
 
