@@ -343,6 +343,7 @@ Partial Friend Class uctFilter
             End If
 
         Catch ex As Exception
+            ErrorMsg(genuErrorLevel.High, ex, "", "")
         Finally
             MousePointerDefault()
         End Try
