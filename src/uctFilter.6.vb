@@ -455,7 +455,8 @@ Partial Friend Class uctFilter
             Return lngCount
 
         Catch ex As Exception
-            Return lngCount
+            ErrorMsg(genuErrorLevel.Medium, ex)
+            Return 0
         End Try
     End Function
 #End Region
