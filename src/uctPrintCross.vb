@@ -299,10 +299,18 @@ Friend Class uctPrintCross
 		' If no preference string is stored, mOpt and the controls keep their current values.
 		If String.IsNullOrEmpty(mAct.mOpt.mstrCrossPrintPref) = False Then
             mOpt.FromStringV(genuVersion.V5, mAct.mOpt.mstrCrossPrintPref)
+            PageSizeFromOpt()
 
 			mOpt.SetToFrm(Me)
 		End If
 
+	End Sub
+
+	Private Sub PageSizeFromOpt()
+		' Loaded margins already match their stored orientation, so only the page size is turned.
+		If (msngPageWidth_cm > msngPageHeight_cm) <> mOpt.mblnLandscape Then
+			SwapSng(msngPageWidth_cm, msngPageHeight_cm)
+		End If
 	End Sub
 
 	Friend Sub OptionsGet()
@@ -436,6 +444,8 @@ Friend Class uctPrintCross
 
     Private Sub chkLine_CheckStateChanged(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles chkLine.CheckStateChanged
 
+        If Not mblnInitializeDone Then Exit Sub
+        If mblnChanging Then Exit Sub
         RefreshArgs()
 
 
@@ -455,6 +465,7 @@ Friend Class uctPrintCross
         End If
 
         mOpt.SetPrefs()
+        PageSizeFromOpt()
         mOpt.SetToFrm(Me)
 
         RefreshArgs()
@@ -469,6 +480,7 @@ Friend Class uctPrintCross
 
             Case Else
                 mOpt.Load(veintVersion, vstrPathFile)
+                PageSizeFromOpt()
 
                 rstrSettingsDescription = mOpt.mstrFileDescription
 
