@@ -307,7 +307,7 @@ Friend Class uctPrintList
                 If lngIOpen > 0 Then
                     lngIClse = InStrRev(txtCont.Text, "]", txtCont.SelectionStart)
                     If lngIClse < lngIOpen Then 'Ist Sel-Start innerhalb des ersten Feldes, noch nicht abgeschlossen?
-                        intSelStart2 = lngIOpen
+                        intSelStart2 = lngIOpen - 1
                     End If
                 End If
             End If
@@ -390,10 +390,10 @@ Friend Class uctPrintList
         ' element ends at 1. The split point gets the middle between the previous and the next
         ' tab. Example: tabs 0.5 and 1 with element 2 selected gives 0.75, so elements 2 and 3
         ' share the old range with the same content.
-        If lngONew <= 1 Then
+        If lngIFirst <= 1 Then
             lngTopPos = 0
         Else
-            lngTopPos = mOpt.mElem(lngONew - 1).msngTabPos
+            lngTopPos = mOpt.mElem(lngIFirst - 1).msngTabPos
         End If
         If lngONew >= mOpt.mintNElem Then
             lngBottomPos = 1
@@ -1135,7 +1135,7 @@ Friend Class uctPrintList
             mTxtElemGapWidth.FromDbl(hsbElemGapWidth.Value / 10.0#, True)
         End If
 
-        Call txtColGapWidth_Validating(txtElemGapWidth, New System.ComponentModel.CancelEventArgs(False))
+        Call txtElemGapWidth_Validating(txtElemGapWidth, New System.ComponentModel.CancelEventArgs(False))
     End Sub
 
 
