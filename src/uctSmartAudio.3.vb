@@ -324,7 +324,7 @@ Partial Friend Class uctSmartAudio
         blnVisible = gShow.SmartAudio_BackgroundMusic And BlnOfChk(chkBackgroundMusic)
         txtBackgroundMusicVolume.Visible = blnVisible
         lblBackgroundMusicVolumeUnit.Visible = blnVisible
-        blnVisible = gShow.SmartAudio_BackgroundMusic And BlnOfChk(chkBackgroundTalk)
+        blnVisible = gShow.SmartAudio_BackgroundTalk And BlnOfChk(chkBackgroundTalk)
         txtBackgroundTalkVolume.Visible = blnVisible
         lblBackgroundTalkVolumeUnit.Visible = blnVisible
         lblBackgroundTalkCount.Visible = blnVisible
