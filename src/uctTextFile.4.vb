@@ -102,12 +102,14 @@ Partial Friend Class uctTextFile
 			
 			' Cancel and an empty file name both end the export with an empty string.
 			If gfrmFrame.dlgSave.ShowDialog = Windows.Forms.DialogResult.Cancel Then
+				cTxtExport.Dispose()
 				TextExport = ""
 				Exit Function
 			End If
 			
 			strTextPF = gfrmFrame.dlgSave.FileName
 			If String.IsNullOrEmpty(strTextPF) Then
+				cTxtExport.Dispose()
 				TextExport = ""
 				Exit Function
 			End If
