@@ -434,7 +434,7 @@ Friend Class clsFillInFocus
 				' gaps.
 				For intGap = vIFillIn.mintPrinGapMinOfCT(meintCT) To vIFillIn.mintPrinGapMaxOfCT(meintCT)
 					PrinGap = vVP.mPrinGap(intGap)
-					If mintWidestGap = 0 Or mintWidestGapLen_px < PrinGap.mintXEndText - PrinGap.mintXPosText Then
+					If mintWidestGap = 0 Or mintWidestGapLen_px < PrinGap.mintXEndText - PrinGap.mintXPosText + 1 Then
 						mintWidestGap = intGap
 						mintWidestGapPos_px = PrinGap.mintXPosText
 						mintWidestGapLen_px = PrinGap.mintXEndText - PrinGap.mintXPosText + 1
