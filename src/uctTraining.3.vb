@@ -957,7 +957,7 @@ ErrorHandler:
             AddKeyTime()
 
         Catch ex As Exception
-
+            ErrorMsg(genuErrorLevel.High, ex, "", "")
 
         End Try
     End Sub
