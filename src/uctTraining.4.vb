@@ -450,7 +450,7 @@ Partial Friend Class uctTraining
 					intNToAskNew = CInt(VB.Int(sysMakingNoMatch.RDelay((intPreviousBox))))
 					mToAsk.DelayEntry(1, intNToAskNew, intAbfNo, mUnitOpt.meintTrainType, 0)
 					intRightFrom = intPreviousBox
-					intRightTo = intPreviousBox + 1
+					intRightTo = sysMakingNoMatch.RBox((intPreviousBox))
 				End If
 				intLearnedFrom = 0
 				intLearnedTo = 0
