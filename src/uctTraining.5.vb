@@ -134,6 +134,7 @@ Partial Friend Class uctTraining
                 If intAdditional = 1 Then PicTextMouseDownCheckGaps(intShoCT, intXp_px, intYP_px)
             Next intAdditional
         Catch ex As Exception
+            ErrorMsg(genuErrorLevel.High, ex, "", "picText_MouseDown")
         End Try
     End Sub
 
@@ -255,7 +256,7 @@ Partial Friend Class uctTraining
                             If .mVLin.IndexInEntry + 1 <> mintActiveMChoice Or .meintCont <> clsVP.menuCont.Text Then Continue For
 
                             If intBL = -1 Then intBL = .mintLin
-                            If .mintLin <> intBL Then intLin = intLin + Pix(6)
+                            If .mintLin <> intBL Then intLin = intLin + Pix(6) : intBL = .mintLin
                             intY = .mintYPos - mVP(genuCT.MC).mPrinLin(.mintLin).mintYPos
                             mPicDrag.SetText(.mVLin.mstrText, .mPrinSty.ToFont(True), .mPrinSty.mcolColor, intLin + .ExtraGapMarkSpace, intY, mVF.Stys)
                             ' intLin is the running x position, so the pieces are laid side by
