@@ -12,7 +12,7 @@ Partial Friend Class uctTraining
     ''' </summary>
     Private Sub KeyCommand(ByVal e As KeyEventArgs, ByVal vblnKeyDown As Boolean)
 
-        Dim blnKeyPressed As Boolean
+        Static blnKeyPressed As Boolean
         Dim blnMayRightWrong As Boolean
 
         Try
@@ -25,7 +25,7 @@ Partial Friend Class uctTraining
                     If vblnKeyDown And Not blnKeyPressed Then
                         blnKeyPressed = True
                         cmdRecord_MouseDown(Nothing, New MouseEventArgs(MouseButtons.Left, 0, 0, 0, 0))
-                    Else
+                    ElseIf Not vblnKeyDown Then
                         cmdRecord_MouseUp(Nothing, New MouseEventArgs(MouseButtons.Left, 0, 0, 0, 0))
                         blnKeyPressed = False
                     End If
