@@ -494,6 +494,7 @@ ExitSub:
             mblnShowSpChEngaged = False
 
         Catch ex As Exception
+            mblnShowSpChEngaged = False
             ErrorMsg(genuErrorLevel.High, ex, "", "")
         End Try
     End Sub
