@@ -517,7 +517,7 @@ Partial Friend Class uctTraining
 					
 				End If
 				
-				If mVP(genuCT.QU).FillIns.Count <= 1 Then
+				If mVP(genuCT.QU).FillIns.Count <= 1 AndAlso Not e.Handled Then
 					If gOptionsOpt.KeyMatch(e, clsOptionsOpt.menuKey.Solve) Then
 						cmdSolve_Click(cmdSolve, New System.EventArgs())
                         SetCmdFocus(Not mUnitOpt.IsExam)
