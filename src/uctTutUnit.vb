@@ -158,6 +158,7 @@ Friend Class uctTutUnit
                 MsgBoxWithProgramTitle(Ty( _
                         "Fehler{{error}} beim Laden des Tutoriums!§03818§"))
                 mAct.mOpt.SelectionForm = clsVFUserOpt.menuSelectionForm.Filter
+                MousePointerDefault()
                 mintChanging -= 1
                 Exit Sub
         End Select
@@ -852,6 +853,10 @@ Friend Class uctTutUnit
         ' Options may change the unit, so ActivateForm is told to build a new one.
         gNotify.TutUnit_mblnNextUnit = True
         ActivateForm()
+        If mblnShowTutEnd Then
+            mblnShowTutEnd = False
+            TutEnd()
+        End If
     End Sub
 
     Private Sub vsbChapDir_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles vsbChapDir.ValueChanged
