@@ -21,7 +21,7 @@ Public Class PartFMediaTests
     End Sub
 
     ''' <summary>A mono 16 bit PCM .wav of 22050 Hz: vsngSilence_s of silence, a tone, silence.</summary>
-    Private Shared Function NewWav(ByVal vstrPathFile As String, ByVal vsngSilence_s As Single, ByVal vsngTone_s As Single) As String
+    Friend Shared Function NewWav(ByVal vstrPathFile As String, ByVal vsngSilence_s As Single, ByVal vsngTone_s As Single) As String
         Dim intSilence As Integer = CInt(22050 * vsngSilence_s), intTone As Integer = CInt(22050 * vsngTone_s)
         Dim intN As Integer = 2 * intSilence + intTone
         Using wr As New BinaryWriter(File.Create(vstrPathFile))

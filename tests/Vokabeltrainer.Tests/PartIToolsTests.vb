@@ -167,4 +167,28 @@ Public Class PartIToolsTests
         End Using
     End Sub
 
+    ' Job 96: the cutting window of the audio production (frmAudioCut) finds the spoken part of a
+    ' recording and extracts it to its own file; with close begin and close end set alike in the
+    ' cut options the close ramp has no length, and the part is still extracted.
+    <Fact>
+    Public Sub AudioCut_PartWithoutCloseRampIsExtracted()
+        Dim Wav As New clsWavFile(PartFMediaTests.NewWav(Path.Combine(gUser.TempPath, "cut.wav"), 0.3F, 0.3F), False, False)
+        Dim Opt As New clsWavCutOpt
+        Opt.SetPrefsNoiseGate(0.1F, 200)
+        Opt.mintGateCloseBegin_ms = Opt.mintGateCloseEnd_ms
+        Dim Gate As New clsWavNoiseGate
+        Assert.Equal(0, Gate.GetFromOpt(Opt, Wav))
+        Dim Bits As New clsWavBits
+        Bits.GetFromWavFile(Wav, Gate)
+        Dim strBit As String = Path.Combine(gUser.TempPath, "Bit_0001.wav")
+        Try
+            Assert.Equal(1, Bits.Count)
+            Assert.Equal(strBit, Wav.ExtractBitToNewFile(strBit, Bits, 1, 1, "house"))
+        Finally
+            Wav.Dispose()
+            File.Delete(strBit)
+            File.Delete(Path.Combine(gUser.TempPath, "cut.wav"))
+        End Try
+    End Sub
+
 End Class
