@@ -50,9 +50,7 @@ Partial Friend Class clsWinOpt
                 strAccounts = New System.Text.StringBuilder
                 strAccounts.Append(ChrW(0))
                 With frm.lstAccounts
-                    ' The loop starts at 1, so item 0 of the list is never stored, even when it is
-                    ' checked.
-                    For intCnt = 1 To .Items.Count - 1
+                    For intCnt = 0 To .Items.Count - 1
                         If .GetItemChecked(intCnt) Then
                             strAccounts.Append(ObjStr(.Items(intCnt), "", ""))
                             strAccounts.Append(ChrW(0))
@@ -86,7 +84,7 @@ Partial Friend Class clsWinOpt
                 strAccounts = New System.Text.StringBuilder
                 strAccounts.Append(ChrW(0))
                 With frm.lstAccounts
-                    For intCnt = 1 To .Items.Count - 1
+                    For intCnt = 0 To .Items.Count - 1
                         If .GetItemChecked(intCnt) Then
                             strAccounts.Append(ObjStr(.Items(intCnt), "", ""))
                             strAccounts.Append(ChrW(0))
