@@ -125,7 +125,7 @@ Friend Class clsWikiDownload
 
             If tarbgw.CancellationPending Then
                 tvntResult.meintRetVal = menuResult.Cancelled
-                tvntResult.mstrMsg = Ty("Vorgang abgebrochen§08997§")
+                tstrMsg = Ty("Vorgang abgebrochen§08997§")
                 Exit Do
             End If
 
@@ -158,7 +158,7 @@ Friend Class clsWikiDownload
 
             If tarbgw.CancellationPending Then
                 tvntResult.meintRetVal = menuResult.Cancelled
-                tvntResult.mstrMsg = Ty("Vorgang abgebrochen§09001§")
+                tstrMsg = Ty("Vorgang abgebrochen§09001§")
                 Exit Do
             End If
 
