@@ -271,6 +271,26 @@ Public Class PartHWebTests
                          End Sub)
     End Sub
 
+    ' Job 80: an entry written on the wiki in the short form, its cells on one line, is taken in
+    ' by the refresh.
+    <Fact>
+    Public Sub WikiRefreshTakesInAnEntryWrittenOnOneLine()
+        WithUploadedFile(Sub(wiki)
+                             Dim api As New clsWikiApi(wiki.mVF.mstrWikiBaseURL)
+                             api.Login("Hanna", "geheim")
+                             Dim page As clsWikiApiPageInfo = api.PageInfo(wiki.mVF.mstrWikiPageName, False, True, Nothing, True)
+                             Dim strText As String = page.mLastRevision.mstrWTContent.Replace("| fish" & vbCrLf & "| Fisch" & vbCrLf & "| ", "| fish || Fisch || ")
+                             Assert.Contains("| fish || Fisch", strText)
+                             Assert.NotNull(api.PostArticleUsingSubmit(wiki.mVF.mstrWikiPageName, strText, "Fisch", "", page.mstrEditToken, page.mLastRevision))
+                             Dim e As New ComponentModel.DoWorkEventArgs(New clsWikiDownloadBgwArgs(wiki, wiki.mVF, False))
+                             clsWikiDownload.bgwDownload_DoWork(New ComponentModel.BackgroundWorker With {.WorkerReportsProgress = True}, e)
+                             Assert.Equal(clsWikiDownload.menuResult.FileRefreshed, DirectCast(e.Result, clsWikiDownloadBgwResult).meintRetVal)
+                             Dim vf As clsVF = PartCFileTests.Reopen(wiki)
+                             Assert.Equal(5, vf.mintNVoc)
+                             Assert.Contains("[lin]Fisch[/lin]", vf.VEntry(2, vf.mdtabVoc.Rows(4)))
+                         End Sub)
+    End Sub
+
     ' Job 80: after a redirect the refreshed file is moved to the folder and name of the final page;
     ' when that is the path it already has, the file stays.
     <Fact>
