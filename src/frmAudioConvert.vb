@@ -277,7 +277,7 @@ Friend Class frmAudioConvert
                                 strDestPathFileTemp = AudioColl2.GetMed(objOldMedRef, gUser.Path(clsFile.menuFolder.Data_Temp))
                                 ' Exit For leaves only this source file's key loop. Processing
                                 ' goes on with the next source file.
-                                If AudioColl1.AddMed(strDestPathFileTemp, genuMT.Aud, objKeyRef.mstrKey, False, False, True) Is Nothing Then Exit For
+                                If AudioColl1.AddMed(strDestPathFileTemp, genuMT.Aud, objKeyRef.mstrKey, False, False, True) Is Nothing Then SecureKill(strDestPathFileTemp) : Exit For
                                 ' Stores the source dates with the new entry so the next run's
                                 ' comparison can match again.
                                 AudioColl1.SetKeyAndMedDate(genuMT.Aud, objKeyRef.mstrKey, objKeyRef.mlngKeyChangedDate, objMedRef.mlngMedFileChangedDate)
