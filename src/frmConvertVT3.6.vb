@@ -465,6 +465,7 @@ NextVF:
             If Not (objVF Is Nothing) Then
                 objVF.Clear()
                 objVF.Dispose()
+                objVF = Nothing
             End If
             ' Cancel is checked only after a file is finished, so the current file is always
             ' completed.
