@@ -1045,6 +1045,7 @@ ExitSubConvertData:
         '------------
         Dim intC_Item As Integer
         Dim intC_Voc As Integer
+        Dim intC_Pos As Integer
         vocFil = Nothing
         intC_Voc = 0
         intCountExist = 0
@@ -1054,9 +1055,9 @@ ExitSubConvertData:
             For intC_Item = 0 To lstVoc.Items.Count - 1
                 If lstVoc.GetItemChecked(intC_Item) Then
                     strFolder = ObjStr(lstVoc.Items.Item(intC_Item), "", "")
-                    ' The counter counts only successful conversions. With 3 checked items where
-                    ' the first already exists, the second still shows "(1 / 3)".
-                    mStatus.SetFile(strFolder & " (" & CultStr(intC_Voc + 1) & " / " & CultStr(intNVFFiles) & ")")
+                    ' The position counts every checked item, converted or skipped.
+                    intC_Pos += CInt(1)
+                    mStatus.SetFile(strFolder & " (" & CultStr(intC_Pos) & " / " & CultStr(intNVFFiles) & ")")
                     ' Turns the display text back into a relative path: the list entry "Sub: File"
                     ' becomes "Sub", separator, "File", so this must stay in step with the
                     ' separator used in txtVocPath_TextChanged.
