@@ -56,4 +56,25 @@ Public Class PartBSettingsTests
         Assert.NotEqual(Color.FromArgb(128, 255, 128).ToArgb(), gfrmFrame.mnsMain.BackColor.ToArgb())
     End Sub
 
+    ' Job 85: a colour change undone after the scheme was saved counts as unsaved again, so it can
+    ' be saved and is not lost when the scheme is switched.
+    <Fact>
+    Public Sub ColourUndoneAfterSavingCanBeSavedAgain()
+        ProgramFixture.LoginNewUser("b85u")
+        Using frm As New frmColors
+            Dim col As Color = gColors(clsColors.menuType.FrameMenu)
+            frm.AddUndo(clsColors.menuType.FrameMenu, Color.FromArgb(1, 2, 3), col)
+            ' As after cmdChangesSave_Click: the change is written and the flag cleared.
+            GetType(frmColors).GetField("mblnCurFileChanged", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(frm, False)
+            Try
+                PartDJobTests.Click(frm.cmdChangeUndo)
+                Assert.Equal(Color.FromArgb(1, 2, 3).ToArgb(), gColors(clsColors.menuType.FrameMenu).ToArgb())
+                Assert.True(frm.cmdChangesSaveAs.Enabled)
+                Assert.False(frm.cboFile.Enabled)
+            Finally
+                gColors(clsColors.menuType.FrameMenu) = col
+            End Try
+        End Using
+    End Sub
+
 End Class
