@@ -227,6 +227,33 @@ Public Class PartCFileTests
         frmDBEdit.mmuOK_Click(Nothing, Nothing)
     End Sub
 
+    ''' <summary>
+    ''' A name cleared in the dialog of Zusatzkategorien › Bearbeiten marks the category as changed,
+    ''' so that its Übernehmen appears and the edit can be written.
+    ''' </summary>
+    <Fact>
+    Public Sub EditorCategoryDialogOffersWriteForClearedName()
+        Dim sel As clsSelection = Nothing
+        Dim act As clsAct = PartEPrintTests.NewAct(Me, "PartC CatClear", sel)
+        act.mVF.NewTable("Lektion", genuFT.SelRef, clsVF.menuCatVis.Show, clsVF.menuCatVis.Show, True, act.mOpt)
+        act.mVF.NewTableEntries("Lektion", "Lektion 1|Lektion 2")
+        ProgramFixture.ClosingMessages(Function()
+                                           gfrmFrame.mmuEditVoc_Click(Nothing, Nothing)
+                                           Return True
+                                       End Function)
+        Dim blnWrite As Boolean = False
+        Answering(Sub() frmDBEdit.mmuCatEdit_Click(Nothing, Nothing),
+                  Sub(f)
+                      Dim dgv As DataGridView = DirectCast(f, frmDBCat).dgvCat
+                      dgv.CurrentCell = dgv("Name", 1)
+                      dgv.CurrentCell.Value = ""
+                      blnWrite = DirectCast(f, frmDBCat).cmdWrite.Visible
+                      f.Hide() : f.DialogResult = DialogResult.Cancel
+                  End Sub)
+        Assert.True(blnWrite)
+        frmDBEdit.mmuOK_Click(Nothing, Nothing)
+    End Sub
+
     ''' <summary>A formatted paste leaves the caret after the pasted text: "Maus" pasted, then "efalle" typed.</summary>
     <Fact>
     Public Sub FormattedPasteLeavesCaretAfterText()
