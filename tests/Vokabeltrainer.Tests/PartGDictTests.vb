@@ -90,6 +90,20 @@ Public Class PartGDictTests
         Assert.Contains("[lin]Haus ", act.mVF.VEntry2(row))
     End Sub
 
+    ''' <summary>
+    ''' A new chapter typed for a file whose chapter table is a numeric selection table, which
+    ''' takes no entry from here, leaves the chapter at "(unbestimmt)".
+    ''' </summary>
+    <Fact>
+    Public Sub NewChapterForNumericChapterTableLeavesNone()
+        Dim act As clsAct = NewVF("PartGChapter")
+        act.mVF.NewTable("Kapitel", genuFT.SelNum, clsVF.menuCatVis.Show, clsVF.menuCatVis.Show, True, act.mOpt)
+        Dim frm As frmDict = Dict(act)
+        PartAFrameTests.Answering(Sub() frm.cboChapter.SelectedIndex = frm.cboChapter.Items.Count - 1, PartAFrameTests.InputBoxAnswers("Kapitel 9"))
+        Assert.Equal(0, frm.cboChapter.SelectedIndex)
+        frm.Close()
+    End Sub
+
     ' Job 76: a taken entry gets gaps guessed in its phrases; a key word right after a style tag
     ' gets its gap as well as the same word elsewhere.
     <Fact>
