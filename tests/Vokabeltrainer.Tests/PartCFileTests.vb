@@ -577,4 +577,16 @@ Public Class PartCFileTests
         Assert.Equal(intN + 1, infos.mintNInfo)
     End Sub
 
+    ' Job 21: the statistics of the file info count a word without its style marks, so
+    ' "[sty 1]Hund" is 4 characters long.
+    <Fact>
+    Public Sub FileStatisticsCountTextWithoutStyleMarks()
+        ProgramFixture.LoginNewUser("pc")
+        Dim vEntry As New clsVEntry(1)
+        vEntry.BuildAddWrd(clsVLin.menuType.Normal, "", "[sty 1]Hund")
+        Dim stat As New clsFileInfoStat(1)
+        stat.TreatVEntry(vEntry)
+        Assert.Equal(CultStr(4, True), stat.TextLenMax(clsFileInfoStat.menuTag.WrdN_NoGap))
+    End Sub
+
 End Class
