@@ -40,4 +40,14 @@ Public Class PartHUserTests
         Assert.Equal(CultStr(1234, True), frm.lblPoints.Text)
     End Sub
 
+    ' Job 10: a learning time of 1 hour, 59 minutes and 45 seconds shows as 1:59, not as 1:60.
+    <Fact>
+    Public Sub PersonalStatisticsShowTheLearningTimeInWholeMinutes()
+        Dim usr As clsUser = ProgramFixture.LoginNewUser("hj")
+        usr.mStatOfMode(0).mintTime = (3600 + 59 * 60 + 45) * 100
+        Dim frm As New frmInfoUser
+        GetType(frmInfoUser).GetMethod("ShowUser", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, New Object() {usr})
+        Assert.Equal(CultStr(1) & ":59", frm.lblTime.Text)
+    End Sub
+
 End Class
