@@ -839,7 +839,7 @@ Module modCommonFile
       rbytArray(vintIndex + l_intK) = CByte(vintNum And &HFF)
 
       ' Arithmetisch um 1 Byte-Stelle weiterschieben
-      vintNum = vintNum \ &H100
+      vintNum = vintNum >> 8
     Next
 
   End Sub
@@ -1819,7 +1819,7 @@ Module modCommonFile
       End If
       If l_intI < 4 Then
         ' Arithmetisch um 1 Byte-Stelle weiterschieben, aber nicht nach dem letzten Schleifendurchlauf
-        l_intNum = l_intNum * 256
+        l_intNum = l_intNum << 8
       End If
     Next
 
@@ -1853,7 +1853,7 @@ Module modCommonFile
       End If
       If l_intI < vintIndex + vintCount - 1 Then
         ' Arithmetisch um 1 Byte-Stelle weiterschieben, aber nicht nach dem letzten Ursprungswert
-        l_intZahl = l_intZahl * 256
+        l_intZahl = l_intZahl << 8
       End If
     Next
 
