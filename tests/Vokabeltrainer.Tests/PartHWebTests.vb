@@ -302,6 +302,27 @@ Public Class PartHWebTests
         End Using
     End Sub
 
+    ' Job 80: refreshing a file whose page is unchanged leaves the window open with its status line
+    ' until OK is clicked.
+    <Fact>
+    Public Sub WikiRefreshOfAnUnchangedPageShowsItsStatusUntilOk()
+        WithUploadedFile(Sub(wiki)
+                             Dim frm As frmWikiDownload = Vokabeltrainer.My.MyProject.Forms.frmWikiDownload
+                             Dim strStatus As String = Nothing
+                             Using tmr As New System.Windows.Forms.Timer With {.Interval = 100}
+                                 AddHandler tmr.Tick, Sub()
+                                                          If frm.Visible AndAlso frm.cmdOK.Enabled Then
+                                                              strStatus = frm.lblStatus.Text
+                                                              frm.cmdOK.PerformClick()
+                                                          End If
+                                                      End Sub
+                                 tmr.Start()
+                                 Assert.Equal(clsWikiDownload.menuResult.FileIsUpToDate, frm.CallShow(wiki, True, False))
+                             End Using
+                             Assert.False(String.IsNullOrEmpty(strStatus))
+                         End Sub)
+    End Sub
+
     ' Job 68: the premium link of the URL configuration opens its redirect page in the browser.
     <Fact>
     Public Sub PremiumDownloadLinkOpensTheRedirectPage()
