@@ -699,8 +699,8 @@ Partial Friend Class frmFrame
             intT = Me.Top + (Me.Height - frm.Height) \ 2
         Else
             'no Frame: centre wrt screen
-            intL = (Screen.PrimaryScreen.WorkingArea.Width - frm.Width) \ 2
-            intT = (Screen.PrimaryScreen.WorkingArea.Height - frm.Height) \ 2
+            intL = Screen.PrimaryScreen.WorkingArea.Left + (Screen.PrimaryScreen.WorkingArea.Width - frm.Width) \ 2
+            intT = Screen.PrimaryScreen.WorkingArea.Top + (Screen.PrimaryScreen.WorkingArea.Height - frm.Height) \ 2
         End If
         SetBoundsLocation(frm, intL, intT)
 
