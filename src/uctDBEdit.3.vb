@@ -646,7 +646,8 @@ Partial Friend Class uctDBEdit
 		
 		blnNoProcess = False
 		CurVocEntry = clsCurEntry.mFocEntry
-		curEntry = clsCurEntry.mFocEntry.VEntry
+		If CurVocEntry Is Nothing Then clsAudio.PlayErrorSound() : Exit Sub
+		curEntry = CurVocEntry.VEntry
 		
 		With CurVocEntry
 			Select Case .Focus.Type
