@@ -313,7 +313,8 @@ Partial Friend Class uctDBEdit
         'Aktuelle Zeile lesen
         intPart = clsCurEntry.mintFocPart
         vCurEntry = clsCurEntry.mFocEntry
-        vCurVEntry = clsCurEntry.mFocEntry.VEntry
+        If vCurEntry Is Nothing Then clsAudio.PlayErrorSound() : Exit Sub
+        vCurVEntry = vCurEntry.VEntry
         vCurVLin = vCurEntry.Focus.CurLin
 
         'Fehler abweisen
