@@ -128,6 +128,10 @@ Friend Class uctTutUnit
     Friend Sub ActivateForm(ByVal vActWithChangedTutorial As clsAct)
         mTutorial = vActWithChangedTutorial.mTutorial
         ActivateForm()
+        If mblnShowTutEnd Then
+            mblnShowTutEnd = False
+            TutEnd()
+        End If
     End Sub
 
     Private Sub ActivateForm()
