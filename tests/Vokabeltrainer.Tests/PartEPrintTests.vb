@@ -265,4 +265,18 @@ Public Class PartEPrintTests
         Assert.InRange(tr.Width("a b") - tr.Width("a") - tr.Width(" ") - tr.Width("b"), -2, 2)
     End Sub
 
+    ' Job 57: the add button with no element chosen appends one; the last element gives it the
+    ' second half of its range (tabs 0.1, 0.55, 1 become 0.1, 0.55, 0.775, 1).
+    <Fact>
+    Public Sub ListElementAddedWithoutChoiceGetsHalfTheLastRange()
+        ProgramFixture.LoginNewUser("pe")
+        Dim opt As clsPrintListOpt = frmPrintList.mOpt
+        opt.SetPrefs()
+        opt.mintElemSel = 0
+        PartDJobTests.Click(frmPrintList.cmdAdd)
+        Assert.Equal(4, opt.mintNElem)
+        Assert.Equal(0.775!, opt.mElem(3).msngTabPos, 3)
+        Assert.Equal(1.0!, opt.mElem(4).msngTabPos)
+    End Sub
+
 End Class
