@@ -279,4 +279,23 @@ Public Class PartEPrintTests
         Assert.Equal(1.0!, opt.mElem(4).msngTabPos)
     End Sub
 
+    ' Job 58: crossword print settings saved in landscape keep their margins when loaded while the
+    ' page still stands upright, as after a new start (left 3 cm stays left, top 2 cm stays top).
+    <Fact>
+    Public Sub CrosswordLandscapeSettingsKeepTheirMarginsWhenLoaded()
+        ProgramFixture.LoginNewUser("pe")
+        Dim opt As New clsPrintCrossOpt
+        opt.SetPrefs()
+        Dim strPathFile As String = IO.Path.GetTempFileName()
+        Assert.Equal(0, opt.Save(strPathFile))
+        frmPrintCross.msngPageWidth_cm = 21
+        frmPrintCross.msngPageHeight_cm = 29.7!
+        Dim strDescription As String = ""
+        frmPrintCross.LoadSettings(genuVersion.V5, strPathFile, strDescription)
+        IO.File.Delete(strPathFile)
+        Assert.Equal(3.0!, frmPrintCross.mOpt.msngBrdLeft_cm)
+        Assert.Equal(2.0!, frmPrintCross.mOpt.msngBrdTop_cm)
+        Assert.Equal(29.7!, frmPrintCross.msngPageWidth_cm)
+    End Sub
+
 End Class
