@@ -70,6 +70,34 @@ Public Class PartDUnitTests
         Assert.Equal("Part D system", Loaded.ValidSys(intCount + 1).NameUntranslated)
     End Sub
 
+    ' Job 84: a tutor delay changed only in its decimals is offered for take-over when the user
+    ' chooses another system, and taken over.
+    <Fact>
+    Public Sub TutorSystem_DelayChangedInItsDecimalsIsTakenOver()
+        ProgramFixture.Start()
+        Dim sngOld As Single = gTutSystems.mSys(1).msngRDelay(1)
+        Dim sngTaken As Single
+        Using frm As New frmSys, tmr As New Timer With {.Interval = 200}
+            AddHandler tmr.Tick, Sub()
+                                     For Each frmOpen As Form In Application.OpenForms.Cast(Of Form).ToArray
+                                         If frmOpen.Visible AndAlso frmOpen.GetType.Name = "MessageBoxForm" Then frmOpen.DialogResult = DialogResult.Yes
+                                     Next
+                                     If frm.Visible AndAlso frm.Tag Is Nothing Then
+                                         frm.Tag = "edited"
+                                         frm.BeginInvoke(New Action(Sub()
+                                                                        frm.txtDelayRight.Text = CultStr(sngOld + 0.5!)
+                                                                        frm.lstSys.SelectedIndex = 1
+                                                                        sngTaken = gTutSystems.mSys(1).msngRDelay(1)
+                                                                        PartDJobTests.Click(frm.cmdCancel)
+                                                                    End Sub))
+                                     End If
+                                 End Sub
+            tmr.Start()
+            frm.CallShow(True, clsSystems.menuType.Tut)
+        End Using
+        Assert.Equal(sngOld + 0.5!, sngTaken)
+    End Sub
+
     ' Job 39: with throw-back, a wrong answer follows the wrong targets down to the lowest box,
     ' without it the card falls one box.
     <Fact>
