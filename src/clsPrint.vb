@@ -346,15 +346,9 @@ Friend Class clsPrinSty
     )
         Dim lintScaleAdd As Integer
         Dim lintIUseStyAdd As Integer
-        ' Returns early when the mask already holds this piece's style index and its three
-        ' additions. The style already computed is then applied to vPrin before returning.
-        If vCurMask.Matches(vPrePrin) Then
-            If Not vPrin Is Nothing Then
-                vPrin.mPrinSty.CopyFrom(Me)
-                vPrin.mintISty = vPrePrin.mintISty
-            End If
-            Exit Sub
-        End If
+        ' Skips to Apply when the mask already holds this piece's style index and its three
+        ' additions. The style already computed is then only applied to vPrin.
+        If vCurMask.Matches(vPrePrin) Then GoTo Apply
         ' The mask is updated before the style is computed, so the next call with the same
         ' combination returns at the check above.
         vCurMask.CopyFrom(vPrePrin)
@@ -376,6 +370,7 @@ Friend Class clsPrinSty
         Next
         ' Step 3: Absolute Size
         msngSize = vStys.StyToFontSize(vCurMask.mintValidSty, lintScaleAdd, True)
+Apply:
         ' Apply
         If Not vPrin Is Nothing Then
             vPrin.mPrinSty.CopyFrom(Me)
