@@ -2061,9 +2061,7 @@ Friend Class clsChapDirs
 				intBoxTop = 1
 				intBoxBottom = ChapDirStyle1.mintHeight - 2
 				eBrush = ChapDirStyle1.BackgroundColor(clsChapDir.menuSelectionType.None, clsDirStyle.menuFunction.Folder, False)
-				Using brshRow As New SolidBrush(eBrush)
-					Call g.FillRectangle(brshRow, intColStart, intBoxTop, intColEnd - intColStart + 1, intBoxBottom - intBoxTop + 1)
-				End Using
+				Call FillBox(g, eBrush, intColStart, intBoxTop, intColEnd - intColStart + 1, intBoxBottom - intBoxTop + 1)
 				For intCol = 0 To mintN_STATS_COL - 1
 					If StatColType(intCol, vWinOpt) <> menuStatColType.Hidden Then
 						intColIndex = intColIndex + 1
@@ -2251,24 +2249,18 @@ Friend Class clsChapDirs
 						intColEnd = mpic.ClientRectangle.Width - 2
 						eBrush = ChapDirStyle.BackgroundColor(clsChapDir.menuSelectionType.None, eintCurFunction, False)
 						If meintType = menuDirType.ChapDir Then
-							Using brshRow As New SolidBrush(eBrush)
-								Call g.FillRectangle(brshRow, intColStart, intBoxTop, intColEnd - intColStart + 1, intBoxBottom - intBoxTop + 1)
-							End Using
+							Call FillBox(g, eBrush, intColStart, intBoxTop, intColEnd - intColStart + 1, intBoxBottom - intBoxTop + 1)
 						End If
 					End If
 				Else
 					intColStart = 1
 					intColEnd = mintDirLeft_Px + intInset_px - ChapDirStyle1.mintInset
 					eBrush = ChapDirStyle.BackgroundColor(clsChapDir.menuSelectionType.None, clsDirStyle.menuFunction.File, False)
-					Using brshRow As New SolidBrush(eBrush)
-						Call g.FillRectangle(brshRow, intColStart, intBoxTop, intColEnd - intColStart + 1, intBoxBottom - intBoxTop + 1)
-					End Using
+					Call FillBox(g, eBrush, intColStart, intBoxTop, intColEnd - intColStart + 1, intBoxBottom - intBoxTop + 1)
 					intColStart = intColEnd
 					intColEnd = mpic.ClientRectangle.Width - 2
 					eBrush = ChapDirStyle1.BackgroundColor(clsChapDir.menuSelectionType.None, eintCurFunction, False)
-					Using brshRow As New SolidBrush(eBrush)
-						Call g.FillRectangle(brshRow, intColStart, intBoxTop, intColEnd - intColStart + 1, intBoxBottom - intBoxTop + 1)
-					End Using
+					Call FillBox(g, eBrush, intColStart, intBoxTop, intColEnd - intColStart + 1, intBoxBottom - intBoxTop + 1)
 				End If
 				
 				Select Case meintType
@@ -2301,15 +2293,11 @@ Friend Class clsChapDirs
 							If vWinOpt.mblnFiltStatsLeft Then
 								intColStart = 0
 								intColEnd = mintDirLeft_Px
-								Using brshRow As New SolidBrush(eBrush)
-									Call g.FillRectangle(brshRow, intColStart, intBoxTop, intColEnd - intColStart + 1, intBoxBottom - intBoxTop + 1)
-								End Using
+								Call FillBox(g, eBrush, intColStart, intBoxTop, intColEnd - intColStart + 1, intBoxBottom - intBoxTop + 1)
 							End If
 							intColStart = ChapDir.mintCurX
 							intColEnd = mpic.ClientRectangle.Width - 2
-							Using brshRow As New SolidBrush(eBrush)
-								Call g.FillRectangle(brshRow, intColStart, intBoxTop, intColEnd - intColStart + 1, intBoxBottom - intBoxTop + 1)
-							End Using
+							Call FillBox(g, eBrush, intColStart, intBoxTop, intColEnd - intColStart + 1, intBoxBottom - intBoxTop + 1)
 						End If
 				End Select
 				
@@ -2375,9 +2363,7 @@ Friend Class clsChapDirs
 						End If
 						mTextRenderer.Text = strText
 						If meintType = menuDirType.FileDir And Not blnFileDirImages Then
-							Using brshRow As New SolidBrush(eBrush)
-								Call g.FillRectangle(brshRow, intLineX - 1, intBoxTop, mTextRenderer.Width() + 2, intBoxBottom - intBoxTop + 1)
-							End Using
+							Call FillBox(g, eBrush, intLineX - 1, intBoxTop, mTextRenderer.Width() + 2, intBoxBottom - intBoxTop + 1)
 						End If
 						
 						'Findung eines @ im angezeigten Text:
@@ -2509,9 +2495,7 @@ Friend Class clsChapDirs
 								End If
 								intStatWidth = intIconWidth_px - 5
 								intStatHeight = ChapDirStyle1.mintHeight - ChapDirStyle1.mintDistAfter + IIfInt(Not StatColType(eintCol, vWinOpt) = menuStatColType.Color, 1, 0)
-								Using brshRow As New SolidBrush(colBack)
-									Call g.FillRectangle(brshRow, intColStart, intBoxTop, intStatWidth, intStatHeight)
-								End Using
+								Call FillBox(g, colBack, intColStart, intBoxTop, intStatWidth, intStatHeight)
 							End If
 							If StatColType(eintCol, vWinOpt) <> menuStatColType.Color Then
 								intTextLeft_px = intColLeft_px
@@ -2548,9 +2532,7 @@ Friend Class clsChapDirs
 		
 		'Hintergrund unterhalb der Kapiteleinträge zeichnen
 		If meintType = menuDirType.ChapDir Then
-			Using brshRow As New SolidBrush(vDirStyles.mcolBackground)
-				Call g.FillRectangle(brshRow, intColStart, intBoxTop, intColEnd - intColStart + 1, intBoxBottom - intBoxTop + 1)
-			End Using
+			Call FillBox(g, vDirStyles.mcolBackground, intColStart, intBoxTop, intColEnd - intColStart + 1, intBoxBottom - intBoxTop + 1)
 		End If
 		
 		If meintType = menuDirType.ChapDir Then
@@ -2672,6 +2654,13 @@ Friend Class clsChapDirs
 		End If
 		
 	End Function
+	
+	''' <summary>Fills a box of the paint with a brush of the colour that is disposed right after.</summary>
+	Private Shared Sub FillBox(ByVal g As Graphics, ByVal vcol As Color, ByVal vintX As Integer, ByVal vintY As Integer, ByVal vintWidth As Integer, ByVal vintHeight As Integer)
+		Using brsh As New SolidBrush(vcol)
+			Call g.FillRectangle(brsh, vintX, vintY, vintWidth, vintHeight)
+		End Using
+	End Sub
 	
 	Private Sub DrawFileDirBackgroundImage(ByVal g As Graphics, ByVal vDirStyles As clsDirStyles)
 		
