@@ -143,8 +143,7 @@ Friend Class clsTextRenderer
     End Function
 
     Friend Function Width() As Integer
-        If mblnFontChanged Then Me.Text = SReplace(mstrText, "&&", "&", False)
-        Return msizReal.Width
+        Return Size().Width
     End Function
 
     Friend Function Width(ByVal vstrText As String) As Integer
@@ -159,8 +158,7 @@ Friend Class clsTextRenderer
     End Function
 
     Friend Function Height() As Integer
-        If mblnFontChanged Then Me.Text = SReplace(mstrText, "&&", "&", False)
-        Return msizReal.Height
+        Return Size().Height
     End Function
 
     Friend Function Height(ByVal vstrText As String) As Integer
