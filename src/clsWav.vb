@@ -86,11 +86,8 @@ Friend Class clsWavSects
     Dim lblnModified As Boolean
 
 
-    ' Needs at least one section in mSect(1).
-    If mintNSect = 0 Then
-      Return False   ' No selection is within the track
-    End If
-    If vintSampleMax < mSect(1).mintSampleMin Then
+    ' Without a section nothing is within the track.
+    If mintNSect = 0 OrElse vintSampleMax < mSect(1).mintSampleMin Then
       Return False   ' No selection is within the track
     End If
     If vintSampleMin > mSect(mintNSect).mintSampleMax Then
@@ -169,10 +166,7 @@ Friend Class clsWavSects
     Dim lblnModified As Boolean
 
 
-    If mintNSect = 0 Then
-      Return False   ' No selection is within the track
-    End If
-    If vintSampleMax < mSect(1).mintSampleMin Then
+    If mintNSect = 0 OrElse vintSampleMax < mSect(1).mintSampleMin Then
       Return False   ' No selection is within the track
     End If
     If vintSampleMin > mSect(mintNSect).mintSampleMax Then
