@@ -258,34 +258,37 @@ Public Class PartHWebTests
     <Fact>
     Public Sub WikiRefreshTakesInTheChangedPage()
         WithUploadedFile(Sub(wiki)
-                             Dim api As New clsWikiApi(wiki.mVF.mstrWikiBaseURL)
-                             api.Login("Hanna", "geheim")
-                             Dim page As clsWikiApiPageInfo = api.PageInfo(wiki.mVF.mstrWikiPageName, False, True, Nothing, True)
-                             Assert.NotNull(api.PostArticleUsingSubmit(wiki.mVF.mstrWikiPageName, page.mLastRevision.mstrWTContent.Replace("| Hund", "| Hündin"),
-                                                                       "Hündin", "", page.mstrEditToken, page.mLastRevision))
-                             Dim e As New ComponentModel.DoWorkEventArgs(New clsWikiDownloadBgwArgs(wiki, wiki.mVF, False))
-                             clsWikiDownload.bgwDownload_DoWork(New ComponentModel.BackgroundWorker With {.WorkerReportsProgress = True}, e)
-                             Assert.Equal(clsWikiDownload.menuResult.FileRefreshed, DirectCast(e.Result, clsWikiDownloadBgwResult).meintRetVal)
-                             Dim vf As clsVF = PartCFileTests.Reopen(wiki)
+                             Dim vf As clsVF = RefreshedAfterEdit(wiki, Function(t) t.Replace("| Hund", "| Hündin"), "Hündin")
                              Assert.Contains("[lin]Hündin[/lin]", vf.VEntry(2, vf.mdtabVoc.Rows(0)))
                          End Sub)
     End Sub
+
+    ''' <summary>
+    ''' Changes the wiki page of the uploaded file with vEdit, as another user of the wiki would,
+    ''' refreshes the wiki file and returns it reopened.
+    ''' </summary>
+    Private Shared Function RefreshedAfterEdit(ByVal wiki As clsAct, ByVal vEdit As Func(Of String, String), ByVal vstrSummary As String) As clsVF
+        Dim api As New clsWikiApi(wiki.mVF.mstrWikiBaseURL)
+        api.Login("Hanna", "geheim")
+        Dim page As clsWikiApiPageInfo = api.PageInfo(wiki.mVF.mstrWikiPageName, False, True, Nothing, True)
+        Assert.NotNull(api.PostArticleUsingSubmit(wiki.mVF.mstrWikiPageName, vEdit(page.mLastRevision.mstrWTContent),
+                                                  vstrSummary, "", page.mstrEditToken, page.mLastRevision))
+        Dim e As New ComponentModel.DoWorkEventArgs(New clsWikiDownloadBgwArgs(wiki, wiki.mVF, False))
+        clsWikiDownload.bgwDownload_DoWork(New ComponentModel.BackgroundWorker With {.WorkerReportsProgress = True}, e)
+        Assert.Equal(clsWikiDownload.menuResult.FileRefreshed, DirectCast(e.Result, clsWikiDownloadBgwResult).meintRetVal)
+        Return PartCFileTests.Reopen(wiki)
+    End Function
 
     ' Job 80: an entry written on the wiki in the short form, its cells on one line, is taken in
     ' by the refresh.
     <Fact>
     Public Sub WikiRefreshTakesInAnEntryWrittenOnOneLine()
         WithUploadedFile(Sub(wiki)
-                             Dim api As New clsWikiApi(wiki.mVF.mstrWikiBaseURL)
-                             api.Login("Hanna", "geheim")
-                             Dim page As clsWikiApiPageInfo = api.PageInfo(wiki.mVF.mstrWikiPageName, False, True, Nothing, True)
-                             Dim strText As String = page.mLastRevision.mstrWTContent.Replace("| fish" & vbCrLf & "| Fisch" & vbCrLf & "| ", "| fish || Fisch || ")
-                             Assert.Contains("| fish || Fisch", strText)
-                             Assert.NotNull(api.PostArticleUsingSubmit(wiki.mVF.mstrWikiPageName, strText, "Fisch", "", page.mstrEditToken, page.mLastRevision))
-                             Dim e As New ComponentModel.DoWorkEventArgs(New clsWikiDownloadBgwArgs(wiki, wiki.mVF, False))
-                             clsWikiDownload.bgwDownload_DoWork(New ComponentModel.BackgroundWorker With {.WorkerReportsProgress = True}, e)
-                             Assert.Equal(clsWikiDownload.menuResult.FileRefreshed, DirectCast(e.Result, clsWikiDownloadBgwResult).meintRetVal)
-                             Dim vf As clsVF = PartCFileTests.Reopen(wiki)
+                             Dim vf As clsVF = RefreshedAfterEdit(wiki, Function(t)
+                                                                            Dim strText As String = t.Replace("| fish" & vbCrLf & "| Fisch" & vbCrLf & "| ", "| fish || Fisch || ")
+                                                                            Assert.Contains("| fish || Fisch", strText)
+                                                                            Return strText
+                                                                        End Function, "Fisch")
                              Assert.Equal(5, vf.mintNVoc)
                              Assert.Contains("[lin]Fisch[/lin]", vf.VEntry(2, vf.mdtabVoc.Rows(4)))
                          End Sub)
