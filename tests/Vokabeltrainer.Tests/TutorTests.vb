@@ -7,10 +7,10 @@ Imports Vokabeltrainer
 ''' Part D: the tutorial (jobs 52 to 55) and the puzzles (jobs 45, 46), started from the frame's
 ''' menus on a file of six entries, with the dialogs answered by a timer.
 ''' </summary>
-Public Class PartDTutorTests
+Public Class TutorTests
     Implements IDisposable
 
-    Private mFiles As New PartCFileTests
+    Private mFiles As New FileTests
     Private mAct As clsAct
 
     ''' <summary>
@@ -61,7 +61,7 @@ Public Class PartDTutorTests
         gUser.LoadLastAdd(clsFile.menuLocation.Common, gstrDemoFolder, vstrName)
         gfrmFrame.mmuLoadLast_Click(gfrmFrame.mmuLoadLast_1, EventArgs.Empty)
         mAct = gfrmFrame.mAct
-        PartDJobTests.Click(frmFilterNormal(True).cmdSelAll)
+        UnitMenuTests.Click(frmFilterNormal(True).cmdSelAll)
         Return mAct
     End Function
 
@@ -83,7 +83,7 @@ Public Class PartDTutorTests
                                              waited(frm) = If(waited.ContainsKey(frm), waited(frm), 0) + 1
                                              If cmd IsNot Nothing Then
                                                  pressed.Add(frm)
-                                                 frm.BeginInvoke(New Action(Sub() PartDJobTests.Click(cmd)))
+                                                 frm.BeginInvoke(New Action(Sub() UnitMenuTests.Click(cmd)))
                                              ElseIf waited(frm) > 10 Then
                                                  pressed.Add(frm)
                                                  frm.Close()
@@ -97,7 +97,7 @@ Public Class PartDTutorTests
                                              pressed.Add(frm)
                                              frm.BeginInvoke(New Action(Sub()
                                                                            If vprepare IsNot Nothing Then vprepare(frm)
-                                                                           Array.ForEach(cmds, AddressOf PartDJobTests.Click)
+                                                                           Array.ForEach(cmds, AddressOf UnitMenuTests.Click)
                                                                        End Sub))
                                          End If
                                      Next
@@ -141,8 +141,8 @@ Public Class PartDTutorTests
                      ' confirmed by the timer).
                      For i As Integer = 1 To 60
                          If gfrmFrame.ActiveChildForm() <> genuForm.Training Then Exit For
-                         PartDJobTests.Click(frmTraining.cmdSolve)
-                         PartDJobTests.Click(frmTraining.cmdRight)
+                         UnitMenuTests.Click(frmTraining.cmdSolve)
+                         UnitMenuTests.Click(frmTraining.cmdRight)
                          Application.DoEvents()
                      Next
                  End Sub, New Dictionary(Of String, String) From {{"frmUnit", "cmdStartUnit"}, {"frmEvaluate", "cmdOK"}})
@@ -252,8 +252,8 @@ Public Class PartDTutorTests
                      gfrmFrame.mmuUnitStartOfTask_Click(vfncMenu(), EventArgs.Empty)
                      For i As Integer = 1 To 60
                          If gfrmFrame.ActiveChildForm() <> genuForm.Training Then Exit For
-                         PartDJobTests.Click(frmTraining.cmdSolve)
-                         PartDJobTests.Click(frmTraining.cmdRight)
+                         UnitMenuTests.Click(frmTraining.cmdSolve)
+                         UnitMenuTests.Click(frmTraining.cmdRight)
                          Application.DoEvents()
                      Next
                  End Sub, New Dictionary(Of String, String) From {{"frmUnit", "cmdStartUnit"}, {"frmEvaluate", "cmdOK"}})

@@ -2,7 +2,7 @@ Imports System.IO
 Imports Xunit
 Imports Vokabeltrainer
 
-Public Class PartBLicenceTests
+Public Class LicenceTests
 
     ' A 30-day test edition, set up by the test's own call (the program runs as the demo).
     Private Shared Function TestEdition() As clsAccess

@@ -7,10 +7,10 @@ Imports Vokabeltrainer
 ''' starts them: the unit window starts the unit, the unit's form is answered through its buttons,
 ''' the evaluation is confirmed.
 ''' </summary>
-Public Class PartDJobTests
+Public Class UnitMenuTests
     Implements IDisposable
 
-    Private mFiles As New PartCFileTests
+    Private mFiles As New FileTests
     Friend Const mstrENTRIES As String = "dog" & vbTab & "Hund" & vbLf & "cat" & vbTab & "Katze" & vbLf
 
     Public Sub New()

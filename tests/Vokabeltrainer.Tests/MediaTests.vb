@@ -6,10 +6,10 @@ Imports Vokabeltrainer
 
 ''' <summary>
 ''' Part F: media of the entries, media collections, Smart Audio, Smart Mobile and the background
-''' music, through the classes that the media forms call. The V+file PartFData/Tiere.vt4 (English -
+''' music, through the classes that the media forms call. The V+file MediaData/Tiere.vt4 (English -
 ''' German, "house" and "tree") was made with the program.
 ''' </summary>
-Public Class PartFMediaTests
+Public Class MediaTests
     Implements IDisposable
 
     ''' <summary>The folders the test filled (temp, media, the demo files, the music) are deleted again.</summary>
@@ -58,7 +58,7 @@ Public Class PartFMediaTests
         Dim strPath As String = gUser.PathVoc(gstrDemoFolder)
         If Directory.Exists(strPath) Then Directory.Delete(strPath, True)
         Directory.CreateDirectory(strPath)
-        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "PartFData", "Tiere.vt4"), PathAndFile(strPath, "Tiere.vt4"), True)
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "MediaData", "Tiere.vt4"), PathAndFile(strPath, "Tiere.vt4"), True)
         Return ReopenTiere(strPath)
     End Function
 

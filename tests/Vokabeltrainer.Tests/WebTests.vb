@@ -9,7 +9,7 @@ Imports Vokabeltrainer
 ''' the address it is handed (xdg-open passes it on through BROWSER, Mono's Help through
 ''' MONO_HELP_VIEWER).
 ''' </summary>
-Friend NotInheritable Class PartHWeb
+Friend NotInheritable Class WebServer
 
     Friend Shared Site As String
     Friend Shared State As String
@@ -74,22 +74,22 @@ Friend NotInheritable Class PartHWeb
 
 End Class
 
-Public Class PartHWebTests
+Public Class WebTests
 
     ' Job 67: the index that frmImportWeb downloads lists the file, and the download manager that
     ' StartDownload feeds fetches its data pack and installs it.
     <Fact>
     Public Sub DownloadFilesFromOtherUsers()
-        PartHWeb.Start()
+        WebServer.Start()
         Dim strVF As String = Path.Combine(gUser.TempPath, "Tiere.vt4")
         File.WriteAllText(strVF, "Hund - dog")
         Dim pack As New clsDataPack
         pack.CompressAndAdd(strVF, Path.Combine("Englisch", "Tiere.vt4"), 40050, 40050, clsDataPackFile.menuFileType.VF)
-        pack.Create(PartHWeb.SiteFile("v5/download/tiere.lvx"), False, 40050)
+        pack.Create(WebServer.SiteFile("v5/download/tiere.lvx"), False, 40050)
         Dim dir As New clsWebDir(clsURL.DownloadRoot & "v5/download/")
         Dim wdf As New clsWebDirFile With {.meintAudience = clsWebDir.menuAudience.LKG, .mstrFolder = "Englisch", .mstrFile = "Tiere", .mstrURLDownload = "tiere.lvx", .mintNVoc = 1}
         dir.AddFile(wdf)
-        dir.Save(PartHWeb.SiteFile("v5/" & clsURL.DownloadIndexFile(genuVersion.V5)))
+        dir.Save(WebServer.SiteFile("v5/" & clsURL.DownloadIndexFile(genuVersion.V5)))
 
         Dim strIndex As String = Path.Combine(gUser.TempPath, "DownloadIndex.tmp")
         Assert.True(New clsDownload().DownloadFile(clsURL.DownloadIndex(genuVersion.V5), strIndex) > 0)
@@ -114,7 +114,7 @@ Public Class PartHWebTests
     ' update that suits it; entries whose address check fails are dropped.
     <Fact>
     Public Sub UpdateCheckSuggestsTheNewestSuitableUpdate()
-        PartHWeb.Start()
+        WebServer.Start()
         Dim lines As New Text.StringBuilder("40050" & vbCrLf & "1" & vbCrLf & "3" & vbCrLf)
         For Each ver As String In New String() {"40060", "40070", "40080"}
             Dim strURL As String = clsURL.DownloadRoot & "v5/setup-" & ver & ".exe"
@@ -122,7 +122,7 @@ Public Class PartHWebTests
             lines.Append("8" & vbCrLf & ver & vbCrLf & "40000" & vbCrLf & "2024-01-15" & vbCrLf & "0" & vbCrLf & "1000" & vbCrLf & _
                          "setup-" & ver & ".exe" & vbCrLf & strURL & vbCrLf & strCheck & vbCrLf)
         Next
-        File.WriteAllText(PartHWeb.SiteFile(clsURL.UpdateIndex(genuVersion.V5).Substring(clsURL.DownloadRoot.Length)), lines.ToString)
+        File.WriteAllText(WebServer.SiteFile(clsURL.UpdateIndex(genuVersion.V5).Substring(clsURL.DownloadRoot.Length)), lines.ToString)
 
         Dim strInfo As String = Path.Combine(gUser.TempPath, "UpdateInfo.tmp")
         Assert.True(New clsDownload().DownloadFile(clsURL.UpdateIndex(genuVersion.V5), strInfo) > 0)
@@ -135,7 +135,7 @@ Public Class PartHWebTests
     ' not taken for a cancel by the user.
     <Fact>
     Public Sub UpdateInformationSentInChunksIsLoaded()
-        PartHWeb.Start()
+        WebServer.Start()
         Dim lst As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
         lst.Start()
         Dim thr As New Threading.Thread(Sub()
@@ -165,8 +165,8 @@ Public Class PartHWebTests
     ' Job 78: the version history window navigates to a page that the site serves.
     <Fact>
     Public Sub VersionHistoryPageIsServed()
-        PartHWeb.Start()
-        File.WriteAllText(PartHWeb.SiteFile(clsURL.VersionHistory(genuVersion.V5).Substring(clsURL.DownloadRoot.Length)), "<h1>5.0.25</h1>")
+        WebServer.Start()
+        File.WriteAllText(WebServer.SiteFile(clsURL.VersionHistory(genuVersion.V5).Substring(clsURL.DownloadRoot.Length)), "<h1>5.0.25</h1>")
         Assert.True(New clsDownload().DownloadFile(clsURL.VersionHistory(genuVersion.V5)) > 0)
         Assert.True(New clsDownload().DownloadFile(clsURL.DownloadRoot & "v5/missing.htm") < 0)
     End Sub
@@ -174,20 +174,20 @@ Public Class PartHWebTests
     ' Job 10: the statistics code that frmSubmitStat builds reaches the statistics address.
     <Fact>
     Public Sub SubmitLearningStatistics()
-        PartHWeb.Start()
+        WebServer.Start()
         Dim frm As New frmSubmitStat
         GetType(frmSubmitStat).GetMethod("CalcSubmitCode", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, Nothing)
         Dim strCode As String = CStr(GetType(frmSubmitStat).GetField("mstrSubmitCode", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frm))
         Assert.StartsWith("?stat=", strCode)
         Assert.Equal(0L, New clsDownload().DownloadFile(clsURL.SubmitStat(genuVersion.V5) & strCode, "", Nothing, Nothing))
-        Assert.Contains(Uri.EscapeDataString(strCode.Substring(6)), File.ReadAllText(Path.Combine(PartHWeb.State, "submitstat.log")))
+        Assert.Contains(Uri.EscapeDataString(strCode.Substring(6)), File.ReadAllText(Path.Combine(WebServer.State, "submitstat.log")))
     End Sub
 
     ' The wiki client that uploads (and refreshes) logs in: a wrong password is refused.
     <Fact>
     Public Sub WikiLoginRefusesAWrongPassword()
-        PartHWeb.Start()
-        File.WriteAllText(Path.Combine(PartHWeb.Site, "wiki-users.txt"), "Hanna" & vbTab & "geheim" & vbLf)
+        WebServer.Start()
+        File.WriteAllText(Path.Combine(WebServer.Site, "wiki-users.txt"), "Hanna" & vbTab & "geheim" & vbLf)
         Dim api As New clsWikiApi(clsURL.DownloadRoot & "wiki/")
         Assert.Equal(clsWikiApiLogin.menuResult.WrongPass, api.Login("Hanna", "falsch").meintResult)
     End Sub
@@ -202,18 +202,18 @@ Public Class PartHWebTests
     ''' early exit and each failed index page shows one).
     ''' </summary>
     Private Shared Sub WithUploadedFile(ByVal vTest As Action(Of clsAct))
-        PartHWeb.Start()
-        File.WriteAllText(Path.Combine(PartHWeb.Site, "wiki-users.txt"), "Hanna" & vbTab & "geheim" & vbLf)
+        WebServer.Start()
+        File.WriteAllText(Path.Combine(WebServer.Site, "wiki-users.txt"), "Hanna" & vbTab & "geheim" & vbLf)
         File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "..", "stubs", "LearnwordsWeb", "site", "www.learnwords.example", "v5", clsURL.WikiRefsFile),
-                  PartHWeb.SiteFile("v5/" & clsURL.WikiRefsFile), True)
+                  WebServer.SiteFile("v5/" & clsURL.WikiRefsFile), True)
         Assert.True(clsWikiRefs.Download(True))
         Dim ref As clsWikiRef = gWikiRefs.RefOfURL(clsURL.DownloadRoot & "wiki/", False)
         mintUploads += 1
         Dim lstMessages As New List(Of String)
         ProgramFixture.ClosingMessages(Function()
-            Using files As New PartCFileTests
+            Using files As New FileTests
                 Dim sel As clsSelection = Nothing
-                Dim act As clsAct = PartEPrintTests.NewAct(files, "PartH Tiere", sel)
+                Dim act As clsAct = PrintTests.NewAct(files, "PartH Tiere", sel)
                 gUser.AddWikiAccount(New clsWikiAccount(ref.mstrBaseURL, "Hanna", "geheim"))
                 Dim frm As New frmWikiUpload
                 frm.cboStandardFolder.Text = "Englisch"
@@ -276,7 +276,7 @@ Public Class PartHWebTests
         Dim e As New ComponentModel.DoWorkEventArgs(New clsWikiDownloadBgwArgs(wiki, wiki.mVF, False))
         clsWikiDownload.bgwDownload_DoWork(New ComponentModel.BackgroundWorker With {.WorkerReportsProgress = True}, e)
         Assert.Equal(clsWikiDownload.menuResult.FileRefreshed, DirectCast(e.Result, clsWikiDownloadBgwResult).meintRetVal)
-        Return PartCFileTests.Reopen(wiki)
+        Return FileTests.Reopen(wiki)
     End Function
 
     ' Job 80: an entry written on the wiki in the short form, its cells on one line, is taken in
@@ -298,7 +298,7 @@ Public Class PartHWebTests
     ' when that is the path it already has, the file stays.
     <Fact>
     Public Sub WikiRefreshKeepsAFileMovedToItsOwnPath()
-        Using files As New PartCFileTests
+        Using files As New FileTests
             Dim act As clsAct = files.NewFile("PartH Own Path")
             act.MoveVF(act.meintLocation, gstrDemoFolder, Path.GetFileName(act.PathFile))
             Assert.True(File.Exists(act.PathFile))
@@ -329,28 +329,28 @@ Public Class PartHWebTests
     ' Job 68: the premium link of the URL configuration opens its redirect page in the browser.
     <Fact>
     Public Sub PremiumDownloadLinkOpensTheRedirectPage()
-        Dim strURL As String = PartHWeb.Opened(Sub() gfrmFrame.mURLConfig.PremiumDownloadLink.ShowInBrowser(False))
+        Dim strURL As String = WebServer.Opened(Sub() gfrmFrame.mURLConfig.PremiumDownloadLink.ShowInBrowser(False))
         Assert.Equal("http://www.learnwords.example/v5/redirect/wellerel_download-shop_content.htm", strURL)
     End Sub
 
     ' Job 79: the forum menu opens the forum page in the browser.
     <Fact>
     Public Sub ForumOpensInTheBrowser()
-        Assert.Equal("http://www.learnwords.example/forum/", PartHWeb.Opened(Sub() gfrmFrame.mmuOnlineForum.PerformClick()))
+        Assert.Equal("http://www.learnwords.example/forum/", WebServer.Opened(Sub() gfrmFrame.mmuOnlineForum.PerformClick()))
     End Sub
 
     ' Job 86: without local help a help topic goes to Mono's help viewer as an address of the help
     ' site.
     <Fact>
     Public Sub HelpGlossaryOpensTheOnlineTopic()
-        Assert.Equal(clsURL.HelpBase(genuVersion.V5) & "Glossary.htm", PartHWeb.Opened(Sub() gHelp.ShowGlossary()))
+        Assert.Equal(clsURL.HelpBase(genuVersion.V5) & "Glossary.htm", WebServer.Opened(Sub() gHelp.ShowGlossary()))
     End Sub
 
     ' Job 97: a URL configuration saved for the setup gives the program its shop links; without one
     ' the edition's standard configuration stands.
     <Fact>
     Public Sub UrlConfigurationFileGivesTheShopLinks()
-        PartHWeb.Start()
+        WebServer.Start()
         Dim cfg As New clsURLConfig With {.mstrShopName = "Testshop", .mintNOnlineLink = 1}
         ReDim cfg.mOnlineLink(1)
         cfg.mOnlineLink(1) = New clsURLConfigLink(cfg)

@@ -8,11 +8,11 @@ Imports System.Drawing.Printing
 ''' draw each page of a print document. Mono lays out print pages only for an installed printer
 ''' (a PDF printer serves), so without one these tests have nothing to draw on and return.
 ''' </summary>
-Public Class PartEPrintTests
+Public Class PrintTests
     Implements IDisposable
 
     ' Part C's helper makes the vocabulary files and deletes them when the test ends.
-    Private mFiles As New PartCFileTests
+    Private mFiles As New FileTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         mFiles.Dispose()
@@ -29,7 +29,7 @@ Public Class PartEPrintTests
     ''' A new file (as frmFileInfo makes it) with five entries, or the given ones ("/" begins a
     ''' phrase), as the editor stores them, all of them selected.
     ''' </summary>
-    Friend Shared Function NewAct(ByVal vFiles As PartCFileTests, ByVal vstrName As String, ByRef rSelection As clsSelection, Optional ByVal vstrEntries() As String = Nothing) As clsAct
+    Friend Shared Function NewAct(ByVal vFiles As FileTests, ByVal vstrName As String, ByRef rSelection As clsSelection, Optional ByVal vstrEntries() As String = Nothing) As clsAct
         Dim act As clsAct = vFiles.NewFile(vstrName)
         For Each strPair As String In If(vstrEntries, mstrENTRIES)
             Dim vEntry(2) As clsVEntry
@@ -51,7 +51,7 @@ Public Class PartEPrintTests
         act.mVF.SetWriteAccess(act.meintLocation, act.PathFile, False)
         act.SaveVF(False)
         act.mVF.SetReadAccess()
-        act.mVF = PartCFileTests.Reopen(act)
+        act.mVF = FileTests.Reopen(act)
         rSelection = New clsSelection
         rSelection.GetFromVF(act.mVF)
         Return act
@@ -273,7 +273,7 @@ Public Class PartEPrintTests
         Dim opt As clsPrintListOpt = frmPrintList.mOpt
         opt.SetPrefs()
         opt.mintElemSel = 0
-        PartDJobTests.Click(frmPrintList.cmdAdd)
+        UnitMenuTests.Click(frmPrintList.cmdAdd)
         Assert.Equal(4, opt.mintNElem)
         Assert.Equal(0.775!, opt.mElem(3).msngTabPos, 3)
         Assert.Equal(1.0!, opt.mElem(4).msngTabPos)

@@ -3,10 +3,10 @@ Imports Xunit
 Imports Vokabeltrainer
 
 ''' <summary>Part C: the current entry of a unit corrected in the editor (job 28).</summary>
-Public Class PartCCorrectTests
+Public Class CorrectEntryTests
     Implements IDisposable
 
-    Private mUnits As New PartDJobTests
+    Private mUnits As New UnitMenuTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         mUnits.Dispose()
@@ -23,19 +23,19 @@ Public Class PartCCorrectTests
     Public Sub CorrectedEntry_IsSavedAndTheUnitRunsOn()
         Dim act As clsAct = mUnits.StartUnit(gfrmFrame.mmuUnitStartTrain, "dog" & vbTab & "Hund" & vbLf & "cat" & vbTab & "Katze" & vbLf)
         Dim intID As Integer = gfrmFrame.CorrectVocID
-        PartDJobTests.Answering(Sub() Raise(gfrmFrame.cmdCorrect, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)))
+        UnitMenuTests.Answering(Sub() Raise(gfrmFrame.cmdCorrect, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)))
         Assert.Equal(genuForm.DBEdit, gfrmFrame.ActiveChildForm())
         ' The entry page is laid out by its Show button, as its Layout event does when it is seen.
-        PartDJobTests.Click(frmDBEdit.cmdShow)
+        UnitMenuTests.Click(frmDBEdit.cmdShow)
         Dim rtf As RichTextBox = frmDBEdit.rtfWrd_2_1
         Dim strNew As String = rtf.Text & "n"
         Assert.Contains("[lin]" & rtf.Text & "[/lin]", act.mVF.VEntry(2, act.mVF.mdtabVoc.Rows.Find(intID)))
         Raise(rtf, "OnEnter", EventArgs.Empty)
         rtf.Text = strNew
         Raise(rtf, "OnValidating", New System.ComponentModel.CancelEventArgs)
-        PartDJobTests.Answering(Sub() frmDBEdit.mmuOK_Click(frmDBEdit.mmuOK, EventArgs.Empty))
+        UnitMenuTests.Answering(Sub() frmDBEdit.mmuOK_Click(frmDBEdit.mmuOK, EventArgs.Empty))
         Assert.Equal(genuForm.Training, gfrmFrame.ActiveChildForm())
-        Dim vf As clsVF = PartCFileTests.Reopen(act)
+        Dim vf As clsVF = FileTests.Reopen(act)
         Assert.Contains("[lin]" & strNew & "[/lin]", vf.VEntry(2, vf.mdtabVoc.Rows.Find(intID)))
     End Sub
 

@@ -1,7 +1,7 @@
 Imports Xunit
 Imports Vokabeltrainer
 
-Public Class PartBCryptTests
+Public Class CryptTests
     ' Stored passwords, licence tables, usage dates and wiki accounts are read back through
     ' DeCrypt; a password check treats "" as "no password stored".
     <Fact>

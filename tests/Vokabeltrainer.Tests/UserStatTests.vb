@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports Xunit
 Imports Vokabeltrainer
 
-Public Class PartHUserTests
+Public Class UserStatTests
 
     ' Job 11: the hall of fame ranks the saved profiles best first, as frmHallOfFame.CallShow reads
     ' them; equal scores share a rank.

@@ -5,7 +5,7 @@ Imports Vokabeltrainer
 ''' Jobs 75 and 76: the dictionary window prepared as CallShow prepares it (without its modal
 ''' loop), shown, searched and entered through its own buttons.
 ''' </summary>
-Public Class PartGDictTests
+Public Class DictTests
     Implements IDisposable
 
     ' The files a test made; they are deleted after it, so the Demo folder keeps no test files.
@@ -99,7 +99,7 @@ Public Class PartGDictTests
         Dim act As clsAct = NewVF("PartGChapter")
         act.mVF.NewTable("Kapitel", genuFT.SelNum, clsVF.menuCatVis.Show, clsVF.menuCatVis.Show, True, act.mOpt)
         Dim frm As frmDict = Dict(act)
-        PartAFrameTests.Answering(Sub() frm.cboChapter.SelectedIndex = frm.cboChapter.Items.Count - 1, PartAFrameTests.InputBoxAnswers("Kapitel 9"))
+        FrameTests.Answering(Sub() frm.cboChapter.SelectedIndex = frm.cboChapter.Items.Count - 1, FrameTests.InputBoxAnswers("Kapitel 9"))
         Assert.Equal(0, frm.cboChapter.SelectedIndex)
         frm.Close()
     End Sub

@@ -7,7 +7,7 @@ Imports Vokabeltrainer
 ''' Part D: learning units, learning systems and the BreakOut game, through the classes the units
 ''' call.
 ''' </summary>
-Public Class PartDUnitTests
+Public Class UnitTests
 
     Private Shared Function TempPathFile(ByVal vstrName As String) As String
         Dim strPath As String = Path.Combine(Path.GetTempPath(), "PartD-" & Guid.NewGuid().ToString("N"))
@@ -88,7 +88,7 @@ Public Class PartDUnitTests
                                                                         frm.txtDelayRight.Text = CultStr(sngOld + 0.5!)
                                                                         frm.lstSys.SelectedIndex = 1
                                                                         sngTaken = gTutSystems.mSys(1).msngRDelay(1)
-                                                                        PartDJobTests.Click(frm.cmdCancel)
+                                                                        UnitMenuTests.Click(frm.cmdCancel)
                                                                     End Sub))
                                      End If
                                  End Sub

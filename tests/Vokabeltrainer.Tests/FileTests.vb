@@ -7,7 +7,7 @@ Imports Vokabeltrainer
 ''' frmFileInfo makes it (job 21), the editor opened from the frame (job 27), the chapter
 ''' selection of uctFilter (job 35).
 ''' </summary>
-Public Class PartCFileTests
+Public Class FileTests
     Implements IDisposable
 
     Private mstrFiles As New List(Of String)
@@ -121,7 +121,7 @@ Public Class PartCFileTests
     <Fact>
     Public Sub EditorTableCellEditIsSaved()
         Dim sel As clsSelection = Nothing
-        Dim act As clsAct = PartEPrintTests.NewAct(Me, "PartC Grid", sel)
+        Dim act As clsAct = PrintTests.NewAct(Me, "PartC Grid", sel)
         ProgramFixture.ClosingMessages(Function()
                                            gfrmFrame.mmuEditVoc_Click(Nothing, Nothing)
                                            frmDBEdit.tabEdit.SelectedTab = frmDBEdit.tpgTable
@@ -150,7 +150,7 @@ Public Class PartCFileTests
     <Fact>
     Public Sub EditorChapterTableTakesChapterAndAssignment()
         Dim sel As clsSelection = Nothing
-        Dim act As clsAct = PartEPrintTests.NewAct(Me, "PartC Chapters", sel)
+        Dim act As clsAct = PrintTests.NewAct(Me, "PartC Chapters", sel)
         act.mVF.NewTable("Lektion", genuFT.SelRef, clsVF.menuCatVis.Show, clsVF.menuCatVis.Show, True, act.mOpt)
         act.mVF.NewTableEntries("Lektion", "Lektion 1")
         ProgramFixture.ClosingMessages(Function()
@@ -177,7 +177,7 @@ Public Class PartCFileTests
     <Fact>
     Public Sub EditorChapterDropDownTakesChapter()
         Dim sel As clsSelection = Nothing
-        Dim act As clsAct = PartEPrintTests.NewAct(Me, "PartC DropDown", sel)
+        Dim act As clsAct = PrintTests.NewAct(Me, "PartC DropDown", sel)
         act.mVF.NewTable("Lektion", genuFT.SelRef, clsVF.menuCatVis.Show, clsVF.menuCatVis.Show, True, act.mOpt)
         act.mVF.NewTableEntries("Lektion", "Lektion 1|Lektion 2")
         Dim strShown As String = ""
@@ -209,7 +209,7 @@ Public Class PartCFileTests
     <Fact>
     Public Sub EditorCategoryDialogKeepsNoMessageBox()
         Dim sel As clsSelection = Nothing
-        Dim act As clsAct = PartEPrintTests.NewAct(Me, "PartC CatEdit", sel)
+        Dim act As clsAct = PrintTests.NewAct(Me, "PartC CatEdit", sel)
         act.mVF.NewTable("Lektion", genuFT.SelRef, clsVF.menuCatVis.Show, clsVF.menuCatVis.Show, True, act.mOpt)
         act.mVF.NewTableEntries("Lektion", "Lektion 1")
         Dim frmDialog As Form = Nothing
@@ -234,7 +234,7 @@ Public Class PartCFileTests
     <Fact>
     Public Sub EditorCategoryDialogOffersWriteForClearedName()
         Dim sel As clsSelection = Nothing
-        Dim act As clsAct = PartEPrintTests.NewAct(Me, "PartC CatClear", sel)
+        Dim act As clsAct = PrintTests.NewAct(Me, "PartC CatClear", sel)
         act.mVF.NewTable("Lektion", genuFT.SelRef, clsVF.menuCatVis.Show, clsVF.menuCatVis.Show, True, act.mOpt)
         act.mVF.NewTableEntries("Lektion", "Lektion 1|Lektion 2")
         ProgramFixture.ClosingMessages(Function()
@@ -272,7 +272,7 @@ Public Class PartCFileTests
     <Fact>
     Public Sub EditorCriterionIsCountedAndSelects()
         Dim sel As clsSelection = Nothing
-        Dim act As clsAct = PartEPrintTests.NewAct(Me, "PartC Criteria", sel)
+        Dim act As clsAct = PrintTests.NewAct(Me, "PartC Criteria", sel)
         Dim strCount As String = ""
         ProgramFixture.ClosingMessages(Function()
                                            gfrmFrame.mmuEditVoc_Click(Nothing, Nothing)
@@ -349,7 +349,7 @@ Public Class PartCFileTests
     <Fact>
     Public Sub TextExportWritesOneLinePerEntry()
         Dim sel As clsSelection = Nothing
-        Dim act As clsAct = PartEPrintTests.NewAct(Me, "PartC Export", sel)
+        Dim act As clsAct = PrintTests.NewAct(Me, "PartC Export", sel)
         gNotify.TextFile_mblnImport = False
         frmTextFile.CallShow(act, False)
         Dim exp As New clsTextExport
@@ -439,7 +439,7 @@ Public Class PartCFileTests
     <Fact>
     Public Sub NewFileFromTemplateTakesItsLanguages()
         Dim sel As clsSelection = Nothing
-        Dim act As clsAct = PartEPrintTests.NewAct(Me, "PartC Source", sel)
+        Dim act As clsAct = PrintTests.NewAct(Me, "PartC Source", sel)
         Dim strPathFile As String = act.PathFile
         gUser.LoadLastAdd(act.meintLocation, act.mstrFolder, act.Name(False))
         Answering(Sub() gfrmFrame.mmuLoadLast_Click(gfrmFrame.mmuLoadLast_1, EventArgs.Empty))
@@ -466,7 +466,7 @@ Public Class PartCFileTests
     <Fact>
     Public Sub ExportIntoNewFileCopiesTheEntries()
         Dim sel As clsSelection = Nothing
-        Dim act As clsAct = PartEPrintTests.NewAct(Me, "PartC ExpSrc", sel)
+        Dim act As clsAct = PrintTests.NewAct(Me, "PartC ExpSrc", sel)
         Dim demo As clsAccess = gAccess
         gAccess = ProgramFixture.FullEdition()
         Try
@@ -499,7 +499,7 @@ Public Class PartCFileTests
     <Fact>
     Public Sub SwapVariantsAreWrittenBesideTheFile()
         Dim sel As clsSelection = Nothing
-        Dim act As clsAct = PartEPrintTests.NewAct(Me, "PartC Swap", sel)
+        Dim act As clsAct = PrintTests.NewAct(Me, "PartC Swap", sel)
         For Each drow As Data.DataRow In act.mVF.mdtabVoc.Rows
             Dim strWord As String = act.mVF.VEntry(1, drow)
             strWord = strWord.Substring(strWord.IndexOf("[lin]") + 5, strWord.IndexOf("[/lin]") - strWord.IndexOf("[lin]") - 5)
@@ -530,7 +530,7 @@ Public Class PartCFileTests
     <Fact>
     Public Sub SwapVariantKeepsThePhraseOfLanguage2WithItsPhrase()
         Dim sel As clsSelection = Nothing
-        Dim act As clsAct = PartEPrintTests.NewAct(Me, "PartC SwapPhr", sel)
+        Dim act As clsAct = PrintTests.NewAct(Me, "PartC SwapPhr", sel)
         Dim drow As Data.DataRow = act.mVF.mdtabVoc.Rows(0)
         Dim vEntry(2) As clsVEntry
         For i As Integer = 1 To 2

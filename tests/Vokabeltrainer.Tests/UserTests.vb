@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports Xunit
 Imports Vokabeltrainer
 
-Public Class PartBUserTests
+Public Class UserTests
 
     ' Job 2: frmNewUser's way of registering leaves a user folder with its data file, and the
     ' login list (the user folders) offers it.

@@ -9,7 +9,7 @@ Imports Vokabeltrainer
 ''' The Tools menu (jobs 93 to 96), shown only in an edition with a tools level: each job through
 ''' its menu item, in the full edition with the expert tools level, on input the test makes.
 ''' </summary>
-Public Class PartIToolsTests
+Public Class ToolsTests
     Implements IDisposable
 
     Private mDemo As clsAccess
@@ -43,8 +43,8 @@ Public Class PartIToolsTests
                                       <entry><w1><normal>cat</normal></w1><w2><normal>Katze</normal></w2></entry>
                                   </vocfile>.ToString)
         Try
-            PartAFrameTests.Answering(Sub() gfrmFrame.mmuToolsImportFromXML.PerformClick(),
-                                      New Dictionary(Of String, Action(Of Form)) From {{"DialogForm", Sub(f) PartAFrameTests.FileDialogOK(f, strXml)}})
+            FrameTests.Answering(Sub() gfrmFrame.mmuToolsImportFromXML.PerformClick(),
+                                      New Dictionary(Of String, Action(Of Form)) From {{"DialogForm", Sub(f) FrameTests.FileDialogOK(f, strXml)}})
             Assert.Equal(PathAndFile(strPath, "PiZwei.vt4"), gfrmFrame.mAct.PathFile)
             Assert.Equal(2, gfrmFrame.mAct.mVF.mintNVoc)
             Assert.Contains("Katze", gfrmFrame.mAct.mVF.VEntry2(gfrmFrame.mAct.mVF.mdtabVoc.Rows(1)))
@@ -90,16 +90,16 @@ Public Class PartIToolsTests
     ' <folder>_<file>.lvx, installs through frmExtract (job 69) into the same entries.
     <Fact>
     Public Sub DownloadPackageOfTheOpenFileInstallsItsEntries()
-        Using jobs As New PartDJobTests
-            Dim act As clsAct = jobs.OpenNewFile(PartDJobTests.mstrENTRIES)
+        Using jobs As New UnitMenuTests
+            Dim act As clsAct = jobs.OpenNewFile(UnitMenuTests.mstrENTRIES)
             Dim strVoc As String = act.PathFile
             Dim strPack As String = PathAndFile(Environment.GetFolderPath(Environment.SpecialFolder.Personal), act.mstrFolder & "_" & act(False) & gstrSUFFIX_LVX(genuVersion.V5))
             Try
-                PartAFrameTests.Answering(Sub() gfrmFrame.mmuToolsCreateDownload.PerformClick(), PartAFrameTests.InputBoxAnswers(Path.GetTempPath))
+                FrameTests.Answering(Sub() gfrmFrame.mmuToolsCreateDownload.PerformClick(), FrameTests.InputBoxAnswers(Path.GetTempPath))
                 Assert.True(File.Exists(strPack))
                 gfrmFrame.mmuClose_Click(gfrmFrame.mmuClose, EventArgs.Empty)
                 File.Delete(strVoc)
-                PartAFrameTests.Answering(Sub() Global.Vokabeltrainer.My.MyProject.Forms.frmExtract.CallShow(New clsExtract({PathOf(strPack)}), clsFile.menuLocation.Common, gUser), PartAFrameTests.ExtractDone)
+                FrameTests.Answering(Sub() Global.Vokabeltrainer.My.MyProject.Forms.frmExtract.CallShow(New clsExtract({PathOf(strPack)}), clsFile.menuLocation.Common, gUser), FrameTests.ExtractDone)
                 Assert.True(File.Exists(strVoc))
                 Dim vf As New clsVF
                 Assert.Equal(genuVFOpenError.None, vf.LoadFile(strVoc, False, False, gUser))
@@ -121,13 +121,13 @@ Public Class PartIToolsTests
     ' list's title and rule, a row an entry, the closing rule and the note for the recording.
     <Fact>
     Public Sub SpeakerListOfAFileIsShownAndPreviewed()
-        Using jobs As New PartDJobTests
-            jobs.OpenNewFile(PartDJobTests.mstrENTRIES)
+        Using jobs As New UnitMenuTests
+            jobs.OpenNewFile(UnitMenuTests.mstrENTRIES)
             Dim main As frmAudioMain = Global.Vokabeltrainer.My.MyProject.Forms.frmAudioMain
             Dim strRows() As String = Nothing
             Dim page As Bitmap = Nothing
             Try
-                PartAFrameTests.Answering(Sub() gfrmFrame.mmuToolsAudioMain.PerformClick(), New Dictionary(Of String, Action(Of Form)) From {
+                FrameTests.Answering(Sub() gfrmFrame.mmuToolsAudioMain.PerformClick(), New Dictionary(Of String, Action(Of Form)) From {
                     {"frmAudioMain", Sub(f)
                                          main.cmdAudioList.PerformClick()
                                          ' The new list's language, which the language box now offers.
@@ -158,7 +158,7 @@ Public Class PartIToolsTests
                                        prv.cmdCancel.PerformClick()
                                    End Sub}}, 300)
                 Assert.Equal({"Audio-Rec_ENG_words_0001|2|---|---"}, strRows)
-                If page IsNot Nothing Then Assert.Equal(4 + 2, PartEPrintTests.Rows(page, page.Width * 8 \ 100, page.Width * 12 \ 100))
+                If page IsNot Nothing Then Assert.Equal(4 + 2, PrintTests.Rows(page, page.Width * 8 \ 100, page.Width * 12 \ 100))
             Finally
                 For Each strFile As String In Directory.GetFiles(frmAudioMain.PathMain(clsFile.menuLocation.Common), "Audio-Rec_*")
                     File.Delete(strFile)
@@ -172,7 +172,7 @@ Public Class PartIToolsTests
     ' cut options the close ramp has no length, and the part is still extracted.
     <Fact>
     Public Sub AudioCut_PartWithoutCloseRampIsExtracted()
-        Dim Wav As New clsWavFile(PartFMediaTests.NewWav(Path.Combine(gUser.TempPath, "cut.wav"), 0.3F, 0.3F), False, False)
+        Dim Wav As New clsWavFile(MediaTests.NewWav(Path.Combine(gUser.TempPath, "cut.wav"), 0.3F, 0.3F), False, False)
         Dim Opt As New clsWavCutOpt
         Opt.SetPrefsNoiseGate(0.1F, 200)
         Opt.mintGateCloseBegin_ms = Opt.mintGateCloseEnd_ms

@@ -9,7 +9,7 @@ Imports Vokabeltrainer
 ''' Part A: the main window's file panel, file menu and help menu, driven through the handlers the
 ''' menus and the panel call.
 ''' </summary>
-Public Class PartAFrameTests
+Public Class FrameTests
     Implements IDisposable
 
     ' The files a test made, deleted after it (the demo edition refuses a fourth own file in a
@@ -24,12 +24,12 @@ Public Class PartAFrameTests
     End Sub
 
     ''' <summary>
-    ''' Puts the vocabulary file PartAData/Tiere.vt4 (made by the program: a new file in the Demo
+    ''' Puts the vocabulary file FrameData/Tiere.vt4 (made by the program: a new file in the Demo
     ''' folder and six entries read from a text file) into a folder. Its styles name Arial, which
     ''' this machine lacks; an installed family keeps the missing-font message box from opening.
     ''' </summary>
     Private Function PutTestFile(ByVal vstrPath As String, ByVal vstrName As String, <CallerFilePath> Optional ByVal vstrHere As String = "") As String
-        Dim strText As String = File.ReadAllText(Path.Combine(Path.GetDirectoryName(vstrHere), "PartAData", "Tiere.vt4"))
+        Dim strText As String = File.ReadAllText(Path.Combine(Path.GetDirectoryName(vstrHere), "FrameData", "Tiere.vt4"))
         Directory.CreateDirectory(vstrPath)
         Dim strFile As String = Path.Combine(vstrPath, vstrName & gstrSUFFIX_VT(genuVersion.V5))
         File.WriteAllText(strFile, strText.Replace(">Arial<", ">" & FontFamily.GenericSansSerif.Name & "<"))

@@ -3,7 +3,7 @@ Imports System.IO
 Imports Xunit
 Imports Vokabeltrainer
 
-Public Class PartBSettingsTests
+Public Class SettingsTests
 
     ' Job 31: font styles saved under a name on frmStyle's file page come back as saved.
     <Fact>
@@ -67,7 +67,7 @@ Public Class PartBSettingsTests
             ' As after cmdChangesSave_Click: the change is written and the flag cleared.
             GetType(frmColors).GetField("mblnCurFileChanged", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(frm, False)
             Try
-                PartDJobTests.Click(frm.cmdChangeUndo)
+                UnitMenuTests.Click(frm.cmdChangeUndo)
                 Assert.Equal(Color.FromArgb(1, 2, 3).ToArgb(), gColors(clsColors.menuType.FrameMenu).ToArgb())
                 Assert.True(frm.cmdChangesSaveAs.Enabled)
                 Assert.False(frm.cboFile.Enabled)
