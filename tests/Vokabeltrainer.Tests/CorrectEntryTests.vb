@@ -2,7 +2,7 @@ Imports System.Windows.Forms
 Imports Xunit
 Imports Vokabeltrainer
 
-''' <summary>Part C: the current entry of a unit corrected in the editor (job 28).</summary>
+''' <summary>The current entry of a unit corrected in the editor.</summary>
 Public Class CorrectEntryTests
     Implements IDisposable
 
@@ -17,7 +17,7 @@ Public Class CorrectEntryTests
         GetType(Control).GetMethod(vstrOn, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(vctr, {e})
     End Sub
 
-    ' Job 28: the frame's correct symbol cancels the training, opens the editor at the entry
+    ' The frame's correct symbol cancels the training, opens the editor at the entry
     ' shown; the entry changed there (an n added) is saved by the editor's OK, and the unit runs on.
     <Fact>
     Public Sub CorrectedEntry_IsSavedAndTheUnitRunsOn()

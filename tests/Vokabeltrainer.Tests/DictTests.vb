@@ -2,7 +2,7 @@ Imports Xunit
 Imports Vokabeltrainer
 
 ''' <summary>
-''' Jobs 75 and 76: the dictionary window prepared as CallShow prepares it (without its modal
+''' The dictionary window prepared as CallShow prepares it (without its modal
 ''' loop), shown, searched and entered through its own buttons.
 ''' </summary>
 Public Class DictTests
@@ -104,7 +104,7 @@ Public Class DictTests
         frm.Close()
     End Sub
 
-    ' Job 76: a taken entry gets gaps guessed in its phrases; a key word right after a style tag
+    ' A taken entry gets gaps guessed in its phrases; a key word right after a style tag
     ' gets its gap as well as the same word elsewhere.
     <Fact>
     Public Sub GapIsGuessedForKeyWordAfterStyleTag()

@@ -4,8 +4,8 @@ Imports Vokabeltrainer
 
 ''' <summary>
 ''' Vocabulary files made, edited and selected the way the program joins it: a new file as
-''' frmFileInfo makes it (job 21), the editor opened from the frame (job 27), the chapter
-''' selection of uctFilter (job 35).
+''' frmFileInfo makes it, the editor opened from the frame, the chapter
+''' selection of uctFilter.
 ''' </summary>
 Public Class FileTests
     Implements IDisposable
@@ -64,7 +64,7 @@ Public Class FileTests
         Try
             For Each blnDel As Boolean In New Boolean() {False, True}
                 Dim act As clsAct = NewFile("PartC Edit")
-                ' The act holds the folder and the path where the demo saved the file (job 21).
+                ' The act holds the folder and the path where the demo saved the file.
                 Assert.Equal(gstrDemoFolder, act.mstrFolder)
                 Assert.Equal(gInstallInfo.PathCommonVoc(gstrDemoFolder), act.mstrPath)
                 gWinOpt.mblnEditDelEmptyEntries = blnDel
@@ -114,7 +114,7 @@ Public Class FileTests
     End Sub
 
     ''' <summary>
-    ''' A word typed into a cell of the editor's table page is saved by OK (job 27), and a row is
+    ''' A word typed into a cell of the editor's table page is saved by OK, and a row is
     ''' written with its own edit only: after an edit of row 2 that was pushed but not validated,
     ''' the Eingabe page moves to entry 3, whose edit then keeps its own German word.
     ''' </summary>
@@ -144,7 +144,7 @@ Public Class FileTests
     End Sub
 
     ''' <summary>
-    ''' The chapter table on the editor's table page (job 27): a chapter typed into the category
+    ''' The chapter table on the editor's table page: a chapter typed into the category
     ''' grid's new row gets the next Nr, and an entry is assigned to it in the entry grid.
     ''' </summary>
     <Fact>
@@ -171,8 +171,8 @@ Public Class FileTests
     End Sub
 
     ''' <summary>
-    ''' A chapter chosen from the entry table's drop-down column is shown by its name and saved
-    ''' (job 27); a drop-down cell entered and left without a choice keeps its entry's chapter.
+    ''' A chapter chosen from the entry table's drop-down column is shown by its name and saved;
+    ''' a drop-down cell entered and left without a choice keeps its entry's chapter.
     ''' </summary>
     <Fact>
     Public Sub EditorChapterDropDownTakesChapter()
@@ -266,8 +266,8 @@ Public Class FileTests
     End Sub
 
     ''' <summary>
-    ''' A criterion typed into the editor's Datenbankauswahl is counted at once and selects
-    ''' (job 27): English "c*" leaves one of the five entries.
+    ''' A criterion typed into the editor's Datenbankauswahl is counted at once and selects:
+    ''' English "c*" leaves one of the five entries.
     ''' </summary>
     <Fact>
     Public Sub EditorCriterionIsCountedAndSelects()
@@ -345,7 +345,7 @@ Public Class FileTests
         Return DirectCast(GetType(uctTextFile).GetField("mFields", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frmTextFile), clsTextFileFields)
     End Function
 
-    ''' <summary>The export that uctTextFile starts with its default layout writes one line per entry (job 63).</summary>
+    ''' <summary>The export that uctTextFile starts with its default layout writes one line per entry.</summary>
     <Fact>
     Public Sub TextExportWritesOneLinePerEntry()
         Dim sel As clsSelection = Nothing
@@ -391,7 +391,7 @@ Public Class FileTests
 
     ''' <summary>
     ''' A bookmark set on the entry shown in the editor (Lesezeichen › Setzen) is reached by the
-    ''' jumps from another entry and, as the only one, from itself without a message (job 29).
+    ''' jumps from another entry and, as the only one, from itself without a message.
     ''' </summary>
     <Fact>
     Public Sub BookmarkIsSetAndJumpedTo()
@@ -413,7 +413,7 @@ Public Class FileTests
         frmDBEdit.mmuOK_Click(Nothing, Nothing)
     End Sub
 
-    ''' <summary>A name given in Bearbeiten › Einstellungen and saved by OK comes back on reopening (job 25).</summary>
+    ''' <summary>A name given in Bearbeiten › Einstellungen and saved by OK comes back on reopening.</summary>
     <Fact>
     Public Sub FileSettingIsSavedAndComesBack()
         Dim act As clsAct = NewFile("PartC Settings")
@@ -434,7 +434,7 @@ Public Class FileTests
 
     ''' <summary>
     ''' Vokabeldatei › Neu nach Vorlage: the open file closes and frmFileInfo, filled from it,
-    ''' makes an empty file with its languages, which the frame then holds (job 22).
+    ''' makes an empty file with its languages, which the frame then holds.
     ''' </summary>
     <Fact>
     Public Sub NewFileFromTemplateTakesItsLanguages()
@@ -443,7 +443,7 @@ Public Class FileTests
         Dim strPathFile As String = act.PathFile
         gUser.LoadLastAdd(act.meintLocation, act.mstrFolder, act.Name(False))
         Answering(Sub() gfrmFrame.mmuLoadLast_Click(gfrmFrame.mmuLoadLast_1, EventArgs.Empty))
-        ' The new file's entry in the recent list opens it again (job 19).
+        ' The new file's entry in the recent list opens it again.
         Assert.NotSame(act, gfrmFrame.mAct)
         Assert.Equal(strPathFile, gfrmFrame.mAct.PathFile)
         Answering(Sub() gfrmFrame.mmuFileNewCopy.PerformClick(),
@@ -461,7 +461,7 @@ Public Class FileTests
 
     ''' <summary>
     ''' Export into a new vocabulary file, behind the demo's refusal: uctExportDB's start and
-    ''' frmExportDBInfo's start write the selected entries into it (job 62).
+    ''' frmExportDBInfo's start write the selected entries into it.
     ''' </summary>
     <Fact>
     Public Sub ExportIntoNewFileCopiesTheEntries()
@@ -494,7 +494,7 @@ Public Class FileTests
         End Try
     End Sub
 
-    ' Job 66: the variants by swapping ("* A" and "* B" beside the file) are made of the entries
+    ' The variants by swapping ("* A" and "* B" beside the file) are made of the entries
     ' whose words have a note (here the word in capitals), the note taking the word's place in A.
     <Fact>
     Public Sub SwapVariantsAreWrittenBesideTheFile()
@@ -525,7 +525,7 @@ Public Class FileTests
         Next
     End Sub
 
-    ' Job 66: a phrase without a note in language 1 keeps the old phrase of language 2 as a note in
+    ' A phrase without a note in language 1 keeps the old phrase of language 2 as a note in
     ' its own phrase of variant B, not on the word line before it.
     <Fact>
     Public Sub SwapVariantKeepsThePhraseOfLanguage2WithItsPhrase()
@@ -558,8 +558,8 @@ Public Class FileTests
         Assert.Contains("der Hund bellt", strB.Substring(strB.IndexOf("[/lin]")))
     End Sub
 
-    ' Job 34 (shown from the version 6 editions on): a grammar info text added in its window is
-    ' saved by OK.
+    ' A grammar info text added in its window (shown from the version 6 editions on) is saved by
+    ' OK.
     <Fact>
     Public Sub GrammarInfoAddedIsSaved()
         ProgramFixture.LoginNewUser("pc")
@@ -577,7 +577,7 @@ Public Class FileTests
         Assert.Equal(intN + 1, infos.mintNInfo)
     End Sub
 
-    ' Job 21: the statistics of the file info count a word without its style marks, so
+    ' The statistics of the file info count a word without its style marks, so
     ' "[sty 1]Hund" is 4 characters long.
     <Fact>
     Public Sub FileStatisticsCountTextWithoutStyleMarks()

@@ -6,7 +6,7 @@ Imports Xunit
 Imports Vokabeltrainer
 
 ''' <summary>
-''' Part A: the main window's file panel, file menu and help menu, driven through the handlers the
+''' The main window's file panel, file menu and help menu, driven through the handlers the
 ''' menus and the panel call.
 ''' </summary>
 Public Class FrameTests
@@ -132,7 +132,7 @@ Public Class FrameTests
         GetType(frmFrame).GetField("mPopupFileDirEntry", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(gfrmFrame, vEntry)
     End Sub
 
-    ' Start, job 14: after the login the folder step lists the folders; a chosen folder lists its
+    ' Start: after the login the folder step lists the folders; a chosen folder lists its
     ' files.
     <Fact>
     Public Sub FolderStepListsTheFilesOfTheChosenFolder()
@@ -151,7 +151,7 @@ Public Class FrameTests
         Assert.Equal(clsFile.menuLocation.Personal, gfrmFrame.mFileDir.FileDirEntry(gstrDemoFolder, "PaTiere").meintLocation)
     End Sub
 
-    ' Jobs 18, 19, 20, 26: a file of the recent list opens at the selection step, its info shows
+    ' A file of the recent list opens at the selection step, its info shows
     ' its entries, and Close releases it.
     <Fact>
     Public Sub RecentFileOpensShowsItsInfoAndCloses()
@@ -169,7 +169,7 @@ Public Class FrameTests
         Assert.Equal(2S, gfrmFrame.mshoMenuStep)
     End Sub
 
-    ' Job 24: a personal file moves to the public files and back, and its info is read from the
+    ' A personal file moves to the public files and back, and its info is read from the
     ' file itself.
     <Fact>
     Public Sub FileMovesBetweenPersonalAndPublicFiles()
@@ -192,7 +192,7 @@ Public Class FrameTests
         Assert.False(File.Exists(PathAndFile(strCommon, "PcTiere.vt4")))
     End Sub
 
-    ' Job 17: an empty language folder is deleted from the folder's context menu.
+    ' An empty language folder is deleted from the folder's context menu.
     <Fact>
     Public Sub EmptyLanguageFolderIsDeleted()
         Login("pd")
@@ -203,7 +203,7 @@ Public Class FrameTests
         Assert.False(Directory.Exists(strPath))
     End Sub
 
-    ' Job 51: hiding the panel 'Lerninhalte hinzufügen' puts its download entry into the file
+    ' Hiding the panel 'Lerninhalte hinzufügen' puts its download entry into the file
     ' list instead; showing it again takes the entry out.
     <Fact>
     Public Sub HidingTheNewContentPanelListsTheDownloadFolder()
@@ -218,7 +218,7 @@ Public Class FrameTests
         Assert.Equal(intBefore, gfrmFrame.mFileDir.intNChapDir)
     End Sub
 
-    ' Job 88: a keyboard map of a font the open file uses gets its item in the ? menu and shows
+    ' A keyboard map of a font the open file uses gets its item in the ? menu and shows
     ' the map.
     <Fact>
     Public Sub FontMapOfTheFilesFontIsShown()
@@ -239,7 +239,7 @@ Public Class FrameTests
         Global.Vokabeltrainer.My.MyProject.Forms.frmMedShow.HideForm()
     End Sub
 
-    ' Job 87: the info symbol (cmdInfo, on a hidden window here) shows the hint on the current
+    ' The info symbol (cmdInfo, on a hidden window here) shows the hint on the current
     ' screen.
     <Fact>
     Public Sub InfoSymbolShowsTheHint()
@@ -264,7 +264,7 @@ Public Class FrameTests
         End Using
     End Sub
 
-    ' The start and job 5: switching the user closes the file and keeps the logout time; the
+    ' The start and the user switch: switching the user closes the file and keeps the logout time; the
     ' login that menu step 0 opens (the user picked, OK) leads to step 1 for that user.
     <Fact>
     Public Sub SwitchedUserLogsInAgainAtStepOne()
@@ -286,7 +286,7 @@ Public Class FrameTests
         Assert.True(gfrmFrame.mshoMenuStep >= 1S)
     End Sub
 
-    ' Job 6: the exit (before its End) saves the open file's options and the user with the
+    ' The exit (before its End) saves the open file's options and the user with the
     ' logout time, and deletes the temporary files.
     <Fact>
     Public Sub ExitSavesFileOptionsAndUser()
@@ -302,7 +302,7 @@ Public Class FrameTests
         Assert.Equal(4, gfrmFrame.mAct.mOpt.mintEditLastVocId)
     End Sub
 
-    ' Job 13: the folders dialog shows the folders the program uses, under a title whose keyword
+    ' The folders dialog shows the folders the program uses, under a title whose keyword
     ' ('Vom+V+trainer') is resolved.
     <Fact>
     Public Sub DataFoldersAreShown()
@@ -315,7 +315,7 @@ Public Class FrameTests
         Assert.DoesNotContain("+", frm.Text)
     End Sub
 
-    ' Job 23: a copy of the open file is saved under another name (the full edition; the demo
+    ' A copy of the open file is saved under another name (the full edition; the demo
     ' refuses copies).
     <Fact>
     Public Sub CopyIsSaved()
@@ -336,7 +336,7 @@ Public Class FrameTests
         End Try
     End Sub
 
-    ' Job 74: a current file from anywhere is adopted into the personal folder its folder caption
+    ' A current file from anywhere is adopted into the personal folder its folder caption
     ' names, and that folder's files are shown.
     <Fact>
     Public Sub FileFromAnywhereIsAdopted()
@@ -352,7 +352,7 @@ Public Class FrameTests
         Assert.Equal(clsFile.menuLocation.Personal, gfrmFrame.mFileDir.FileDirEntry("Englisch", "PlTiere").meintLocation)
     End Sub
 
-    ' Job 49: the pause (as a unit calls it) ends by its button; the rest break ends by itself
+    ' The pause (as a unit calls it) ends by its button; the rest break ends by itself
     ' after its seconds, and unticking 'more breaks' in it switches them off for good.
     <Fact>
     Public Sub PauseEndsByItsButtonAndTheBreakByItself()
@@ -388,7 +388,7 @@ Public Class FrameTests
         Directory.Delete(strPath)
     End Sub
 
-    ' Job 16: renaming a folder to a name that exists is refused; a free name moves it.
+    ' Renaming a folder to a name that exists is refused; a free name moves it.
     <Fact>
     Public Sub FolderIsRenamedUnlessTheNameIsTaken()
         Login("po")
@@ -409,7 +409,7 @@ Public Class FrameTests
         Directory.Delete(strTaken)
     End Sub
 
-    ' Job 69: a package in the folder chosen after 'Download-Pakete importieren' is installed by
+    ' A package in the folder chosen after 'Download-Pakete importieren' is installed by
     ' frmExtract (unpacked as it was packed) into the common Voc folder and kept as .backup.
     <Fact>
     Public Sub DownloadPackageOfTheChosenFolderIsInstalled()
@@ -421,7 +421,7 @@ Public Class FrameTests
         Directory.Delete(PathOf(strPack), True)
     End Sub
 
-    ' Job 8: at the login step after the start, a package in Documents is installed before the
+    ' At the login step after the start, a package in Documents is installed before the
     ' login dialog opens.
     <Fact>
     Public Sub DownloadPackageInDocumentsIsInstalledAtTheStart()

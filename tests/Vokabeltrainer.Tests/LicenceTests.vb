@@ -12,7 +12,7 @@ Public Class LicenceTests
         Return New clsAccess(ctor, genuVersion.V5)
     End Function
 
-    ' Job 89: a test edition whose first run (kept in the marker file) lies 40 days back has
+    ' A test edition whose first run (kept in the marker file) lies 40 days back has
     ' expired, which makes ShowSpecialForm end the program; the demo has no such limit.
     <Fact>
     Public Sub TrialExpiresAfterItsDays()
@@ -34,7 +34,7 @@ Public Class LicenceTests
         Assert.Equal(Double.MaxValue, gInstallInfo.RemainingDaysOfUsage())
     End Sub
 
-    ' Job 90: the demo needs no network licence, and as no licence password can be decoded, the
+    ' The demo needs no network licence, and as no licence password can be decoded, the
     ' seat table keeps no seats.
     <Fact>
     Public Sub NetworkLicenceGivesNoSeatsInTheDemo()
@@ -45,7 +45,7 @@ Public Class LicenceTests
         Assert.All(gLicence.mLang, Sub(l) Assert.True(l Is Nothing OrElse l.mintNLicence = 0))
     End Sub
 
-    ' Job 91: the Online menu offers the demo's order item, and a test edition its full-version
+    ' The Online menu offers the demo's order item, and a test edition its full-version
     ' download instead.
     <Fact>
     Public Sub OnlineMenuOffersTheEditionsOrderItem()

@@ -5,7 +5,7 @@ Imports Xunit
 Imports Vokabeltrainer
 
 ''' <summary>
-''' Part F: media of the entries, media collections, Smart Audio, Smart Mobile and the background
+''' Media of the entries, media collections, Smart Audio, Smart Mobile and the background
 ''' music, through the classes that the media forms call. The V+file MediaData/Tiere.vt4 (English -
 ''' German, "house" and "tree") was made with the program.
 ''' </summary>
@@ -102,7 +102,7 @@ Public Class MediaTests
         gMediaCollManager.CloseAll()
     End Sub
 
-    ' Job 30: a .wav and a picture attached to the entry "house" are found again, with their
+    ' A .wav and a picture attached to the entry "house" are found again, with their
     ' formats, when the file is opened anew (the media link by the entry's text).
     <Fact>
     Public Sub MediaForEntries_AttachedWavAndPictureAreFoundAfterReopening()
@@ -144,7 +144,7 @@ Public Class MediaTests
         Return opt
     End Function
 
-    ' Job 32: a collection is composed from a reference table (text -> file) of a folder; with
+    ' A collection is composed from a reference table (text -> file) of a folder; with
     ' "Audio-Dateien nachbearbeiten" the silence around the recording is cut off. That collection,
     ' as source "Bestehende Media-Sammlung(en)", gives a second one with both entries.
     <Fact>
@@ -180,7 +180,7 @@ Public Class MediaTests
         Assert.Equal(2, stat.mintMedFileCount)
     End Sub
 
-    ' Job 33: an entry marked as deleted in frmMediaEdit is gone after the collection is compacted,
+    ' An entry marked as deleted in frmMediaEdit is gone after the collection is compacted,
     ' and the other one keeps its recording.
     <Fact>
     Public Sub EditMediaCollection_DeletedEntryIsRemovedByCompacting()
@@ -247,7 +247,7 @@ Public Class MediaTests
         MC.Close()
     End Sub
 
-    ' Job 60: Smart Audio writes the audio lesson of the entries with audio (WAV and the text to
+    ' Smart Audio writes the audio lesson of the entries with audio (WAV and the text to
     ' read along) into the chosen folder.
     <Fact>
     Public Sub SmartAudio_WritesTheLessonIntoTheFolder()
@@ -279,7 +279,7 @@ Public Class MediaTests
         act.SaveVFOptAndDispose(True)
     End Sub
 
-    ' Job 60: Smart Audio's background music leaves out a tune that cannot be read; with no tune
+    ' Smart Audio's background music leaves out a tune that cannot be read; with no tune
     ' left the background is made without music.
     <Fact>
     Public Sub SmartAudio_UnreadableBackgroundTuneIsLeftOut()
@@ -300,7 +300,7 @@ Public Class MediaTests
         gMusic.CreateFileList(gUser, "", "")
     End Sub
 
-    ' Job 61: Smart Mobile renders the entries to picture files in the chosen folder.
+    ' Smart Mobile renders the entries to picture files in the chosen folder.
     <Fact>
     Public Sub SmartMobile_RendersTheEntriesToPictures()
         Dim act As clsAct = OpenTiere("fe")
@@ -325,7 +325,7 @@ Public Class MediaTests
         act.SaveVFOptAndDispose(True)
     End Sub
 
-    ' Job 65: the media collection for the file collects the media of its entries into a new
+    ' The media collection for the file collects the media of its entries into a new
     ' collection and writes the file again under the new suffix.
     <Fact>
     Public Sub MediaCollectionForTheFile_CollectsTheEntriesMedia()
@@ -350,7 +350,7 @@ Public Class MediaTests
         act.SaveVFOptAndDispose(True)
     End Sub
 
-    ' Job 88: a tune added on the options' music page plays with the session, and the ? menu then
+    ' A tune added on the options' music page plays with the session, and the ? menu then
     ' names it.
     <Fact>
     Public Sub BackgroundMusic_AddedTunePlaysAndIsNamed()

@@ -4,14 +4,14 @@ Imports System.Drawing
 Imports System.Drawing.Printing
 
 ''' <summary>
-''' Printing as frmPreview and the print dialogs join it (jobs 56, 57, 59, 83): the print classes
+''' Printing as frmPreview and the print dialogs join it: the print classes
 ''' draw each page of a print document. Mono lays out print pages only for an installed printer
 ''' (a PDF printer serves), so without one these tests have nothing to draw on and return.
 ''' </summary>
 Public Class PrintTests
     Implements IDisposable
 
-    ' Part C's helper makes the vocabulary files and deletes them when the test ends.
+    ' FileTests' helper makes the vocabulary files and deletes them when the test ends.
     Private mFiles As New FileTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -83,7 +83,7 @@ Public Class PrintTests
         Return New Rectangle(vbmp.Width * (2 * vintCol - 1) \ 4 - 90, vbmp.Height * (2 * vintRow - 1) \ 8 - 50, 180, 100)
     End Function
 
-    ' Job 56: the standard layout puts two cards a row; the reverse side mirrors the columns, so
+    ' The standard layout puts two cards a row; the reverse side mirrors the columns, so
     ' the fifth entry's back lands in the right column.
     <Fact>
     Public Sub FlashCardsPreviewFrontAndMirroredReverse()
@@ -118,7 +118,7 @@ Public Class PrintTests
         Next
     End Function
 
-    ' Job 57: the standard list has a number, a first and a second language column, one row an
+    ' The standard list has a number, a first and a second language column, one row an
     ' entry.
     <Fact>
     Public Sub ListPreviewHasARowForEachEntry()
@@ -140,7 +140,7 @@ Public Class PrintTests
         Assert.Equal(1, gNotify.PrintList_mintNPages)
     End Sub
 
-    ' Job 57 over several pages: phrases aligned across the two languages (the standard) make an
+    ' The list over several pages: phrases aligned across the two languages (the standard) make an
     ' entry taller than either language alone; every entry is printed on one of the pages, also
     ' the one that then no longer fits at the bottom of a page, whatever the bottom border.
     <Fact>
@@ -173,7 +173,7 @@ Public Class PrintTests
         Next
     End Sub
 
-    ' Job 58: a word search made of the five entries as frmCrosswordCreate makes it (one attempt,
+    ' A word search made of the five entries as frmCrosswordCreate makes it (one attempt,
     ' which mostly leaves words out of the field); the preview prints its field and a row for each
     ' word in the field.
     <Fact>
@@ -209,7 +209,7 @@ Public Class PrintTests
         Assert.Equal(intNSearch, Rows(pageQuest, 0, pageQuest.Width))
     End Sub
 
-    ' Job 83: OK in the printer settings keeps the non-printable margins for the user; where the
+    ' OK in the printer settings keeps the non-printable margins for the user; where the
     ' printer gives no printable area (Mono), the paper less those margins stands for it, and a
     ' printed page starts at its corner.
     <Fact>
@@ -235,7 +235,7 @@ Public Class PrintTests
         frm.cmdOK.PerformClick()
     End Sub
 
-    ' Job 59 and the text of every print: a results cell's text lies on its coloured background,
+    ' The text of every print: a results cell's text lies on its coloured background,
     ' and a space keeps its width in the layout (Mono's measure leaves trailing spaces out).
     <Fact>
     Public Sub PrintedTextLiesInItsCellAndKeepsItsSpaces()
@@ -265,7 +265,7 @@ Public Class PrintTests
         Assert.InRange(tr.Width("a b") - tr.Width("a") - tr.Width(" ") - tr.Width("b"), -2, 2)
     End Sub
 
-    ' Job 57: the add button with no element chosen appends one; the last element gives it the
+    ' The add button with no element chosen appends one; the last element gives it the
     ' second half of its range (tabs 0.1, 0.55, 1 become 0.1, 0.55, 0.775, 1).
     <Fact>
     Public Sub ListElementAddedWithoutChoiceGetsHalfTheLastRange()
@@ -279,7 +279,7 @@ Public Class PrintTests
         Assert.Equal(1.0!, opt.mElem(4).msngTabPos)
     End Sub
 
-    ' Job 58: crossword print settings saved in landscape keep their margins when loaded while the
+    ' Crossword print settings saved in landscape keep their margins when loaded while the
     ' page still stands upright, as after a new start (left 3 cm stays left, top 2 cm stays top).
     <Fact>
     Public Sub CrosswordLandscapeSettingsKeepTheirMarginsWhenLoaded()

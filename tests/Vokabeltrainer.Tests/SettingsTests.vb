@@ -5,7 +5,7 @@ Imports Vokabeltrainer
 
 Public Class SettingsTests
 
-    ' Job 31: font styles saved under a name on frmStyle's file page come back as saved.
+    ' Font styles saved under a name on frmStyle's file page come back as saved.
     <Fact>
     Public Sub SavedFontStylesLoadBack()
         ProgramFixture.LoginNewUser("b31")
@@ -22,7 +22,7 @@ Public Class SettingsTests
         Assert.Equal(stys.mintNSty, loaded.mintNSty)
     End Sub
 
-    ' Job 82: an option set in frmOptions is saved by its OK button and loaded again.
+    ' An option set in frmOptions is saved by its OK button and loaded again.
     <Fact>
     Public Sub OptionChangedInTheDialogIsSaved()
         ProgramFixture.LoginNewUser("b82")
@@ -38,7 +38,7 @@ Public Class SettingsTests
         Assert.Equal(Not blnOld, gOptionsOpt.mblnMusicSession)
     End Sub
 
-    ' Job 85: a colour scheme saved by frmColors and chosen by the user colours the main window.
+    ' A colour scheme saved by frmColors and chosen by the user colours the main window.
     <Fact>
     Public Sub ChosenColourSchemeColoursTheMainWindow()
         ProgramFixture.LoginNewUser("b85")
@@ -56,7 +56,7 @@ Public Class SettingsTests
         Assert.NotEqual(Color.FromArgb(128, 255, 128).ToArgb(), gfrmFrame.mnsMain.BackColor.ToArgb())
     End Sub
 
-    ' Job 85: a colour change undone after the scheme was saved counts as unsaved again, so it can
+    ' A colour change undone after the scheme was saved counts as unsaved again, so it can
     ' be saved and is not lost when the scheme is switched.
     <Fact>
     Public Sub ColourUndoneAfterSavingCanBeSavedAgain()

@@ -6,7 +6,7 @@ Imports Xunit
 Imports Vokabeltrainer
 
 ''' <summary>
-''' The Tools menu (jobs 93 to 96), shown only in an edition with a tools level: each job through
+''' The Tools menu, shown only in an edition with a tools level: each tool through
 ''' its menu item, in the full edition with the expert tools level, on input the test makes.
 ''' </summary>
 Public Class ToolsTests
@@ -26,7 +26,7 @@ Public Class ToolsTests
         gAccess = mDemo
     End Sub
 
-    ' Job 93: an XML vocabulary file of two entries, chosen in the file dialog, becomes a .vt4
+    ' An XML vocabulary file of two entries, chosen in the file dialog, becomes a .vt4
     ' in the public folder its folder caption names, and is opened.
     <Fact>
     Public Sub XmlFileBecomesAVocabularyFile()
@@ -55,7 +55,7 @@ Public Class ToolsTests
         End Try
     End Sub
 
-    ' Job 94: the sheets 'UserInterface' and 'Keywords', copied one after the other as the
+    ' The sheets 'UserInterface' and 'Keywords', copied one after the other as the
     ' program's boxes ask, become the table of their language that the language switch reads.
     <Fact>
     Public Sub InterfaceTranslationsBecomeTheLanguageTable()
@@ -86,12 +86,12 @@ Public Class ToolsTests
         End Try
     End Sub
 
-    ' Job 95: the download package of the open file (two entries), made in Documents as
-    ' <folder>_<file>.lvx, installs through frmExtract (job 69) into the same entries.
+    ' The download package of the open file (two entries), made in Documents as
+    ' <folder>_<file>.lvx, installs through frmExtract into the same entries.
     <Fact>
     Public Sub DownloadPackageOfTheOpenFileInstallsItsEntries()
-        Using jobs As New UnitMenuTests
-            Dim act As clsAct = jobs.OpenNewFile(UnitMenuTests.mstrENTRIES)
+        Using units As New UnitMenuTests
+            Dim act As clsAct = units.OpenNewFile(UnitMenuTests.mstrENTRIES)
             Dim strVoc As String = act.PathFile
             Dim strPack As String = PathAndFile(Environment.GetFolderPath(Environment.SpecialFolder.Personal), act.mstrFolder & "_" & act(False) & gstrSUFFIX_LVX(genuVersion.V5))
             Try
@@ -116,13 +116,13 @@ Public Class ToolsTests
         End Using
     End Sub
 
-    ' Job 96: in the audio production window, a speaker list of a file's two entries is made
+    ' In the audio production window, a speaker list of a file's two entries is made
     ' (frmAudioList) and listed as not yet recorded; its print preview (frmAudioPrint) has the
     ' list's title and rule, a row an entry, the closing rule and the note for the recording.
     <Fact>
     Public Sub SpeakerListOfAFileIsShownAndPreviewed()
-        Using jobs As New UnitMenuTests
-            jobs.OpenNewFile(UnitMenuTests.mstrENTRIES)
+        Using units As New UnitMenuTests
+            units.OpenNewFile(UnitMenuTests.mstrENTRIES)
             Dim main As frmAudioMain = Global.Vokabeltrainer.My.MyProject.Forms.frmAudioMain
             Dim strRows() As String = Nothing
             Dim page As Bitmap = Nothing
@@ -167,7 +167,7 @@ Public Class ToolsTests
         End Using
     End Sub
 
-    ' Job 96: the cutting window of the audio production (frmAudioCut) finds the spoken part of a
+    ' The cutting window of the audio production (frmAudioCut) finds the spoken part of a
     ' recording and extracts it to its own file; with close begin and close end set alike in the
     ' cut options the close ramp has no length, and the part is still extracted.
     <Fact>

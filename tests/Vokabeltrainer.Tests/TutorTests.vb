@@ -4,7 +4,7 @@ Imports Xunit
 Imports Vokabeltrainer
 
 ''' <summary>
-''' Part D: the tutorial (jobs 52 to 55) and the puzzles (jobs 45, 46), started from the frame's
+''' The tutorial and the puzzles, started from the frame's
 ''' menus on a file of six entries, with the dialogs answered by a timer.
 ''' </summary>
 Public Class TutorTests
@@ -113,7 +113,7 @@ Public Class TutorTests
                  New Dictionary(Of String, String) From {{"frmTutModel", "cmdOK"}, {"frmTutStart", "cmdOK"}})
     End Sub
 
-    ' Job 52: the tutorial starts with its first unit; its files are in the training folder.
+    ' The tutorial starts with its first unit; its files are in the training folder.
     <Fact>
     Public Sub NewTutorialShowsItsFirstUnitAndWritesItsFiles()
         Dim act As clsAct = AnimalsFile("PartD2 Start")
@@ -124,7 +124,7 @@ Public Class TutorTests
         Assert.Equal("6", frmTutUnit.txtSel.Text)
     End Sub
 
-    ' Job 53: the tutorial is continued from the menu; a unit answered right moves every entry
+    ' The tutorial is continued from the menu; a unit answered right moves every entry
     ' one box on, the tutorial keeps the unit's points, and the tutor shows its next unit.
     <Fact>
     Public Sub ContinuedTutorialUnitMovesTheEntriesOn()
@@ -154,7 +154,7 @@ Public Class TutorTests
         Assert.Equal(Vokabeltrainer.My.MyProject.Forms.frmEvaluate.lblPoints.Text, CultStr(mAct.mTutorial.Points, True))
     End Sub
 
-    ' Job 54: giving the tutorial up (confirmed) ends it and deletes its files.
+    ' Giving the tutorial up (confirmed) ends it and deletes its files.
     <Fact>
     Public Sub GivenUpTutorialIsEndedAndItsFilesDeleted()
         AnimalsFile("PartD2 GiveUp")
@@ -183,7 +183,7 @@ Public Class TutorTests
         Assert.NotEqual(genuForm.Crossword, gfrmFrame.ActiveChildForm())
     End Sub
 
-    ' Job 46: the crossword is built from the entries and solved; no word is left.
+    ' The crossword is built from the entries and solved; no word is left.
     <Fact>
     Public Sub CrosswordIsBuiltAndSolved()
         ProgramFixture.Start()
@@ -193,7 +193,7 @@ Public Class TutorTests
         CancelPuzzle()
     End Sub
 
-    ' Job 45: the word search holds all six words; solving finds them all.
+    ' The word search holds all six words; solving finds them all.
     <Fact>
     Public Sub WordSearchIsBuiltAndSolved()
         ProgramFixture.Start()
@@ -203,7 +203,7 @@ Public Class TutorTests
         CancelPuzzle()
     End Sub
 
-    ' Job 55: a tutorial due today blinks in the file panel; its encouraging tutor (the second
+    ' A tutorial due today blinks in the file panel; its encouraging tutor (the second
     ' character) has a remark on it, shown in its window.
     <Fact>
     Public Sub DueTutorialBlinksAndTheTutorRemarks()
@@ -229,7 +229,7 @@ Public Class TutorTests
         Assert.Equal(gUser.mintSessionAtLogin, mAct.mOpt.mintSessionOfLastTutRemark)
     End Sub
 
-    ' Job 55: a tutorial due today whose tutor's character (the nasty one, the eighth) has no
+    ' A tutorial due today whose tutor's character (the nasty one, the eighth) has no
     ' remark for a learner in time blinks without a remark.
     <Fact>
     Public Sub DueTutorialWithoutFittingRemarkHasNoRemark()
@@ -261,20 +261,20 @@ Public Class TutorTests
         Return Vokabeltrainer.My.MyProject.Forms.frmEvaluate.lblLearned.Text
     End Function
 
-    ' Job 41: a dictation unit runs through all six entries.
+    ' A dictation unit runs through all six entries.
     <Fact>
     Public Sub DictationUnitTrainsAllEntries()
         Assert.Equal("6", LearnedInUnit("PartD2 Dict", Function() gfrmFrame.mmuUnitStartDictation, clsShow.menuLevel.L3))
     End Sub
 
-    ' Job 43: listen and speak runs through all six entries on the silent microphone (without
+    ' Listen and speak runs through all six entries on the silent microphone (without
     ' the speech scoring library).
     <Fact>
     Public Sub ListenAndSpeakUnitTrainsAllEntries()
         Assert.Equal("6", LearnedInUnit("PartD2 Speak", Function() gfrmFrame.mmuUnitStartSpeak, clsShow.menuLevel.L1))
     End Sub
 
-    ' Job 55: the tutor picture lies inside its panel, where it is seen and clicked.
+    ' The tutor picture lies inside its panel, where it is seen and clicked.
     <Fact>
     Public Sub TutorPictureLiesInsideItsPanel()
         ProgramFixture.Start()

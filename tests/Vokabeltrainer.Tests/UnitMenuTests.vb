@@ -3,7 +3,7 @@ Imports Xunit
 Imports Vokabeltrainer
 
 ''' <summary>
-''' Part D: units started from the main window's unit menu on a file with entries, as the user
+''' Units started from the main window's unit menu on a file with entries, as the user
 ''' starts them: the unit window starts the unit, the unit's form is answered through its buttons,
 ''' the evaluation is confirmed.
 ''' </summary>
@@ -100,7 +100,7 @@ Public Class UnitMenuTests
         Return results
     End Function
 
-    ' Jobs 36 and 39: a unit started from the menu trains the entries: a wrong answer keeps the
+    ' A unit started from the menu trains the entries: a wrong answer keeps the
     ' card in box 1, a right one moves it to box 2; when all are learned, the evaluation's OK
     ' writes the new values into the user's results file, and into the user file the session,
     ' the entries learned for the first time and the points.
@@ -139,7 +139,7 @@ Public Class UnitMenuTests
         Return vAct.mVF.mdtabVoc.Rows.Cast(Of DataRow).Sum(Function(r) results.ItemOfHashOrEmptyItem(clsVF.Hash(r)).Units)
     End Function
 
-    ' Job 50: a unit cancelled from its menu, and not kept for later, shows the evaluation of what
+    ' A unit cancelled from its menu, and not kept for later, shows the evaluation of what
     ' was learned; the results are saved and no continuation file stays.
     <Fact>
     Public Sub CancelledUnit_IsEvaluatedAndItsResultsSaved()
@@ -153,7 +153,7 @@ Public Class UnitMenuTests
         Assert.Empty(IO.Directory.GetFiles(gUser.mstrPathTrain, act.mVF.mstrTrainFile & "_*" & gstrSUFFIX_TU(genuVersion.V5)))
     End Sub
 
-    ' Job 48: a unit interrupted and kept is written to its continuation file; the menu's
+    ' A unit interrupted and kept is written to its continuation file; the menu's
     ' "continue" takes it up with the cards in the boxes where they were.
     <Fact>
     Public Sub InterruptedUnit_IsContinuedWhereItStopped()
@@ -170,7 +170,7 @@ Public Class UnitMenuTests
         Assert.Equal({0, 1, 1}, trn.mGraphStateLearn.mintVocCount.Take(3))
     End Sub
 
-    ' Job 40: in a matching unit, the question linked by its key to its answer is right, and
+    ' In a matching unit, the question linked by its key to its answer is right, and
     ' the check moves the card on.
     <Fact>
     Public Sub MatchingUnit_RightLinkMovesTheCardOn()
@@ -186,7 +186,7 @@ Public Class UnitMenuTests
         Assert.Equal({0, 0, 1}, box.Take(3))
     End Sub
 
-    ' Job 42: in a multiple choice unit, the answer chosen by its key is checked at once, and
+    ' In a multiple choice unit, the answer chosen by its key is checked at once, and
     ' the right one moves the card on.
     <Fact>
     Public Sub MultipleChoiceUnit_RightChoiceMovesTheCardOn()
@@ -200,7 +200,7 @@ Public Class UnitMenuTests
         Assert.Equal({0, 0, 1}, box.Take(3))
     End Sub
 
-    ' Job 37: in a view unit the key of a pair shows its answer, the pair counts as viewed, and
+    ' In a view unit the key of a pair shows its answer, the pair counts as viewed, and
     ' the unit's end evaluates it into the user's results.
     <Fact>
     Public Sub ViewUnit_ShownPairIsEvaluated()
@@ -213,7 +213,7 @@ Public Class UnitMenuTests
         Assert.Equal(intUnits + 1, SavedUnits(act))
     End Sub
 
-    ' Job 44: in the memo, a co-player's login (Spieler 2) confirmed with an empty name returns
+    ' In the memo, a co-player's login (Spieler 2) confirmed with an empty name returns
     ' to the game as Escape does; a pair the logged-in user finds is booked on him when the game
     ' ends: the evaluation's OK takes it into his results, the unit and points count once, and
     ' his next save (as at a change of user) keeps them.
@@ -243,7 +243,7 @@ Public Class UnitMenuTests
         Assert.Equal({intUnit + 1, intPoints + intMemo}, {saved.mStatOfMode(0).mintUnit, saved.mStatOfMode(0).mintPoints})
     End Sub
 
-    ' Job 38: superlearning presents the entries by itself, one after the other.
+    ' Superlearning presents the entries by itself, one after the other.
     <Fact>
     Public Sub SuperlearningUnit_MovesOnByItself()
         StartUnit(gfrmFrame.mmuUnitStartSuper, mstrENTRIES)

@@ -4,7 +4,7 @@ Imports Xunit
 Imports Vokabeltrainer
 
 ''' <summary>
-''' Part D: learning units, learning systems and the BreakOut game, through the classes the units
+''' Learning units, learning systems and the BreakOut game, through the classes the units
 ''' call.
 ''' </summary>
 Public Class UnitTests
@@ -15,7 +15,7 @@ Public Class UnitTests
         Return Path.Combine(strPath, vstrName)
     End Function
 
-    ' Job 47: a unit with the game writes the player's mission file when the game is closed,
+    ' A unit with the game writes the player's mission file when the game is closed,
     ' and the next unit continues it from there.
     <Fact>
     Public Sub BreakOutGame_WritesMissionFileAndLoadsItBack()
@@ -38,7 +38,7 @@ Public Class UnitTests
         End Using
     End Sub
 
-    ' Job 47: the highscore is kept in the user's data file, best score first.
+    ' The highscore is kept in the user's data file, best score first.
     <Fact>
     Public Sub BreakOutHighscore_IsSavedWithTheUserBestFirst()
         ProgramFixture.LoginNewUser("dh")
@@ -53,7 +53,7 @@ Public Class UnitTests
         Assert.True(strText.IndexOf("High") > 0 AndAlso strText.IndexOf("High") < strText.IndexOf("Low"), strText)
     End Sub
 
-    ' Job 84: a learning system added in frmSys is saved with the others and loaded again.
+    ' A learning system added in frmSys is saved with the others and loaded again.
     <Fact>
     Public Sub LearningSystems_AddedSystemSurvivesSaveAndLoad()
         ProgramFixture.Start()
@@ -70,7 +70,7 @@ Public Class UnitTests
         Assert.Equal("Part D system", Loaded.ValidSys(intCount + 1).NameUntranslated)
     End Sub
 
-    ' Job 84: a tutor delay changed only in its decimals is offered for take-over when the user
+    ' A tutor delay changed only in its decimals is offered for take-over when the user
     ' chooses another system, and taken over.
     <Fact>
     Public Sub TutorSystem_DelayChangedInItsDecimalsIsTakenOver()
@@ -98,7 +98,7 @@ Public Class UnitTests
         Assert.Equal(sngOld + 0.5!, sngTaken)
     End Sub
 
-    ' Job 39: with throw-back, a wrong answer follows the wrong targets down to the lowest box,
+    ' With throw-back, a wrong answer follows the wrong targets down to the lowest box,
     ' without it the card falls one box.
     <Fact>
     Public Sub LearningSystem_WrongAnswerThrowsBackAlongTheChain()
@@ -123,7 +123,7 @@ Public Class UnitTests
         Assert.Equal(Drawing.Color.Red.ToArgb(), Img.GetPixel(72, 42).ToArgb())
     End Sub
 
-    ' Job 44: a memo card still on the desk is painted hatched, and the painting ends.
+    ' A memo card still on the desk is painted hatched, and the painting ends.
     <Fact>
     Public Sub MemoCard_HatchedCardIsPainted()
         ProgramFixture.Start()
@@ -137,7 +137,7 @@ Public Class UnitTests
         End Using
     End Sub
 
-    ' Jobs 45 and 46: the crossword's menus get their texts like every window's (Mono lays the
+    ' The crossword's menus get their texts like every window's (Mono lays the
     ' control out while they are set, before the puzzle is there).
     <Fact>
     Public Sub Crossword_MenuTextsAreResolved()

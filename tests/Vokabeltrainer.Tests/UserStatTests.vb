@@ -5,7 +5,7 @@ Imports Vokabeltrainer
 
 Public Class UserStatTests
 
-    ' Job 11: the hall of fame ranks the saved profiles best first, as frmHallOfFame.CallShow reads
+    ' The hall of fame ranks the saved profiles best first, as frmHallOfFame.CallShow reads
     ' them; equal scores share a rank.
     <Fact>
     Public Sub HallOfFameRanksTheSavedProfiles()
@@ -28,7 +28,7 @@ Public Class UserStatTests
         Assert.Equal("1.Test hfb|1.Test hfc|2.Test hfa", rows)
     End Sub
 
-    ' Job 10: the personal statistics show the user's sessions and points.
+    ' The personal statistics show the user's sessions and points.
     <Fact>
     Public Sub PersonalStatisticsShowTheUsersResults()
         Dim usr As clsUser = ProgramFixture.LoginNewUser("hi")
@@ -40,7 +40,7 @@ Public Class UserStatTests
         Assert.Equal(CultStr(1234, True), frm.lblPoints.Text)
     End Sub
 
-    ' Job 10: a learning time of 1 hour, 59 minutes and 45 seconds shows as 1:59, not as 1:60.
+    ' A learning time of 1 hour, 59 minutes and 45 seconds shows as 1:59, not as 1:60.
     <Fact>
     Public Sub PersonalStatisticsShowTheLearningTimeInWholeMinutes()
         Dim usr As clsUser = ProgramFixture.LoginNewUser("hj")

@@ -5,7 +5,7 @@ Imports Vokabeltrainer
 
 Public Class UserTests
 
-    ' Job 2: frmNewUser's way of registering leaves a user folder with its data file, and the
+    ' frmNewUser's way of registering leaves a user folder with its data file, and the
     ' login list (the user folders) offers it.
     <Fact>
     Public Sub RegisteredUserHasDataFileAndIsOffered()
@@ -15,7 +15,7 @@ Public Class UserTests
         Assert.False(String.IsNullOrEmpty(gInstallInfo.NameOfFirstUser))
     End Sub
 
-    ' Job 1: frmLogin reloads the user from its file and checks the password; after three wrong
+    ' frmLogin reloads the user from its file and checks the password; after three wrong
     ' ones it saves the time of the failure with the user.
     <Fact>
     Public Sub LoginChecksThePasswordAndKeepsTheFailure()
@@ -32,7 +32,7 @@ Public Class UserTests
         Assert.Equal(dtmFail.ToString("s"), New clsUser(gInstallInfo, "b1", True, True).mdtmLastLoginFail.ToString("s"))
     End Sub
 
-    ' Job 1: a login whose user file fails the integrity check resets the statistics, and the
+    ' A login whose user file fails the integrity check resets the statistics, and the
     ' file saved then keeps the user's other settings.
     <Fact>
     Public Sub LoginWithBadIntegrityKeepsTheSettings()
@@ -46,7 +46,7 @@ Public Class UserTests
         Assert.Equal("ell", New clsUser(gInstallInfo, "b1i", False, False).mstrKeyboardLang)
     End Sub
 
-    ' Job 3: a user who picks another interface language gets the main menu in it (frmNewUser
+    ' A user who picks another interface language gets the main menu in it (frmNewUser
     ' stores the language in the user, its CallShow hands it to SetUserInterfaceLang).
     <Fact>
     Public Sub LanguageChangeSwitchesTheMenuCaptions()
@@ -72,7 +72,7 @@ Public Class UserTests
         End Try
     End Sub
 
-    ' Job 4: the user mode changes the menus; the demo neither offers nor lets the level button
+    ' The user mode changes the menus; the demo neither offers nor lets the level button
     ' reach the mode it bars (Basis), so the full-version dialog does not come up.
     <Fact>
     Public Sub UserModeChangesMenusAndSkipsBarredMode()
@@ -90,7 +90,7 @@ Public Class UserTests
         gfrmFrame.SetUserLevelAttempt(clsShow.menuLevel.L3)
     End Sub
 
-    ' Job 9: export of the account's data folder to an empty folder, as frmAccount does it; the
+    ' Export of the account's data folder to an empty folder, as frmAccount does it; the
     ' comparison shown for confirmation then finds every file identical.
     <Fact>
     Public Sub AccountExportCopiesTheDataFolder()
@@ -145,7 +145,7 @@ Public Class UserTests
         End Try
     End Sub
 
-    ' Job 12: clearing the learning results of the file's entries (by hash) resets them, and the
+    ' Clearing the learning results of the file's entries (by hash) resets them, and the
     ' saved results file keeps them cleared.
     <Fact>
     Public Sub ClearedResultsStayClearedAfterSaving()

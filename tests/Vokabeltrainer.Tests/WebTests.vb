@@ -76,7 +76,7 @@ End Class
 
 Public Class WebTests
 
-    ' Job 67: the index that frmImportWeb downloads lists the file, and the download manager that
+    ' The index that frmImportWeb downloads lists the file, and the download manager that
     ' StartDownload feeds fetches its data pack and installs it.
     <Fact>
     Public Sub DownloadFilesFromOtherUsers()
@@ -110,7 +110,7 @@ Public Class WebTests
         Assert.Equal("Hund - dog", File.ReadAllText(Path.Combine(strDest, "Englisch", "Tiere.vt4")))
     End Sub
 
-    ' Job 77: the update check reads the update information of the edition and suggests the newest
+    ' The update check reads the update information of the edition and suggests the newest
     ' update that suits it; entries whose address check fails are dropped.
     <Fact>
     Public Sub UpdateCheckSuggestsTheNewestSuitableUpdate()
@@ -131,7 +131,7 @@ Public Class WebTests
         Assert.Equal(40070, infos.SuggestedUpdate.UpdateVersion)
     End Sub
 
-    ' Job 77: update information that the server sends in chunks (no content length) is loaded,
+    ' Update information that the server sends in chunks (no content length) is loaded,
     ' not taken for a cancel by the user.
     <Fact>
     Public Sub UpdateInformationSentInChunksIsLoaded()
@@ -162,7 +162,7 @@ Public Class WebTests
         End Try
     End Sub
 
-    ' Job 78: the version history window navigates to a page that the site serves.
+    ' The version history window navigates to a page that the site serves.
     <Fact>
     Public Sub VersionHistoryPageIsServed()
         WebServer.Start()
@@ -171,7 +171,7 @@ Public Class WebTests
         Assert.True(New clsDownload().DownloadFile(clsURL.DownloadRoot & "v5/missing.htm") < 0)
     End Sub
 
-    ' Job 10: the statistics code that frmSubmitStat builds reaches the statistics address.
+    ' The statistics code that frmSubmitStat builds reaches the statistics address.
     <Fact>
     Public Sub SubmitLearningStatistics()
         WebServer.Start()
@@ -195,7 +195,7 @@ Public Class WebTests
     Private Shared mintUploads As Integer
 
     ''' <summary>
-    ''' Uploads a new file of five entries (made as part C's tests make one) to the wiki of the wiki
+    ''' Uploads a new file of five entries (made as FileTests makes one) to the wiki of the wiki
     ''' references, as frmWikiUpload's upload button hands it to clsWikiUpload, in the full edition
     ''' and with the user's account for that wiki. vTest gets the wiki file that the upload saves
     ''' beside the file (deleted afterwards, with the file). The upload shows no message box (each
@@ -240,8 +240,8 @@ Public Class WebTests
         End Function, lstMessages)
     End Sub
 
-    ' Job 81 (the demo refuses it): the uploaded file becomes a wiki page of its entries, listed in
-    ' the folder's index, and the wiki file saved beside it refers to that page.
+    ' The uploaded file becomes a wiki page of its entries, listed in the folder's index, and the
+    ' wiki file saved beside it refers to that page (the demo refuses the upload).
     <Fact>
     Public Sub WikiUploadMakesAPageOfTheFile()
         WithUploadedFile(Sub(wiki)
@@ -253,8 +253,8 @@ Public Class WebTests
                          End Sub)
     End Sub
 
-    ' Job 80 (the demo refuses it): refreshing the wiki file takes in what was changed on its page
-    ' since the upload.
+    ' Refreshing the wiki file takes in what was changed on its page since the upload (the demo
+    ' refuses the refresh).
     <Fact>
     Public Sub WikiRefreshTakesInTheChangedPage()
         WithUploadedFile(Sub(wiki)
@@ -279,7 +279,7 @@ Public Class WebTests
         Return FileTests.Reopen(wiki)
     End Function
 
-    ' Job 80: an entry written on the wiki in the short form, its cells on one line, is taken in
+    ' An entry written on the wiki in the short form, its cells on one line, is taken in
     ' by the refresh.
     <Fact>
     Public Sub WikiRefreshTakesInAnEntryWrittenOnOneLine()
@@ -294,7 +294,7 @@ Public Class WebTests
                          End Sub)
     End Sub
 
-    ' Job 80: after a redirect the refreshed file is moved to the folder and name of the final page;
+    ' After a redirect the refreshed file is moved to the folder and name of the final page;
     ' when that is the path it already has, the file stays.
     <Fact>
     Public Sub WikiRefreshKeepsAFileMovedToItsOwnPath()
@@ -305,7 +305,7 @@ Public Class WebTests
         End Using
     End Sub
 
-    ' Job 80: refreshing a file whose page is unchanged leaves the window open with its status line
+    ' Refreshing a file whose page is unchanged leaves the window open with its status line
     ' until OK is clicked.
     <Fact>
     Public Sub WikiRefreshOfAnUnchangedPageShowsItsStatusUntilOk()
@@ -326,27 +326,27 @@ Public Class WebTests
                          End Sub)
     End Sub
 
-    ' Job 68: the premium link of the URL configuration opens its redirect page in the browser.
+    ' The premium link of the URL configuration opens its redirect page in the browser.
     <Fact>
     Public Sub PremiumDownloadLinkOpensTheRedirectPage()
         Dim strURL As String = WebServer.Opened(Sub() gfrmFrame.mURLConfig.PremiumDownloadLink.ShowInBrowser(False))
         Assert.Equal("http://www.learnwords.example/v5/redirect/wellerel_download-shop_content.htm", strURL)
     End Sub
 
-    ' Job 79: the forum menu opens the forum page in the browser.
+    ' The forum menu opens the forum page in the browser.
     <Fact>
     Public Sub ForumOpensInTheBrowser()
         Assert.Equal("http://www.learnwords.example/forum/", WebServer.Opened(Sub() gfrmFrame.mmuOnlineForum.PerformClick()))
     End Sub
 
-    ' Job 86: without local help a help topic goes to Mono's help viewer as an address of the help
+    ' Without local help a help topic goes to Mono's help viewer as an address of the help
     ' site.
     <Fact>
     Public Sub HelpGlossaryOpensTheOnlineTopic()
         Assert.Equal(clsURL.HelpBase(genuVersion.V5) & "Glossary.htm", WebServer.Opened(Sub() gHelp.ShowGlossary()))
     End Sub
 
-    ' Job 97: a URL configuration saved for the setup gives the program its shop links; without one
+    ' A URL configuration saved for the setup gives the program its shop links; without one
     ' the edition's standard configuration stands.
     <Fact>
     Public Sub UrlConfigurationFileGivesTheShopLinks()
