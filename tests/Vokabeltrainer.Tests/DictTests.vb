@@ -75,7 +75,7 @@ Public Class DictTests
 
     <Fact>
     Public Sub TakesDictionaryResultIntoFile()
-        Dim act As clsAct = NewVF("PartGTake")
+        Dim act As clsAct = NewVF("DictTake")
         Dim frm As frmDict = Dict(act)
         CheckOnly(frm, "Eurowörterbuch")
         Assert.Contains("aktuelle", frm.cboDestVFile.Text)
@@ -96,7 +96,7 @@ Public Class DictTests
     ''' </summary>
     <Fact>
     Public Sub NewChapterForNumericChapterTableLeavesNone()
-        Dim act As clsAct = NewVF("PartGChapter")
+        Dim act As clsAct = NewVF("DictChapter")
         act.mVF.NewTable("Kapitel", genuFT.SelNum, clsVF.menuCatVis.Show, clsVF.menuCatVis.Show, True, act.mOpt)
         Dim frm As frmDict = Dict(act)
         FrameTests.Answering(Sub() frm.cboChapter.SelectedIndex = frm.cboChapter.Items.Count - 1, FrameTests.InputBoxAnswers("Kapitel 9"))
@@ -108,7 +108,7 @@ Public Class DictTests
     ' gets its gap as well as the same word elsewhere.
     <Fact>
     Public Sub GapIsGuessedForKeyWordAfterStyleTag()
-        Dim act As clsAct = NewVF("PartGGap")
+        Dim act As clsAct = NewVF("DictGap")
         Dim vEntry As New clsVEntry(1)
         vEntry.BuildAddWrd(clsVLin.menuType.Normal, "", "house")
         vEntry.BuildAddPhr(clsVLin.menuType.Normal, "", "my [sty 1]house is your house")
@@ -118,7 +118,7 @@ Public Class DictTests
 
     <Fact>
     Public Sub LooksUpInFolderFiles()
-        Dim act As clsAct = NewVF("PartGFind")
+        Dim act As clsAct = NewVF("DictFind")
         Dim frm As frmDict = Dict(act)
         ' The own input tab enters what was typed, when the search found nothing.
         Search(frm, "Yak")
@@ -128,10 +128,10 @@ Public Class DictTests
         frm.cmdEnterToVoc.PerformClick()
         frm.Close()
         ' The hit of one file of the folder is taken into another file, once.
-        Dim actDest As clsAct = NewVF("PartGCopy")
+        Dim actDest As clsAct = NewVF("DictCopy")
         frm = Dict(actDest)
-        CheckOnly(frm, "PartGFind")
-        Assert.Matches("^zebra\|\(•.PartGFind ENG -> DEU\)", Search(frm, "zebra"))
+        CheckOnly(frm, "DictFind")
+        Assert.Matches("^zebra\|\(•.DictFind ENG -> DEU\)", Search(frm, "zebra"))
         Assert.Contains("Zebra", frm.rtfText_2.Text)
         frm.cmdEnterToVoc.PerformClick()
         frm.cmdEnterToVoc.PerformClick()
@@ -171,7 +171,7 @@ Public Class DictTests
     <InlineData("FachK-Wi_DEU_ENG_Demo.lfg", "<!-- sample -->|<DE id=1><FG>Kosten</FG><SG><TR>costs</TR><TR>expenses</TR><TRSUB>charges</TRSUB></SG></DE>", "Fachwörterbuch", "Kosten", "[lin][sep], [/sep]expenses")>
     <InlineData("FachK-Wi_DEU_ENG_Demo.lfg", "<!-- sample -->|<DE id=1><FG>Bilanz</FG><SG><TR>balance sheet</TR></SG></DE>|<DE id=2><FG>Lambda</FG><SG><TR>&lambda;</TR></SG></DE>|<DE id=3><FG>Umsatz</FG><SG><TR>turnover</TR></SG></DE>", "Fachwörterbuch", "Lambda", "λ")>
     Public Sub LooksUpInXmlAndLfgDictionaries(ByVal vstrFile As String, ByVal vstrLines As String, ByVal vstrName As String, ByVal vstrWord As String, ByVal vstrTrans As String)
-        Dim act As clsAct = NewVF("PartGFormats")
+        Dim act As clsAct = NewVF("DictFormats")
         Dim strPathFile As String = PathAndFile(gInstallInfo.PathInstalled(clsFile.menuFolder.Data_Dic), vstrFile)
         System.IO.File.WriteAllText(strPathFile, vstrLines.Replace("|", vbCrLf) & vbCrLf, System.Text.Encoding.ASCII)
         Try
@@ -192,7 +192,7 @@ Public Class DictTests
     ''' </summary>
     <Fact>
     Public Sub SgmlSubGroupsKeepTheirTranslations()
-        Dim act As clsAct = NewVF("PartGSgmlGroups")
+        Dim act As clsAct = NewVF("DictSgmlGroups")
         Dim strPathFile As String = PathAndFile(gInstallInfo.PathInstalled(clsFile.menuFolder.Data_Dic), "Euro_ENG_DEU_Demo.sgml")
         System.IO.File.WriteAllText(strPathFile, "<!-- sample -->" & vbCrLf & "<entry><lemma.grp><lemma>bank</lemma> <pos>n</pos></lemma.grp> <sense.grp><sense.a.grp><trans>Bank</trans></sense.a.grp><sense.a.grp><trans>Ufer</trans></sense.a.grp></sense.grp></entry>" & vbCrLf, System.Text.Encoding.ASCII)
         Try
@@ -212,13 +212,13 @@ Public Class DictTests
     ''' </summary>
     <Fact>
     Public Sub DictionaryListKeepsSavedOrder()
-        Dim strNames() As String = {"PartGOrderD", "PartGOrderC", "PartGOrderB", "PartGOrderA"}
+        Dim strNames() As String = {"DictOrderD", "DictOrderC", "DictOrderB", "DictOrderA"}
         For Each strName As String In strNames
-            NewVF(strName, "PartGOrder")
+            NewVF(strName, "DictOrder")
         Next
         Dim strPrefix As String = ChrW(160) & clsFile.Prefix(clsFile.menuLocation.Common)
-        gWinOpt.mstrDictFileSort = ChrW(1) & "PARTGORDER" & ChrW(0) & strPrefix & String.Join(ChrW(0) & strPrefix, strNames) & ChrW(0) & ChrW(1)
-        Dim frm As frmDict = Dict(Nothing, "PartGOrder")
+        gWinOpt.mstrDictFileSort = ChrW(1) & "DICTORDER" & ChrW(0) & strPrefix & String.Join(ChrW(0) & strPrefix, strNames) & ChrW(0) & ChrW(1)
+        Dim frm As frmDict = Dict(Nothing, "DictOrder")
         Dim strItems As New List(Of String)
         For Each obj As Object In frm.lstDict.Items
             strItems.Add(Mid(obj.ToString(), Len(strPrefix) + 1))

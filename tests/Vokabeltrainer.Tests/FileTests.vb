@@ -63,7 +63,7 @@ Public Class FileTests
         Dim blnDelEmpty As Boolean = gWinOpt.mblnEditDelEmptyEntries
         Try
             For Each blnDel As Boolean In New Boolean() {False, True}
-                Dim act As clsAct = NewFile("PartC Edit")
+                Dim act As clsAct = NewFile("Files Edit")
                 ' The act holds the folder and the path where the demo saved the file.
                 Assert.Equal(gstrDemoFolder, act.mstrFolder)
                 Assert.Equal(gInstallInfo.PathCommonVoc(gstrDemoFolder), act.mstrPath)
@@ -86,7 +86,7 @@ Public Class FileTests
 
     <Fact>
     Public Sub FilterSelectsAllChaptersAndCountsThem()
-        Dim act As clsAct = NewFile("PartC Select")
+        Dim act As clsAct = NewFile("Files Select")
         gfrmFrame.mmuEditVoc_Click(Nothing, Nothing)
         frmDBEdit.AddEntry(False, False)
         frmDBEdit.AddEntry(False, False)
@@ -121,7 +121,7 @@ Public Class FileTests
     <Fact>
     Public Sub EditorTableCellEditIsSaved()
         Dim sel As clsSelection = Nothing
-        Dim act As clsAct = PrintTests.NewAct(Me, "PartC Grid", sel)
+        Dim act As clsAct = PrintTests.NewAct(Me, "Files Grid", sel)
         ProgramFixture.ClosingMessages(Function()
                                            gfrmFrame.mmuEditVoc_Click(Nothing, Nothing)
                                            frmDBEdit.tabEdit.SelectedTab = frmDBEdit.tpgTable
@@ -150,7 +150,7 @@ Public Class FileTests
     <Fact>
     Public Sub EditorChapterTableTakesChapterAndAssignment()
         Dim sel As clsSelection = Nothing
-        Dim act As clsAct = PrintTests.NewAct(Me, "PartC Chapters", sel)
+        Dim act As clsAct = PrintTests.NewAct(Me, "Files Chapters", sel)
         act.mVF.NewTable("Lektion", genuFT.SelRef, clsVF.menuCatVis.Show, clsVF.menuCatVis.Show, True, act.mOpt)
         act.mVF.NewTableEntries("Lektion", "Lektion 1")
         ProgramFixture.ClosingMessages(Function()
@@ -177,7 +177,7 @@ Public Class FileTests
     <Fact>
     Public Sub EditorChapterDropDownTakesChapter()
         Dim sel As clsSelection = Nothing
-        Dim act As clsAct = PrintTests.NewAct(Me, "PartC DropDown", sel)
+        Dim act As clsAct = PrintTests.NewAct(Me, "Files DropDown", sel)
         act.mVF.NewTable("Lektion", genuFT.SelRef, clsVF.menuCatVis.Show, clsVF.menuCatVis.Show, True, act.mOpt)
         act.mVF.NewTableEntries("Lektion", "Lektion 1|Lektion 2")
         Dim strShown As String = ""
@@ -209,7 +209,7 @@ Public Class FileTests
     <Fact>
     Public Sub EditorCategoryDialogKeepsNoMessageBox()
         Dim sel As clsSelection = Nothing
-        Dim act As clsAct = PrintTests.NewAct(Me, "PartC CatEdit", sel)
+        Dim act As clsAct = PrintTests.NewAct(Me, "Files CatEdit", sel)
         act.mVF.NewTable("Lektion", genuFT.SelRef, clsVF.menuCatVis.Show, clsVF.menuCatVis.Show, True, act.mOpt)
         act.mVF.NewTableEntries("Lektion", "Lektion 1")
         Dim frmDialog As Form = Nothing
@@ -234,7 +234,7 @@ Public Class FileTests
     <Fact>
     Public Sub EditorCategoryDialogOffersWriteForClearedName()
         Dim sel As clsSelection = Nothing
-        Dim act As clsAct = PrintTests.NewAct(Me, "PartC CatClear", sel)
+        Dim act As clsAct = PrintTests.NewAct(Me, "Files CatClear", sel)
         act.mVF.NewTable("Lektion", genuFT.SelRef, clsVF.menuCatVis.Show, clsVF.menuCatVis.Show, True, act.mOpt)
         act.mVF.NewTableEntries("Lektion", "Lektion 1|Lektion 2")
         ProgramFixture.ClosingMessages(Function()
@@ -272,7 +272,7 @@ Public Class FileTests
     <Fact>
     Public Sub EditorCriterionIsCountedAndSelects()
         Dim sel As clsSelection = Nothing
-        Dim act As clsAct = PrintTests.NewAct(Me, "PartC Criteria", sel)
+        Dim act As clsAct = PrintTests.NewAct(Me, "Files Criteria", sel)
         Dim strCount As String = ""
         ProgramFixture.ClosingMessages(Function()
                                            gfrmFrame.mmuEditVoc_Click(Nothing, Nothing)
@@ -301,7 +301,7 @@ Public Class FileTests
     ''' </summary>
     <Fact>
     Public Sub TextImportReadsLinesEndingInLfOrCrLf()
-        Dim act As clsAct = NewFile("PartC Import")
+        Dim act As clsAct = NewFile("Files Import")
         gNotify.TextFile_mblnImport = True
         frmTextFile.CallShow(act, False)
         Dim fields As clsTextFileFields = TextFileFields()
@@ -324,7 +324,7 @@ Public Class FileTests
     ''' </summary>
     <Fact>
     Public Sub TextImportReadsAWordThatIsOnlyAnAddText()
-        Dim act As clsAct = NewFile("PartC Import Add")
+        Dim act As clsAct = NewFile("Files Import Add")
         gNotify.TextFile_mblnImport = True
         frmTextFile.CallShow(act, False)
         Assert.Equal(genuVFOpenError.None, act.SetWriteAccess())
@@ -349,7 +349,7 @@ Public Class FileTests
     <Fact>
     Public Sub TextExportWritesOneLinePerEntry()
         Dim sel As clsSelection = Nothing
-        Dim act As clsAct = PrintTests.NewAct(Me, "PartC Export", sel)
+        Dim act As clsAct = PrintTests.NewAct(Me, "Files Export", sel)
         gNotify.TextFile_mblnImport = False
         frmTextFile.CallShow(act, False)
         Dim exp As New clsTextExport
@@ -395,7 +395,7 @@ Public Class FileTests
     ''' </summary>
     <Fact>
     Public Sub BookmarkIsSetAndJumpedTo()
-        Dim act As clsAct = NewFile("PartC Book")
+        Dim act As clsAct = NewFile("Files Book")
         gfrmFrame.mmuEditVoc_Click(Nothing, Nothing)
         frmDBEdit.AddEntry(False, False)
         frmDBEdit.AddEntry(False, False)
@@ -416,7 +416,7 @@ Public Class FileTests
     ''' <summary>A name given in Bearbeiten › Einstellungen and saved by OK comes back on reopening.</summary>
     <Fact>
     Public Sub FileSettingIsSavedAndComesBack()
-        Dim act As clsAct = NewFile("PartC Settings")
+        Dim act As clsAct = NewFile("Files Settings")
         Answering(Sub() gfrmFrame.mmuFileInfo_Click(Nothing, Nothing),
                   Sub(f)
                       DirectCast(f, frmFileInfo).txtLangCaption_1.Text = "Vokabel"
@@ -439,7 +439,7 @@ Public Class FileTests
     <Fact>
     Public Sub NewFileFromTemplateTakesItsLanguages()
         Dim sel As clsSelection = Nothing
-        Dim act As clsAct = PrintTests.NewAct(Me, "PartC Source", sel)
+        Dim act As clsAct = PrintTests.NewAct(Me, "Files Source", sel)
         Dim strPathFile As String = act.PathFile
         gUser.LoadLastAdd(act.meintLocation, act.mstrFolder, act.Name(False))
         Answering(Sub() gfrmFrame.mmuLoadLast_Click(gfrmFrame.mmuLoadLast_1, EventArgs.Empty))
@@ -448,12 +448,12 @@ Public Class FileTests
         Assert.Equal(strPathFile, gfrmFrame.mAct.PathFile)
         Answering(Sub() gfrmFrame.mmuFileNewCopy.PerformClick(),
                   Sub(f)
-                      DirectCast(f, frmFileInfo).txtName.Text = "PartC Copy"
+                      DirectCast(f, frmFileInfo).txtName.Text = "Files Copy"
                       DirectCast(f, frmFileInfo).cmdOK.PerformClick()
                   End Sub)
         Dim copy As clsAct = gfrmFrame.mAct
         mstrFiles.Add(copy.PathFile)
-        Assert.Equal(WithSuffixVTCur("PartC Copy"), FileOf(copy.PathFile))
+        Assert.Equal(WithSuffixVTCur("Files Copy"), FileOf(copy.PathFile))
         Dim vf As clsVF = Reopen(copy)
         Assert.Equal(0, vf.mintNVoc)
         Assert.Equal("Englisch", vf.Lang(1).Caption)
@@ -466,11 +466,11 @@ Public Class FileTests
     <Fact>
     Public Sub ExportIntoNewFileCopiesTheEntries()
         Dim sel As clsSelection = Nothing
-        Dim act As clsAct = PrintTests.NewAct(Me, "PartC ExpSrc", sel)
+        Dim act As clsAct = PrintTests.NewAct(Me, "Files ExpSrc", sel)
         Dim demo As clsAccess = gAccess
         gAccess = ProgramFixture.FullEdition()
         Try
-            Dim strDest As String = PathAndFile(PathAndPath(gInstallInfo.Path(clsFile.menuLocation.Personal, clsFile.menuFolder.Voc, gUser), act.mstrFolder), WithSuffixVTCur("PartC ExpDest"))
+            Dim strDest As String = PathAndFile(PathAndPath(gInstallInfo.Path(clsFile.menuLocation.Personal, clsFile.menuFolder.Voc, gUser), act.mstrFolder), WithSuffixVTCur("Files ExpDest"))
             mstrFiles.Add(strDest)
             ' The output frame is a dialog: the destination is given and the export started in it.
             Answering(Sub() gfrmFrame.mmuExportVF_Click(Nothing, Nothing),
@@ -481,7 +481,7 @@ Public Class FileTests
                           Else
                               frmExportDB.chkNewFile.Checked = True
                               frmExportDB.optPrivate.Checked = True
-                              frmExportDB.txtNewFile.Text = "PartC ExpDest"
+                              frmExportDB.txtNewFile.Text = "Files ExpDest"
                               frmExportDB.StartExport(sel)
                               gfrmOutputFrame.mmuClose_Click(Nothing, Nothing)
                           End If
@@ -499,7 +499,7 @@ Public Class FileTests
     <Fact>
     Public Sub SwapVariantsAreWrittenBesideTheFile()
         Dim sel As clsSelection = Nothing
-        Dim act As clsAct = PrintTests.NewAct(Me, "PartC Swap", sel)
+        Dim act As clsAct = PrintTests.NewAct(Me, "Files Swap", sel)
         For Each drow As Data.DataRow In act.mVF.mdtabVoc.Rows
             Dim strWord As String = act.mVF.VEntry(1, drow)
             strWord = strWord.Substring(strWord.IndexOf("[lin]") + 5, strWord.IndexOf("[/lin]") - strWord.IndexOf("[lin]") - 5)
@@ -530,7 +530,7 @@ Public Class FileTests
     <Fact>
     Public Sub SwapVariantKeepsThePhraseOfLanguage2WithItsPhrase()
         Dim sel As clsSelection = Nothing
-        Dim act As clsAct = PrintTests.NewAct(Me, "PartC SwapPhr", sel)
+        Dim act As clsAct = PrintTests.NewAct(Me, "Files SwapPhr", sel)
         Dim drow As Data.DataRow = act.mVF.mdtabVoc.Rows(0)
         Dim vEntry(2) As clsVEntry
         For i As Integer = 1 To 2

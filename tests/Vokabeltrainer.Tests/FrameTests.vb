@@ -341,7 +341,7 @@ Public Class FrameTests
     <Fact>
     Public Sub FileFromAnywhereIsAdopted()
         Login("pl")
-        Dim strSource As String = PutTestFile(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "PartA"), "PlTiere")
+        Dim strSource As String = PutTestFile(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "Elsewhere"), "PlTiere")
         mstrFiles.Add(PathAndFile(gUser.PathVoc("Englisch"), "PlTiere.vt4"))
         Answering(Sub() gfrmFrame.mmuAdopt_Click(gfrmFrame.mmuAdopt, EventArgs.Empty),
                   New Dictionary(Of String, Action(Of Form)) From {

@@ -89,7 +89,7 @@ Public Class PrintTests
     Public Sub FlashCardsPreviewFrontAndMirroredReverse()
         If Not HasPrinter() Then Return
         Dim sel As clsSelection = Nothing
-        Dim act As clsAct = NewAct(mFiles, "PartE Tiere", sel)
+        Dim act As clsAct = NewAct(mFiles, "Print Tiere", sel)
         Dim opt As New clsPrintCardOpt
         opt.SetPrefs()
         Dim card As New clsPrintCard
@@ -124,7 +124,7 @@ Public Class PrintTests
     Public Sub ListPreviewHasARowForEachEntry()
         If Not HasPrinter() Then Return
         Dim sel As clsSelection = Nothing
-        Dim act As clsAct = NewAct(mFiles, "PartE Tiere", sel)
+        Dim act As clsAct = NewAct(mFiles, "Print Tiere", sel)
         ' The list panel's options, as its standard settings and the preview leave them.
         Dim opt As clsPrintListOpt = frmPrintList.mOpt
         opt.SetPrefs(act.mVF)
@@ -152,7 +152,7 @@ Public Class PrintTests
             strEntries(i) = "dog" & i & "/" & strLong & "/a dog|Hund" & i & "/ein Hund/" & strLong
         Next
         Dim sel As clsSelection = Nothing
-        Dim act As clsAct = NewAct(mFiles, "PartE Saetze", sel, strEntries)
+        Dim act As clsAct = NewAct(mFiles, "Print Saetze", sel, strEntries)
         Dim opt As clsPrintListOpt = frmPrintList.mOpt
         opt.SetPrefs(act.mVF)
         opt.mblnInitialized = True
@@ -180,7 +180,7 @@ Public Class PrintTests
     Public Sub WordSearchPreviewPrintsFieldAndWords()
         If Not HasPrinter() Then Return
         Dim sel As clsSelection = Nothing
-        Dim act As clsAct = NewAct(mFiles, "PartE Tiere", sel)
+        Dim act As clsAct = NewAct(mFiles, "Print Tiere", sel)
         ' The unit as frmUnit hands it on: each entry asked from the first language to the second.
         Dim unit As New clsUnitOpt With {.meintTrainType = genuTT.Search, .meintPuzzleFieldForm = clsCrossField.menuType.Square,
                                          .mintPuzzleFieldSizeX = 12, .mintPuzzleFieldSizeY = 12, .mblnPuzzleCapitals = True}

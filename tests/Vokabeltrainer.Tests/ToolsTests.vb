@@ -109,7 +109,7 @@ Public Class ToolsTests
                 File.Delete(strPack)
                 File.Delete(strPack & ".backup")
                 ' The (empty) audio collections that the package was to take along.
-                For Each strFile As String In Directory.GetFiles(gInstallInfo.Path(clsFile.menuLocation.Personal, clsFile.menuFolder.Media, gUser), "*PartD Unit*")
+                For Each strFile As String In Directory.GetFiles(gInstallInfo.Path(clsFile.menuLocation.Personal, clsFile.menuFolder.Media, gUser), "*Unit Menu*")
                     File.Delete(strFile)
                 Next
             End Try
@@ -141,7 +141,7 @@ Public Class ToolsTests
                                          Dim lst As frmAudioList = DirectCast(f, frmAudioList)
                                          Do While lst.mVFList Is Nothing : Application.DoEvents() : Loop
                                          lst.cboLang.SelectedItem = lst.cboLang.Items.Cast(Of clsLanguage).First(Function(l) l.Caption = "Englisch")
-                                         lst.lstVFile.SetItemChecked(lst.lstVFile.Items.Cast(Of Object).ToList.FindIndex(Function(o) o.ToString.Contains("PartD Unit")), True)
+                                         lst.lstVFile.SetItemChecked(lst.lstVFile.Items.Cast(Of Object).ToList.FindIndex(Function(o) o.ToString.Contains("Unit Menu")), True)
                                          lst.cmdStart.PerformClick()
                                          lst.cmdCancel.PerformClick()
                                      End Sub},

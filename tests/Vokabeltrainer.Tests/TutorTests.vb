@@ -116,7 +116,7 @@ Public Class TutorTests
     ' The tutorial starts with its first unit; its files are in the training folder.
     <Fact>
     Public Sub NewTutorialShowsItsFirstUnitAndWritesItsFiles()
-        Dim act As clsAct = AnimalsFile("PartD2 Start")
+        Dim act As clsAct = AnimalsFile("Tutor Start")
         StartTutorial()
         Assert.Equal(genuForm.TutUnit, gfrmFrame.ActiveChildForm())
         Assert.True(act.mOpt.mblnTutActive)
@@ -128,7 +128,7 @@ Public Class TutorTests
     ' one box on, the tutorial keeps the unit's points, and the tutor shows its next unit.
     <Fact>
     Public Sub ContinuedTutorialUnitMovesTheEntriesOn()
-        AnimalsFile("PartD2 Cont")
+        AnimalsFile("Tutor Cont")
         StartTutorial()
         Pressing(Sub()
                      frmTutUnit.CloseForm()
@@ -157,7 +157,7 @@ Public Class TutorTests
     ' Giving the tutorial up (confirmed) ends it and deletes its files.
     <Fact>
     Public Sub GivenUpTutorialIsEndedAndItsFilesDeleted()
-        AnimalsFile("PartD2 GiveUp")
+        AnimalsFile("Tutor GiveUp")
         StartTutorial()
         Pressing(Sub() gfrmFrame.mmuTutGiveUp.PerformClick(), New Dictionary(Of String, String) From {{"frmTutEnd", "cmdOK"}})
         Assert.False(mAct.mOpt.mblnTutActive)
@@ -170,7 +170,7 @@ Public Class TutorTests
     ''' then solved whole (confirmed).
     ''' </summary>
     Private Sub SolvedPuzzle(ByVal vmmu As ToolStripMenuItem)
-        AnimalsFile("PartD2 Puzzle")
+        AnimalsFile("Tutor Puzzle")
         Pressing(Sub() gfrmFrame.mmuUnitStartOfTask_Click(vmmu, EventArgs.Empty),
                  New Dictionary(Of String, String) From {{"frmUnit", "cmdStartUnit"}, {"frmCrosswordCreate", "cmdStart"}})
         Assert.Equal(genuForm.Crossword, gfrmFrame.ActiveChildForm())
@@ -207,7 +207,7 @@ Public Class TutorTests
     ' character) has a remark on it, shown in its window.
     <Fact>
     Public Sub DueTutorialBlinksAndTheTutorRemarks()
-        AnimalsFile("PartD2 Remark")
+        AnimalsFile("Tutor Remark")
         Pressing(Sub() gfrmFrame.mmuTutNew_Click(Nothing, Nothing),
                  New Dictionary(Of String, String) From {{"frmTutModel", "cmdOK"}, {"frmTutStart", "cmdOK"}},
                  Sub(frm) If TypeOf frm Is frmTutStart Then DirectCast(frm, frmTutStart).lstTrait.SetItemChecked(1, True))
@@ -216,7 +216,7 @@ Public Class TutorTests
         Assert.Equal(1, gTutor.mintNBlink)
         Assert.Equal(2S, gTutor.mBlink(1).mshoIntensity)
         ' The blink timer switches the file's entry on and off.
-        Dim entry As clsFileDirEntry = gfrmFrame.mFileDir.FileDirEntry(gstrDemoFolder, "PartD2 Remark")
+        Dim entry As clsFileDirEntry = gfrmFrame.mFileDir.FileDirEntry(gstrDemoFolder, "Tutor Remark")
         Dim states As New HashSet(Of Boolean)
         For i As Integer = 1 To 30
             Threading.Thread.Sleep(50)
@@ -224,7 +224,7 @@ Public Class TutorTests
             states.Add(entry.mblnBlink)
         Next
         Assert.Equal(2, states.Count)
-        Assert.NotEqual("", gTutor.RemarkOfFile(gstrDemoFolder, "PartD2 Remark"))
+        Assert.NotEqual("", gTutor.RemarkOfFile(gstrDemoFolder, "Tutor Remark"))
         Pressing(Sub() gfrmFrame.TutShowRemark(), New Dictionary(Of String, String) From {{"frmTutRemark", "cmdCancel"}})
         Assert.Equal(gUser.mintSessionAtLogin, mAct.mOpt.mintSessionOfLastTutRemark)
     End Sub
@@ -233,13 +233,13 @@ Public Class TutorTests
     ' remark for a learner in time blinks without a remark.
     <Fact>
     Public Sub DueTutorialWithoutFittingRemarkHasNoRemark()
-        AnimalsFile("PartD2 NoRemark")
+        AnimalsFile("Tutor NoRemark")
         Pressing(Sub() gfrmFrame.mmuTutNew_Click(Nothing, Nothing),
                  New Dictionary(Of String, String) From {{"frmTutModel", "cmdOK"}, {"frmTutStart", "cmdOK"}},
                  Sub(frm) If TypeOf frm Is frmTutStart Then DirectCast(frm, frmTutStart).lstTrait.SetItemChecked(7, True))
         Pressing(Sub() gfrmFrame.RefreshFileDir(False), New Dictionary(Of String, String))
         Assert.Equal(1, gTutor.mintNBlink)
-        Assert.Equal("", gTutor.RemarkOfFile(gstrDemoFolder, "PartD2 NoRemark"))
+        Assert.Equal("", gTutor.RemarkOfFile(gstrDemoFolder, "Tutor NoRemark"))
     End Sub
 
     ''' <summary>
@@ -264,14 +264,14 @@ Public Class TutorTests
     ' A dictation unit runs through all six entries.
     <Fact>
     Public Sub DictationUnitTrainsAllEntries()
-        Assert.Equal("6", LearnedInUnit("PartD2 Dict", Function() gfrmFrame.mmuUnitStartDictation, clsShow.menuLevel.L3))
+        Assert.Equal("6", LearnedInUnit("Tutor Dict", Function() gfrmFrame.mmuUnitStartDictation, clsShow.menuLevel.L3))
     End Sub
 
     ' Listen and speak runs through all six entries on the silent microphone (without
     ' the speech scoring library).
     <Fact>
     Public Sub ListenAndSpeakUnitTrainsAllEntries()
-        Assert.Equal("6", LearnedInUnit("PartD2 Speak", Function() gfrmFrame.mmuUnitStartSpeak, clsShow.menuLevel.L1))
+        Assert.Equal("6", LearnedInUnit("Tutor Speak", Function() gfrmFrame.mmuUnitStartSpeak, clsShow.menuLevel.L1))
     End Sub
 
     ' The tutor picture lies inside its panel, where it is seen and clicked.

@@ -58,11 +58,11 @@ Public Class UnitMenuTests
     End Sub
 
     ''' <summary>
-    ''' A new file "PartD Unit" in the public Demo folder with these entries (English TAB German,
+    ''' A new file "Unit Menu" in the public Demo folder with these entries (English TAB German,
     ''' a line each), opened from the recent files.
     ''' </summary>
     Friend Function OpenNewFile(ByVal vstrEntries As String) As clsAct
-        Dim act As clsAct = mFiles.NewFile("PartD Unit")
+        Dim act As clsAct = mFiles.NewFile("Unit Menu")
         gNotify.TextFile_mblnImport = True
         frmTextFile.CallShow(act, False)
         Dim fields As clsTextFileFields = DirectCast(GetType(uctTextFile).GetField("mFields", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frmTextFile), clsTextFileFields)
@@ -75,7 +75,7 @@ Public Class UnitMenuTests
         act.SaveVF(False)
         act.mVF.SetReadAccess()
         ProgramFixture.ClosingMessages(Function()
-                                           gUser.LoadLastAdd(clsFile.menuLocation.Common, gstrDemoFolder, "PartD Unit")
+                                           gUser.LoadLastAdd(clsFile.menuLocation.Common, gstrDemoFolder, "Unit Menu")
                                            gfrmFrame.mmuLoadLast_Click(gfrmFrame.mmuLoadLast_1, EventArgs.Empty)
                                            Return 0
                                        End Function)

@@ -10,7 +10,7 @@ Imports Vokabeltrainer
 Public Class UnitTests
 
     Private Shared Function TempPathFile(ByVal vstrName As String) As String
-        Dim strPath As String = Path.Combine(Path.GetTempPath(), "PartD-" & Guid.NewGuid().ToString("N"))
+        Dim strPath As String = Path.Combine(Path.GetTempPath(), "UnitTests-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(strPath)
         Return Path.Combine(strPath, vstrName)
     End Function
@@ -60,14 +60,14 @@ Public Class UnitTests
         Dim Systems As New clsSystems(clsSystems.menuType.Learn)
         Systems.SetPrefs()
         Dim intCount As Integer = Systems.Count
-        Systems.Add(Systems.DefaultSys(), "Part D system")
+        Systems.Add(Systems.DefaultSys(), "Test system")
         Dim strPF As String = TempPathFile("LearnSys.dt4")
         Systems.Save(strPF)
 
         Dim Loaded As New clsSystems(clsSystems.menuType.Learn)
         Assert.Equal(0, Loaded.Load(genuVersion.V5, False, strPF))
         Assert.Equal(intCount + 1, Loaded.Count)
-        Assert.Equal("Part D system", Loaded.ValidSys(intCount + 1).NameUntranslated)
+        Assert.Equal("Test system", Loaded.ValidSys(intCount + 1).NameUntranslated)
     End Sub
 
     ' A tutor delay changed only in its decimals is offered for take-over when the user

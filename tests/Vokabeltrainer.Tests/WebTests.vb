@@ -18,7 +18,7 @@ Friend NotInheritable Class WebServer
     Friend Shared Sub Start()
         ProgramFixture.LoginNewUser("hw")
         If Site IsNot Nothing Then Return
-        Dim strRoot As String = Path.Combine(Path.GetTempPath(), "partH-" & Guid.NewGuid.ToString("N"))
+        Dim strRoot As String = Path.Combine(Path.GetTempPath(), "learnwords-" & Guid.NewGuid.ToString("N"))
         Site = Path.Combine(strRoot, "site")
         State = Path.Combine(strRoot, "state")
         Directory.CreateDirectory(Site)
@@ -213,7 +213,7 @@ Public Class WebTests
         ProgramFixture.ClosingMessages(Function()
             Using files As New FileTests
                 Dim sel As clsSelection = Nothing
-                Dim act As clsAct = PrintTests.NewAct(files, "PartH Tiere", sel)
+                Dim act As clsAct = PrintTests.NewAct(files, "Web Tiere", sel)
                 gUser.AddWikiAccount(New clsWikiAccount(ref.mstrBaseURL, "Hanna", "geheim"))
                 Dim frm As New frmWikiUpload
                 frm.cboStandardFolder.Text = "Englisch"
@@ -299,7 +299,7 @@ Public Class WebTests
     <Fact>
     Public Sub WikiRefreshKeepsAFileMovedToItsOwnPath()
         Using files As New FileTests
-            Dim act As clsAct = files.NewFile("PartH Own Path")
+            Dim act As clsAct = files.NewFile("Web Own Path")
             act.MoveVF(act.meintLocation, gstrDemoFolder, Path.GetFileName(act.PathFile))
             Assert.True(File.Exists(act.PathFile))
         End Using
