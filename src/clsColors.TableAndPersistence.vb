@@ -65,7 +65,7 @@ Partial Friend Class clsColors
         Return meintCategory(vintIndex)
     End Function
 
-    Default Friend Property Col(ByVal veintType As menuType) As Color
+    Default Friend Property Item(ByVal veintType As menuType) As Color
         Get
             Return mcolColor(CInt(veintType))
         End Get
@@ -73,54 +73,13 @@ Partial Friend Class clsColors
             mcolColor(CInt(veintType)) = value
         End Set
     End Property
-    Default Friend ReadOnly Property Col(ByVal vintIndex As Integer) As Color
+    Default Friend ReadOnly Property Item(ByVal vintIndex As Integer) As Color
         Get
             ' Outside 1..mintN_COLOR this returns the default (empty) Color instead of throwing.
             If (vintIndex < 1) Or (vintIndex > mintN_COLOR) Then
                 Return Nothing
             End If
             Return mcolColor(vintIndex)
-        End Get
-    End Property
-    ''' <summary>
-    ''' Item, Color, ByType, Type, Get and ColorOf are further names of Col, used by callers in
-    ''' several windows. The parameter of Color is optional only so that Color.FromArgb and the
-    ''' like still name the Color structure inside this class.
-    ''' </summary>
-    Friend Property Item(ByVal veintType As menuType) As Color
-        Get
-            Return mcolColor(CInt(veintType))
-        End Get
-        Set(ByVal value As Color)
-            mcolColor(CInt(veintType)) = value
-        End Set
-    End Property
-    Friend Property Color(Optional ByVal veintType As menuType = menuType.None) As Color
-        Get
-            Return Item(veintType)
-        End Get
-        Set(ByVal value As Color)
-            Item(veintType) = value
-        End Set
-    End Property
-    Friend ReadOnly Property ByType(ByVal veintType As menuType) As Color
-        Get
-            Return Item(veintType)
-        End Get
-    End Property
-    Friend ReadOnly Property [Type](ByVal veintType As menuType) As Color
-        Get
-            Return Item(veintType)
-        End Get
-    End Property
-    Friend ReadOnly Property [Get](ByVal veintType As menuType) As Color
-        Get
-            Return Item(veintType)
-        End Get
-    End Property
-    Friend ReadOnly Property ColorOf(ByVal veintType As menuType) As Color
-        Get
-            Return Item(veintType)
         End Get
     End Property
     Friend ReadOnly Property ColSty(ByVal veintStyColorType As clsSty.menuColorType) As Color
@@ -347,7 +306,7 @@ Partial Friend Class clsColors
                     ' For these older versions GapCurRTF is copied from GapCur so that the two
                     ' match instead of GapCurRTF keeping its default.
                     If intVersion < 30016 Then
-                        Col(menuType.GapCurRTF) = Col(menuType.GapCur)
+                        Item(menuType.GapCurRTF) = Item(menuType.GapCur)
                     End If
 
                 Catch e As Exception
@@ -432,7 +391,7 @@ Partial Friend Class clsColors
             Case "auswertung: skalierung" : eintType = menuType.DiaLineAvg
         End Select
         If eintType <> menuType.None Then
-            Col(eintType) = vcolColor
+            Item(eintType) = vcolColor
         End If
     End Sub
 
@@ -479,20 +438,20 @@ Partial Friend Class clsColors
             If vblnForCmd Then
                 ' Equals also compares the known-colour identity, so only real SystemColors values
                 ' are remapped. A plain RGB colour with the same values is returned unchanged.
-                If vcolOldCol.Equals(SystemColors.Highlight) Then Return Col(menuType.SystemHighlightCmd)
-                If vcolOldCol.Equals(SystemColors.HighlightText) Then Return Col(menuType.SystemHighlightTextCmd)
-                If vcolOldCol.Equals(SystemColors.Control) Then Return Col(menuType.SystemControlCmd)
-                If vcolOldCol.Equals(SystemColors.ControlText) Then Return Col(menuType.SystemControlTextCmd)
+                If vcolOldCol.Equals(SystemColors.Highlight) Then Return Item(menuType.SystemHighlightCmd)
+                If vcolOldCol.Equals(SystemColors.HighlightText) Then Return Item(menuType.SystemHighlightTextCmd)
+                If vcolOldCol.Equals(SystemColors.Control) Then Return Item(menuType.SystemControlCmd)
+                If vcolOldCol.Equals(SystemColors.ControlText) Then Return Item(menuType.SystemControlTextCmd)
                 Return vcolOldCol
             End If
-            If vcolOldCol.Equals(SystemColors.Window) Then Return Col(menuType.SystemWindow)
-            If vcolOldCol.Equals(SystemColors.WindowText) Then Return Col(menuType.SystemWindowText)
-            If vcolOldCol.Equals(SystemColors.Highlight) Then Return Col(menuType.SystemHighlight)
-            If vcolOldCol.Equals(SystemColors.HighlightText) Then Return Col(menuType.SystemHighlightText)
-            If vcolOldCol.Equals(SystemColors.Control) Then Return Col(menuType.SystemControl)
-            If vcolOldCol.Equals(SystemColors.ControlDark) Then Return Col(menuType.SystemControlDark)
-            If vcolOldCol.Equals(SystemColors.ControlDarkDark) Then Return Col(menuType.SystemControlDarkDark)
-            If vcolOldCol.Equals(SystemColors.ControlText) Then Return Col(menuType.SystemControlText)
+            If vcolOldCol.Equals(SystemColors.Window) Then Return Item(menuType.SystemWindow)
+            If vcolOldCol.Equals(SystemColors.WindowText) Then Return Item(menuType.SystemWindowText)
+            If vcolOldCol.Equals(SystemColors.Highlight) Then Return Item(menuType.SystemHighlight)
+            If vcolOldCol.Equals(SystemColors.HighlightText) Then Return Item(menuType.SystemHighlightText)
+            If vcolOldCol.Equals(SystemColors.Control) Then Return Item(menuType.SystemControl)
+            If vcolOldCol.Equals(SystemColors.ControlDark) Then Return Item(menuType.SystemControlDark)
+            If vcolOldCol.Equals(SystemColors.ControlDarkDark) Then Return Item(menuType.SystemControlDarkDark)
+            If vcolOldCol.Equals(SystemColors.ControlText) Then Return Item(menuType.SystemControlText)
             Return vcolOldCol
         Catch e As Exception
             Return vcolOldCol

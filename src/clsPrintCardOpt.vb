@@ -348,9 +348,9 @@ Friend Class clsPrintCardOpt
     End Function
 
     Friend Sub PaintDraft(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs, ByVal vblnFront As Boolean, ByVal vintClientWidth As Integer, ByVal vintClientHeight As Integer, Optional ByVal vblnAllowClear As Boolean = True)
-        Dim colPen As New Pen(gColors.Col(clsColors.menuType.PrintCardDraftLines))
-        Dim brsCard As New SolidBrush(gColors.Col(clsColors.menuType.PrintCardDraftCard))
-        Dim brsText As New SolidBrush(gColors.Col(clsColors.menuType.PrintCardDraftText))
+        Dim colPen As New Pen(gColors.Item(clsColors.menuType.PrintCardDraftLines))
+        Dim brsCard As New SolidBrush(gColors.Item(clsColors.menuType.PrintCardDraftCard))
+        Dim brsText As New SolidBrush(gColors.Item(clsColors.menuType.PrintCardDraftText))
 
         Try
             Dim intClientWidth As Integer, intClientHeight As Integer, _
@@ -362,9 +362,9 @@ Friend Class clsPrintCardOpt
                     sngExpUnit As Single, intXExp As Integer, intYExp As Integer
 
             If vblnAllowClear Then
-                e.Graphics.Clear(gColors.Col(clsColors.menuType.PrintCardDraftPaper))
+                e.Graphics.Clear(gColors.Item(clsColors.menuType.PrintCardDraftPaper))
             Else
-                e.Graphics.FillRectangle(New SolidBrush(gColors.Col(clsColors.menuType.PrintCardDraftPaper)), 0, 0, vintClientWidth - 1, vintClientHeight - 1)
+                e.Graphics.FillRectangle(New SolidBrush(gColors.Item(clsColors.menuType.PrintCardDraftPaper)), 0, 0, vintClientWidth - 1, vintClientHeight - 1)
             End If
 
             ' The paper is always painted, even before any settings exist.

@@ -224,7 +224,7 @@ Friend Class clsPrintCrossField
             Next lngI
         End If
 
-        If vblnForPreview Then e.Graphics.Clear(gColors.Col(clsColors.menuType.PreviewBg))
+        If vblnForPreview Then e.Graphics.Clear(gColors.Item(clsColors.menuType.PreviewBg))
 
         lngK = 0
         lngD = 0
@@ -285,12 +285,12 @@ Friend Class clsPrintCrossField
                 If ((ax And 2) > 0) And ((ay And 8) = 0) Then
                     dx = mintOffsetX_px + (intX - vField.mintBrdL) * mintCellDistHorX_px + (intY - vField.mintBrdT) * mintCellDistVertX_px
                     dy = mintOffsetY_px + (intX - vField.mintBrdL) * mintCellDistHorY_px + (intY - vField.mintBrdT) * mintCellDistVertY_px
-                    PrintPagePrintLines(e.Graphics, 14, dx, dy, fhdc_pi, fhdc_pj, gColors.Col(clsColors.menuType.CrossWallPrint), "", vOpt, vPrinter)
+                    PrintPagePrintLines(e.Graphics, 14, dx, dy, fhdc_pi, fhdc_pj, gColors.Item(clsColors.menuType.CrossWallPrint), "", vOpt, vPrinter)
                 End If
                 If ((ax And 2) = 0) And ((ay And 8) > 0) Then
                     dx = mintOffsetX_px + (intX + 1 - vField.mintBrdL) * mintCellDistHorX_px + (intY - vField.mintBrdT) * mintCellDistVertX_px
                     dy = mintOffsetY_px + (intX + 1 - vField.mintBrdL) * mintCellDistHorY_px + (intY - vField.mintBrdT) * mintCellDistVertY_px
-                    PrintPagePrintLines(e.Graphics, 15, dx, dy, fhdc_pi, fhdc_pj, gColors.Col(clsColors.menuType.CrossWallPrint), "", vOpt, vPrinter)
+                    PrintPagePrintLines(e.Graphics, 15, dx, dy, fhdc_pi, fhdc_pj, gColors.Item(clsColors.menuType.CrossWallPrint), "", vOpt, vPrinter)
                 End If
             End If
 
@@ -468,9 +468,9 @@ Friend Class clsPrintCrossField
             msngDrawWidthSoft_cin = 0.1
             msngDrawWidthHatch_cin = 0.1
 
-            e.Graphics.Clear(gColors.Col(clsColors.menuType.PrintListDraftBorder))
+            e.Graphics.Clear(gColors.Item(clsColors.menuType.PrintListDraftBorder))
 
-            Dim myBrush As New Drawing.SolidBrush(gColors.Col(clsColors.menuType.PrintListDraftPaper))
+            Dim myBrush As New Drawing.SolidBrush(gColors.Item(clsColors.menuType.PrintListDraftPaper))
             e.Graphics.FillRectangle(myBrush, mintBrdL_px, mintBrdT_px, MaxInt(mintBrdR_px - mintBrdL_px, 1), MaxInt(mintBrdB_px - mintBrdT_px, 1))
             myBrush.Dispose()
 
@@ -972,7 +972,7 @@ Friend Class clsPrintCrossField
         End If
 
         If blnPrint Then
-            PrintPagePrintLines(g, 1, intDx, intDy, vsngDpiFacX, vsngDpiFacY, gColors.Col(clsColors.menuType.CrossWallPrint), strBrs, vOpt, vPrinter)
+            PrintPagePrintLines(g, 1, intDx, intDy, vsngDpiFacX, vsngDpiFacY, gColors.Item(clsColors.menuType.CrossWallPrint), strBrs, vOpt, vPrinter)
         End If
 
         If vchrText = clsCrossField.FieldCharBlock Then

@@ -76,17 +76,17 @@ Partial Friend Class frmColors
     ''' Label 1 shows the selected frame text, so leaving restores FrameTextSel.
     ''' </summary>
     Private Sub lblFrameTrain_1_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblFrameTrain_1.MouseLeave
-        lblFrameTrainText(1).ForeColor = gColors.Type(clsColors.menuType.FrameTextSel)
+        lblFrameTrainText(1).ForeColor = gColors.Item(clsColors.menuType.FrameTextSel)
     End Sub
     Private Sub lblFrameTrain_1_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lblFrameTrain_1.MouseMove
-        lblFrameTrainText(1).ForeColor = gColors.Type(clsColors.menuType.FrameTextMove)
+        lblFrameTrainText(1).ForeColor = gColors.Item(clsColors.menuType.FrameTextMove)
     End Sub
     Private Sub lblFrameTrain_2_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblFrameTrain_2.MouseLeave
         ' Label 2 shows the normal frame text, so leaving restores FrameTextNorm.
-        lblFrameTrainText(2).ForeColor = gColors.Type(clsColors.menuType.FrameTextNorm)
+        lblFrameTrainText(2).ForeColor = gColors.Item(clsColors.menuType.FrameTextNorm)
     End Sub
     Private Sub lblFrameTrain_2_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lblFrameTrain_2.MouseMove
-        lblFrameTrainText(2).ForeColor = gColors.Type(clsColors.menuType.FrameTextMove)
+        lblFrameTrainText(2).ForeColor = gColors.Item(clsColors.menuType.FrameTextMove)
     End Sub
     Private Sub cmdCategoryAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCategoryAll.Click
         ' Suppresses one rebuild per item; the single call below rebuilds once with Nothing.
@@ -139,7 +139,7 @@ Partial Friend Class frmColors
             Else
                 eintType = CType(iCategory, clsColors.menuType)
                 If blnIgnoreBlack Then
-                    colCurrent = gColors.Type(eintType)
+                    colCurrent = gColors.Item(eintType)
                     ' Only R, G and B are compared, so black with any alpha is hidden.
                     If colCurrent.R = 0 AndAlso colCurrent.G = 0 AndAlso colCurrent.B = 0 Then Continue For
                 End If
@@ -177,8 +177,8 @@ Partial Friend Class frmColors
             Dim fltValue1 As Single
             Dim fltValue2 As Single
 
-            col1 = gColors.Type(x)
-            col2 = gColors.Type(y)
+            col1 = gColors.Item(x)
+            col2 = gColors.Item(y)
             fltValue1 = col1.GetHue
             fltValue2 = col2.GetHue
             If fltValue1 < fltValue2 Then Return -1

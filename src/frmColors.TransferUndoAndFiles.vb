@@ -527,9 +527,9 @@ Partial Friend Class frmColors
 				Dim eintColor As clsColors.menuType = CType(intItem, clsColors.menuType)
 				If (eintColor <> clsColors.menuType.None) Then
 					' The old value is read from gColors before the next line overwrites it.
-					AddUndo(eintColor, gColors.Color(eintColor), iColors.Color(eintColor), blnFirst)
+					AddUndo(eintColor, gColors.Item(eintColor), iColors.Item(eintColor), blnFirst)
 					blnFirst = False
-					gColors.Color(eintColor) = iColors.Color(eintColor)
+					gColors.Item(eintColor) = iColors.Item(eintColor)
 				End If
 			Next 
 			
@@ -548,9 +548,9 @@ Partial Friend Class frmColors
 					intItemMax = MaxInt(intItemMax, intItem)
 					Dim eintColor As clsColors.menuType = CType(Me.meintColorOfItem(intMItem), clsColors.menuType)
 					If (eintColor <> clsColors.menuType.None) Then
-						AddUndo(eintColor, gColors.Color(eintColor), iColors.Color(eintColor), blnFirst)
+						AddUndo(eintColor, gColors.Item(eintColor), iColors.Item(eintColor), blnFirst)
 						blnFirst = False
-						gColors.Color(eintColor) = iColors.Color(eintColor)
+						gColors.Item(eintColor) = iColors.Item(eintColor)
 					End If
 				End If
             Next
@@ -693,7 +693,7 @@ Partial Friend Class frmColors
 				If (.mintStep < intStep) Then
                     Exit Do
                 End If
-				gColors.Color(.meintColor) = .mcolOldValue
+				gColors.Item(.meintColor) = .mcolOldValue
 				' Only the first list row that shows this colour is redrawn. A colour that is not
 				' in the current list changes without any row being repainted.
 				For intItem As Integer = 0 To Me.mintNItem - 1
@@ -725,7 +725,7 @@ Partial Friend Class frmColors
 				If (.mintStep <> intStep) Then
 					Exit Do
 				End If
-				gColors.Color(.meintColor) = .mcolNewValue
+				gColors.Item(.meintColor) = .mcolNewValue
 				For intItem As Integer = 0 To Me.mintNItem - 1
 					If (Me.meintColorOfItem(intItem) = .meintColor) Then
 						Me.lvwColors.RedrawItems(intItem, intItem, False)

@@ -232,14 +232,14 @@ Partial Friend Class frmFrame
 
         picTask.Invalidate()
 
-        lblStatus.BackColor = gColors.Color(clsColors.menuType.FrameStatus)
+        lblStatus.BackColor = gColors.Item(clsColors.menuType.FrameStatus)
 
-        lblOrderFullVersion.BackColor = gColors.Color(clsColors.menuType.FrameStatus)
-        lblOrderFullVersion.ForeColor = gColors.Color(clsColors.menuType.URL)
+        lblOrderFullVersion.BackColor = gColors.Item(clsColors.menuType.FrameStatus)
+        lblOrderFullVersion.ForeColor = gColors.Item(clsColors.menuType.URL)
 
         'MenuStrip - Font und Farben
-        colBack = gColors.Color(clsColors.menuType.FrameMenu)
-        colFore = gColors.Color(clsColors.menuType.FrameMenuText)
+        colBack = gColors.Item(clsColors.menuType.FrameMenu)
+        colFore = gColors.Item(clsColors.menuType.FrameMenuText)
 
         If Not IsNothing(Me.mnsMain) Then
             Me.mnsMain.BackColor = colBack
@@ -286,8 +286,8 @@ Partial Friend Class frmFrame
         ' paint of the menu strip.
         Try
 
-            colFrameMenu = gColors.Color(clsColors.menuType.FrameMenu)
-            colFrameMenuLine = gColors.Color(clsColors.menuType.FrameMenuLine)
+            colFrameMenu = gColors.Item(clsColors.menuType.FrameMenu)
+            colFrameMenuLine = gColors.Item(clsColors.menuType.FrameMenuLine)
             sngFactorLeft = 0.15
 
             ' Starts at Integer.MinValue so the Max over visible items gives the right edge of the

@@ -56,8 +56,8 @@ Friend Class frmMedNotFound
 		
 		modMain.gColors.NewColors(Me, modForms.genuForm.MedNotFound, clsColors.menuResolveMode.FirstTime)
 		
-		lblFound.BackColor = modMain.gColors.Color(clsColors.menuType.Warning)
-		lblFound.ForeColor = modMain.gColors.Color(clsColors.menuType.WarningText)
+		lblFound.BackColor = modMain.gColors.Item(clsColors.menuType.Warning)
+		lblFound.ForeColor = modMain.gColors.Item(clsColors.menuType.WarningText)
 		
 		' Set last, so Size and ClientSize changes made during construction are passed on with the
 		' earlier flag value.

@@ -234,14 +234,14 @@ Friend Class frmOutputFrame
     picTask.Invalidate()
 
     With gColors
-      Call SetCtrBackAndForeColor(pnlSelection, .Color(clsColors.menuType.FrameTask), .Color(clsColors.menuType.FrameTaskTextNorm))
-      Call SetCtrBackAndForeColor(lblSelected, .Color(clsColors.menuType.FrameTask), .Color(clsColors.menuType.FrameTaskTextNorm))
-      Call SetCtrBackAndForeColor(optSelectionAll, .Color(clsColors.menuType.FrameTask), .Color(clsColors.menuType.FrameTaskTextNorm))
-      Call SetCtrBackAndForeColor(optSelectionFree, .Color(clsColors.menuType.FrameTask), .Color(clsColors.menuType.FrameTaskTextNorm))
-      Call SetCtrBackAndForeColor(optSelectionUnit, .Color(clsColors.menuType.FrameTask), .Color(clsColors.menuType.FrameTaskTextNorm))
-      Call SetCtrBackAndForeColor(lblSortTitle, .Color(clsColors.menuType.FrameTask), .Color(clsColors.menuType.FrameTaskTextNorm))
-      Call SetCtrBackAndForeColor(lblSortCapt, .Color(clsColors.menuType.FrameTask), .Color(clsColors.menuType.FrameTaskTextNorm))
-      Call SetCtrBackAndForeColor(lblSettings, .Color(clsColors.menuType.FrameTask), .Color(clsColors.menuType.FrameTaskTextNorm))
+      Call SetCtrBackAndForeColor(pnlSelection, .Item(clsColors.menuType.FrameTask), .Item(clsColors.menuType.FrameTaskTextNorm))
+      Call SetCtrBackAndForeColor(lblSelected, .Item(clsColors.menuType.FrameTask), .Item(clsColors.menuType.FrameTaskTextNorm))
+      Call SetCtrBackAndForeColor(optSelectionAll, .Item(clsColors.menuType.FrameTask), .Item(clsColors.menuType.FrameTaskTextNorm))
+      Call SetCtrBackAndForeColor(optSelectionFree, .Item(clsColors.menuType.FrameTask), .Item(clsColors.menuType.FrameTaskTextNorm))
+      Call SetCtrBackAndForeColor(optSelectionUnit, .Item(clsColors.menuType.FrameTask), .Item(clsColors.menuType.FrameTaskTextNorm))
+      Call SetCtrBackAndForeColor(lblSortTitle, .Item(clsColors.menuType.FrameTask), .Item(clsColors.menuType.FrameTaskTextNorm))
+      Call SetCtrBackAndForeColor(lblSortCapt, .Item(clsColors.menuType.FrameTask), .Item(clsColors.menuType.FrameTaskTextNorm))
+      Call SetCtrBackAndForeColor(lblSettings, .Item(clsColors.menuType.FrameTask), .Item(clsColors.menuType.FrameTaskTextNorm))
     End With
 
   End Sub

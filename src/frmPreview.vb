@@ -160,7 +160,7 @@ Friend Class frmPreview
         modMain.Ty(Me, ToolTip1, genuForm.Preview, modMain.Ty("Vorschau§02727§"), clsUserInterface.menuResolveMode.FirstTime)
         gColors.NewColors(Me, genuForm.Preview, clsColors.menuResolveMode.FirstTime)
 
-        pprePreview.BackColor = gColors.Col(clsColors.menuType.SystemHighlight)
+        pprePreview.BackColor = gColors.Item(clsColors.menuType.SystemHighlight)
 
         Me.Icon = gfrmFrame.Icon
 
@@ -620,7 +620,7 @@ Friend Class frmPreview
             ' Clear paints the whole page in the preview background colour and ends after one
             ' page.
             Case menuTask.Clear
-                e.Graphics.Clear(gColors.Col(clsColors.menuType.PreviewBg))
+                e.Graphics.Clear(gColors.Item(clsColors.menuType.PreviewBg))
                 e.HasMorePages = False
 
             Case menuTask.Card

@@ -37,8 +37,8 @@ Friend Class frmPrintCrossInfo
 		'Set the colors of the menues and controls:
 		Call gColors.NewColors(Me, genuForm.PrintCrossInfo, clsColors.menuResolveMode.FirstTime)
 		
-		lblDataTransfer.BackColor = gColors.Col(clsColors.menuType.Warning)
-		lblDataTransfer.ForeColor = gColors.Col(clsColors.menuType.WarningText)
+		lblDataTransfer.BackColor = gColors.Item(clsColors.menuType.Warning)
+		lblDataTransfer.ForeColor = gColors.Item(clsColors.menuType.WarningText)
 		lblDataTransfer.Text = Ty("Hinweis: Da zum Drucken des Rätselfeldes sehr viele Daten an den Drucker übertragen werden müssen, kann es einige Sekunden dauern, bis der Drucker anspringt.§02937§")
 		
 		'MonoProblem

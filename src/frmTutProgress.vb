@@ -81,7 +81,7 @@ Partial Friend Class frmTutProgress
 		' Add any initialization after the InitializeComponent() call.
 		mblnInitializeDone = EarlyInitializeDone()
 
-		mGraphData = New clsGraphData(gColors.ColorOf(clsColors.menuType.SystemHighlight))
+		mGraphData = New clsGraphData(gColors.Item(clsColors.menuType.SystemHighlight))
 
 		Ty(Me, ToolTip1, genuForm.TutProgress, Ty("Tutorium - Lernfortschritt§03617§"), clsUserInterface.menuResolveMode.FirstTime)
 		gColors.NewColors(Me, genuForm.TutProgress, clsColors.menuResolveMode.FirstTime)

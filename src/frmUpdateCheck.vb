@@ -338,11 +338,11 @@ Friend Class frmUpdateCheck
         mblnBlinkInvert = Not mblnBlinkInvert
 
         If mblnBlinkInvert Then
-            lblSuggestSearch.BackColor = gColors.Color(clsColors.menuType.SystemHighlight)
-            lblSuggestSearch.ForeColor = gColors.Color(clsColors.menuType.SystemHighlightText)
+            lblSuggestSearch.BackColor = gColors.Item(clsColors.menuType.SystemHighlight)
+            lblSuggestSearch.ForeColor = gColors.Item(clsColors.menuType.SystemHighlightText)
         Else
-            lblSuggestSearch.BackColor = gColors.Color(clsColors.menuType.SystemControl)
-            lblSuggestSearch.ForeColor = gColors.Color(clsColors.menuType.SystemControlText)
+            lblSuggestSearch.BackColor = gColors.Item(clsColors.menuType.SystemControl)
+            lblSuggestSearch.ForeColor = gColors.Item(clsColors.menuType.SystemControlText)
         End If
     End Sub
 

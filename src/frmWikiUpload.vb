@@ -52,7 +52,7 @@ Friend Class frmWikiUpload
 
         gColors.NewColors(Me, genuForm.WikiUpload)
 
-        lblWikiPageLink.ForeColor = gColors.ByType(clsColors.menuType.URL)
+        lblWikiPageLink.ForeColor = gColors.Item(clsColors.menuType.URL)
 
         mblnInitializeDone = True
     End Sub 'New
@@ -116,13 +116,13 @@ Friend Class frmWikiUpload
         lblTitle.Text = strTitle
 
         lblStatus.Text = ""
-        lblStatus.BackColor = gColors.ByType(clsColors.menuType.SystemHighlight)
-        rtfInfo.BackColor = gColors.ByType(clsColors.menuType.SystemWindow)
-        rtfInfo.ForeColor = gColors.ByType(clsColors.menuType.SystemWindowText)
-        lblCopyright.BackColor = gColors.ByType(clsColors.menuType.SystemWindow)
-        lblCopyright.ForeColor = gColors.ByType(clsColors.menuType.SystemWindowText)
-        rtfLicence.BackColor = gColors.ByType(clsColors.menuType.SystemWindow)
-        rtfLicence.ForeColor = gColors.ByType(clsColors.menuType.SystemWindowText)
+        lblStatus.BackColor = gColors.Item(clsColors.menuType.SystemHighlight)
+        rtfInfo.BackColor = gColors.Item(clsColors.menuType.SystemWindow)
+        rtfInfo.ForeColor = gColors.Item(clsColors.menuType.SystemWindowText)
+        lblCopyright.BackColor = gColors.Item(clsColors.menuType.SystemWindow)
+        lblCopyright.ForeColor = gColors.Item(clsColors.menuType.SystemWindowText)
+        rtfLicence.BackColor = gColors.Item(clsColors.menuType.SystemWindow)
+        rtfLicence.ForeColor = gColors.Item(clsColors.menuType.SystemWindowText)
         lblWikiPageLink.Visible = False
         lblUploadTime.Visible = False
         tabWikiUpload.TabPages.Clear()
@@ -633,7 +633,7 @@ Friend Class frmWikiUpload
         Select Case vStatus.meintStatusColor
             Case clsWikiUploadBgwUserState.menuStatusColor.Normal
                 ' für den Fall, dass der User vorher einen roten Status eingestellt hat
-                lblStatus.BackColor = gColors.ByType(clsColors.menuType.SystemHighlight)
+                lblStatus.BackColor = gColors.Item(clsColors.menuType.SystemHighlight)
                 If String.IsNullOrEmpty(vStatus.mstrText) Then
                     lblStatus.Text = ""
                 Else
@@ -647,11 +647,11 @@ Friend Class frmWikiUpload
                 End If
 
             Case clsWikiUploadBgwUserState.menuStatusColor.RedError
-                lblStatus.BackColor = gColors.ByType(clsColors.menuType.TutUnitRed)
+                lblStatus.BackColor = gColors.Item(clsColors.menuType.TutUnitRed)
                 lblStatus.Text = vStatus.mstrText
 
             Case clsWikiUploadBgwUserState.menuStatusColor.GreenSuccess
-                lblStatus.BackColor = gColors.ByType(clsColors.menuType.TutUnitGreen)
+                lblStatus.BackColor = gColors.Item(clsColors.menuType.TutUnitGreen)
                 lblStatus.Text = vStatus.mstrText
 
             Case Else
@@ -710,11 +710,11 @@ Friend Class frmWikiUpload
     End Sub 'lblWikiPageLink_Click
 
     Private Sub lblWikiPageLink_MouseEnter(sender As System.Object, e As System.EventArgs) Handles lblWikiPageLink.MouseEnter
-        lblWikiPageLink.ForeColor = gColors.ByType(clsColors.menuType.URLMouseOver)
+        lblWikiPageLink.ForeColor = gColors.Item(clsColors.menuType.URLMouseOver)
     End Sub 'lblWikiPageLink_MouseEnter
 
     Private Sub lblWikiPageLink_MouseLeave(sender As System.Object, e As System.EventArgs) Handles lblWikiPageLink.MouseLeave
-        lblWikiPageLink.ForeColor = gColors.ByType(clsColors.menuType.URL)
+        lblWikiPageLink.ForeColor = gColors.Item(clsColors.menuType.URL)
     End Sub 'lblWikiPageLink_MouseLeave
 
     Private Sub txtWikiPageName_TextChanged(sender As System.Object, e As System.EventArgs) Handles txtWikiPageName.TextChanged
@@ -862,11 +862,11 @@ Friend Class frmWikiUpload
         Dim vBackColor As Color
         Dim vForeColor As Color
         If vblnWarning Then
-            vBackColor = gColors.ByType(clsColors.menuType.Warning)
-            vForeColor = gColors.ByType(clsColors.menuType.WarningText)
+            vBackColor = gColors.Item(clsColors.menuType.Warning)
+            vForeColor = gColors.Item(clsColors.menuType.WarningText)
         Else
-            vBackColor = gColors.ByType(clsColors.menuType.SystemHighlight)
-            vForeColor = gColors.ByType(clsColors.menuType.SystemHighlightText)
+            vBackColor = gColors.Item(clsColors.menuType.SystemHighlight)
+            vForeColor = gColors.Item(clsColors.menuType.SystemHighlightText)
         End If
 
         If lblFileNameHint.BackColor <> vBackColor Then lblFileNameHint.BackColor = vBackColor

@@ -103,7 +103,7 @@ Friend Class uctPrintList
         modMain.Ty(Me, ToolTip1, modForms.genuForm.PrintList)
 
         modMain.gColors.NewColors(Me, modForms.genuForm.PrintList, clsColors.menuResolveMode.FirstTime)
-        pnlElem.BackColor = modMain.gColors.Col(clsColors.menuType.PrintListRowSelElem)
+        pnlElem.BackColor = modMain.gColors.Item(clsColors.menuType.PrintListRowSelElem)
 
         modCommonControl.CboFill(Me.cboAlignment, modMain.Ty("Linksbündig#Rechtsbündig#Zentriert§02981§"), -1)
 
