@@ -350,13 +350,6 @@ Friend Class clsSty
 	End Function
 	
 	''' <summary>
-	''' Further name of StyleColor.
-	''' </summary>
-	Friend Function mColor(ByVal vColors As clsColors) As System.Drawing.Color
-		Return StyleColor(vColors)
-	End Function
-	
-	''' <summary>
 	''' Writes one character per fix-style flag in enum order. For example, Name and Color fixed
 	''' give "10100000000".
 	''' </summary>
