@@ -973,12 +973,12 @@ Friend Class clsStys
 	End Sub
 	
     ''' <summary>
-    ''' Returns K (0) once the picture styles are read, and -1 otherwise. Missing lines read as 0,
+    ''' Returns C_OK (0) once the picture styles are read, and -1 otherwise. Missing lines read as 0,
     ''' which counts as the oldest version.
     ''' </summary>
     Friend Function Load(ByVal veintVersion As genuVersion, ByVal vblnSetPrefsIfNotFound As Boolean, ByVal vstrPathFile As String, ByVal vblnOnlyProps As Boolean) As Integer
 
-        Const K As Integer = 0
+        Const C_OK As Integer = 0
 
         Load = -1
 
@@ -1073,7 +1073,7 @@ Friend Class clsStys
 
                     ' Success is set before the compose formats are read, so problems with those
                     ' lines do not fail the load.
-                    Load = K
+                    Load = C_OK
 
                     If intVersion < 40011 Then
                         UpgradeToV40011()
