@@ -268,7 +268,7 @@ Partial Friend Class uctDBEdit
         ' Each step multiplies or divides by 1.2. Growing is allowed while the factor is below 5,
         ' so the largest factor reached is just under 6 (for example 4.98 * 1.2 ≈ 5.97). Likewise
         ' the factor can end one step below msngDISPLAY_SIZE_FAC_MIN, at about 0.167.
-        If msngDisplaySizeFac < 5 Then
+        If msngDisplaySizeFac < msngDISPLAY_SIZE_FAC_MAX Then
             FocusSetAway()
             SetDisplaySizeFac(msngDisplaySizeFac * 1.2)
         Else

@@ -358,7 +358,7 @@ Partial Friend Class uctDBEdit
         dgvEdit(intCatTable).Visible = (intCatTable <= shoCatTable)
         If intCatTable <= shoCatTable Then
           RefreshDgvCat(dgvEdit(intCatTable), vdgvCatView(intCatTable))
-          vdgvCatView(intCatTable).SetColWidth(dgvEdit(intCatTable), 24, 24, _
+          vdgvCatView(intCatTable).SetColWidth(dgvEdit(intCatTable), mintGRID_ROW_HEADERS_WIDTH_PX, mintGRID_VSB_WIDTH_PX, _
               mintGRID_ID_COLUMN_WIDTH_PX)
           vdgvCatView(intCatTable).SetReadOnly(dgvEdit(intCatTable))
 

@@ -135,7 +135,7 @@ Partial Friend Class uctDBEdit
     Private Sub SetDisplaySizeFac(ByVal vsngNewFac As Single)
         ' The factor is held within msngDISPLAY_SIZE_FAC_MIN to 5 and applied to both parts before
         ' redisplay.
-        msngDisplaySizeFac = MinMaxSng(vsngNewFac, msngDISPLAY_SIZE_FAC_MIN, 5)
+        msngDisplaySizeFac = MinMaxSng(vsngNewFac, msngDISPLAY_SIZE_FAC_MIN, msngDISPLAY_SIZE_FAC_MAX)
         mCurEntry(1).DisplaySizeFac = msngDisplaySizeFac
         mCurEntry(2).DisplaySizeFac = msngDisplaySizeFac
         ShowCurVoc(False, False, Nothing, 0)

@@ -556,14 +556,14 @@ Partial Friend Class uctDBEdit
     Private Sub cmdHeightLarger_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdHeightLarger.Click, mmuInputHeightLarger.Click
 
         ' The height factor stays within 0.5 to 5; at the limit only an error sound is played.
-        If msngRTFHeightFac >= 5 Then
+        If msngRTFHeightFac >= msngRTF_HEIGHT_FAC_MAX Then
             clsAudio.PlayErrorSound()
             Exit Sub
         End If
         FocusSetAway()
         ' Each step multiplies by 1.2, so 1 becomes 1.2 and then 1.44. From 4.5 the result 5.4 is
         ' clamped to 5.
-        msngRTFHeightFac = MinMaxSng(msngRTFHeightFac * 1.2F, 0.5, 5)
+        msngRTFHeightFac = MinMaxSng(msngRTFHeightFac * msngRTF_HEIGHT_FAC_STEP, msngRTF_HEIGHT_FAC_MIN, msngRTF_HEIGHT_FAC_MAX)
         cmdShow_Click(cmdShow, New System.EventArgs())
 
     End Sub
@@ -580,13 +580,13 @@ Partial Friend Class uctDBEdit
 	
 	Private Sub cmdHeightSmaller_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdHeightSmaller.Click, mmuInputHeightSmaller.Click
 		
-		If msngRTFHeightFac <= 0.5 Then
+		If msngRTFHeightFac <= msngRTF_HEIGHT_FAC_MIN Then
 			clsAudio.PlayErrorSound()
 			Exit Sub
 		End If
 		FocusSetAway()
 		' Dividing by 1.2 turns 0.55 into about 0.458, which is clamped to 0.5.
-		msngRTFHeightFac = MinMaxSng(msngRTFHeightFac / 1.2F, 0.5, 5)
+		msngRTFHeightFac = MinMaxSng(msngRTFHeightFac / msngRTF_HEIGHT_FAC_STEP, msngRTF_HEIGHT_FAC_MIN, msngRTF_HEIGHT_FAC_MAX)
 		cmdShow_Click(cmdShow, New System.EventArgs())
 		
 	End Sub

@@ -182,7 +182,7 @@ Partial Friend Class uctDBEdit
         mVirtualDgvVoc.SetReadOnly(dgvVoc)
 
         RefreshDgvFontSize()
-        mVirtualDgvVoc.SetColWidth(dgvVoc, 24, 24, mAct.mOpt)
+        mVirtualDgvVoc.SetColWidth(dgvVoc, mintGRID_ROW_HEADERS_WIDTH_PX, mintGRID_VSB_WIDTH_PX, mAct.mOpt)
         mblnChangingDgvVocColumnWidth = False
     End Sub
 
