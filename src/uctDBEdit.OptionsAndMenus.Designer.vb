@@ -336,7 +336,7 @@ Partial Class uctDBEdit
         Me.lblEntry.Location = New System.Drawing.Point(31, 63)
         Me.lblEntry.Name = "lblEntry"
         Me.lblEntry.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.lblEntry.Size = New System.Drawing.Size(Me.mintGRID_ID_COLUMN_WIDTH_PX, 14)
+        Me.lblEntry.Size = New System.Drawing.Size(47, 14)
         Me.lblEntry.TabIndex = 3
         Me.lblEntry.Text = "Eintrag§00614§"
         Me.lblEntry.TextAlign = System.Drawing.ContentAlignment.TopCenter
@@ -350,7 +350,7 @@ Partial Class uctDBEdit
         Me.lblLine.Location = New System.Drawing.Point(31, 88)
         Me.lblLine.Name = "lblLine"
         Me.lblLine.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.lblLine.Size = New System.Drawing.Size(Me.mintGRID_ID_COLUMN_WIDTH_PX, 14)
+        Me.lblLine.Size = New System.Drawing.Size(47, 14)
         Me.lblLine.TabIndex = 6
         Me.lblLine.Text = "Zeile§00615§"
         Me.lblLine.TextAlign = System.Drawing.ContentAlignment.TopCenter
@@ -364,7 +364,7 @@ Partial Class uctDBEdit
         Me.lblGap.Location = New System.Drawing.Point(31, 113)
         Me.lblGap.Name = "lblGap"
         Me.lblGap.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.lblGap.Size = New System.Drawing.Size(Me.mintGRID_ID_COLUMN_WIDTH_PX, 14)
+        Me.lblGap.Size = New System.Drawing.Size(47, 14)
         Me.lblGap.TabIndex = 9
         Me.lblGap.Text = "Lücke§00616§"
         Me.lblGap.TextAlign = System.Drawing.ContentAlignment.TopCenter
