@@ -153,7 +153,7 @@ Partial Friend Class uctFilter
                 Case 7
                     rintUnitCountTo = 15
                 Case 8
-                    rintUnitCountTo = mintGRID_VSB_WIDTH_PX
+                    rintUnitCountTo = 20
                 Case 9
                     rintUnitCountTo = 30
                 Case 10

@@ -65,8 +65,8 @@ Partial Friend Class uctFilter
                 Dim sngValue As Single 'der Wert
                 sngValue = RndInt(30, 100)
                 Dim sngWert As Single 'maximale Abweichung des Wertes vom Gruppenmittelwert
-                ' The deviation is drawn between 5 and mintGRID_VSB_WIDTH_PX, which is 20.
-                sngWert = RndInt(5, mintGRID_VSB_WIDTH_PX)
+                ' The deviation is drawn between 5 and 20.
+                sngWert = RndInt(5, 20)
                 Dim sngLernen As Single 'Anteil der zu lernenden
                 ' The share of entries marked as learned is 0.6..1 times sngValueX, clamped to
                 ' 0..1. For example, 0.8 times 0.9 gives a chance of 0.72.
@@ -112,7 +112,7 @@ Partial Friend Class uctFilter
                                     'Datum letzter Abfrage
                                     .LastLearned = Now.Date.Subtract(New TimeSpan(intDays, 0, 0, 0))
                                     'Unit setzen
-                                    .Units = MinMaxSho(intDays / RndInt(7, mintGRID_VSB_WIDTH_PX), 1, 12)
+                                    .Units = MinMaxSho(intDays / RndInt(7, 20), 1, 12)
                                     .FirstLearned = .LastLearned
                                 End With
                             Else 'Das soll er Vergessen!

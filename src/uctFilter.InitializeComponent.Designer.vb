@@ -668,7 +668,7 @@ Partial Class uctFilter
         Me.txtUnitCountTo.MaxLength = 0
         Me.txtUnitCountTo.Name = "txtUnitCountTo"
         Me.txtUnitCountTo.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.txtUnitCountTo.Size = New System.Drawing.Size(33, mintGRID_VSB_WIDTH_PX)
+        Me.txtUnitCountTo.Size = New System.Drawing.Size(33, 20)
         Me.txtUnitCountTo.TabIndex = 79
         Me.txtUnitCountTo.Text = "999"
         Me.txtUnitCountTo.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
@@ -684,7 +684,7 @@ Partial Class uctFilter
         Me.txtValTo.MaxLength = 0
         Me.txtValTo.Name = "txtValTo"
         Me.txtValTo.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.txtValTo.Size = New System.Drawing.Size(33, mintGRID_VSB_WIDTH_PX)
+        Me.txtValTo.Size = New System.Drawing.Size(33, 20)
         Me.txtValTo.TabIndex = 68
         Me.txtValTo.Text = "100"
         Me.txtValTo.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
@@ -700,7 +700,7 @@ Partial Class uctFilter
         Me.txtAgeTo.MaxLength = 0
         Me.txtAgeTo.Name = "txtAgeTo"
         Me.txtAgeTo.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.txtAgeTo.Size = New System.Drawing.Size(33, mintGRID_VSB_WIDTH_PX)
+        Me.txtAgeTo.Size = New System.Drawing.Size(33, 20)
         Me.txtAgeTo.TabIndex = 73
         Me.txtAgeTo.Text = "9999"
         Me.txtAgeTo.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
@@ -716,7 +716,7 @@ Partial Class uctFilter
         Me.txtAgeFrom.MaxLength = 0
         Me.txtAgeFrom.Name = "txtAgeFrom"
         Me.txtAgeFrom.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.txtAgeFrom.Size = New System.Drawing.Size(33, mintGRID_VSB_WIDTH_PX)
+        Me.txtAgeFrom.Size = New System.Drawing.Size(33, 20)
         Me.txtAgeFrom.TabIndex = 71
         Me.txtAgeFrom.Text = "0"
         Me.txtAgeFrom.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
@@ -732,7 +732,7 @@ Partial Class uctFilter
         Me.txtValFrom.MaxLength = 0
         Me.txtValFrom.Name = "txtValFrom"
         Me.txtValFrom.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.txtValFrom.Size = New System.Drawing.Size(33, mintGRID_VSB_WIDTH_PX)
+        Me.txtValFrom.Size = New System.Drawing.Size(33, 20)
         Me.txtValFrom.TabIndex = 66
         Me.txtValFrom.Text = "0"
         Me.txtValFrom.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
@@ -802,7 +802,7 @@ Partial Class uctFilter
         Me.txtUnitCountFrom.MaxLength = 0
         Me.txtUnitCountFrom.Name = "txtUnitCountFrom"
         Me.txtUnitCountFrom.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.txtUnitCountFrom.Size = New System.Drawing.Size(33, mintGRID_VSB_WIDTH_PX)
+        Me.txtUnitCountFrom.Size = New System.Drawing.Size(33, 20)
         Me.txtUnitCountFrom.TabIndex = 77
         Me.txtUnitCountFrom.Text = "0"
         Me.txtUnitCountFrom.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
@@ -859,7 +859,7 @@ Partial Class uctFilter
         Me.chkShowFilter.Location = New System.Drawing.Point(16, 13)
         Me.chkShowFilter.Name = "chkShowFilter"
         Me.chkShowFilter.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.chkShowFilter.Size = New System.Drawing.Size(109, mintGRID_VSB_WIDTH_PX)
+        Me.chkShowFilter.Size = New System.Drawing.Size(109, 20)
         Me.chkShowFilter.TabIndex = 124
         Me.chkShowFilter.Text = "Filter§01474§"
         Me.chkShowFilter.UseVisualStyleBackColor = False
@@ -874,7 +874,7 @@ Partial Class uctFilter
         Me.chkShowChapter.Location = New System.Drawing.Point(16, 37)
         Me.chkShowChapter.Name = "chkShowChapter"
         Me.chkShowChapter.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.chkShowChapter.Size = New System.Drawing.Size(124, mintGRID_VSB_WIDTH_PX)
+        Me.chkShowChapter.Size = New System.Drawing.Size(124, 20)
         Me.chkShowChapter.TabIndex = 125
         Me.chkShowChapter.Text = "Ebenen§01473§"
         Me.chkShowChapter.UseVisualStyleBackColor = False
