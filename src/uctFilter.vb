@@ -32,7 +32,7 @@ Partial Friend Class uctFilter
     Private Const mintPNL_CHAP_DIR_WIDTH_PX As Integer = 649
     Private Const mintPNL_CHAP_DIR_WIDTH_MIN_PX As Integer = 400
     Private Const mintPNL_FURTHER_FILTER2_WIDTH_PX As Integer = 552
-    Private Const mintPNL_FURTHER_FILTER2_WIDTH__MIN_PX As Integer = 400
+    Private Const mintPNL_FURTHER_FILTER2_WIDTH_MIN_PX As Integer = 400
     Private Const mintGRID_VSB_WIDTH_PX As Integer = 20
 
     'Limitbox, age and unit count:
