@@ -579,7 +579,7 @@ Partial Friend Class uctFilter
             Dim intTargetWidth As Integer
 
             'pnlChapDir.Width(-- -- kleinste Breite -- - )
-            intTargetWidth = MinMaxInt(ClientRectangle.Width - pnlChapDir.Left, NewWidth(400, gfrmFrame, True), NewWidth(mintPNL_CHAP_DIR_WIDTH_PX, gfrmFrame, True))
+            intTargetWidth = MinMaxInt(ClientRectangle.Width - pnlChapDir.Left, NewWidth(mintPNL_CHAP_DIR_WIDTH_MIN_PX, gfrmFrame, True), NewWidth(mintPNL_CHAP_DIR_WIDTH_PX, gfrmFrame, True))
             ' Width is assigned only when it changes, because each assignment can raise another
             ' Layout.
             If pnlChapDir.Width <> intTargetWidth Then
@@ -587,7 +587,7 @@ Partial Friend Class uctFilter
             End If
 
             'pnlFurtherFilter2.Width(-- -- kleinste Breite -- - )
-            intTargetWidth = MinMaxInt(ClientRectangle.Width - pnlFurtherFilter2.Left, NewWidth(400, gfrmFrame, True), NewWidth(mintPNL_FURTHER_FILTER2_WIDTH_PX, gfrmFrame, True))
+            intTargetWidth = MinMaxInt(ClientRectangle.Width - pnlFurtherFilter2.Left, NewWidth(mintPNL_FURTHER_FILTER2_WIDTH_MIN_PX, gfrmFrame, True), NewWidth(mintPNL_FURTHER_FILTER2_WIDTH_PX, gfrmFrame, True))
             If pnlFurtherFilter2.Width <> intTargetWidth Then
                 pnlFurtherFilter2.Width = intTargetWidth
             End If
