@@ -102,7 +102,7 @@ Friend Class clsVFHashTable
                 If InStr(strEntry, "[lin.f]") > 0 Then
                     ' A form block needs at least 4 "[lin.f]" markers in one row; an entry
                     ' with 3 markers gets no Forms flag.
-                    If InstrCount(strEntry, "[lin.f]") >= 4 Then
+                    If InstrCount(strEntry, "[lin.f]") >= clsVFHashTableItem.mintFORMS_MIN Then
                         blnHasForms = True
                     End If
                 End If
