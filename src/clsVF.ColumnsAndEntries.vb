@@ -460,8 +460,8 @@ Partial Friend Class clsVF
                     mstrCOL_STR_ENT2.ToUpper, mstrCOL_DTM_DATE_CREATED.ToUpper, mstrCOL_DTM_DATE_CHANGED.ToUpper
 				blnOK = False
 
-            Case "Min".ToUpper, "Max".ToUpper, _
-                    "Min".ToUpper, "Max".ToUpper, _
+            Case mstrCOL_STR_ADD_MIN.ToUpper, mstrCOL_STR_ADD_MAX.ToUpper, _
+                    mstrCOL_SNG_ADD_MIN.ToUpper, mstrCOL_SNG_ADD_MAX.ToUpper, _
                     mstrCOL_STR_ADD_ALIAS.ToUpper, _
                     mstrCOL_BLN_USER_FILTER.ToUpper, mstrCOL_INT_USER_SORT.ToUpper, mstrCOL_BYT_USER_VALUE.ToUpper, _
                     mstrCOL_INT_USER_AGE.ToUpper, mstrCOL_INT_USER_UNITS.ToUpper, mstrCOL_STR_USER_TUT_BOX.ToUpper, _

@@ -274,8 +274,8 @@ Partial Friend Class clsVF
                 Case genuFT.SelNum
                     Dim intID As Single = ObjSng(drowVoc.Item(strIDRefColumn), 0.0F, 0.0F)
                     For Each drow In vdtab.Rows
-                        Dim intMin As Single = ObjSng(drow.Item("Min"), 0.0F, 0.0F)
-                        Dim intMax As Single = ObjSng(drow.Item("Max"), 0.0F, 0.0F)
+                        Dim intMin As Single = ObjSng(drow.Item(mstrCOL_SNG_ADD_MIN), 0.0F, 0.0F)
+                        Dim intMax As Single = ObjSng(drow.Item(mstrCOL_SNG_ADD_MAX), 0.0F, 0.0F)
                         ' The range is inclusive at both ends, and a null value, Min or Max counts
                         ' as 0. For example, value 5 matches rows 1–10 and 5–5, giving "A; B".
                         If intID < intMin Or intID > intMax Then Continue For
@@ -288,8 +288,8 @@ Partial Friend Class clsVF
                     Dim strID As String = ObjStr(drowVoc.Item(strIDRefColumn), "", "")
                     If strID = "" Then Exit Try
                     For Each drow In vdtab.Rows
-                        Dim strMin As String = ObjStr(drow.Item("Min"), "", "")
-                        Dim strMax As String = ObjStr(drow.Item("Max"), "", "")
+                        Dim strMin As String = ObjStr(drow.Item(mstrCOL_STR_ADD_MIN), "", "")
+                        Dim strMax As String = ObjStr(drow.Item(mstrCOL_STR_ADD_MAX), "", "")
                         ' Option Compare Binary makes this an ordinal comparison, so uppercase
                         ' sorts before lowercase ("Z" < "a"). Both ends are inclusive.
                         If strID < strMin Or strID > strMax Then Continue For

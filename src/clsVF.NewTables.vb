@@ -335,11 +335,11 @@ Partial Friend Class clsVF
                 Case modMain.genuFT.SelRef
                     'no more columns required
                 Case modMain.genuFT.SelNum
-                    dtab.Columns.Add("Min", System.Type.GetType("System.Single"))
-                    dtab.Columns.Add("Max", System.Type.GetType("System.Single"))
+                    dtab.Columns.Add(mstrCOL_SNG_ADD_MIN, System.Type.GetType("System.Single"))
+                    dtab.Columns.Add(mstrCOL_SNG_ADD_MAX, System.Type.GetType("System.Single"))
                 Case modMain.genuFT.SelText
-                    dtab.Columns.Add("Min", System.Type.GetType("System.String"))
-                    dtab.Columns.Add("Max", System.Type.GetType("System.String"))
+                    dtab.Columns.Add(mstrCOL_STR_ADD_MIN, System.Type.GetType("System.String"))
+                    dtab.Columns.Add(mstrCOL_STR_ADD_MAX, System.Type.GetType("System.String"))
                 Case modMain.genuFT.SelAttr
                     dtab.Columns.Add(mstrCOL_STR_ADD_ALIAS, _
                                      System.Type.GetType("System.String"))
@@ -459,19 +459,19 @@ Partial Friend Class clsVF
                     ' gets 0, the default of the unset Single.
                     If Not String.IsNullOrEmpty(strMin) Then
                         sngMin = modCommonVar.DataSng(strMin, 0)
-                        drow("Min") = sngMin
+                        drow(mstrCOL_SNG_ADD_MIN) = sngMin
                     End If
                     If Not String.IsNullOrEmpty(strMax) Then
                         sngMax = modCommonVar.DataSng(strMax, 0)
-                        drow("Max") = sngMax
+                        drow(mstrCOL_SNG_ADD_MAX) = sngMax
                     End If
                     objCI = New clsCatItemNum(0, vstrEntry, sngMin, sngMax)
                 Case genuFT.SelText
                     If Not String.IsNullOrEmpty(strMin) Then
-                        drow("Min") = strMin
+                        drow(mstrCOL_STR_ADD_MIN) = strMin
                     End If
                     If Not String.IsNullOrEmpty(strMax) Then
-                        drow("Max") = strMax
+                        drow(mstrCOL_STR_ADD_MAX) = strMax
                     End If
                     objCI = New clsCatItemText(0, vstrEntry, strMin, strMax)
             End Select
