@@ -671,37 +671,37 @@ Friend Class clsExcelVocColumns
                                                      Optional ByVal vLog As clsToolsLog = Nothing) As String
     'Ersetzt Leerzeichen, Anführungszeichen, Striche ... gegen die normierten Alternativen ...
 
-    If InStr(vstrText, "…") > 0 Then
-      vstrText = SReplace(vstrText, "…", "...", False)
+    If InStr(vstrText, clsExcel.mstrOMISSION_MARK_WRONG) > 0 Then
+      vstrText = SReplace(vstrText, clsExcel.mstrOMISSION_MARK_WRONG, clsExcel.mstrOMISSION_MARK_CORRECT, False)
       If Not vLog Is Nothing Then
-        Call vLog.AppendLineVoc(clsToolsLog.menuType.Info, vintIRow, vdcolText, Tx(Ty("Auslassungszeichen sollten nicht mit dem Sonderzeichen '~1', sondern mit drei Punkten '~2' geschrieben werden, damit sie beim V+training mit Tastatureingabe leichter einzugeben sind. Das Sonderzeichen wurde ersetzt.§09393§"), "…", "..."))
+        Call vLog.AppendLineVoc(clsToolsLog.menuType.Info, vintIRow, vdcolText, Tx(Ty("Auslassungszeichen sollten nicht mit dem Sonderzeichen '~1', sondern mit drei Punkten '~2' geschrieben werden, damit sie beim V+training mit Tastatureingabe leichter einzugeben sind. Das Sonderzeichen wurde ersetzt.§09393§"), clsExcel.mstrOMISSION_MARK_WRONG, clsExcel.mstrOMISSION_MARK_CORRECT))
       End If
     End If
 
-    If InStr(vstrText, "–") > 0 Or InStr(vstrText, "—") > 0 Then
-      vstrText = SReplace(vstrText, "–", "-", False)
-      vstrText = SReplace(vstrText, "—", "-", False)
+    If InStr(vstrText, clsExcel.mstrDASH_WRONG_1) > 0 Or InStr(vstrText, clsExcel.mstrDASH_WRONG_2) > 0 Then
+      vstrText = SReplace(vstrText, clsExcel.mstrDASH_WRONG_1, clsExcel.mstrDASH_CORRECT, False)
+      vstrText = SReplace(vstrText, clsExcel.mstrDASH_WRONG_2, clsExcel.mstrDASH_CORRECT, False)
       If Not vLog Is Nothing Then
-        Call vLog.AppendLineVoc(clsToolsLog.menuType.Info, vintIRow, vdcolText, Tx(Ty("Gedankenstriche sollten nicht mit dem Sonderzeichen '~1' (Halbgeviertstrich) oder '~2' (Geviertstrich), sondern mit einem Minuszeichen '~3' geschrieben werden, damit sie beim V+training mit Tastatureingabe leichter einzugeben sind. Das Sonderzeichen wurde ersetzt.§09505§"), "–", "—", "-"))
+        Call vLog.AppendLineVoc(clsToolsLog.menuType.Info, vintIRow, vdcolText, Tx(Ty("Gedankenstriche sollten nicht mit dem Sonderzeichen '~1' (Halbgeviertstrich) oder '~2' (Geviertstrich), sondern mit einem Minuszeichen '~3' geschrieben werden, damit sie beim V+training mit Tastatureingabe leichter einzugeben sind. Das Sonderzeichen wurde ersetzt.§09505§"), clsExcel.mstrDASH_WRONG_1, clsExcel.mstrDASH_WRONG_2, clsExcel.mstrDASH_CORRECT))
       End If
     End If
 
-    If InStr(vstrText, ChrW(&HA0)) > 0 Then
-      vstrText = SReplace(vstrText, ChrW(&HA0), " ", False)
+    If InStr(vstrText, clsExcel.mstrSPACE_WRONG) > 0 Then
+      vstrText = SReplace(vstrText, clsExcel.mstrSPACE_WRONG, clsExcel.mstrSPACE_CORRECT, False)
       If Not vLog Is Nothing Then
         Call vLog.AppendLineVoc(clsToolsLog.menuType.Info, vintIRow, vdcolText, Ty("Leerzeichen sollten nicht als geschützte Leerzeichen geschrieben werden, damit sie beim V+training mit Tastatureingabe leichter einzugeben sind. Das Sonderzeichen wurde ersetzt.§09506§"))
       End If
     End If
 
-    vstrText = ImportTreatBlockReplaceQuotMarks(vstrText, "‘", "’", "'", vintIRow, vdcolText, vLog)
-    vstrText = ImportTreatBlockReplaceQuotMarks(vstrText, "‚", "‛", "'", vintIRow, vdcolText, vLog)
+    vstrText = ImportTreatBlockReplaceQuotMarks(vstrText, clsExcel.mstrQUOT_MARK_SINGLE_LEFT, clsExcel.mstrQUOT_MARK_SINGLE_RIGHT, clsExcel.mstrQUOT_MARK_SINGLE_CORRECT, vintIRow, vdcolText, vLog)
+    vstrText = ImportTreatBlockReplaceQuotMarks(vstrText, clsExcel.mstrQUOT_MARK_SINGLE_LEFT_LOW9, clsExcel.mstrQUOT_MARK_SINGLE_RIGHT_HIGHREV9, clsExcel.mstrQUOT_MARK_SINGLE_CORRECT, vintIRow, vdcolText, vLog)
     vstrText = ImportTreatBlockReplaceQuotMarks(vstrText, ChrW(&H201C), ChrW(&H201D), """", vintIRow, vdcolText, vLog)
-    vstrText = ImportTreatBlockReplaceQuotMarks(vstrText, "„", "‟", """", vintIRow, vdcolText, vLog)
+    vstrText = ImportTreatBlockReplaceQuotMarks(vstrText, clsExcel.mstrQUOT_MARK_DOUBLE_LEFT_LOW9, clsExcel.mstrQUOT_MARK_DOUBLE_RIGHT_HIGHREV9, clsExcel.mstrQUOT_MARK_DOUBLE_CORRECT, vintIRow, vdcolText, vLog)
     ' The spaced guillemet pair must run before the bare one so that the inner spaces go with the
     ' marks: '« Bonjour »' becomes '"Bonjour"', while the other order would leave '" Bonjour "'.
     ' It is only applied when the first '« ' comes before the first ' »'.
-    vstrText = ImportTreatBlockReplaceQuotMarks(vstrText, "« ", " »", """", vintIRow, vdcolText, vLog, True)
-    vstrText = ImportTreatBlockReplaceQuotMarks(vstrText, "«", "»", """", vintIRow, vdcolText, vLog)
+    vstrText = ImportTreatBlockReplaceQuotMarks(vstrText, clsExcel.mstrQUOT_MARK_DOUBLE_POINTING_ANGLE_LEFT_SPACED, clsExcel.mstrQUOT_MARK_DOUBLE_POINTING_ANGLE_RIGHT_SPACED, clsExcel.mstrQUOT_MARK_DOUBLE_CORRECT, vintIRow, vdcolText, vLog, True)
+    vstrText = ImportTreatBlockReplaceQuotMarks(vstrText, clsExcel.mstrQUOT_MARK_DOUBLE_POINTING_ANGLE_LEFT, clsExcel.mstrQUOT_MARK_DOUBLE_POINTING_ANGLE_RIGHT, clsExcel.mstrQUOT_MARK_DOUBLE_CORRECT, vintIRow, vdcolText, vLog)
     Return vstrText
   End Function
 
