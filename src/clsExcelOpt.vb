@@ -29,9 +29,9 @@ Friend Class clsExcelOpt
         ' Input is trimmed and upper-cased first, so " yes", "Ja" and "TRUE" all match. German and
         ' English words, 1/0 and on/off are accepted.
         Select Case UCase(Trim(vstrValue))
-            Case UCase("YES")
+            Case UCase(clsExcel.mstrINFO_VALUE_TRUE)
                 Return True
-            Case UCase("NO")
+            Case UCase(clsExcel.mstrINFO_VALUE_FALSE)
                 Return False
             Case UCase("ja"), UCase("wahr"), UCase("yes"), UCase("true"), "1", UCase("on")
                 Return True
@@ -40,7 +40,7 @@ Friend Class clsExcelOpt
             ' An unknown value logs an error for this row and column and falls back to False. The
             ' import goes on.
             Case Else
-                vLog.AppendLineInfo(clsToolsLog.menuType.Err, vintIRow, vdcol, Tx(Ty("Unbekannter Wert! Bitte verwenden Sie als Wert entweder '~1' oder '~2'.§04426§"), {"YES", "NO"}))
+                vLog.AppendLineInfo(clsToolsLog.menuType.Err, vintIRow, vdcol, Tx(Ty("Unbekannter Wert! Bitte verwenden Sie als Wert entweder '~1' oder '~2'.§04426§"), {clsExcel.mstrINFO_VALUE_TRUE, clsExcel.mstrINFO_VALUE_FALSE}))
                 Return False
         End Select
     End Function
@@ -48,7 +48,7 @@ Friend Class clsExcelOpt
     ''' Writes only "YES" or "NO", and BlnOfValue reads both back to the same Boolean.
     ''' </summary>
     Friend Shared Function ValueOfBln(ByVal vblnBool As Boolean) As String
-        Return IIfStr(vblnBool, "YES", "NO")
+        Return IIfStr(vblnBool, clsExcel.mstrINFO_VALUE_TRUE, clsExcel.mstrINFO_VALUE_FALSE)
     End Function
     Friend Sub AddTemplate(ByVal vstrKey As String, ByVal vstrValue As String, ByVal vLog As clsToolsLog, ByVal vintIRow As Integer, ByVal vdcolInfoKey As DataColumn, ByVal vdcolInfoValue As DataColumn)
         Dim strIdxCol As String
