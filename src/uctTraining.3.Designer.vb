@@ -1,4 +1,0 @@
-Partial Class uctTraining
-    Inherits System.Windows.Forms.UserControl
-
-End Class
