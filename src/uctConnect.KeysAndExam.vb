@@ -10,7 +10,7 @@ Partial Friend Class uctConnect
     Private Function PicOfMousePos(ByVal vintX_Px As Int32, ByVal vintY_Px As Int32, ByVal vblnForMouseDown As Boolean) As Integer
         Dim iOf As Integer, iX As Integer, iA1 As Integer
         Dim intA As Integer, intOfNd As Integer, intN As Integer, intNR As Integer
-        Dim blnX As Boolean, qibi As Integer '##F
+        Dim blnX As Boolean, intRowPitch_Px As Integer '##F
 
         ' 0 means no tile is under the point.
         PicOfMousePos = 0
@@ -53,12 +53,12 @@ Partial Friend Class uctConnect
                     End If
                     ' The row pitch is the distance between the tops of the first two tiles in the
                     ' chosen column, so every row is taken to be that far from the one above.
-                    qibi = CInt(picText(intN).Top - picText(intA).Top)
+                    intRowPitch_Px = CInt(picText(intN).Top - picText(intA).Top)
                     iOf = CInt(picText(intA).Top + picText(intA).Height \ 2)
                     ' Rounds to the nearest row centre. Example: first tile Top 10, Height 40
                     ' gives iOf 30; with a pitch of 50, Y 95 gives (95 - 30) / 50 + 0.5 = 1.8, Int
                     ' 1, plus 1 = row 2.
-                    iX = CShort(Int((vintY_Px - iOf) / qibi + 0.5) + 1)
+                    iX = CShort(Int((vintY_Px - iOf) / intRowPitch_Px + 0.5) + 1)
                     ' A Y above the first row or below the last row maps to that end row instead
                     ' of falling off the column.
                     iX = MinMaxInt(iX, 1, intNR)
