@@ -19,8 +19,8 @@ Friend Class frmAskConvert
     Sub New()
         Dim intVersion As Integer
         Dim intVersionMax As Integer
-        Dim teminst As genuVersion
-        Dim teminst2 As clsInstallInfo
+        Dim eintVersion As genuVersion
+        Dim objInstallInfo As clsInstallInfo
 
         ' Abstürze wegen automatischer controls verhindern:
         InitializeComponent()
@@ -40,16 +40,16 @@ Friend Class frmAskConvert
         ' Items are added oldest first, so item index = version - mintVersionMin. Both SetCbo
         ' calls and cmdConvert_Click depend on this.
         For intVersion = mintVersionMin To intVersionMax
-            teminst = CType(intVersion, genuVersion)
-            cboConvertSource.Items.Add(Tx(Ty("Version ~1§08562§"), New String() {clsInstallInfo.MainVersionString(teminst)}))
+            eintVersion = CType(intVersion, genuVersion)
+            cboConvertSource.Items.Add(Tx(Ty("Version ~1§08562§"), New String() {clsInstallInfo.MainVersionString(eintVersion)}))
         Next
 
         ' Scan from newest to oldest so the newest installed version is preselected. Exit For
         ' stops at the first one found.
         For intVersion = intVersionMax To mintVersionMin Step -1
-            teminst = CType(intVersion, genuVersion)
-            teminst2 = New clsInstallInfo(clsInstallInfo.StandardInstallPath(teminst), True, False, teminst, False, False)
-            If teminst2.IsInstallation() Then
+            eintVersion = CType(intVersion, genuVersion)
+            objInstallInfo = New clsInstallInfo(clsInstallInfo.StandardInstallPath(eintVersion), True, False, eintVersion, False, False)
+            If objInstallInfo.IsInstallation() Then
                 SetCbo(cboConvertSource, intVersion - mintVersionMin)
                 Exit For
             End If
