@@ -20,7 +20,7 @@ Partial Friend Class frmFileInfo
         'Attention! lvwStat is expected to have 7 columns.
         Dim i As Integer
         Dim intTag As Integer
-        Dim fraif(2) As clsFileInfoStat
+        Dim objFileInfoStat(2) As clsFileInfoStat
         Dim vntColumns() As String
         Dim dtabRef As DataTable
         Dim dcol As DataColumn
@@ -116,7 +116,7 @@ Partial Friend Class frmFileInfo
             'Index 0: whole file, 1: main category, 2: additional categories collection
             '    (Both collections in parallel to the strings in the array vntColumns.)
             For i = 0 To 2
-                fraif(i) = New clsFileInfoStat(i)
+                objFileInfoStat(i) = New clsFileInfoStat(i)
             Next i
 
             'Collect stat entries
@@ -125,14 +125,14 @@ Partial Friend Class frmFileInfo
                 For i = 1 To 2
                     ' Only the word (1) and phrase (2) collections are fed directly. Collection 0
                     ' gets its values by merging them in FinishRow.
-                    fraif(i).TreatVEntry(New clsVEntry(i, mVF.VEntry(i, drow), False, False, False, False, Nothing, -1, False, ""))
+                    objFileInfoStat(i).TreatVEntry(New clsVEntry(i, mVF.VEntry(i, drow), False, False, False, False, Nothing, -1, False, ""))
                 Next i
                 'Add values of all, main and addition collection and proceed new row
-                fraif(0).FinishRow(fraif(1), fraif(2))
+                objFileInfoStat(0).FinishRow(objFileInfoStat(1), objFileInfoStat(2))
             Next drow
 
             'Add values of all, main and addition collection
-            fraif(0).FinishVF(fraif(1), fraif(2))
+            objFileInfoStat(0).FinishVF(objFileInfoStat(1), objFileInfoStat(2))
 
             'Write collected entries as columns to the Vokabeltrainer-list
             'Tags for categories (words, phrases, additional categories [In one line]), All codes
@@ -149,12 +149,12 @@ Partial Friend Class frmFileInfo
                 If blnColNameAlreadyPresent Then lvwStat.Items.Add(New ListViewItem(vntColumns))
 
                 vntColumns(0) = strTagName
-                vntColumns(1) = fraif(1).TagCount(tagMenu) 'Vocs (Words)
-                vntColumns(2) = fraif(2).TagCount(tagMenu) 'Vocs (Phrases)
-                vntColumns(3) = fraif(0).TagCount(tagMenu) 'Vocs
-                vntColumns(4) = fraif(0).EntryCount(tagMenu) 'Entries
-                vntColumns(5) = fraif(0).TextLenMax(tagMenu) 'Max length
-                vntColumns(6) = fraif(0).TextLenSum(tagMenu) 'Sum length
+                vntColumns(1) = objFileInfoStat(1).TagCount(tagMenu) 'Vocs (Words)
+                vntColumns(2) = objFileInfoStat(2).TagCount(tagMenu) 'Vocs (Phrases)
+                vntColumns(3) = objFileInfoStat(0).TagCount(tagMenu) 'Vocs
+                vntColumns(4) = objFileInfoStat(0).EntryCount(tagMenu) 'Entries
+                vntColumns(5) = objFileInfoStat(0).TextLenMax(tagMenu) 'Max length
+                vntColumns(6) = objFileInfoStat(0).TextLenSum(tagMenu) 'Sum length
 
                 lvwStat.Items.Add(New ListViewItem(vntColumns))
             Next intTag
