@@ -945,7 +945,7 @@ jmpEndError:
         Dim langVoc As clsLanguage, langChap1 As clsLanguage, langChap2 As clsLanguage
         Dim stySVT1 As clsStys
         Dim vConvVT1Voc() As clsConvertVT1Voc, vConvVT1Chap() As clsConvertVT1Chap
-        Dim convv1v As clsConvertVT1Voc
+        Dim objConvVT1Voc As clsConvertVT1Voc
         Dim dRow As DataRow = Nothing
         Dim strDLang As String
         Dim curMedias As clsMediaSources
@@ -1144,9 +1144,9 @@ jmpEndError:
                 Loop While intA <> 0
 
                 ' Reads the rest of the entry record from the same stream.
-                convv1v = New clsConvertVT1Voc(intSFile)
-                strWordMed = convv1v.mstrWord
-                strMeanMed = convv1v.mstrMean
+                objConvVT1Voc = New clsConvertVT1Voc(intSFile)
+                strWordMed = objConvVT1Voc.mstrWord
+                strMeanMed = objConvVT1Voc.mstrMean
 
                 ' Set when any entry has text before the first "$" of its media list, which is the
                 ' sound part. Example: "x$$" counts, but "$pic$" and "" don't. The training types
@@ -1161,9 +1161,9 @@ jmpEndError:
                 strWord = NewShortcuts(strWord, strWordMed, shoSSC(1))
                 strMean = NewShortcuts(strMean, strMeanMed, shoSSC(2))
 
-                convv1v.mstrWord = strWord
-                convv1v.mstrMean = strMean
-                vConvVT1Voc(intVoc) = convv1v
+                objConvVT1Voc.mstrWord = strWord
+                objConvVT1Voc.mstrMean = strMean
+                vConvVT1Voc(intVoc) = objConvVT1Voc
                 Ts.Calc(strWord, strMean)
             Next intVoc
             mProgress.Value = 40
