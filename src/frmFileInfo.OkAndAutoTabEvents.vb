@@ -18,7 +18,7 @@ Partial Friend Class frmFileInfo
         Dim objLastActiveCategory As clsCat
         Dim objTaskFrame As clsTaskFrame
         Dim strLangTmp() As String
-        Dim MeIso() As clsISOLang
+        Dim objISOLang() As clsISOLang
         Dim mstrCatName As String
         Dim mstrNewLang As String
         Dim mstrNewVoc As String
@@ -83,11 +83,11 @@ Partial Friend Class frmFileInfo
 
         ' Element 0 is unused. Languages are indexed 1 and 2 throughout, as are strLangTmp and
         ' NewLang.
-        ReDim MeIso(2)
+        ReDim objISOLang(2)
         For shoLang = 1 To 2
-            MeIso(shoLang) = gLangInfos.ISOLang(cboLang(shoLang).Text)
+            objISOLang(shoLang) = gLangInfos.ISOLang(cboLang(shoLang).Text)
         Next
-        If MeIso(1) Is Nothing Or MeIso(2) Is Nothing Then
+        If objISOLang(1) Is Nothing Or objISOLang(2) Is Nothing Then
             If tabInfo.TabPages.Contains(tpgLang) Then
                 tabInfo.SelectedTab = tpgLang
                 ' Called directly because assigning SelectedTab raises no event when that tab is
@@ -98,10 +98,10 @@ Partial Friend Class frmFileInfo
                 strMsgText = Ty("Bitte geben Sie die Sprachen dieser V+datei ein!§01426§")
                 SecureSetFocus(cboLang(1))
             Else
-                If MeIso(1) Is Nothing And MeIso(2) Is Nothing Then
+                If objISOLang(1) Is Nothing And objISOLang(2) Is Nothing Then
                     strMsgText = Tx(Ty("Die Sprachen '~1' und '~2' sind unbekannt. Bitte geben Sie einen gültigen Sprachnamen ein!§08284§"), cboLang(1).Text, cboLang(2).Text)
                     SecureSetFocus(cboLang(1))
-                ElseIf MeIso(1) Is Nothing Then
+                ElseIf objISOLang(1) Is Nothing Then
                     strMsgText = Tx(Ty("Die Sprache '~1' ist unbekannt. Bitte geben Sie einen gültigen Sprachnamen ein!§08285§"), cboLang(1).Text)
                     SecureSetFocus(cboLang(1))
                 Else
@@ -114,7 +114,7 @@ Partial Friend Class frmFileInfo
             Exit Sub
         End If
         For shoLang = 1 To 2
-            If MeIso(shoLang) Is Nothing Then MeIso(shoLang) = clsISOLang.Undetermined()
+            If objISOLang(shoLang) Is Nothing Then objISOLang(shoLang) = clsISOLang.Undetermined()
         Next
 
         strLangTmp = New String() {"", txtLangCaption(1).Text, txtLangCaption(2).Text}
@@ -165,7 +165,7 @@ Partial Friend Class frmFileInfo
                 ' content.
                 MeVFIn = mVF
                 For shoLang = 1 To 2
-                    NewLang(shoLang) = New clsLanguage(strLangTmp(shoLang), MeIso(shoLang))
+                    NewLang(shoLang) = New clsLanguage(strLangTmp(shoLang), objISOLang(shoLang))
                 Next
                 mstrNewLang = PathAndFile(mstrFolder, WithSuffixVTCur(mstrNewVoc))
                 mAct = New clsAct(gUser, locTarget, mstrNewLang, mobjEnteredFolder, mobjEnteredTargetGroup, WithSuffixVTCur(mstrNewVoc), NewLang(1), NewLang(2), False, "", False)
@@ -293,7 +293,7 @@ NextCategory:
 
             ' Keeps the caption, which may have been renamed above, but takes the ISO language
             ' chosen in the combos.
-            mVF.Lang(shoLang) = New clsLanguage(mVF.Lang(shoLang).Caption, MeIso(shoLang))
+            mVF.Lang(shoLang) = New clsLanguage(mVF.Lang(shoLang).Caption, objISOLang(shoLang))
 
             mVF.mintDefStyWrd(shoLang) = mVF.StysCommon.ValidStyMainInd(cboDefStyWrd(shoLang).SelectedIndex)
             mVF.mintDefStyPhr(shoLang) = mVF.StysCommon.ValidStyMainInd(cboDefStyPhr(shoLang).SelectedIndex)
