@@ -7,7 +7,7 @@ Partial Friend Class frmFileInfo
 
 	Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
         Dim locTarget As clsFile.menuLocation = Nothing
-        Dim MeVFIn As clsVF
+        Dim objOldVF As clsVF
         Dim blnVocCaptFormChanged As Boolean
         Dim NewLang() As clsLanguage
         Dim shoMediaColl, shoLang As Integer
@@ -163,7 +163,7 @@ Partial Friend Class frmFileInfo
                 ' Keeps the file that was open when the dialog started, because mVF is replaced by
                 ' the new file below. In NewFileCopy mode it is the source of the copied category
                 ' content.
-                MeVFIn = mVF
+                objOldVF = mVF
                 For shoLang = 1 To 2
                     NewLang(shoLang) = New clsLanguage(strLangTmp(shoLang), objISOLang(shoLang))
                 Next
@@ -211,7 +211,7 @@ Partial Friend Class frmFileInfo
                             If Not mVF.TableExists(objLastActiveCategory.mstrTableName) Then
                                 UnexpectedCase("")
                             Else
-                                With New clsCatCont(MeVFIn, objLastActiveCategory)
+                                With New clsCatCont(objOldVF, objLastActiveCategory)
                                     .ToVF(mVF)
                                 End With
                             End If
