@@ -26,7 +26,7 @@ Partial Friend Class frmFileInfo
         Dim mobjEnteredFolder, mobjEnteredTargetGroup As clsLanguage
         Dim HAPILang As clsHAPI.menuLang
         Dim strMsgText As String
-        Dim MeOldVFCharSet As Int16
+        Dim shoOldMainCS As Int16
         Dim strBSB As StringBuilder
         Dim blnTrainType() As Boolean
         Dim strArrValue As String
@@ -327,7 +327,7 @@ NextCategory:
 
         '-----Sonstiges
 
-        MeOldVFCharSet = mVF.mshoMainCS(0)
+        shoOldMainCS = mVF.mshoMainCS(0)
         ' Index 0 is included here, unlike the language loops. Combo index 0 maps to charset code
         ' 1.
         For shoLang = 0 To 2
@@ -430,7 +430,7 @@ NextCategory:
         If mVF.SetWriteAccess(mAct.meintLocation, mAct.PathFile, False) = genuVFOpenError.None Then
             ' A refresh is needed only for existing files whose caption forms or main charset
             ' (index 0) changed.
-            If meintMode = menuMode.ExistingFile AndAlso (blnVocCaptFormChanged Or MeOldVFCharSet <> mVF.mshoMainCS(0)) Then VocCaptRefresh()
+            If meintMode = menuMode.ExistingFile AndAlso (blnVocCaptFormChanged Or shoOldMainCS <> mVF.mshoMainCS(0)) Then VocCaptRefresh()
             mVF.CalcNVoc()
             mAct.SaveVF(False)
             ' Read access is restored after saving so that the file is not left open for writing.
