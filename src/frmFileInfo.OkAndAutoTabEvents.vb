@@ -27,7 +27,7 @@ Partial Friend Class frmFileInfo
         Dim HAPILang As clsHAPI.menuLang
         Dim strMsgText As String
         Dim shoOldMainCS As Int16
-        Dim strBSB As StringBuilder
+        Dim sbTrain As StringBuilder
         Dim blnTrainType() As Boolean
         Dim strArrValue As String
 
@@ -384,19 +384,19 @@ NextCategory:
             blnTrainType(CType(objTaskFrame.meintTrainType, Integer)) = lstTrainType.GetItemChecked(shoIndex)
         Next
 
-        strBSB = New StringBuilder(20)
+        sbTrain = New StringBuilder(20)
         For shoTT = 1 To 20
-            strBSB.Append(IIfStr(blnTrainType(shoTT), "1", "0"))
+            sbTrain.Append(IIfStr(blnTrainType(shoTT), "1", "0"))
         Next
-        mVF.mstrTrainTypes = strBSB.ToString()
+        mVF.mstrTrainTypes = sbTrain.ToString()
 
-        strBSB = New StringBuilder(8)
+        sbTrain = New StringBuilder(8)
         For shoTT = 0 To 7
             ' A combo with no selection (-1) is stored as 0, and any index above 3 is stored as 3.
             strArrValue = DataStr(MinMaxInt(cboTrainCont(shoTT).SelectedIndex, 0, 3))
-            strBSB.Append(strArrValue)
+            sbTrain.Append(strArrValue)
         Next
-        mVF.mstrTrainCont = strBSB.ToString()
+        mVF.mstrTrainCont = sbTrain.ToString()
 
         mVF.mblnTableOrientationVertical = BlnOfChk(chkTableOrientationVertical)
 
