@@ -553,13 +553,13 @@ Partial Friend Class frmFileInfo
 		clsISOLangCbo.SetCurrentItem(cboTargetGroup, mVF.TargetGroup.Caption)
 		
 		WriteCboTrainCont(txtLangCaption(1).Text, txtLangCaption(2).Text)
-		Dim tft As clsTaskFrame
+		Dim objTaskFrame As clsTaskFrame
 		For lngLangIndex = 0 To lstTrainType.Items.Count - 1
-			tft = CType(lstTrainType.Items(lngLangIndex), clsTaskFrame)
+			objTaskFrame = CType(lstTrainType.Items(lngLangIndex), clsTaskFrame)
 			' mstrTrainTypes holds one character per train type, at the 1-based position equal to
 			' the type's value. "1" means checked; a string that is too short leaves the type
 			' unchecked.
-			lstTrainType.SetItemChecked(lngLangIndex, (Mid$(mVF.mstrTrainTypes, CInt(tft.meintTrainType), 1) = "1"))
+			lstTrainType.SetItemChecked(lngLangIndex, (Mid$(mVF.mstrTrainTypes, CInt(objTaskFrame.meintTrainType), 1) = "1"))
 		Next lngLangIndex
 		Dim sh As Short
 		For sh = 0 To 7
