@@ -102,7 +102,7 @@ Friend Class frmExportDBInfo
                 ByVal e As System.EventArgs) Handles cmdOK.Click
         HideForm()
     End Sub
-    Private Sub frmPrintCrossInfo_FormClosing(ByVal sender As Object, _
+    Private Sub frmExportDBInfo_FormClosing(ByVal sender As Object, _
          ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
         ' Every user close is turned into a hide (see e.Cancel below), so the instance stays alive
