@@ -1056,7 +1056,7 @@ ExitSubConvertData:
                 If lstVoc.GetItemChecked(intC_Item) Then
                     strFolder = ObjStr(lstVoc.Items.Item(intC_Item), "", "")
                     ' The position counts every checked item, converted or skipped.
-                    intC_Pos += CInt(1)
+                    intC_Pos += 1
                     mStatus.SetFile(strFolder & " (" & CultStr(intC_Pos) & " / " & CultStr(intNVFFiles) & ")")
                     ' Turns the display text back into a relative path: the list entry "Sub: File"
                     ' becomes "Sub", separator, "File", so this must stay in step with the
