@@ -382,14 +382,14 @@ Partial Friend Class frmFileInfo
         Dim oColumn As ColumnHeader
 
         ' Fewer than seven columns means the columns are not set up yet, so nothing is resized.
-        If lvwStat.Columns.Count < 7 Then Return
+        If lvwStat.Columns.Count < mintLVW_STAT_COL_COUNT Then Return
 
         intWidth = lvwStat.ClientSize.Width
         ' For example, a width of 700 gives the text column 280 and each of the six number columns
         ' (700 - 280) \ 6 = 70. With 701, the text column is CInt(280.4) = 280 and the others are
         ' 421 \ 6 = 70, leaving one pixel unused.
         intColWidthText = CInt(intWidth * msngLVW_STAT_COL_TEXT_WIDTH)
-        intColWidthOther = (intWidth - intColWidthText) \ 6
+        intColWidthOther = (intWidth - intColWidthText) \ mintLVW_STAT_COL_NUM_COUNT
 
         For i As Integer = 0 To 6
             oColumn = lvwStat.Columns(i)
