@@ -1737,7 +1737,7 @@ Friend Class frmDBCat
     Private Sub GetSelectedRows(Optional ByRef rblnEmptyLineIsSelected As Boolean = False)
 
         'Füllt mdrowSel() mit den aktuell ausgewählten Zeilen
-        Dim mByte() As Boolean
+        Dim mblnRowSelected() As Boolean
         Dim mintRowSel As Integer
         Dim mintRow As Integer
         Dim mselDgvCel As System.Windows.Forms.DataGridViewCell
@@ -1747,15 +1747,15 @@ Friend Class frmDBCat
         If dgvCat.SelectedCells.Count > 0 Then
 
             'Markierung der selektierten Zeilen initialisieren
-            ReDim mByte(dgvCat.Rows.Count - 1)
+            ReDim mblnRowSelected(dgvCat.Rows.Count - 1)
 
             'Selektierte Zeilen durchgehen
             For Each mselDgvCel In dgvCat.SelectedCells
                 ' The last grid row is the new-row placeholder; it is not a table row and only
                 ' sets rblnEmptyLineIsSelected.
                 If mselDgvCel.RowIndex < dgvCat.Rows.Count - 1 Then
-                    If Not mByte(mselDgvCel.RowIndex) Then
-                        mByte(mselDgvCel.RowIndex) = True
+                    If Not mblnRowSelected(mselDgvCel.RowIndex) Then
+                        mblnRowSelected(mselDgvCel.RowIndex) = True
                         mintRowSel += 1
                     End If
                 Else
@@ -1770,7 +1770,7 @@ Friend Class frmDBCat
                 mintRowSel = 0
 
                 For mintRow = 0 To dgvCat.Rows.Count - 1
-                    If mByte(mintRow) Then
+                    If mblnRowSelected(mintRow) Then
                         ' Grid rows are mapped back through the ID column, which RefreshID keeps
                         ' equal to the table position.
                         mdrowSel(mintRowSel) = mdtabCat.Rows.Item(ObjInt(dgvCat.Rows(mintRow).Cells(mstrCOL_INT_ID).Value, 0, 0))
