@@ -514,7 +514,7 @@ NextVF:
         If Not PathExists(mFilMain.Path) Then Return
         ' Static so that the page the user had selected survives the next path change, when the
         ' pages are removed and added again.
-        Static ag As TabPage
+        Static tpgLastSelected As TabPage
         Dim blnHasInstallation As Boolean
         Dim blnVFAsk As Boolean
         Dim astrAccountPath() As String
@@ -524,7 +524,7 @@ NextVF:
         Try
             ' The selection is only remembered while the tab control is shown; a hidden one has no
             ' page the user chose.
-            If tabConvert.Visible Then ag = tabConvert.SelectedTab
+            If tabConvert.Visible Then tpgLastSelected = tabConvert.SelectedTab
             mstrMainPath = mFilMain.Path
             AddDirSep(mstrMainPath)
             objRegister = New clsInstallInfo(mstrMainPath, True, False, genuVersion.V3, False, False)
@@ -588,9 +588,9 @@ NextVF:
             If blnVFAsk And blnHasInstallation Then
                 ' Blocks both TextChanged handlers while the selected page is set in code.
                 mblnChangingTab = True
-                If Not ag Is Nothing AndAlso _
-                        tabConvert.TabPages.Contains(ag) Then
-                    tabConvert.SelectedTab = ag
+                If Not tpgLastSelected Is Nothing AndAlso _
+                        tabConvert.TabPages.Contains(tpgLastSelected) Then
+                    tabConvert.SelectedTab = tpgLastSelected
                 ElseIf mblnCall_FromMenu Then
                     tabConvert.SelectedTab = tpgVF
                 Else
