@@ -12,7 +12,7 @@ Partial Friend Class clsVP
     ''' <summary>
     ''' The text renderer is kept between calls and rebuilt only when the DPI factors change.
     ''' </summary>
-    Private ab As clsTextRenderer
+    Private mPaintTextRenderer As clsTextRenderer
 
     'Render
 
@@ -205,17 +205,17 @@ Partial Friend Class clsVP
     End Function
 
     Private Sub PaintText(ByVal vIPrin As clsPrin, ByVal vintXPos As Integer, ByVal vintYPos As Integer, ByVal vArgs As clsVPPaintArgs)
-        If ab Is Nothing Then
-            ab = New clsTextRenderer(vArgs.msngDpiFacX, vArgs.msngDpiFacY)
+        If mPaintTextRenderer Is Nothing Then
+            mPaintTextRenderer = New clsTextRenderer(vArgs.msngDpiFacX, vArgs.msngDpiFacY)
         Else
             ' The renderer is tied to its DPI factors, so it is disposed and rebuilt when they
             ' change.
-            If ab.DpiFacX <> vArgs.msngDpiFacX Or ab.DpiFacY <> vArgs.msngDpiFacY Then
-                ab.Dispose()
-                ab = New clsTextRenderer(vArgs.msngDpiFacX, vArgs.msngDpiFacY)
+            If mPaintTextRenderer.DpiFacX <> vArgs.msngDpiFacX Or mPaintTextRenderer.DpiFacY <> vArgs.msngDpiFacY Then
+                mPaintTextRenderer.Dispose()
+                mPaintTextRenderer = New clsTextRenderer(vArgs.msngDpiFacX, vArgs.msngDpiFacY)
             End If
         End If
-        ab.Font = vIPrin.mPrinSty.ToFont(False)
+        mPaintTextRenderer.Font = vIPrin.mPrinSty.ToFont(False)
 
         ' Get Text color (for Printer, maybe in Black)
         Dim x_Color As Color
@@ -228,7 +228,7 @@ Partial Friend Class clsVP
             Else
                 x_Color = clsColors.PrintColorBlack
             End If
-            ab.DrawText(vArgs.g, vIPrin.mstrText, vintXPos, vintYPos, x_Color)
+            mPaintTextRenderer.DrawText(vArgs.g, vIPrin.mstrText, vintXPos, vintYPos, x_Color)
         Else
             ' Print text with red fault corrections
             Dim vintLast As Integer
@@ -262,9 +262,9 @@ Partial Friend Class clsVP
                 If vintNext = 0 Then
                     vintNext = Len(vstrTextRed) + 1 ' Until End
                 End If
-                ab.Text = Mid(vIPrin.mstrText, vintLast + 1, vintNext - vintLast - 1)
-                ab.DrawText(vArgs.g, vintXPos, vintYPos, x_Color)
-                vintXPos += ab.Width
+                mPaintTextRenderer.Text = Mid(vIPrin.mstrText, vintLast + 1, vintNext - vintLast - 1)
+                mPaintTextRenderer.DrawText(vArgs.g, vintXPos, vintYPos, x_Color)
+                vintXPos += mPaintTextRenderer.Width
                 vintLast = vintNext - 1
                 x_blnCursiveText = Not x_blnCursiveText
             Loop Until vintLast >= Len(vstrTextRed)
