@@ -50,7 +50,7 @@ Partial Friend Class clsVP
     '
     Dim lintIPP As Integer
     Dim lMask As clsPrinStyMask
-    Dim les As clsPrinSty
+    Dim lPrinSty As clsPrinSty
     Dim lPrePrin As clsPrePrin
     '
     Dim lintNRow As Integer
@@ -73,7 +73,7 @@ Partial Friend Class clsVP
     ReDim lintParSumWidth(lintNPar)
     '
     lMask = New clsPrinStyMask
-    les = New clsPrinSty(mStys, lMask, vColors, mintScaleAdd)
+    lPrinSty = New clsPrinSty(mStys, lMask, vColors, mintScaleAdd)
     '
     For lintIPP = 1 To mintNPrePrin
       '
@@ -87,10 +87,10 @@ Partial Friend Class clsVP
         '
         lblnParHasText(lPrePrin.mintPar) = True
         '
-        les.Calc(Nothing, lPrePrin, mStys, mintScaleAdd, lMask, vColors)
+        lPrinSty.Calc(Nothing, lPrePrin, mStys, mintScaleAdd, lMask, vColors)
         '
         If lPrePrin.mintLayoutWidth_px < 0 Then
-          LayoutSetPrinSty(les, vTextRenderer, lintIPP, vblnOnPrinter, lMask)
+          LayoutSetPrinSty(lPrinSty, vTextRenderer, lintIPP, vblnOnPrinter, lMask)
         End If
         '
         If Not String.IsNullOrEmpty(lPrePrin.mstrText) Then
@@ -743,7 +743,7 @@ Partial Friend Class clsVP
     '
     Dim lintIPP As Integer
     Dim lMask As clsPrinStyMask
-    Dim les As clsPrinSty
+    Dim lPrinSty As clsPrinSty
     '
     Dim lintFIPrinDef As Integer
     Dim lFillIn As clsFillIn
@@ -757,7 +757,7 @@ Partial Friend Class clsVP
     Dim lintGapLen As Integer
     '
     lMask = New clsPrinStyMask
-    les = New clsPrinSty(mStys, lMask, vColors, mintScaleAdd)
+    lPrinSty = New clsPrinSty(mStys, lMask, vColors, mintScaleAdd)
     '
     lintIPP = 1
     Do
@@ -792,14 +792,14 @@ Partial Friend Class clsVP
         lintPrinTextLen = 0
         For lintIPPStart = lintIPP To lintIPPMin
           With mPrePrin(lintIPPStart)
-            les.Calc(Nothing, mPrePrin(lintIPPStart), mStys, mintScaleAdd, lMask, vColors)
+            lPrinSty.Calc(Nothing, mPrePrin(lintIPPStart), mStys, mintScaleAdd, lMask, vColors)
             '
             ' set print style sizes if not yet done
             '
             If (.mintLayoutWidth_px < 0) Or (lintIPPStart = lintIPP) Then
               ' The first run always goes through LayoutSetPrinSty, even when measured, because
               ' that call leaves its font on vTextRenderer for measuring the gap string below.
-              LayoutSetPrinSty(les, vTextRenderer, lintIPPStart, vblnOnPrinter, lMask)
+              LayoutSetPrinSty(lPrinSty, vTextRenderer, lintIPPStart, vblnOnPrinter, lMask)
             End If
             '
             ' adapt to minimum length
