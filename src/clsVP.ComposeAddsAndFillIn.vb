@@ -421,9 +421,9 @@ Partial Friend Class clsVP
                     ' The asked entry is skipped. The loop stops at a missing row or at the first
                     ' result that doesn't match. Only results before that point are used.
                     If lSearchRes.mintVocID = vintVocID Then Continue For
-                    Dim lrowArtist As DataRow = vVF.mdtabVoc.Rows.Find(lSearchRes.mintVocID)
-                    If lrowArtist Is Nothing Then Exit For
-                    Dim lVEntry As New clsVEntry(lSearchRes.mintLang, vVF.VEntry(lSearchRes.mintLang, lrowArtist), _
+                    Dim lrowVoc As DataRow = vVF.mdtabVoc.Rows.Find(lSearchRes.mintVocID)
+                    If lrowVoc Is Nothing Then Exit For
+                    Dim lVEntry As New clsVEntry(lSearchRes.mintLang, vVF.VEntry(lSearchRes.mintLang, lrowVoc), _
                         True, False, False, False, vVF, -1, False, "")
                     Dim lblnAnyMatch As Boolean = False
                     If lblnPhr Then
@@ -450,7 +450,7 @@ Partial Friend Class clsVP
                     lVEntry.Dispose()
                     ' The matched entry is rebuilt from the data of the asked language, and its
                     ' lines become extra right answers.
-                    lVEntry = New clsVEntry(lSearchRes.mintLang, vVF.VEntry(vintILang, lrowArtist), _
+                    lVEntry = New clsVEntry(lSearchRes.mintLang, vVF.VEntry(vintILang, lrowVoc), _
                         True, False, False, False, vVF, -1, False, "")
                     If lblnPhr Then
                         For lintLoopNOld = lVEntry.mintNWrd To lVEntry.mintNVLin - 1
