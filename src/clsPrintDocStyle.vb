@@ -49,7 +49,7 @@ Friend Class clsPrintDocStyle
         Dim fntFam As System.Drawing.FontFamily
         ' Font info
         Dim lngEmHeight As Integer
-        Dim lngLineSpacing As Single
+        Dim sngLineSpacing As Single
         Dim sngFontEmSize As Single
         Dim lngCellAscent As Integer
         Dim sngScaleFactor As Single
@@ -72,7 +72,7 @@ Friend Class clsPrintDocStyle
         sngFontEmSize = mTextRendererML.Font.Size
         ' Converts line spacing from design units to font size units. Example: em 2048, spacing
         ' 2355, size 10 gives 11.5.
-        lngLineSpacing = CSng(fntFam.GetLineSpacing(fntStyle) / lngEmHeight * sngFontEmSize)
+        sngLineSpacing = CSng(fntFam.GetLineSpacing(fntStyle) / lngEmHeight * sngFontEmSize)
 
         lngCellAscent = fntFam.GetCellAscent(fntStyle)
 
@@ -80,7 +80,7 @@ Friend Class clsPrintDocStyle
             ' Shouldn't happen
             sngScaleFactor = 1
         Else
-            sngScaleFactor = CSng(mintFontHeight_px / lngLineSpacing)
+            sngScaleFactor = CSng(mintFontHeight_px / sngLineSpacing)
             If Not mTextRendererML.Font.Unit = System.Drawing.GraphicsUnit.Point Then UnexpectedCase("")
         End If
 
