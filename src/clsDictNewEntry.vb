@@ -19,7 +19,7 @@ Friend Class clsDictNewEntry
     Private mCatItem As clsCatItem
     Friend mblnEntryAddedToVF As Boolean
     ''' <summary>
-    ''' Info maxim passed to clsVEntry; Invalid (-1) records none.
+    ''' Info matrix (vintInfoMx) passed to clsVEntry; Invalid (-1) records none.
     ''' </summary>
     Private Enum menuTextParamValues
         Invalid = -1
