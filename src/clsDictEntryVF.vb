@@ -489,8 +489,8 @@ Friend Class clsDictEntryVF
             For lintMed = 1 To lMedsList.Count
                 lVMeds = lMedsList.Item(lintMed)
                 If lVMeds.ParentLin Is lVLin And (vDictOpt.mblnEnterAdd Or Not lVMeds.BelongsToAddElem) Then
-                    ' Phonetics (type 4) is text, not a file.
-                    For lintMT = 0 To 3
+                    ' Phonetics (genuMT.Pho) is text, not a file.
+                    For lintMT = genuMT.Aud To genuMT.Txt
                         With lVMeds.mType(lintMT)
                             For lintElem As Integer = 0 To .mintNElem - 1
                                 .mElem(lintElem).mstrText = EnterToVocTreatMedElem(vVEntry.mintILang, CType(lintMT, modMain.genuMT), lVMeds, .mElem(lintElem), vNewEntry, vDestVF)
