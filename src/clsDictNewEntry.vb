@@ -473,10 +473,10 @@ CatEnter:
                             End If
 
                             'Writing the file to the mediacoll:
-                            Dim oMediaColl18 As New clsMediaColl(gAccess.NewVFAuthorType, genuVersion.V5, strCollFile, False)
+                            Dim oMediaColl As New clsMediaColl(gAccess.NewVFAuthorType, genuVersion.V5, strCollFile, False)
                             Dim mergeRef As clsMediaCollKeyRef
 
-                            mergeRef = oMediaColl18.AddMed(vSourceFile, .meintMedType, .mstrAutoText, True, False, False)
+                            mergeRef = oMediaColl.AddMed(vSourceFile, .meintMedType, .mstrAutoText, True, False, False)
 
                             If mergeRef Is Nothing Then
                                 bytTry = -4
@@ -484,8 +484,8 @@ CatEnter:
 
                             ' Each media item opens, closes and disposes its own collection
                             ' instance.
-                            oMediaColl18.Close()
-                            oMediaColl18.Dispose()
+                            oMediaColl.Close()
+                            oMediaColl.Dispose()
 
 
                         End If
