@@ -127,22 +127,22 @@ Friend Class clsDictEntryXMLBlock
                 lstChoice.Items.Add(curLin(False))
             Else
                 Dim curText As New System.Text.StringBuilder
-                Dim LKanP1 As Boolean
-                Dim LKanP2 As Integer
+                Dim blnFirstP2 As Boolean
+                Dim yLinP2 As Integer
                 Dim curLinP2 As clsDictEntryXMLLin
 
                 ' Shown as "     L1 = " followed by every partner line with the same phrase
                 ' number.
                 curText.Append("     " & curLin(False) & " = ")
-                LKanP1 = True
-                For LKanP2 = 1 To vOtherLangBlock.LinCount
-                    curLinP2 = vOtherLangBlock.Lin(LKanP2)
+                blnFirstP2 = True
+                For yLinP2 = 1 To vOtherLangBlock.LinCount
+                    curLinP2 = vOtherLangBlock.Lin(yLinP2)
                     If curLinP2.mintPhrNum = curLin.mintPhrNum Then
-                        curText.Append(curLinP2(Not LKanP1))
+                        curText.Append(curLinP2(Not blnFirstP2))
                         curLinP2.mintLstChoiceItem = curCheckedItemI
-                        LKanP1 = False
+                        blnFirstP2 = False
                     End If
-                Next LKanP2
+                Next yLinP2
                 lstChoice.Items.Add(curText.ToString())
             End If
             lstChoice.SetItemChecked(curCheckedItemI, blnChoice And blnChoiceAdd)
