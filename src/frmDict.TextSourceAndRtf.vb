@@ -260,21 +260,21 @@ NextLemma2:
     End Sub
 
     Friend Sub ShowEnteredVocID(ByVal vintVocID As Integer, ByVal vblnJustEntered As Boolean)
-        Dim lstrXX As String
+        Dim lstrEnterID As String
         ' An ID of 0 clears the label. Otherwise the text and colour tell a new entry (green) from
         ' an existing one (orange).
         If vintVocID = 0 Then
             lblEnterID.Text = ""
         Else
             If vblnJustEntered Then
-                lstrXX = Tx(Ty("-> Eintrag Nr. ~1 hinzugefügt§08076§"), New String() {CultStr(vintVocID, True)})
+                lstrEnterID = Tx(Ty("-> Eintrag Nr. ~1 hinzugefügt§08076§"), New String() {CultStr(vintVocID, True)})
                 lblEnterID.ForeColor = gColors(clsColors.menuType.StyTextDarkGreen)
             Else
-                lstrXX = Tx(Ty("-> in Eintrag Nr. ~1 bereits vorhanden§08077§"), New String() {CultStr(vintVocID, True)})
+                lstrEnterID = Tx(Ty("-> in Eintrag Nr. ~1 bereits vorhanden§08077§"), New String() {CultStr(vintVocID, True)})
                 lblEnterID.ForeColor = gColors(clsColors.menuType.StyTextDarkOrange)
             End If
 
-            lblEnterID.Text = lstrXX
+            lblEnterID.Text = lstrEnterID
         End If
     End Sub
 
