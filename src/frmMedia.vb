@@ -90,7 +90,7 @@ Imports Microsoft.DirectX.DirectSound
 	''' The lowest finite Double (the negative of Double.MaxValue), so any real position compares
 	''' greater than it and it cannot be taken for a genuine selection bound.
 	''' </summary>
-	Private Const mdblNO_SELECTION As Double = -1.7976931348623157E+308
+	Private Const mdblNO_SELECTION As Double = Double.MinValue
 	Private Const mintN_WAV_TEMP As Integer = 10
 
 	Private mFilMed As clsFileListBox
