@@ -2,10 +2,6 @@ Imports VB = Microsoft.VisualBasic
 
 Partial Friend Class frmMedia
     Inherits System.Windows.Forms.Form
-    ''' <summary>
-    ''' Sentinel for an unset selection bound. A set bound is a fraction of the oscillograph width,
-    ''' which paint multiplies by the pixel width and the cut multiplies by the file duration.
-    ''' </summary>
 
 
     Private Function AudioFileRemoveMid(Optional ByVal vstrDestPathFile As String = "") As String
