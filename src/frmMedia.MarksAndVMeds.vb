@@ -1,8 +1,6 @@
 Partial Friend Class frmMedia
 	Inherits System.Windows.Forms.Form
 
-	Private Const vstrEmpty As String = ""
-
 
 	Private Sub MoveMark(ByVal vblnAllowMoveEntry As Boolean, ByVal vblnDescending As Boolean, _
 	Optional ByVal vblnCountOnly As Boolean = False)
@@ -350,7 +348,7 @@ Partial Friend Class frmMedia
 			' A missing row or any failure yields an empty entry for the part, so the search moves
 			' on instead of stopping.
 			If vdtrVoc Is Nothing Then
-				rVEntry = New clsVEntry(vintIPart, vstrEmpty, False, False, False, False, Nothing, -1, False, "")
+				rVEntry = New clsVEntry(vintIPart, String.Empty, False, False, False, False, Nothing, -1, False, "")
 			Else
 				' The three auto text flags follow whether a media filter is active.
 				rVEntry = New clsVEntry(vintIPart, vVF.VEntry(vintIPart, vdtrVoc), False, _
@@ -359,7 +357,7 @@ Partial Friend Class frmMedia
 
 			vdtrVoc = Nothing
 		Catch EX As Exception
-			rVEntry = New clsVEntry(vintIPart, vstrEmpty, False, False, False, False, Nothing, -1, False, "")
+			rVEntry = New clsVEntry(vintIPart, String.Empty, False, False, False, False, Nothing, -1, False, "")
 		End Try
 
 	End Sub
@@ -466,7 +464,7 @@ Partial Friend Class frmMedia
 
 		Dim vstrPresetAutoText As String
 
-		vstrText = vstrEmpty
+		vstrText = String.Empty
 		vintPageTxt = 0
 
 		If Not mCurVMeds Is Nothing Then
@@ -544,7 +542,7 @@ Partial Friend Class frmMedia
 				vstrOldName = vVMedElem.mstrText
 			Else
 				vVMedElem = Nothing
-				vstrOldName = vstrEmpty
+				vstrOldName = String.Empty
 			End If
 			Call mMedRef(vintMT).Initialize(mAct, mVF.Lang(mintCurLang).ISOLang, mVF.mMediaSources(mintCurLang)(vintMT), vstrOldName, vstrNewName, vstrPresetAutoText, vVMedElem, gUser)
 		Next vintIMT
@@ -574,7 +572,7 @@ Partial Friend Class frmMedia
 
 		Call ClearWavFile()
 
-		vstrEnterToVMeds = vstrEmpty
+		vstrEnterToVMeds = String.Empty
 
 		'Compress audio file
 		If BlnOfChk(Me.chkRecordForPublisher) Then
@@ -596,10 +594,10 @@ Partial Friend Class frmMedia
 			vstrOldPathFileForDisplay = vMedRef.OldPathFileForDisplay
 			vstrDisplayPathFile = vMedRef.DisplayPathFile
 
-			vstrEnterToVMeds = vstrEmpty
+			vstrEnterToVMeds = String.Empty
 
 			'Save rtfInput text.
-			If vintMT = genuMT.Txt And Not Trim(Me.rtfInput.Text) = vstrEmpty Then
+			If vintMT = genuMT.Txt And Not Trim(Me.rtfInput.Text) = String.Empty Then
 
 				' And binds tighter than Or, so this means new media, or old media that is to be
 				' replaced.
@@ -617,7 +615,7 @@ Partial Friend Class frmMedia
 
 					Dim vstrPath As String
 
-					vstrPath = PathAndFile(gUser.TempPath, vstrEmpty & "_VMedsTxtTemp" & IIfStr(vblnRichText, ".txt", ".rtf"))
+					vstrPath = PathAndFile(gUser.TempPath, String.Empty & "_VMedsTxtTemp" & IIfStr(vblnRichText, ".txt", ".rtf"))
 					Call SecureKill(vstrPath)
 
 					If vblnRichText Then
@@ -650,7 +648,7 @@ Partial Friend Class frmMedia
 
 			' A False result leaves the explicit entry of this type as it was.
 			If vblnOK Then
-				If vstrEnterToVMeds = vstrEmpty Then
+				If vstrEnterToVMeds = String.Empty Then
 					'The user deletes the Source Path, and pressed OK.
 					If Not vVMedType.IsEmpty Then
 						'Just now we delete the last media of this type.
@@ -720,8 +718,8 @@ Partial Friend Class frmMedia
 		vblnOK = True
 
 		If BlnOfOpt(vMedRef.optNone) Then
-			'return vstrEmpty Enter
-			rstrEnterToVMeds = vstrEmpty
+			'return String.Empty Enter
+			rstrEnterToVMeds = String.Empty
 			' Removing counts only when there was old media. A publisher collection is left
 			' unchanged, but its cache entry is still dropped.
 			vblnOK = vMedRef.HasOld
@@ -737,8 +735,8 @@ Partial Friend Class frmMedia
 				End If
 				Call gMediaCollManager.RemoveFromCache(vMedRef.OldSource.mstrSource, veintIMT, vMedRef.OldKey)
 			End If
-		ElseIf vstrDisplayPathFile = vstrEmpty Then
-			rstrEnterToVMeds = vstrEmpty
+		ElseIf vstrDisplayPathFile = String.Empty Then
+			rstrEnterToVMeds = String.Empty
 			vblnOK = False
 		ElseIf BlnOfOpt(vMedRef.optOld) Then
 			rstrEnterToVMeds = vMedRef.OldKey
@@ -768,7 +766,7 @@ Partial Friend Class frmMedia
 			Else
 				If veintIMT = genuMT.Pho Then
 					vblnOK = True
-				ElseIf Not vstrPathFileForOverwrite = vstrEmpty Then
+				ElseIf Not vstrPathFileForOverwrite = String.Empty Then
 					If FileExists(vstrPathFileForOverwrite) Then Call KillFile(vstrPathFileForOverwrite)
 					vstrNewPathFile = vstrPathFileForOverwrite
 					If veintIMT = genuMT.Aud Then
@@ -791,8 +789,8 @@ Partial Friend Class frmMedia
 		ElseIf BlnOfOpt(vMedRef.optNew) Then
 			vSS = vMedRef.NewSourceSelected
 			' No source or no key gives an empty entry with True, which clears the explicit entry.
-			If vSS Is Nothing Or vMedRef.txtNewKey.Text = vstrEmpty Then
-				rstrEnterToVMeds = vstrEmpty
+			If vSS Is Nothing Or vMedRef.txtNewKey.Text = String.Empty Then
+				rstrEnterToVMeds = String.Empty
 			ElseIf vSS.meintSourceType = clsMediaTypeSource.menuType.MediaColl Then
 				vstrKeyOfMedia = vMedRef.txtNewKey.Text
 				vMC = gMediaCollManager.MediaColl(vSS.mstrSource)
@@ -814,7 +812,7 @@ Partial Friend Class frmMedia
 				If vblnSaveVMC Then Call vMC.Save(False)
 				' A key equal to the suggested key is returned empty together with True, so the
 				' caller clears the explicit entry instead of storing the default key.
-				rstrEnterToVMeds = IIfStr(vstrKeyOfMedia = vMedRef.SuggestedKeyText, vstrEmpty, vstrKeyOfMedia)
+				rstrEnterToVMeds = IIfStr(vstrKeyOfMedia = vMedRef.SuggestedKeyText, String.Empty, vstrKeyOfMedia)
 			ElseIf veintIMT = genuMT.Pho Then
 				UnexpectedCase("")
 				rstrEnterToVMeds = PhoAddPrefix(vstrDisplayPathFile)
@@ -824,8 +822,8 @@ Partial Friend Class frmMedia
 				vstrNewKey = vMedRef.txtNewKey.Text
 				If veintIMT = genuMT.Aud Then
 					vstrNewKey = CorrectAudioSuffix(vstrNewKey, vblnCompress)
-				ElseIf SuffixOfFile(vstrNewKey, False) = vstrEmpty Then
-					If Not SuffixOfFile(vstrDisplayPathFile, False) = vstrEmpty And Not UCase(SuffixOfFile(vstrDisplayPathFile, True)) = UCase(".tmp") Then
+				ElseIf SuffixOfFile(vstrNewKey, False) = String.Empty Then
+					If Not SuffixOfFile(vstrDisplayPathFile, False) = String.Empty And Not UCase(SuffixOfFile(vstrDisplayPathFile, True)) = UCase(".tmp") Then
 						vstrNewKey = vstrNewKey & SuffixOfFile(vstrDisplayPathFile, True)
 					Else
 						Select Case veintIMT
@@ -844,7 +842,7 @@ Partial Friend Class frmMedia
 			End If
 		ElseIf BlnOfOpt(vMedRef.optRef) And Not veintIMT = genuMT.Pho Then
 			vSourceCollToBeSaved = Nothing
-			rstrEnterToVMeds = vstrEmpty
+			rstrEnterToVMeds = String.Empty
 			vSourceCollToBeSaved = vMedRef.SourceOfPathFile(vMedRef.ExternalPathFile, rstrEnterToVMeds)
 			vSourceCollToBeSaved = Nothing
 		Else
