@@ -39,7 +39,7 @@ Friend Class clsSmartMobile
     Private Const msngTITLE_FONT_SIZE_MIN As Single = 8
     Private Const msngTITLE_FONT_SIZE_MAX As Single = 48
     ' Pictures per entry: uctSmartMobile offers chkPic(1) to chkPic(4).
-    Friend Const mintMAX_PICS As Integer = 4
+    Friend Const mintMAX_PICS As Integer = uctSmartMobile.mintN_PIC
 
     'Options, taken from Form:
     Private mblnPic() As Boolean = New Boolean(mintMAX_PICS) {}
