@@ -369,7 +369,7 @@ Partial Class uctSmartMobile
         Me.lblSimplePicSizeTimes.Name = "lblSimplePicSizeTimes"
         Me.lblSimplePicSizeTimes.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.lblSimplePicSizeTimes.Size = New System.Drawing.Size(17, 17)
-        Me.lblSimplePicSizeTimes.TabIndex = Global.Vokabeltrainer.uctSmartMobile.mintM_PIC
+        Me.lblSimplePicSizeTimes.TabIndex = 10
         Me.lblSimplePicSizeTimes.Text = "{{320}} x {{240 Pixel}}§08656§"
         Me.lblSimplePicSizeTimes.TextAlign = System.Drawing.ContentAlignment.TopCenter
         '
@@ -698,7 +698,7 @@ Partial Class uctSmartMobile
         Me.chkPic_2.Location = New System.Drawing.Point(24, 169)
         Me.chkPic_2.Name = "chkPic_2"
         Me.chkPic_2.Size = New System.Drawing.Size(100, 18)
-        Me.chkPic_2.TabIndex = Global.Vokabeltrainer.uctSmartMobile.mintM_PIC
+        Me.chkPic_2.TabIndex = 10
         Me.chkPic_2.Text = "2. Bild:§08676§"
         Me.chkPic_2.UseVisualStyleBackColor = True
         '
@@ -1344,7 +1344,7 @@ Partial Class uctSmartMobile
         Me.cboAudioFormatAsFile.Location = New System.Drawing.Point(144, 101)
         Me.cboAudioFormatAsFile.Name = "cboAudioFormatAsFile"
         Me.cboAudioFormatAsFile.Size = New System.Drawing.Size(208, 22)
-        Me.cboAudioFormatAsFile.TabIndex = Global.Vokabeltrainer.uctSmartMobile.mintM_PIC
+        Me.cboAudioFormatAsFile.TabIndex = 10
         Me.cboAudioFormatAsFile.Visible = False
         '
         'tpgTiming
@@ -1441,7 +1441,7 @@ Partial Class uctSmartMobile
         Me.chkAudioComment_2.Location = New System.Drawing.Point(237, 76)
         Me.chkAudioComment_2.Name = "chkAudioComment_2"
         Me.chkAudioComment_2.Size = New System.Drawing.Size(135, 18)
-        Me.chkAudioComment_2.TabIndex = Global.Vokabeltrainer.uctSmartMobile.mintM_PIC
+        Me.chkAudioComment_2.TabIndex = 10
         Me.chkAudioComment_2.Text = "Anmerkungen§09333§"
         Me.chkAudioComment_2.UseVisualStyleBackColor = True
         '
@@ -1572,7 +1572,7 @@ Partial Class uctSmartMobile
         Me.lblDurationCapt_4.Name = "lblDurationCapt_4"
         Me.lblDurationCapt_4.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.lblDurationCapt_4.Size = New System.Drawing.Size(78, 14)
-        Me.lblDurationCapt_4.TabIndex = Global.Vokabeltrainer.uctSmartMobile.mintM_PIC
+        Me.lblDurationCapt_4.TabIndex = 10
         Me.lblDurationCapt_4.Text = "Bild 4:§09343§"
         Me.lblDurationCapt_4.Visible = False
         '
@@ -1697,7 +1697,7 @@ Partial Class uctSmartMobile
         Me.txtVideoFrameRate.Name = "txtVideoFrameRate"
         Me.txtVideoFrameRate.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.txtVideoFrameRate.Size = New System.Drawing.Size(40, 20)
-        Me.txtVideoFrameRate.TabIndex = Global.Vokabeltrainer.uctSmartMobile.mintM_PIC
+        Me.txtVideoFrameRate.TabIndex = 10
         Me.txtVideoFrameRate.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
         'Label3
@@ -2103,7 +2103,7 @@ Partial Class uctSmartMobile
         Me.optFolderSize.Location = New System.Drawing.Point(8, 52)
         Me.optFolderSize.Name = "optFolderSize"
         Me.optFolderSize.Size = New System.Drawing.Size(217, 18)
-        Me.optFolderSize.TabIndex = Global.Vokabeltrainer.uctSmartMobile.mintM_PIC
+        Me.optFolderSize.TabIndex = 10
         Me.optFolderSize.TabStop = True
         Me.optFolderSize.Text = "Lektionsgröße jeweils maximal:§08703§"
         Me.optFolderSize.UseVisualStyleBackColor = True

@@ -64,7 +64,6 @@ Partial Friend Class uctSmartMobile
     ''' designer controls leaves array slots with no control behind them.
     ''' </summary>
     Friend Const mintN_PIC As Integer = 4
-    Friend Const mintM_PIC As Integer = 10
 
     ''' <summary>
     ''' Despite the constant-style names, these are Private variables rather than Const. They are
