@@ -225,7 +225,7 @@ Partial Class frmMediaEdit
         Me.lvwKey.GridLines = True
         Me.lvwKey.HeaderStyle = System.Windows.Forms.ColumnHeaderStyle.Nonclickable
         Me.lvwKey.HideSelection = False
-        Me.lvwKey.Location = New System.Drawing.Point(232, mintCOL_WIDTH_BOOKMARK_PX)
+        Me.lvwKey.Location = New System.Drawing.Point(232, 40)
         Me.lvwKey.Name = "lvwKey"
         Me.lvwKey.ShowGroups = False
         Me.lvwKey.Size = New System.Drawing.Size(204, 476)
@@ -610,7 +610,7 @@ Partial Class frmMediaEdit
         '
         Me.txtSearch.Location = New System.Drawing.Point(13, 133)
         Me.txtSearch.Name = "txtSearch"
-        Me.txtSearch.Size = New System.Drawing.Size(197, mintCOL_WIDTH_BLANK_PX)
+        Me.txtSearch.Size = New System.Drawing.Size(197, 20)
         Me.txtSearch.TabIndex = 5
         '
         'lblSearch
@@ -850,7 +850,7 @@ Partial Class frmMediaEdit
         Me.lblStatItemsChanged.Location = New System.Drawing.Point(160, 152)
         Me.lblStatItemsChanged.Name = "lblStatItemsChanged"
         Me.lblStatItemsChanged.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.lblStatItemsChanged.Size = New System.Drawing.Size(mintCOL_WIDTH_BOOKMARK_PX, 14)
+        Me.lblStatItemsChanged.Size = New System.Drawing.Size(40, 14)
         Me.lblStatItemsChanged.TabIndex = 14
         Me.lblStatItemsChanged.Text = "0"
         Me.lblStatItemsChanged.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -865,7 +865,7 @@ Partial Class frmMediaEdit
         Me.lblStatNoBookmark.Location = New System.Drawing.Point(160, 128)
         Me.lblStatNoBookmark.Name = "lblStatNoBookmark"
         Me.lblStatNoBookmark.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.lblStatNoBookmark.Size = New System.Drawing.Size(mintCOL_WIDTH_BOOKMARK_PX, 14)
+        Me.lblStatNoBookmark.Size = New System.Drawing.Size(40, 14)
         Me.lblStatNoBookmark.TabIndex = 12
         Me.lblStatNoBookmark.Text = "0"
         Me.lblStatNoBookmark.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -880,7 +880,7 @@ Partial Class frmMediaEdit
         Me.lblStatBookmark.Location = New System.Drawing.Point(160, 112)
         Me.lblStatBookmark.Name = "lblStatBookmark"
         Me.lblStatBookmark.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.lblStatBookmark.Size = New System.Drawing.Size(mintCOL_WIDTH_BOOKMARK_PX, 14)
+        Me.lblStatBookmark.Size = New System.Drawing.Size(40, 14)
         Me.lblStatBookmark.TabIndex = 10
         Me.lblStatBookmark.Text = "0"
         Me.lblStatBookmark.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -895,7 +895,7 @@ Partial Class frmMediaEdit
         Me.lblStatDeleted.Location = New System.Drawing.Point(160, 88)
         Me.lblStatDeleted.Name = "lblStatDeleted"
         Me.lblStatDeleted.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.lblStatDeleted.Size = New System.Drawing.Size(mintCOL_WIDTH_BOOKMARK_PX, 14)
+        Me.lblStatDeleted.Size = New System.Drawing.Size(40, 14)
         Me.lblStatDeleted.TabIndex = 8
         Me.lblStatDeleted.Text = "0"
         Me.lblStatDeleted.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -910,7 +910,7 @@ Partial Class frmMediaEdit
         Me.lblStatChecked.Location = New System.Drawing.Point(160, 72)
         Me.lblStatChecked.Name = "lblStatChecked"
         Me.lblStatChecked.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.lblStatChecked.Size = New System.Drawing.Size(mintCOL_WIDTH_BOOKMARK_PX, 14)
+        Me.lblStatChecked.Size = New System.Drawing.Size(40, 14)
         Me.lblStatChecked.TabIndex = 6
         Me.lblStatChecked.Text = "0"
         Me.lblStatChecked.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -925,7 +925,7 @@ Partial Class frmMediaEdit
         Me.lblStatNew.Location = New System.Drawing.Point(160, 56)
         Me.lblStatNew.Name = "lblStatNew"
         Me.lblStatNew.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.lblStatNew.Size = New System.Drawing.Size(mintCOL_WIDTH_BOOKMARK_PX, 14)
+        Me.lblStatNew.Size = New System.Drawing.Size(40, 14)
         Me.lblStatNew.TabIndex = 4
         Me.lblStatNew.Text = "0"
         Me.lblStatNew.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -940,7 +940,7 @@ Partial Class frmMediaEdit
         Me.lblStatAll.Location = New System.Drawing.Point(160, 32)
         Me.lblStatAll.Name = "lblStatAll"
         Me.lblStatAll.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.lblStatAll.Size = New System.Drawing.Size(mintCOL_WIDTH_BOOKMARK_PX, 14)
+        Me.lblStatAll.Size = New System.Drawing.Size(40, 14)
         Me.lblStatAll.TabIndex = 2
         Me.lblStatAll.Text = "0"
         Me.lblStatAll.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -973,7 +973,7 @@ Partial Class frmMediaEdit
         Me.cboMedType.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cboMedType.Font = New System.Drawing.Font("Arial", 8.25!)
         Me.cboMedType.FormattingEnabled = True
-        Me.cboMedType.Location = New System.Drawing.Point(16, mintCOL_WIDTH_BOOKMARK_PX)
+        Me.cboMedType.Location = New System.Drawing.Point(16, 40)
         Me.cboMedType.Name = "cboMedType"
         Me.cboMedType.Size = New System.Drawing.Size(192, 22)
         Me.cboMedType.TabIndex = 1
@@ -1137,7 +1137,7 @@ Partial Class frmMediaEdit
         Me.txtSelectionReplace.Font = New System.Drawing.Font("Arial", 8.25!)
         Me.txtSelectionReplace.Location = New System.Drawing.Point(80, 188)
         Me.txtSelectionReplace.Name = "txtSelectionReplace"
-        Me.txtSelectionReplace.Size = New System.Drawing.Size(128, mintCOL_WIDTH_BLANK_PX)
+        Me.txtSelectionReplace.Size = New System.Drawing.Size(128, 20)
         Me.txtSelectionReplace.TabIndex = 12
         '
         'lblSelectionReplace
@@ -1161,7 +1161,7 @@ Partial Class frmMediaEdit
         Me.txtSelectionFind.Font = New System.Drawing.Font("Arial", 8.25!)
         Me.txtSelectionFind.Location = New System.Drawing.Point(80, 164)
         Me.txtSelectionFind.Name = "txtSelectionFind"
-        Me.txtSelectionFind.Size = New System.Drawing.Size(128, mintCOL_WIDTH_BLANK_PX)
+        Me.txtSelectionFind.Size = New System.Drawing.Size(128, 20)
         Me.txtSelectionFind.TabIndex = 10
         '
         'lblSelectionFind
