@@ -242,7 +242,7 @@ Partial Friend Class frmMediaCompose
         Me.cboConvertAudioFormat.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cboConvertAudioFormat.Font = New System.Drawing.Font("Arial", 8.25!)
         Me.cboConvertAudioFormat.FormattingEnabled = True
-        Me.cboConvertAudioFormat.Location = New System.Drawing.Point(mintWIDTH_VSB_px, 33)
+        Me.cboConvertAudioFormat.Location = New System.Drawing.Point(24, 33)
         Me.cboConvertAudioFormat.Name = "cboConvertAudioFormat"
         Me.cboConvertAudioFormat.Size = New System.Drawing.Size(256, 22)
         Me.cboConvertAudioFormat.TabIndex = 1
@@ -329,7 +329,7 @@ Partial Friend Class frmMediaCompose
         Me.lstSourceVF.Font = New System.Drawing.Font("Arial", 8.25!)
         Me.lstSourceVF.FormattingEnabled = True
         Me.lstSourceVF.IntegralHeight = False
-        Me.lstSourceVF.Location = New System.Drawing.Point(16, mintWIDTH_MIN_px)
+        Me.lstSourceVF.Location = New System.Drawing.Point(16, 40)
         Me.lstSourceVF.Name = "lstSourceVF"
         Me.lstSourceVF.Size = New System.Drawing.Size(111, 234)
         Me.lstSourceVF.TabIndex = 1
@@ -683,7 +683,7 @@ Partial Friend Class frmMediaCompose
         Me.cboProductType.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cboProductType.Font = New System.Drawing.Font("Arial", 8.25!)
         Me.cboProductType.FormattingEnabled = True
-        Me.cboProductType.Location = New System.Drawing.Point(92, mintWIDTH_MIN_px)
+        Me.cboProductType.Location = New System.Drawing.Point(92, 40)
         Me.cboProductType.Name = "cboProductType"
         Me.cboProductType.Size = New System.Drawing.Size(208, 22)
         Me.cboProductType.TabIndex = 4
@@ -695,7 +695,7 @@ Partial Friend Class frmMediaCompose
         Me.lblProductType.Cursor = System.Windows.Forms.Cursors.Default
         Me.lblProductType.Font = New System.Drawing.Font("Arial", 8.25!)
         Me.lblProductType.ForeColor = System.Drawing.SystemColors.HighlightText
-        Me.lblProductType.Location = New System.Drawing.Point(12, mintWIDTH_MIN_px)
+        Me.lblProductType.Location = New System.Drawing.Point(12, 40)
         Me.lblProductType.Name = "lblProductType"
         Me.lblProductType.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.lblProductType.Size = New System.Drawing.Size(101, 14)
@@ -794,7 +794,7 @@ Partial Friend Class frmMediaCompose
         Me.lblLang.Cursor = System.Windows.Forms.Cursors.Default
         Me.lblLang.Font = New System.Drawing.Font("Arial", 8.25!)
         Me.lblLang.ForeColor = System.Drawing.SystemColors.HighlightText
-        Me.lblLang.Location = New System.Drawing.Point(240, mintWIDTH_MIN_px)
+        Me.lblLang.Location = New System.Drawing.Point(240, 40)
         Me.lblLang.Name = "lblLang"
         Me.lblLang.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.lblLang.Size = New System.Drawing.Size(93, 14)
@@ -842,7 +842,7 @@ Partial Friend Class frmMediaCompose
         Me.lblMedType.Cursor = System.Windows.Forms.Cursors.Default
         Me.lblMedType.Font = New System.Drawing.Font("Arial", 8.25!)
         Me.lblMedType.ForeColor = System.Drawing.SystemColors.HighlightText
-        Me.lblMedType.Location = New System.Drawing.Point(8, mintWIDTH_MIN_px)
+        Me.lblMedType.Location = New System.Drawing.Point(8, 40)
         Me.lblMedType.Name = "lblMedType"
         Me.lblMedType.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.lblMedType.Size = New System.Drawing.Size(101, 14)
@@ -1044,7 +1044,7 @@ Partial Friend Class frmMediaCompose
         Me.chkAudioNormalize.Checked = True
         Me.chkAudioNormalize.CheckState = System.Windows.Forms.CheckState.Checked
         Me.chkAudioNormalize.Font = New System.Drawing.Font("Arial", 8.25!)
-        Me.chkAudioNormalize.Location = New System.Drawing.Point(mintWIDTH_VSB_px, 82)
+        Me.chkAudioNormalize.Location = New System.Drawing.Point(24, 82)
         Me.chkAudioNormalize.Name = "chkAudioNormalize"
         Me.chkAudioNormalize.Size = New System.Drawing.Size(263, 18)
         Me.chkAudioNormalize.TabIndex = 3
@@ -1057,7 +1057,7 @@ Partial Friend Class frmMediaCompose
         Me.chkAudioCompress.Checked = True
         Me.chkAudioCompress.CheckState = System.Windows.Forms.CheckState.Checked
         Me.chkAudioCompress.Font = New System.Drawing.Font("Arial", 8.25!)
-        Me.chkAudioCompress.Location = New System.Drawing.Point(mintWIDTH_VSB_px, 102)
+        Me.chkAudioCompress.Location = New System.Drawing.Point(24, 102)
         Me.chkAudioCompress.Name = "chkAudioCompress"
         Me.chkAudioCompress.Size = New System.Drawing.Size(201, 18)
         Me.chkAudioCompress.TabIndex = 4
@@ -1070,7 +1070,7 @@ Partial Friend Class frmMediaCompose
         Me.chkAudioCut.Checked = True
         Me.chkAudioCut.CheckState = System.Windows.Forms.CheckState.Checked
         Me.chkAudioCut.Font = New System.Drawing.Font("Arial", 8.25!)
-        Me.chkAudioCut.Location = New System.Drawing.Point(mintWIDTH_VSB_px, 62)
+        Me.chkAudioCut.Location = New System.Drawing.Point(24, 62)
         Me.chkAudioCut.Name = "chkAudioCut"
         Me.chkAudioCut.Size = New System.Drawing.Size(243, 18)
         Me.chkAudioCut.TabIndex = 2
@@ -1216,7 +1216,7 @@ Partial Friend Class frmMediaCompose
         Me.txtMedPath.BackColor = System.Drawing.SystemColors.Control
         Me.txtMedPath.Font = New System.Drawing.Font("Arial", 8.25!)
         Me.txtMedPath.ForeColor = System.Drawing.SystemColors.ControlText
-        Me.txtMedPath.Location = New System.Drawing.Point(16, mintWIDTH_MIN_px)
+        Me.txtMedPath.Location = New System.Drawing.Point(16, 40)
         Me.txtMedPath.Name = "txtMedPath"
         Me.txtMedPath.ReadOnly = True
         Me.txtMedPath.Size = New System.Drawing.Size(343, 20)
@@ -1418,7 +1418,7 @@ Partial Friend Class frmMediaCompose
         Me.chkFilterDateMax.Cursor = System.Windows.Forms.Cursors.Default
         Me.chkFilterDateMax.Font = New System.Drawing.Font("Arial", 8.25!)
         Me.chkFilterDateMax.ForeColor = System.Drawing.SystemColors.HighlightText
-        Me.chkFilterDateMax.Location = New System.Drawing.Point(mintWIDTH_VSB_px, 178)
+        Me.chkFilterDateMax.Location = New System.Drawing.Point(24, 178)
         Me.chkFilterDateMax.Name = "chkFilterDateMax"
         Me.chkFilterDateMax.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.chkFilterDateMax.Size = New System.Drawing.Size(198, 18)
@@ -1457,7 +1457,7 @@ Partial Friend Class frmMediaCompose
         Me.chkFilterDateMin.Cursor = System.Windows.Forms.Cursors.Default
         Me.chkFilterDateMin.Font = New System.Drawing.Font("Arial", 8.25!)
         Me.chkFilterDateMin.ForeColor = System.Drawing.SystemColors.HighlightText
-        Me.chkFilterDateMin.Location = New System.Drawing.Point(mintWIDTH_VSB_px, 154)
+        Me.chkFilterDateMin.Location = New System.Drawing.Point(24, 154)
         Me.chkFilterDateMin.Name = "chkFilterDateMin"
         Me.chkFilterDateMin.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.chkFilterDateMin.Size = New System.Drawing.Size(196, 18)
@@ -1482,7 +1482,7 @@ Partial Friend Class frmMediaCompose
         Me.chkFilterTextMax.Cursor = System.Windows.Forms.Cursors.Default
         Me.chkFilterTextMax.Font = New System.Drawing.Font("Arial", 8.25!)
         Me.chkFilterTextMax.ForeColor = System.Drawing.SystemColors.HighlightText
-        Me.chkFilterTextMax.Location = New System.Drawing.Point(mintWIDTH_VSB_px, 106)
+        Me.chkFilterTextMax.Location = New System.Drawing.Point(24, 106)
         Me.chkFilterTextMax.Name = "chkFilterTextMax"
         Me.chkFilterTextMax.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.chkFilterTextMax.Size = New System.Drawing.Size(174, 18)
@@ -1549,7 +1549,7 @@ Partial Friend Class frmMediaCompose
         Me.chkFilterTextMin.Cursor = System.Windows.Forms.Cursors.Default
         Me.chkFilterTextMin.Font = New System.Drawing.Font("Arial", 8.25!)
         Me.chkFilterTextMin.ForeColor = System.Drawing.SystemColors.HighlightText
-        Me.chkFilterTextMin.Location = New System.Drawing.Point(mintWIDTH_VSB_px, 82)
+        Me.chkFilterTextMin.Location = New System.Drawing.Point(24, 82)
         Me.chkFilterTextMin.Name = "chkFilterTextMin"
         Me.chkFilterTextMin.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.chkFilterTextMin.Size = New System.Drawing.Size(172, 18)
@@ -1580,7 +1580,7 @@ Partial Friend Class frmMediaCompose
         Me.lstSourceMedColl.Font = New System.Drawing.Font("Arial", 8.25!)
         Me.lstSourceMedColl.FormattingEnabled = True
         Me.lstSourceMedColl.IntegralHeight = False
-        Me.lstSourceMedColl.Location = New System.Drawing.Point(16, mintWIDTH_MIN_px)
+        Me.lstSourceMedColl.Location = New System.Drawing.Point(16, 40)
         Me.lstSourceMedColl.Name = "lstSourceMedColl"
         Me.lstSourceMedColl.Size = New System.Drawing.Size(111, 274)
         Me.lstSourceMedColl.TabIndex = 1
@@ -1722,7 +1722,7 @@ Partial Friend Class frmMediaCompose
         Me.cboDestFileNewLocation.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cboDestFileNewLocation.Font = New System.Drawing.Font("Arial", 8.25!)
         Me.cboDestFileNewLocation.FormattingEnabled = True
-        Me.cboDestFileNewLocation.Location = New System.Drawing.Point(28, mintWIDTH_MIN_px)
+        Me.cboDestFileNewLocation.Location = New System.Drawing.Point(28, 40)
         Me.cboDestFileNewLocation.Name = "cboDestFileNewLocation"
         Me.cboDestFileNewLocation.Size = New System.Drawing.Size(272, 22)
         Me.cboDestFileNewLocation.TabIndex = 2
