@@ -2521,8 +2521,8 @@ Friend Class clsMediaColl
 
     Dim rDataRow As DataRow
     Dim intVocID As Integer
-    ' DoEvents runs every 32 entries; the value is taken from mintFORMAT_ENTRY_BYTES.
-    Dim intLastChecked As Integer = mintFORMAT_ENTRY_BYTES
+    ' DoEvents runs every 32 entries.
+    Dim intLastChecked As Integer = 32
     Dim intINaut As Integer
     Dim rNaut As clsVEntry
 
