@@ -2523,29 +2523,29 @@ Friend Class clsMediaColl
     Dim intVocID As Integer
     ' DoEvents runs every 32 entries.
     Dim intLastChecked As Integer = 32
-    Dim intINaut As Integer
-    Dim rNaut As clsVEntry
+    Dim intIEntry As Integer
+    Dim rVEntry As clsVEntry
 
     If Not vSelection Is Nothing Then
 
       ' Method 1: Only the entries in the selection
 
-      For intINaut = 1 To vSelection.Count
+      For intIEntry = 1 To vSelection.Count
         ' Selection items whose voc ID has no row are skipped.
-        intVocID = vSelection.mItem(intINaut).mintVocID
+        intVocID = vSelection.mItem(intIEntry).mintVocID
         rDataRow = vVF.mdtabVoc.Rows.Find(intVocID)
         If Not rDataRow Is Nothing Then
-          rNaut = New clsVEntry(vintILang, _
+          rVEntry = New clsVEntry(vintILang, _
               vVF.VEntry(vintILang, rDataRow), False, _
               False, False, False, _
               Nothing, -1, _
               False, "")
-          AddVEntry(rNaut, vVF, vstrMedPathAud, vintILang, vblnAddWrd, vblnAddPhr, vblnAsRef)
-          rNaut.Dispose()
+          AddVEntry(rVEntry, vVF, vstrMedPathAud, vintILang, vblnAddWrd, vblnAddPhr, vblnAsRef)
+          rVEntry.Dispose()
         End If
 
         ' Let the UI respond now and then
-        If (intINaut Mod intLastChecked) = 0 Then DoEvents(genuDoEventsReason.LongLoopInCDev)
+        If (intIEntry Mod intLastChecked) = 0 Then DoEvents(genuDoEventsReason.LongLoopInCDev)
 
       Next
 
@@ -2553,18 +2553,18 @@ Friend Class clsMediaColl
 
       ' Method 2: All records
 
-      intINaut = 0
+      intIEntry = 0
       For Each rDataRow In vVF.mdtabVoc.Rows
 
-        rNaut = New clsVEntry(vintILang, _
+        rVEntry = New clsVEntry(vintILang, _
             vVF.VEntry(vintILang, rDataRow), False, _
             False, False, False, _
             Nothing, -1, _
             False, "")
-        AddVEntry(rNaut, vVF, vstrMedPathAud, vintILang, vblnAddWrd, vblnAddPhr, vblnAsRef)
-        rNaut.Dispose()
-        intINaut = intINaut + 1
-        If ((intINaut) Mod intLastChecked) = 0 Then DoEvents(genuDoEventsReason.LongLoopInCDev)
+        AddVEntry(rVEntry, vVF, vstrMedPathAud, vintILang, vblnAddWrd, vblnAddPhr, vblnAsRef)
+        rVEntry.Dispose()
+        intIEntry = intIEntry + 1
+        If ((intIEntry) Mod intLastChecked) = 0 Then DoEvents(genuDoEventsReason.LongLoopInCDev)
 
       Next
 
