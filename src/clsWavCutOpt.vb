@@ -80,7 +80,7 @@ Friend Class clsWavCutOpt : Inherits clsOpt
         ' width of 121..149 keeps begin 100 and ends at the width; for example, 130 gives
         ' 100..130. A width of 150 or more, like the default 200, keeps 100..150.
         mintGateCloseBegin_ms = 100
-        mintGateCloseEnd_ms = mintGATE_OPEN_WIDTH_FOR_PUBLISHER_ms
+        mintGateCloseEnd_ms = 150
         If vintGateCloseWidth_ms <= CInt(mintGateCloseBegin_ms * 1.2) Then
             mintGateCloseBegin_ms = vintGateCloseWidth_ms \ 2
             mintGateCloseEnd_ms = vintGateCloseWidth_ms
