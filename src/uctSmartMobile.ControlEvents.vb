@@ -224,7 +224,7 @@ Partial Friend Class uctSmartMobile
         If objSys.mintNBox <> mGraphData.mintNBox Then
             mGraphData.Calc(gGraphStyleLearn, objSys.mintNBox, False, False, picLearnSys.ClientRectangle.Width, picLearnSys.ClientRectangle.Height, picLearnSys.BackColor, 3)
         End If
-        mGraphState.Estimate(objSys, clsSystems.menuType.Learn, False, False, 25, msngPREF_EXP_MAX, intProgressTo)
+        mGraphState.Estimate(objSys, clsSystems.menuType.Learn, False, False, 25, 24, intProgressTo)
 
         With mGraphState
             .mintHighlightBox = -1
@@ -238,7 +238,7 @@ Partial Friend Class uctSmartMobile
         mGraphState.SetSupplyAndLearned(gfrmOutputFrame.SelectionCount(), mGraphData, 0.4F)
 
         picLearnSys.Invalidate()
-        ToolTip1.SetToolTip(picLearnSys, mGraphState.ToolTipText(clsSystems.menuType.Learn, 25, msngPREF_EXP_MAX))
+        ToolTip1.SetToolTip(picLearnSys, mGraphState.ToolTipText(clsSystems.menuType.Learn, 25, 24))
 
     End Sub
 
