@@ -85,15 +85,15 @@ Friend Class frmSmartMobilePreview
 
             mblnPicSizeReduced = False
 
-            Dim intIntern_blob_dx As Integer = gintEFFECTIVE_SCREEN_WIDTH - Pix(12) - mintBRD_LEFT_px - mintBRD_RIGHT_px
-            Dim intIntern_blob_dy As Integer = gintEFFECTIVE_SCREEN_HEIGHT - Pix(40) - mintBRD_TOP_px - mintBRD_BOTTOM_px
+            Dim intMaxPicSizeX As Integer = gintEFFECTIVE_SCREEN_WIDTH - Pix(12) - mintBRD_LEFT_px - mintBRD_RIGHT_px
+            Dim intMaxPicSizeY As Integer = gintEFFECTIVE_SCREEN_HEIGHT - Pix(40) - mintBRD_TOP_px - mintBRD_BOTTOM_px
 
             ' Each dimension is clipped on its own, so the aspect ratio is not kept. For example,
             ' 800 x 600 with 700 x 500 available becomes 700 x 500.
-            If intPicSizeX > intIntern_blob_dx Or intPicSizeY > intIntern_blob_dy Then
+            If intPicSizeX > intMaxPicSizeX Or intPicSizeY > intMaxPicSizeY Then
 
-                intPicSizeX = MinInt(intPicSizeX, intIntern_blob_dx)
-                intPicSizeY = MinInt(intPicSizeY, intIntern_blob_dy)
+                intPicSizeX = MinInt(intPicSizeX, intMaxPicSizeX)
+                intPicSizeY = MinInt(intPicSizeY, intMaxPicSizeY)
 
                 mblnPicSizeReduced = True
 
