@@ -425,20 +425,20 @@ Partial Friend Class uctSmartMobile
     End Sub
 
     Friend Sub StartExport(ByVal vSelection As clsSelection)
-        Dim ocol As clsSmartMobile
+        Dim objSmartMobile As clsSmartMobile
 
         mOpt.GetFromFrm(Me) 'Wird bei Click auf 'Erzeugung starten-Schaltfläche ausgelöst...
         OptionsGet()
 
-        ocol = New clsSmartMobile
-        ocol.Initialize(mAct, gOptionsOpt, gColors, gUser)
-        ocol.GetFromFrm(Me, gLearnSystems, mVF)
+        objSmartMobile = New clsSmartMobile
+        objSmartMobile.Initialize(mAct, gOptionsOpt, gColors, gUser)
+        objSmartMobile.GetFromFrm(Me, gLearnSystems, mVF)
 
-        If ocol.IsValid(Me, False) Then
+        If objSmartMobile.IsValid(Me, False) Then
 
-            frmSmartMobileInfo.CallShow(mAct, vSelection, ocol)
+            frmSmartMobileInfo.CallShow(mAct, vSelection, objSmartMobile)
             ' The folder number proposed for the next export comes from this export.
-            mTxtFolderNum.FromInt(ocol.mintNewFolderNum, True)
+            mTxtFolderNum.FromInt(objSmartMobile.mintNewFolderNum, True)
 
             ' Stores the options again so the new folder number is kept.
             OptionsGet()
@@ -446,7 +446,7 @@ Partial Friend Class uctSmartMobile
         End If
 
         ' Runs whether or not the settings were valid.
-        ocol.Dispose()
+        objSmartMobile.Dispose()
 
     End Sub
 
@@ -470,12 +470,12 @@ Partial Friend Class uctSmartMobile
 
     Private Sub cmdSimpleOpenFolder_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdSimpleOpenFolder.Click
 
-        Dim ocol As clsSmartMobile
-        ocol = New clsSmartMobile
-        ocol.Initialize(mAct, gOptionsOpt, gColors, gUser)
-        ocol.GetFromFrm(Me, gLearnSystems, mVF)
-        ocol.OpenFolder()
-        ocol.Dispose()
+        Dim objSmartMobile As clsSmartMobile
+        objSmartMobile = New clsSmartMobile
+        objSmartMobile.Initialize(mAct, gOptionsOpt, gColors, gUser)
+        objSmartMobile.GetFromFrm(Me, gLearnSystems, mVF)
+        objSmartMobile.OpenFolder()
+        objSmartMobile.Dispose()
 
     End Sub
 
