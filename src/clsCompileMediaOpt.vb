@@ -577,7 +577,7 @@ Friend Class clsCompileMediaOpt
 		Dim vVF As clsVF
 		Dim intI As Integer
 		Dim drow As System.Data.DataRow
-		Dim mob As clsMediaTypeSources
+		Dim mts As clsMediaTypeSources
 		
 		'Open the v+file:
 		vVF = New clsVF
@@ -632,9 +632,9 @@ Friend Class clsCompileMediaOpt
 		' registered twice when a file is treated again.
 		For intLang = 1 To 2
 			If IIfBln(intLang = 1, mblnMedOfLang1, mblnMedOfLang2) Then
-				mob = vVF.mMediaSources(intLang)(meintMedType)
-				If Not mob.HasSource(clsMediaTypeSource.menuType.MediaColl, mMedCollDest.IndexPathFile) Then
-					Call mob.AddSource(clsMediaTypeSource.menuType.MediaColl, False, mMedCollDest.IndexPathFile, False)
+				mts = vVF.mMediaSources(intLang)(meintMedType)
+				If Not mts.HasSource(clsMediaTypeSource.menuType.MediaColl, mMedCollDest.IndexPathFile) Then
+					Call mts.AddSource(clsMediaTypeSource.menuType.MediaColl, False, mMedCollDest.IndexPathFile, False)
 				End If
 			End If
 		Next intLang
@@ -709,7 +709,7 @@ Friend Class clsCompileMediaOpt
 		
 		Dim intI As Integer
 		Dim strET As String
-		Dim ebig As clsISOLang
+		Dim ISOLang As clsISOLang
 		Dim blnRet As Boolean
 		Dim blnRigWasTaken As Boolean
 		
@@ -722,11 +722,11 @@ Friend Class clsCompileMediaOpt
 			If vVLin.mVAdds.HasRig And vVLin.IndexInEntry > 0 Then
 				Dim strN As String
 				strN = NoStyRefs(NoGapRefs(vVLin.mstrText))
-				ebig = vVF.Lang(vintLang).ISOLang
-				If Not ebig Is Nothing Then
-					If ebig.IsOldGreek Then
+				ISOLang = vVF.Lang(vintLang).ISOLang
+				If Not ISOLang Is Nothing Then
+					If ISOLang.IsOldGreek Then
 						blnRet = StrBeginsWith(strN, "&", True)
-					ElseIf ebig.IsOldHebrew Then 
+					ElseIf ISOLang.IsOldHebrew Then 
 						blnRet = StrBeginsWith(strN, "-", True)
 					Else
 						blnRet = StrBeginsWith(strN, "-", True)
