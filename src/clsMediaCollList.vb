@@ -60,8 +60,8 @@ Friend Class clsMediaCollList
     ' Folders are scanned in the order Installed, Common, Personal. This fixes the order of mItem
     ' and so the order of the filtered lists below. With vblnAllowInstalled False the installed
     ' folder is not read at all.
-    For intose As Integer = 1 To 3
-      Select Case intose
+    For intILoc As Integer = 1 To 3
+      Select Case intILoc
       Case 1
         eintLoc = clsFile.menuLocation.Installed
         If Not vblnAllowInstalled Then Continue For
@@ -75,7 +75,7 @@ Friend Class clsMediaCollList
 
       strPath = gInstallInfo.Path(eintLoc, clsFile.menuFolder.Media, vUser)
       Me.AddPath(eintLoc, strPath, vlblStatus)
-    Next intose
+    Next intILoc
 
     Me.CreateLangList(vLangInfos)
   End Sub
@@ -172,8 +172,8 @@ Friend Class clsMediaCollList
     With Me
       ' Order does not matter here because the target array sorts. Passing False keeps any item
       ' the target already holds for the same key.
-      For intose As Integer = 1 To .msoaLang.ItemCount
-        vsoaISOLangCboItem.Add(New clsISOLangCboItem(.msoaLang.ItemAtPosUnsorted(intose), clsISOLangCboItem.menuPurpose.Other), False)
+      For intILang As Integer = 1 To .msoaLang.ItemCount
+        vsoaISOLangCboItem.Add(New clsISOLangCboItem(.msoaLang.ItemAtPosUnsorted(intILang), clsISOLangCboItem.menuPurpose.Other), False)
       Next
     End With
   End Sub
