@@ -193,56 +193,12 @@ Friend Class clsAct
 
     ''' <summary>
     ''' The file name without suffix, as FileWithoutSuffix; True also removes a target language code.
-    ''' The other names below are the same value under the names their callers use.
     ''' </summary>
     Default Friend ReadOnly Property Name(ByVal vblnRemoveTargetLangCode As Boolean) As String
         Get
             Return FileWithoutSuffix(vblnRemoveTargetLangCode)
         End Get
     End Property
-    Friend ReadOnly Property Nam(Optional ByVal vblnRemoveTargetLangCode As Boolean = False) As String
-        Get
-            Return FileWithoutSuffix(vblnRemoveTargetLangCode)
-        End Get
-    End Property
-    Friend ReadOnly Property DisplayText(Optional ByVal vblnRemoveTargetLangCode As Boolean = False) As String
-        Get
-            Return FileWithoutSuffix(vblnRemoveTargetLangCode)
-        End Get
-    End Property
-    Friend ReadOnly Property mstrMenuList(Optional ByVal vblnRemoveTargetLangCode As Boolean = False) As String
-        Get
-            Return FileWithoutSuffix(vblnRemoveTargetLangCode)
-        End Get
-    End Property
-    Friend ReadOnly Property fstrName() As String
-        Get
-            Return FileWithoutSuffix(False)
-        End Get
-    End Property
-    Friend ReadOnly Property mstrName() As String
-        Get
-            Return FileWithoutSuffix(False)
-        End Get
-    End Property
-    Friend ReadOnly Property Title() As String
-        Get
-            Return FileWithoutSuffix(False)
-        End Get
-    End Property
-    Friend ReadOnly Property Toc() As String
-        Get
-            Return FileWithoutSuffix(False)
-        End Get
-    End Property
-    Friend ReadOnly Property CaptionBase() As String
-        Get
-            Return FileWithoutSuffix(False)
-        End Get
-    End Property
-    Friend Function ToStr() As String
-        Return FileWithoutSuffix(False)
-    End Function
 
     Friend Function Reload(ByVal vblnWriteAccess As Boolean, ByVal vWinOpt As clsWinOpt, ByVal vblnAlsoReloadTut As Boolean) As genuVFOpenError
         '------------------------------------------------------------------------------------------------------------------------------------------------

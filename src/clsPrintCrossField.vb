@@ -62,9 +62,9 @@ Friend Class clsPrintCrossField
             If veintTrainType = genuTT.Cross Then strTyp = Ty("Kreuzworträtsel§05424§") Else strTyp = Ty("Suchrätsel§05425§")
 
             If lngNFld = 1 Then
-                Return Tx(Ty("~1-~2-Feld (1 V+eintrag)§05426§"), New String() {vAct.fstrName, strTyp})
+                Return Tx(Ty("~1-~2-Feld (1 V+eintrag)§05426§"), New String() {vAct.FileWithoutSuffix, strTyp})
             Else
-                Return Tx(Ty("~1-~2-Feld (~3 V+einträge)§05427§"), New String() {vAct.fstrName, strTyp, CultStr(lngNFld)})
+                Return Tx(Ty("~1-~2-Feld (~3 V+einträge)§05427§"), New String() {vAct.FileWithoutSuffix, strTyp, CultStr(lngNFld)})
             End If
         End Get
     End Property

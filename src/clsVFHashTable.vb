@@ -43,7 +43,7 @@ Friend Class clsVFHashTable
         mTargetGroup = vVF.TargetGroup
         mLang(1) = vVF.Lang(1)
         mLang(2) = vVF.Lang(2)
-        mstrFileBase = vAct.CaptionBase
+        mstrFileBase = vAct.FileWithoutSuffix
         mstrAuthor = vVF.mstrAuthor
         mstrCopyright = vVF.mstrCopyright
         meintAuthorType = vVF.meintAuthorType

@@ -56,11 +56,11 @@ Partial Friend Class frmFrame
 
         If Not mAct Is Nothing Then
             mAct.mVF.CalcNVoc()
-            mmuFileNewCopy.Text = Tx(Ty("Neu nach &Vorlage '~1'§08520§"), mAct.DisplayText(True))
-            mmuEditMedia.Text = Tx(Ty("&Media-Dateien für ~1§06425§"), mAct.DisplayText(True))
-            mmuEditStyle.Text = Tx(Ty("&Schriftstile für ~1§01889§"), mAct.DisplayText(True))
-            mmuEditFileInfo.Text = Tx(Ty("&Einstellungen für ~1§01890§"), mAct.DisplayText(True))
-            mmuToolsCreateDownload.Text = Tx(Ty("Download-Paket erstellen für '~1 - ~2'§08142§"), mAct.mstrFolder, mAct.DisplayText(False))
+            mmuFileNewCopy.Text = Tx(Ty("Neu nach &Vorlage '~1'§08520§"), mAct.FileWithoutSuffix(True))
+            mmuEditMedia.Text = Tx(Ty("&Media-Dateien für ~1§06425§"), mAct.FileWithoutSuffix(True))
+            mmuEditStyle.Text = Tx(Ty("&Schriftstile für ~1§01889§"), mAct.FileWithoutSuffix(True))
+            mmuEditFileInfo.Text = Tx(Ty("&Einstellungen für ~1§01890§"), mAct.FileWithoutSuffix(True))
+            mmuToolsCreateDownload.Text = Tx(Ty("Download-Paket erstellen für '~1 - ~2'§08142§"), mAct.mstrFolder, mAct.FileWithoutSuffix(False))
         Else
             mmuFileNewCopy.Text = Ty("Neu nach &Vorlage§08521§")
             mmuEditMedia.Text = Tx(Ty("&Media-Dateien§06426§"))
@@ -73,7 +73,7 @@ Partial Friend Class frmFrame
         ' the tutorial counts as inactive without a file.
         If mAct?.mOpt.mblnTutActive Then
             vblnTutUnitActive = True
-            mmuTutUnit.Text = Tx(Ty("Tutorium ~1 &fortsetzen§01893§"), mAct.DisplayText(True))
+            mmuTutUnit.Text = Tx(Ty("Tutorium ~1 &fortsetzen§01893§"), mAct.FileWithoutSuffix(True))
         Else
             vblnTutUnitActive = False
             mmuTutUnit.Text = Ty("Tutorium &fortsetzen§01894§")
@@ -387,8 +387,8 @@ Partial Friend Class frmFrame
 
         ' Without a file the captions are left as they are, but the items are hidden below.
         If blnFileSelected Then
-            mmuInfoVF.Text = Tx("~1 - ~2", mAct.DisplayText(True), Ty("I&nfo§01901§"))
-            mmuInfoAbbrev.Text = Tx("~1 - ~2", mAct.DisplayText(True), Ty("&Abkürzungen§01902§"))
+            mmuInfoVF.Text = Tx("~1 - ~2", mAct.FileWithoutSuffix(True), Ty("I&nfo§01901§"))
+            mmuInfoAbbrev.Text = Tx("~1 - ~2", mAct.FileWithoutSuffix(True), Ty("&Abkürzungen§01902§"))
         End If
         ' Abbreviations are enabled only when the file has a non-empty abbreviation text.
         mmuInfoAbbrev.Enabled = (mAct IsNot Nothing AndAlso mAct.mVF IsNot Nothing AndAlso mAct.mVF.mstrAbbrev <> "")

@@ -109,7 +109,7 @@ Partial Friend Class frmMedia
             strTrackNo = ""
         Else
             strArtist = gUser.mstrName
-            strAlbum = Tx(Ty("~1 - ~2"), mAct.mstrFolder, mAct.ToStr())
+            strAlbum = Tx(Ty("~1 - ~2"), mAct.mstrFolder, mAct.FileWithoutSuffix())
             ishoYear = Now.Year
             strTrackNo = ""
         End If

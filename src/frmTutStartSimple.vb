@@ -115,7 +115,7 @@ Public Class frmTutStartSimple
 
         mblnAllowEvents = True
 
-        Call SetFrmTitle(Me, genuForm.TutStartSimple, Tx(Ty("~1 - ~2§§§§"), mAct.mstrFolder, mAct.Title))
+        Call SetFrmTitle(Me, genuForm.TutStartSimple, Tx(Ty("~1 - ~2§§§§"), mAct.mstrFolder, mAct.FileWithoutSuffix))
 
         Call ShowCount(0)
 

@@ -310,10 +310,10 @@ Partial Friend Class uctSmartMobile
             strName = SReplace(strName, mstrFOLDER_NAME_TAG_DATE, CultStr(dtmNow))
             strName = SReplace(strName, mstrFOLDER_NAME_TAG_TIME, CultStrOfTime(dtmNow))
             strName = SReplace(strName, mstrFOLDER_NAME_TAG_VF_FOLDER, mAct.mstrFolder)
-            strName = SReplace(strName, mstrFOLDER_NAME_TAG_VF_NAME, mAct.mstrName)
+            strName = SReplace(strName, mstrFOLDER_NAME_TAG_VF_NAME, mAct.FileWithoutSuffix)
             ' The first three characters of folder and of name, each trimmed, are joined with "-".
             ' Folder "Englisch" and name "Unit 1" give "Eng-Uni".
-            strName = SReplace(strName, mstrFOLDER_NAME_TAG_VF_SHORT, Trim$(Strings.Left(mAct.mstrFolder, 3)) & "-" & Trim$(Strings.Left(mAct.mstrName, 3)))
+            strName = SReplace(strName, mstrFOLDER_NAME_TAG_VF_SHORT, Trim$(Strings.Left(mAct.mstrFolder, 3)) & "-" & Trim$(Strings.Left(mAct.FileWithoutSuffix, 3)))
             If mAct.mTutorial IsNot Nothing Then
                 strName = SReplace(strName, mstrFOLDER_NAME_TAG_TUT_UNIT, CultStr(mAct.mTutorial.TutUnit))
             Else

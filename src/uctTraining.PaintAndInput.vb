@@ -857,10 +857,10 @@ Partial Friend Class uctTraining
         ' vblnMissedLast True. An outdated index is created again with the fifth argument True.
         vblnMissedLast = mAct.meintLocation = clsFile.menuLocation.Personal
         Do
-            vMenuIndexCreateResult = mIndex.CreateFromVF(mVF, mAct.Toc, vblnMissedLast, True, False, vDictIndex)
+            vMenuIndexCreateResult = mIndex.CreateFromVF(mVF, mAct.FileWithoutSuffix, vblnMissedLast, True, False, vDictIndex)
             If vMenuIndexCreateResult = clsIndex.menuIndexCreateResult.IndexOutdated _
                 And vMenuIndexCreateResult <> clsIndex.menuIndexCreateResult.CancelByUser Then
-                vMenuIndexCreateResult = mIndex.CreateFromVF(mVF, mAct.Toc, vblnMissedLast, True, True, vDictIndex)
+                vMenuIndexCreateResult = mIndex.CreateFromVF(mVF, mAct.FileWithoutSuffix, vblnMissedLast, True, True, vDictIndex)
             End If
             If vMenuIndexCreateResult = clsIndex.menuIndexCreateResult.OK _
                 Or vblnMissedLast Or vMenuIndexCreateResult = clsIndex.menuIndexCreateResult.CancelByUser Then

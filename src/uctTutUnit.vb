@@ -205,7 +205,7 @@ Friend Class uctTutUnit
         Else
             lblNextUnit.Text = Tx( _
                         Ty("~1 - ~2§08421§"), _
-                        mAct.mstrFolder, mAct.mstrMenuList(True))
+                        mAct.mstrFolder, mAct.FileWithoutSuffix(True))
         End If
     End Sub
 
