@@ -324,19 +324,6 @@ Friend Class clsISOLang
         End Get
     End Property
 
-    ''' <summary>
-    ''' The ISO 639-3 code without add-on, as Code(False).
-    ''' </summary>
-    Friend ReadOnly Property sISOLang() As String
-        Get
-            Return mstrISO_639_3
-        End Get
-    End Property
-
-    Friend Function ISO639() As String
-        Return mstrISO_639_3
-    End Function
-
     Friend ReadOnly Property CodeUCase(ByVal vblnIncludeAddOn As Boolean) As String
         Get
             If vblnIncludeAddOn = True Then

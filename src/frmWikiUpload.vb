@@ -505,14 +505,14 @@ Friend Class frmWikiUpload
             Dim vItem As clsISOLangCboItem = CType(cboTargetGroup.SelectedItem, clsISOLangCboItem)
             ' A target group picked from the list supplies its ISO code directly. Typed text is
             ' looked up by name, and an unknown or empty entry becomes "???".
-            strIsoLang_Target = vItem.ISOLang.sISOLang
+            strIsoLang_Target = vItem.ISOLang.Code(False)
         ElseIf String.IsNullOrEmpty(cboTargetGroup.Text) Then
             strIsoLang_Target = mstrFILE_NAME_BIT_UNKNOWN
             blnOK = False
         Else
             Dim vLangInfo As clsISOLang = gLangInfos.ISOLang(Trim(cboTargetGroup.Text))
             If vLangInfo IsNot Nothing Then
-                strIsoLang_Target = vLangInfo.sISOLang
+                strIsoLang_Target = vLangInfo.Code(False)
             Else
                 strIsoLang_Target = mstrFILE_NAME_BIT_UNKNOWN
                 blnOK = False
