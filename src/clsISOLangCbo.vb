@@ -82,7 +82,7 @@ Friend Class clsISOLangCbo
                 Dim k As Integer
 
                 If Not (LangInfo Is Nothing) Then
-                    Language = New clsLanguage(LangInfo.Caption(clsLangInfo.menuDisplayLang.Current, True), _
+                    Language = New clsLanguage(LangInfo.FirstName(clsLangInfo.menuDisplayLang.Current, True), _
                                                vISOLang)
                 Else
                     ' Without language info the raw code, such as "deu-FORMAL", becomes the
@@ -118,7 +118,7 @@ Friend Class clsISOLangCbo
                     If LangInfo Is Nothing Then
                         cbo.Text = vISOLang.Code(True)
                     Else
-                        cbo.Text = LangInfo.Caption(clsLangInfo.menuDisplayLang.Current, True)
+                        cbo.Text = LangInfo.FirstName(clsLangInfo.menuDisplayLang.Current, True)
                     End If
                 End If
             End If

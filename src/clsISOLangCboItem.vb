@@ -66,7 +66,7 @@ Friend Class clsISOLangCboItem
                 mstrCaption = Ty("Deutsch (Anrede 'Sie')§§§§")
             Else
                 UnexpectedCase("")
-                mstrCaption = vLangInfo.Caption(veintDisplayLang, True)
+                mstrCaption = vLangInfo.FirstName(veintDisplayLang, True)
             End If
             mblnLangNameFound = True
         Else
@@ -77,7 +77,7 @@ Friend Class clsISOLangCboItem
                 mstrCaption = vISOLang.Code(True)
                 mblnLangNameFound = False
             Else
-                mstrCaption = vLangInfo.Caption(veintDisplayLang, True)
+                mstrCaption = vLangInfo.FirstName(veintDisplayLang, True)
                 mblnLangNameFound = True
             End If
         End If

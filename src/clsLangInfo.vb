@@ -223,21 +223,6 @@ Friend Class clsLangInfo
     ''' current user language is first mapped onto a matching slot. Native is chosen when the user
     ''' language equals this language itself. Other and Current are never chosen here.
     ''' </summary>
-    ''' <summary>
-    ''' The same as the default property FirstName.
-    ''' </summary>
-    Friend ReadOnly Property Caption(ByVal veintDisplayLang As menuDisplayLang, ByVal vblnEnglishIfEmpty As Boolean) As String
-        Get
-            Return FirstName(veintDisplayLang, vblnEnglishIfEmpty)
-        End Get
-    End Property
-
-    Friend ReadOnly Property sISOLang() As String
-        Get
-            Return mISOLang.Code(False)
-        End Get
-    End Property
-
     Default Friend Overloads ReadOnly Property FirstName(ByVal veintDisplayLang As menuDisplayLang, ByVal vblnEnglishIfEmpty As Boolean) As String
         Get
             FirstName = ""
