@@ -723,14 +723,6 @@ Friend Class clsShow
             Convert = gAccess(veintSourceVersion) And mblnConvert(veintSourceVersion)
         End Get
     End Property
-    ''' <summary>
-    ''' The menu's name for Convert: whether files of that version can be imported.
-    ''' </summary>
-    Friend ReadOnly Property Import_VT(ByVal veintSourceVersion As genuVersion) As Boolean
-        Get
-            Return Convert(veintSourceVersion)
-        End Get
-    End Property
     Friend ReadOnly Property Adopt() As Boolean
         Get
             Adopt = gAccess.Adopt And mblnAdopt

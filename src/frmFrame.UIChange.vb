@@ -416,7 +416,7 @@ Partial Friend Class frmFrame
 
         blnI = False
         For intNL = 1 To 5
-            blnI = blnI Or gShow.Import_VT(intNL)
+            blnI = blnI Or gShow.Convert(intNL)
         Next
         ' Adopt counts as an import, so the import menu appears even when all five VT imports are
         ' hidden.
@@ -438,7 +438,7 @@ Partial Friend Class frmFrame
 
         'u.a. auch mmuSepImport...
         For intA = 1 To 5
-            mmuImportVT(intA).Visible = gShow.Import_VT(intA)
+            mmuImportVT(intA).Visible = gShow.Convert(intA)
         Next
 
         mmuAdopt.Visible = gShow.Adopt
