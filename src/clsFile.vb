@@ -121,38 +121,6 @@ Friend Class clsFile
     ''' </summary>
     Colors_Win_LKG = Colors_Win_WELRONOR
     OptionsOpt_LKG = OptionsOpt_WELRONOR
-    Frame_NW = FrameNW
-    Frame_N = FrameN
-    Frame_NE = FrameNE
-    Frame_W = FrameW
-    Frame_E = FrameE
-    Frame_SW = FrameSW
-    Frame_S = FrameS
-    Frame_SE = FrameSE
-    SubStartFrameNW = FrameNW
-    SubStartFrameN = FrameN
-    SubStartFrameNE = FrameNE
-    SubStartFrameW = FrameW
-    SubStartFrameE = FrameE
-    SubStartFrameSW = FrameSW
-    SubStartFrameS = FrameS
-    SubStartFrameSE = FrameSE
-    Tas_Group = TaskGroupL
-    Tas_Group_Right = TaskGroupR
-    Tas_Sep = TaskSepL
-    Tas_Sep_Right = TaskSepR
-    Tas_ClosedProg = TaskClosedL
-    Tas_ClosedProg_Right = TaskClosedR
-    Tas_ClosedProg2_Right = TaskClosedR2
-    Tas_GrayProg = TaskGrayL
-    Tas_GrayProg_Right = TaskGrayR
-    Tas_OpenProg = TaskOpenL
-    Tas_OpenProg_Right = TaskOpenR
-    Tas_OpenProg2_Right = TaskOpenR2
-    Graphics = Title_
-    ImageLogo = MenuR_
-    PrgInfo = Logo
-    ImageTVerLogo = Logo
   End Enum
 
   ''' <summary>
@@ -164,7 +132,6 @@ Friend Class clsFile
     Installed = 0
     Common = 1
     Personal = 2
-    FromInList = Installed
   End Enum
 
   Friend Enum menuFolder

@@ -39,7 +39,7 @@ Friend Class clsFontMap
         blnNotFound = True
         ' Locations are tried from Personal down to FromInList and the first one holding a match
         ' wins.
-        For intIMenuLoc = clsFile.menuLocation.Personal To clsFile.menuLocation.FromInList Step -1
+        For intIMenuLoc = clsFile.menuLocation.Personal To clsFile.menuLocation.Installed Step -1
             ' Common is skipped when PathsDiffer reports False for the font-map folder.
             If CType(intIMenuLoc, clsFile.menuLocation) = clsFile.menuLocation.Common And _
                     gInstallInfo.PathsDiffer(clsFile.Folder(genuVersion.V5, _
@@ -153,7 +153,7 @@ NextPath:
             mssaFontMap = New clsSortedStringArray(VB.CompareMethod.Text)
 
             With vInstallInfo
-                For intIMenuLoc = clsFile.menuLocation.Personal To clsFile.menuLocation.FromInList Step -1
+                For intIMenuLoc = clsFile.menuLocation.Personal To clsFile.menuLocation.Installed Step -1
                     udtMenuLoc = CType(intIMenuLoc, _
                         clsFile.menuLocation)
                     If udtMenuLoc = clsFile.menuLocation.Common And _

@@ -1763,7 +1763,7 @@ Friend Class clsSmartMobile
                 brusArea.Dispose()
                 lngR1 = mintTotalPicSizeY
                 If gAccess.FrameLogo Then
-                    imgBmp = gInstallInfo.LoadImage(clsFile.menuType.ImageTVerLogo, "", "")
+                    imgBmp = gInstallInfo.LoadImage(clsFile.menuType.Logo, "", "")
                     If Not imgBmp Is Nothing Then
                         ' The logo is centred in the strip and placed at the bottom with the same
                         ' margin as at its sides. lngR1 becomes its top edge, which limits the

@@ -88,25 +88,25 @@ Friend Class clsTasks
    ''' the right-side ones.
    ''' </summary>
    Shared Sub New()
-      mimgGroup(0) = gInstallInfo.LoadImage(clsFile.menuType.Tas_Group, "", "")
-      mimgSep(0) = gInstallInfo.LoadImage(clsFile.menuType.Tas_Sep, "", "")
-      mimgClosed(0) = gInstallInfo.LoadImage(clsFile.menuType.Tas_ClosedProg, "", "")
+      mimgGroup(0) = gInstallInfo.LoadImage(clsFile.menuType.TaskGroupL, "", "")
+      mimgSep(0) = gInstallInfo.LoadImage(clsFile.menuType.TaskSepL, "", "")
+      mimgClosed(0) = gInstallInfo.LoadImage(clsFile.menuType.TaskClosedL, "", "")
       mimgClosed2(0) = mimgClosed(0)
-      mimgOpen(0) = gInstallInfo.LoadImage(clsFile.menuType.Tas_OpenProg, "", "")
+      mimgOpen(0) = gInstallInfo.LoadImage(clsFile.menuType.TaskOpenL, "", "")
       mimgOpen2(0) = mimgOpen(0)
-      mimgGray(0) = gInstallInfo.LoadImage(clsFile.menuType.Tas_GrayProg, "", "")
+      mimgGray(0) = gInstallInfo.LoadImage(clsFile.menuType.TaskGrayL, "", "")
 
-      mimgGroup(1) = gInstallInfo.LoadImage(clsFile.menuType.Tas_Group_Right, "", "")
-      mimgSep(1) = gInstallInfo.LoadImage(clsFile.menuType.Tas_Sep_Right, "", "")
-      mimgClosed(1) = gInstallInfo.LoadImage(clsFile.menuType.Tas_ClosedProg_Right, "", "")
-      mimgClosed2(1) = gInstallInfo.LoadImage(clsFile.menuType.Tas_ClosedProg2_Right, "", "")
+      mimgGroup(1) = gInstallInfo.LoadImage(clsFile.menuType.TaskGroupR, "", "")
+      mimgSep(1) = gInstallInfo.LoadImage(clsFile.menuType.TaskSepR, "", "")
+      mimgClosed(1) = gInstallInfo.LoadImage(clsFile.menuType.TaskClosedR, "", "")
+      mimgClosed2(1) = gInstallInfo.LoadImage(clsFile.menuType.TaskClosedR2, "", "")
       ' The right-side level-2 images fall back to the plain images when LoadImage returns
       ' Nothing.
       If mimgClosed2(1) Is Nothing Then mimgClosed2(1) = mimgClosed(1)
-      mimgOpen(1) = gInstallInfo.LoadImage(clsFile.menuType.Tas_OpenProg_Right, "", "")
-      mimgOpen2(1) = gInstallInfo.LoadImage(clsFile.menuType.Tas_OpenProg2_Right, "", "")
+      mimgOpen(1) = gInstallInfo.LoadImage(clsFile.menuType.TaskOpenR, "", "")
+      mimgOpen2(1) = gInstallInfo.LoadImage(clsFile.menuType.TaskOpenR2, "", "")
       If mimgOpen2(1) Is Nothing Then mimgOpen2(1) = mimgOpen(1)
-      mimgGray(1) = gInstallInfo.LoadImage(clsFile.menuType.Tas_GrayProg_Right, "", "")
+      mimgGray(1) = gInstallInfo.LoadImage(clsFile.menuType.TaskGrayR, "", "")
    End Sub
 
    Friend Sub New(ByVal veintType As menuType, _

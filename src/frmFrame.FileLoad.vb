@@ -205,15 +205,15 @@ Partial Friend Class frmFrame
         End If
     End Sub
     Private Sub LoadLogo()
-        picFrameNW.BackgroundImage = gInstallInfo.LoadImage(clsFile.menuType.SubStartFrameNW, "", "")
-        picFrameN.BackgroundImage = gInstallInfo.LoadImage(clsFile.menuType.SubStartFrameN, "", "")
-        picFrameNE.BackgroundImage = gInstallInfo.LoadImage(clsFile.menuType.SubStartFrameNE, "", "")
+        picFrameNW.BackgroundImage = gInstallInfo.LoadImage(clsFile.menuType.FrameNW, "", "")
+        picFrameN.BackgroundImage = gInstallInfo.LoadImage(clsFile.menuType.FrameN, "", "")
+        picFrameNE.BackgroundImage = gInstallInfo.LoadImage(clsFile.menuType.FrameNE, "", "")
         ' picFile and picTrain double as the west and east frame pieces.
-        picFile.BackgroundImage = gInstallInfo.LoadImage(clsFile.menuType.SubStartFrameW, "", "")
-        picTrain.BackgroundImage = gInstallInfo.LoadImage(clsFile.menuType.SubStartFrameE, "", "")
-        picFrameSW.BackgroundImage = gInstallInfo.LoadImage(clsFile.menuType.SubStartFrameSW, "", "")
-        picFrameS.BackgroundImage = gInstallInfo.LoadImage(clsFile.menuType.SubStartFrameS, "", "")
-        picFrameSE.BackgroundImage = gInstallInfo.LoadImage(clsFile.menuType.SubStartFrameSE, "", "")
+        picFile.BackgroundImage = gInstallInfo.LoadImage(clsFile.menuType.FrameW, "", "")
+        picTrain.BackgroundImage = gInstallInfo.LoadImage(clsFile.menuType.FrameE, "", "")
+        picFrameSW.BackgroundImage = gInstallInfo.LoadImage(clsFile.menuType.FrameSW, "", "")
+        picFrameS.BackgroundImage = gInstallInfo.LoadImage(clsFile.menuType.FrameS, "", "")
+        picFrameSE.BackgroundImage = gInstallInfo.LoadImage(clsFile.menuType.FrameSE, "", "")
         picLogo.BackgroundImage = gInstallInfo.LoadImage(clsFile.menuType.Logo, "", "")
     End Sub
     ''' <summary>

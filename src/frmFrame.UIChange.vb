@@ -209,7 +209,7 @@ Partial Friend Class frmFrame
         mTextRendererMenu.Text = gInstallInfo.ProgramTitle(False, False, gAccess) 'wg copyright
 
         Try
-            mimgMenuR_ProgramTitle = gInstallInfo.LoadImage(clsFile.menuType.ImageLogo, "", _
+            mimgMenuR_ProgramTitle = gInstallInfo.LoadImage(clsFile.menuType.MenuR_, "", _
                                                             gInstallInfo.ProgramTitle(False, False, gAccess))
         Catch ex As Exception
             mimgMenuR_ProgramTitle = Nothing

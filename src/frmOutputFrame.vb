@@ -164,14 +164,14 @@ Friend Class frmOutputFrame
 
     Me.Icon = gfrmFrame.Icon
 
-    Me.picFrameNW.BackgroundImage = gInstallInfo.LoadImage(clsFile.menuType.Frame_NW, "", "")
-    Me.picFrameN.BackgroundImage = gInstallInfo.LoadImage(clsFile.menuType.Frame_N, "", "")
-    Me.picFrameNE.BackgroundImage = gInstallInfo.LoadImage(clsFile.menuType.Frame_NE, "", "")
-    Me.picFrameW.BackgroundImage = gInstallInfo.LoadImage(clsFile.menuType.Frame_W, "", "")
-    Me.picFrameE.BackgroundImage = gInstallInfo.LoadImage(clsFile.menuType.Frame_E, "", "")
-    Me.picFrameSW.BackgroundImage = gInstallInfo.LoadImage(clsFile.menuType.Frame_SW, "", "")
-    Me.picFrameS.BackgroundImage = gInstallInfo.LoadImage(clsFile.menuType.Frame_S, "", "")
-    Me.picFrameSE.BackgroundImage = gInstallInfo.LoadImage(clsFile.menuType.Frame_SE, "", "")
+    Me.picFrameNW.BackgroundImage = gInstallInfo.LoadImage(clsFile.menuType.FrameNW, "", "")
+    Me.picFrameN.BackgroundImage = gInstallInfo.LoadImage(clsFile.menuType.FrameN, "", "")
+    Me.picFrameNE.BackgroundImage = gInstallInfo.LoadImage(clsFile.menuType.FrameNE, "", "")
+    Me.picFrameW.BackgroundImage = gInstallInfo.LoadImage(clsFile.menuType.FrameW, "", "")
+    Me.picFrameE.BackgroundImage = gInstallInfo.LoadImage(clsFile.menuType.FrameE, "", "")
+    Me.picFrameSW.BackgroundImage = gInstallInfo.LoadImage(clsFile.menuType.FrameSW, "", "")
+    Me.picFrameS.BackgroundImage = gInstallInfo.LoadImage(clsFile.menuType.FrameS, "", "")
+    Me.picFrameSE.BackgroundImage = gInstallInfo.LoadImage(clsFile.menuType.FrameSE, "", "")
 
     mblnInitializeDone = True
 

@@ -185,7 +185,7 @@ Friend Class frmPrgInfo
         gColors.NewColors(Me, genuForm.PrgInfo, clsColors.menuResolveMode.FirstTime)
         Icon = gfrmFrame.Icon
 
-        picLogo.Image = gInstallInfo.LoadImage(clsFile.menuType.PrgInfo, "", "")
+        picLogo.Image = gInstallInfo.LoadImage(clsFile.menuType.Logo, "", "")
 
 
         picLogo.BackColor = gfrmFrame.picLogo.BackColor

@@ -163,7 +163,7 @@ Partial Friend Class uctTitle
 			If Not String.IsNullOrEmpty(strTempFile) Then
 				' A Nothing result means no variant file was found, and the search falls through
 				' to the standard picture.
-				picTitle.Image = gInstallInfo.LoadImage(clsFile.menuType.Graphics, "", strTempFile)
+				picTitle.Image = gInstallInfo.LoadImage(clsFile.menuType.Title_, "", strTempFile)
 
 				'if variant picture exists return
 				If picTitle.Image IsNot Nothing Then
@@ -172,7 +172,7 @@ Partial Friend Class uctTitle
 			End If
 
 			'Standard Title Picture
-			picTitle.Image = gInstallInfo.LoadImage(clsFile.menuType.Graphics, "", gInstallInfo.ProgramTitle(False, False, gAccess))
+			picTitle.Image = gInstallInfo.LoadImage(clsFile.menuType.Title_, "", gInstallInfo.ProgramTitle(False, False, gAccess))
 
 			'if standard picture exists return
 			If picTitle.Image IsNot Nothing Then
@@ -180,7 +180,7 @@ Partial Friend Class uctTitle
 			End If
 
 			'if even standard picture does not exist then load general technology picture
-			picTitle.Image = gInstallInfo.LoadImage(clsFile.menuType.Graphics, "", "")
+			picTitle.Image = gInstallInfo.LoadImage(clsFile.menuType.Title_, "", "")
 
 		Catch ex As Exception
 
