@@ -14,12 +14,6 @@ Class clsToolsLog
         Err = 1
         Warning = 2
         Info = 3
-        [Error] = [Err]
-        Fehler = [Err]
-        ermLogfile = [Err]
-        Warn1 = Warning
-        Wng = Warning
-        Information = Info
     End Enum
 
     Friend Sub New()
