@@ -42,7 +42,6 @@ Friend Class clsChapDirs
 		None
 		SupplyAndBox
 		InOrOut
-		No = None
 	End Enum
 	
 	Friend Enum menuPreSelect As Integer
@@ -51,12 +50,6 @@ Friend Class clsChapDirs
 		LastOpenNoneSelected
 		LastOpenLastSelected
 		CurTutSelection
-		ActivateUserSelection = CurTutSelection
-		UseOpen = LastOpenNoneSelected
-		ChooseNewCont = LastOpenLastSelected
-		FirstSelected = LastOpenLastSelected
-		AllVok = AllOpenNoneSelected
-		Everything = AllOpenNoneSelected
 	End Enum
 	
 	Friend Enum menuStatColType As Integer

@@ -510,7 +510,7 @@ Partial Class frmFrame
                     mmuTutUnit_Click(mmuTutUnit, New System.EventArgs())
                 ElseIf gShow.FilterNormal Then ' 23.11.09 KVP(000029)
                     ' 26.08.15 KVP(000279)
-                    modForms.frmFilterNormal(True).CallShow(mAct, uctFilter.menuClient.Frame, False, clsChapDirs.menuPreSelect.ChooseNewCont, "") ' 02.09.15 KVP(000281)
+                    modForms.frmFilterNormal(True).CallShow(mAct, uctFilter.menuClient.Frame, False, clsChapDirs.menuPreSelect.LastOpenLastSelected, "") ' 02.09.15 KVP(000281)
                     ' after closing of frmNewChapter, the mshoMenuStep control returns to frmFrame:
 
                 ElseIf mAct.mVF.mintNVoc > 0 Then

@@ -804,7 +804,7 @@ Public Class frmTutStartSimple
              (vintDiffMin, vintDiffMax _
               , vintVocIDFrst, vintVocIDLast, vintStageMin, vintStageMax _
               , False, gWinOpt.mblnFiltShowId, mVF, mAct, gUser.mTrainResults, gWinOpt _
-              , vGroupByTut, True, clsChapDirs.menuPreSelect.UseOpen _
+              , vGroupByTut, True, clsChapDirs.menuPreSelect.LastOpenNoneSelected _
               , False, Nothing, vintCreateResult)
 
         Call mChapDirs.CalcDirPos(False, False, gDirStyles)

@@ -326,7 +326,7 @@ Partial Friend Class uctDBEdit
 		
 		' On Cancel the options stay as they were. A chosen filter is switched on and ends sorting
 		' by user order.
-		If frmFilterModal(True).CallShow(mAct, uctFilter.menuClient.DBEdit, False, clsChapDirs.menuPreSelect.AllVok, strFilterName) = System.Windows.Forms.DialogResult.Cancel Then Exit Sub
+		If frmFilterModal(True).CallShow(mAct, uctFilter.menuClient.DBEdit, False, clsChapDirs.menuPreSelect.AllOpenNoneSelected, strFilterName) = System.Windows.Forms.DialogResult.Cancel Then Exit Sub
 		
 		mAct.mOpt.mblnApplyFilter = True
 		mAct.mOpt.mblnEditSortByUserOrder = False

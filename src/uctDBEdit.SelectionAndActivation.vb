@@ -393,7 +393,7 @@ Partial Friend Class uctDBEdit
         OptionsGet()
         With modForms.frmFilterModal(True)
             ' On Cancel the view is left as it was and not reactivated.
-            If .CallShow(mAct, uctFilter.menuClient.DBEdit, True, clsChapDirs.menuPreSelect.FirstSelected, "") = DialogResult.Cancel Then Exit Sub
+            If .CallShow(mAct, uctFilter.menuClient.DBEdit, True, clsChapDirs.menuPreSelect.LastOpenLastSelected, "") = DialogResult.Cancel Then Exit Sub
         End With
         ActivateForm(True)
     End Sub

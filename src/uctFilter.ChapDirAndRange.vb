@@ -55,7 +55,7 @@ Partial Friend Class uctFilter
         CalcValAge(intValFrom, intValTo, intAgeFrom, intAgeTo, intUnitCountFrom, intUnitCountTo)
 
         mChapDirs.Create(intValFrom, intValTo, intAgeFrom, intAgeTo, intUnitCountFrom, intUnitCountTo,
-                  False, gWinOpt.mblnFiltShowId, mVF, mAct, gUser.mTrainResults, gWinOpt, clsChapDirs.menuGroupByTut.No, True, meintCall_PreSelect,
+                  False, gWinOpt.mblnFiltShowId, mVF, mAct, gUser.mTrainResults, gWinOpt, clsChapDirs.menuGroupByTut.None, True, meintCall_PreSelect,
                   False, Nothing, 0)
 
         mChapDirs.CalcDirPos(False, False, gDirStyles)

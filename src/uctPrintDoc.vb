@@ -389,7 +389,7 @@ Friend Class uctPrintDoc
                  gWinOpt.mblnFiltShowId, mVF, mAct, gUser.mTrainResults, gWinOpt, _
                  intKarteienGroupByTut, _
                  blnQueryChapEntry, _
-                 clsChapDirs.menuPreSelect.Everything, False, Nothing, 0)
+                 clsChapDirs.menuPreSelect.AllOpenNoneSelected, False, Nothing, 0)
 
             ' ---------------- Karteien suchen: Offenstatus einstellen
             Select Case mOpt.mintChapDirOpen

@@ -464,7 +464,7 @@ Friend Class uctTutUnit
                             0, 100, 0, 9999, 0, 999, True, gWinOpt.mblnFiltShowId, _
                             mVF, mAct, gUser.mTrainResults, gWinOpt, _
                             eintSort, gWinOpt.mblnTuUnGroupByChapters, _
-                            clsChapDirs.menuPreSelect.ActivateUserSelection)
+                            clsChapDirs.menuPreSelect.CurTutSelection)
         ' Values 0 to 2 are passed on as the open level. 3 and 4 call the two other OpenChaps
         ' forms, and any other value leaves the chapters as Create made them.
         Select Case gWinOpt.mintTuUnChapDirOpen

@@ -95,7 +95,7 @@ Public Class FileTests
         ' The selection screen's chapter tree, as uctFilter builds it: "alles" selects every
         ' chapter, "nichts" none; the selection then holds that many entries.
         Dim cd As New clsChapDirs(clsChapDirs.menuDirType.ChapDir, New Windows.Forms.PictureBox, New Windows.Forms.VScrollBar)
-        cd.Create(0, 100, 0, 9999, 0, 999, False, False, act.mVF, act, gUser.mTrainResults, gWinOpt, clsChapDirs.menuGroupByTut.No, True, clsChapDirs.menuPreSelect.ChooseNewCont)
+        cd.Create(0, 100, 0, 9999, 0, 999, False, False, act.mVF, act, gUser.mTrainResults, gWinOpt, clsChapDirs.menuGroupByTut.None, True, clsChapDirs.menuPreSelect.LastOpenLastSelected)
         cd.blnMade = True
         Dim sel As New clsSelection
         cd.SelectAll(True)
