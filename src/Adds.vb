@@ -10,18 +10,6 @@ Friend Class clsVAdds
   Private mblnBelongsToLin As Boolean
   Private mblnBelongsToGap As Boolean
 
-  ''' <summary>
-  ''' Indices of mType under the names their callers use; the same as genuAT.
-  ''' </summary>
-  Friend Enum genuType
-    Inf = genuAT.Inf
-  End Enum
-  Friend Enum menuIntAdd
-    AddGiv = genuAT.Giv
-    AddRig = genuAT.Rig
-    AddWro = genuAT.Wro
-  End Enum
-
   Friend mType(4) As clsVAddType
   ''' <summary>
   ''' One digit per parsed info element, in parse order, so its length matches the info count unless
