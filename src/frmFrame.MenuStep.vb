@@ -43,7 +43,7 @@ Partial Class frmFrame
                 End If
             End If
         Catch e1 As Exception
-            ErrorMsg(genuErrorLevel.Inadmissible, e1, , _
+            ErrorMsg(genuErrorLevel.High, e1, , _
                       Tx(Ty("Fehler{{error}} beim Löschen des persönlichen S+ordners ~1!§01830§"), strPathAndFile))
             Exit Sub '24.04.09
         End Try
@@ -77,7 +77,7 @@ Partial Class frmFrame
             End If
             SetMenuStep(True, 1)
         Catch e0 As Exception
-            ErrorMsg(genuErrorLevel.Inadmissible, e0, , _
+            ErrorMsg(genuErrorLevel.High, e0, , _
                       Tx(Ty("Fehler{{error}} beim Löschen des öffentlichen S+ordners ~1!§01834§"), strPathAndFile))
             Exit Sub
         End Try

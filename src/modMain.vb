@@ -1101,8 +1101,6 @@ Friend Module modMain
         High = 0
         Medium = 1
         OnlyForDeveloper = 2
-        Inadmissible = High
-        Normal = Medium
     End Enum
 
     Friend Enum genuFT As Integer
