@@ -1139,10 +1139,6 @@ Friend Module modMain
         V_char = 8
         V_vab = 9
         V_idf = 10
-        ''' <summary>
-        ''' Field types read from V2 files: a reference column is a SelRef column.
-        ''' </summary>
-        Reference = SelRef
         UserDefined = 15
         UserDefined1 = 16
         UserDefined2 = 17
@@ -1161,7 +1157,6 @@ Friend Module modMain
         Vid = 2
         Txt = 3
         Pho = 4
-        Video = Vid
     End Enum
 
     ''' <summary>
