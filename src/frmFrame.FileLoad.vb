@@ -2,7 +2,7 @@ Partial Friend Class frmFrame
     Inherits System.Windows.Forms.Form
 
     '=False: Client < Screen
-    Private aq As Boolean 'Sperrstufe für VF-File-Load-Routine
+    Private mblnVFileLoadBusy As Boolean 'Sperrstufe für VF-File-Load-Routine
 
     ''' <summary>
     ''' Returns -1 when the user cancels or any step fails. Otherwise no Return is reached, so the
@@ -330,9 +330,9 @@ Partial Friend Class frmFrame
     End Sub
     Private Sub VFileLoad2(ByVal vstrIPath As String, ByVal vstrIFolder As String, _
     ByVal vstrIFileBase As String, ByVal veintLocation As clsFile.menuLocation)
-        ' aq blocks re-entry while a load is running. Every exit path below must reset it.
-        If aq Then Exit Sub
-        aq = True
+        ' mblnVFileLoadBusy blocks re-entry while a load is running. Every exit path below must reset it.
+        If mblnVFileLoadBusy Then Exit Sub
+        mblnVFileLoadBusy = True
 
         Dim mblnCallDBEdit As Boolean
 
@@ -351,7 +351,7 @@ Partial Friend Class frmFrame
             enuVFOpenError = mAct.meintVFOpenError
         Else
             ' For a missing file, the new-file dialog is offered in the Personal location instead.
-            aq = False
+            mblnVFileLoadBusy = False
             frmFileInfo.CallShowNewFile(clsFile.menuLocation.Personal, mstrFolder, True, False)
             Exit Sub
         End If
@@ -377,7 +377,7 @@ Partial Friend Class frmFrame
             ' added below.
             gUser.LoadLastDel(veintLocation, vstrIFolder, vstrIFileBase)
             SetMenuStep(False, 2, False)
-            aq = False
+            mblnVFileLoadBusy = False
             MousePointerDefault()
             Exit Sub
         End If
@@ -416,11 +416,11 @@ Partial Friend Class frmFrame
             ' a True result ends the load there.
             If mAct.mVF.mintNVoc > 0 Then
                 Me.StartNewTut()
-                aq = False
+                mblnVFileLoadBusy = False
                 Exit Sub
             Else
                 If CallDBEdit(False) Then
-                    aq = False
+                    mblnVFileLoadBusy = False
                     Exit Sub
                 End If
             End If
@@ -428,7 +428,7 @@ Partial Friend Class frmFrame
         End If
 
         If mblnCallDBEdit Then Me.ContUnitCheck()
-        aq = False
+        mblnVFileLoadBusy = False
     End Sub
     ''' <summary>
     ''' Enter triggers the first visible of buttons 0, 1 and 5, in that order. Escape triggers
