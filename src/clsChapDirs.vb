@@ -2680,26 +2680,26 @@ Friend Class clsChapDirs
 	''' </summary>
 	Friend Function ShowIconFileDir(ByVal vChapDir As clsChapDir, ByVal vblnOpen As Boolean, ByRef rintExtraIconGap_px As Integer, ByRef rintIconLower_px As Integer, ByVal vDirStyles As clsDirStyles) As Image
 		
-		Dim perp As clsFileDirEntry
+		Dim DirEntry As clsFileDirEntry
 		Dim eintFileDirType As clsFileDirEntry.menuFileType
 		
-		perp = vChapDir.mFileDirEntry
+		DirEntry = vChapDir.mFileDirEntry
 		
 		If vChapDir.mintLevel = 0 Then
 			rintIconLower_px = Pix(1)
 			
-			If perp.IsFolderNew Then
+			If DirEntry.IsFolderNew Then
 				ShowIconFileDir = frmResourceForm.picFileDirFolderNew.Image
-			ElseIf perp.IsFolderDownload Then
+			ElseIf DirEntry.IsFolderDownload Then
 				ShowIconFileDir = frmResourceForm.picFileDirDownload.Image
 			ElseIf vblnOpen Then
-				If perp.mblnBlink Then
+				If DirEntry.mblnBlink Then
 					ShowIconFileDir = frmResourceForm.picFileDirFolderTutOpen.Image
 				Else
 					ShowIconFileDir = frmResourceForm.picFileDirFolderOpen.Image
 				End If
 			Else
-				If perp.mblnBlink Then
+				If DirEntry.mblnBlink Then
 					ShowIconFileDir = frmResourceForm.picFileDirFolderTutClosed.Image
 				Else
 					ShowIconFileDir = frmResourceForm.picFileDirFolderClosed.Image
@@ -2709,21 +2709,21 @@ Friend Class clsChapDirs
 			If vDirStyles.mblnUseFileDirImages Then
 				rintExtraIconGap_px = Pix(10)
 				
-				Select Case perp.meintLocation
+				Select Case DirEntry.meintLocation
 					Case clsFile.menuLocation.Installed
-						If perp.IsWikiFile Then
+						If DirEntry.IsWikiFile Then
 							ShowIconFileDir = mimgLocationInstalledWeb
 						Else
 							ShowIconFileDir = mimgLocationInstalled
 						End If
 					Case clsFile.menuLocation.Common
-						If perp.IsWikiFile Then
+						If DirEntry.IsWikiFile Then
 							ShowIconFileDir = mimgLocationCommonWeb
 						Else
 							ShowIconFileDir = mimgLocationCommon
 						End If
 					Case clsFile.menuLocation.Personal
-						If perp.IsWikiFile Then
+						If DirEntry.IsWikiFile Then
 							ShowIconFileDir = mimgLocationPersonalWeb
 						Else
 							ShowIconFileDir = mimgLocationPersonal
@@ -2734,20 +2734,20 @@ Friend Class clsChapDirs
 				End Select
 				
 			Else
-				eintFileDirType = perp.meintType
+				eintFileDirType = DirEntry.meintType
 				If eintFileDirType = clsFileDirEntry.menuFileType.Voc Then
 					rintIconLower_px = Pix(1)
 					
-					If perp.IsFileNew Then
+					If DirEntry.IsFileNew Then
 						ShowIconFileDir = frmResourceForm.picFileDirVFNew.Image
 					ElseIf vblnOpen Then
-						If perp.mblnBlink Then
+						If DirEntry.mblnBlink Then
 							ShowIconFileDir = frmResourceForm.picFileDirVFTutOpen.Image
 						Else
 							ShowIconFileDir = frmResourceForm.picFileDirVFOpen.Image
 						End If
 					Else
-						If perp.mblnBlink Then
+						If DirEntry.mblnBlink Then
 							ShowIconFileDir = frmResourceForm.picFileDirVFTutClosed.Image
 						Else
 							ShowIconFileDir = frmResourceForm.picFileDirVFClosed.Image
@@ -2757,7 +2757,7 @@ Friend Class clsChapDirs
 				Else
 					rintExtraIconGap_px = Pix(2)
 					
-					If perp.IsFileNew Then
+					If DirEntry.IsFileNew Then
 						ShowIconFileDir = frmResourceForm.picFileDirTextCollNew.Image
 					ElseIf vblnOpen Then
 						ShowIconFileDir = frmResourceForm.picFileDirTextCollOpen.Image
@@ -2988,7 +2988,7 @@ Friend Class clsChapDirs
 	''' </summary>
 	Friend Function FileDirOnlyFolder() As String
 		Dim strFolder As String
-		Dim perp As clsFileDirEntry
+		Dim DirEntry As clsFileDirEntry
 		Dim intIndex As Integer
 		Dim blnLanguageExists As Boolean
 		
@@ -3001,14 +3001,14 @@ Friend Class clsChapDirs
 		blnLanguageExists = False
 		strFolder = ""
 		For intIndex = 1 To mintNChapDir
-			perp = mChapDir(intIndex).mFileDirEntry
-			If perp.IsFolderLang Then
+			DirEntry = mChapDir(intIndex).mFileDirEntry
+			If DirEntry.IsFolderLang Then
 				If blnLanguageExists Then
 					strFolder = ""
 					Exit For
 				End If
 				blnLanguageExists = True
-				strFolder = perp.mstrFolder
+				strFolder = DirEntry.mstrFolder
 			End If
 		Next intIndex
 		FileDirOnlyFolder = strFolder
@@ -3017,7 +3017,7 @@ Friend Class clsChapDirs
 	Friend Function FolderLangCount() As Integer
 		Dim intIndex As Integer
 		Dim intCount As Integer
-		Dim perp As clsFileDirEntry
+		Dim DirEntry As clsFileDirEntry
 		
 		If Not blnMade Or Not meintType = menuDirType.FileDir Then
 			UnexpectedCase("")
@@ -3026,8 +3026,8 @@ Friend Class clsChapDirs
 		
 		intCount = 0
 		For intIndex = 1 To mintNChapDir
-			perp = mChapDir(intIndex).mFileDirEntry
-			If perp.IsFolderLang Then
+			DirEntry = mChapDir(intIndex).mFileDirEntry
+			If DirEntry.IsFolderLang Then
 				intCount = intCount + 1
 			End If
 		Next intIndex
@@ -3036,7 +3036,7 @@ Friend Class clsChapDirs
 	
 	Friend Function FileDirHasFolder(ByVal vstrFolder As String) As Boolean
 		Dim intIndex As Integer
-		Dim perp As clsFileDirEntry
+		Dim DirEntry As clsFileDirEntry
 		
 		If Not blnMade Or Not meintType = menuDirType.FileDir Then
 			UnexpectedCase("")
@@ -3046,8 +3046,8 @@ Friend Class clsChapDirs
 		FileDirHasFolder = False
 		vstrFolder = UCase(vstrFolder)
 		For intIndex = 1 To mintNChapDir
-			perp = mChapDir(intIndex).mFileDirEntry
-			If perp.IsFolder AndAlso UCase(perp.mstrFolder) = vstrFolder Then
+			DirEntry = mChapDir(intIndex).mFileDirEntry
+			If DirEntry.IsFolder AndAlso UCase(DirEntry.mstrFolder) = vstrFolder Then
 				FileDirHasFolder = True
 				Exit For
 			End If
@@ -3065,14 +3065,14 @@ Friend Class clsChapDirs
 	
 	Friend Function ChapDirIndexOfFolder(ByVal vstrFolder As String) As Integer
 		Dim intIndex As Integer
-		Dim perp As clsFileDirEntry
+		Dim DirEntry As clsFileDirEntry
 		
 		ChapDirIndexOfFolder = -1
 		If String.IsNullOrEmpty(vstrFolder) Then Exit Function
 		vstrFolder = UCase(vstrFolder)
 		For intIndex = 1 To mintNChapDir
-			perp = mChapDir(intIndex).mFileDirEntry
-			If perp.IsFolder AndAlso UCase(perp.mstrFolder) = vstrFolder Then
+			DirEntry = mChapDir(intIndex).mFileDirEntry
+			If DirEntry.IsFolder AndAlso UCase(DirEntry.mstrFolder) = vstrFolder Then
 				ChapDirIndexOfFolder = intIndex
 				Exit For
 			End If
@@ -3081,7 +3081,7 @@ Friend Class clsChapDirs
 	
 	Friend Function FileDirEntry(ByVal vstrFolder As String) As clsFileDirEntry
 		Dim intIndex As Integer
-		Dim perp As clsFileDirEntry
+		Dim DirEntry As clsFileDirEntry
 		
 		If Not blnMade OrElse meintType <> menuDirType.FileDir Then
 			UnexpectedCase("")
@@ -3091,9 +3091,9 @@ Friend Class clsChapDirs
 		vstrFolder = UCase(vstrFolder)
 		FileDirEntry = Nothing
 		For intIndex = 1 To mintNChapDir
-			perp = mChapDir(intIndex).mFileDirEntry
-			If perp.IsFolder AndAlso UCase(perp.mstrFolder) = vstrFolder Then
-				FileDirEntry = perp
+			DirEntry = mChapDir(intIndex).mFileDirEntry
+			If DirEntry.IsFolder AndAlso UCase(DirEntry.mstrFolder) = vstrFolder Then
+				FileDirEntry = DirEntry
 				Exit For
 			End If
 		Next intIndex
@@ -3104,7 +3104,7 @@ Friend Class clsChapDirs
 		'veintType = Folder: der Ordnereintrag selbst, sonst ein Dateieintrag in diesem Ordner
 		
 		Dim intIndex As Integer
-		Dim perp As clsFileDirEntry
+		Dim DirEntry As clsFileDirEntry
 		
 		If Not blnMade OrElse meintType <> menuDirType.FileDir Then
 			UnexpectedCase("")
@@ -3115,11 +3115,11 @@ Friend Class clsChapDirs
 		vstrFolder = UCase(vstrFolder)
 		FileDirEntryIndex = -1
 		For intIndex = 1 To mintNChapDir
-			perp = mChapDir(intIndex).mFileDirEntry
+			DirEntry = mChapDir(intIndex).mFileDirEntry
 			' Reads as (veintType = Folder) <> IsFolder: Folder looks only at folder entries,
 			' every other kind only at file entries.
-			If veintType = clsChapDirs.menuFileDirEntryType.Folder <> perp.IsFolder Then Continue For
-			If UCase(perp.mstrFolder) <> vstrFolder Then Continue For
+			If veintType = clsChapDirs.menuFileDirEntryType.Folder <> DirEntry.IsFolder Then Continue For
+			If UCase(DirEntry.mstrFolder) <> vstrFolder Then Continue For
 			Select Case veintType
 				' Folder and FirstFile return the first match, LastFile the last one that is not
 				' the new-file entry, LastEntry the last match and NewFile the first new-file
@@ -3129,11 +3129,11 @@ Friend Class clsChapDirs
 					Exit For
 					
 				Case clsChapDirs.menuFileDirEntryType.LastFile
-					If Not perp.IsFileNew Then FileDirEntryIndex = intIndex
+					If Not DirEntry.IsFileNew Then FileDirEntryIndex = intIndex
 				Case clsChapDirs.menuFileDirEntryType.LastEntry
 					FileDirEntryIndex = intIndex
 				Case clsChapDirs.menuFileDirEntryType.NewFile
-					If perp.IsFileNew Then
+					If DirEntry.IsFileNew Then
 						FileDirEntryIndex = intIndex
 						Exit For
 					End If
@@ -3143,7 +3143,7 @@ Friend Class clsChapDirs
 	
 	Friend Function FileDirEntry(ByVal vstrFolder As String, ByVal vstrFile As String) As clsFileDirEntry
 		Dim intIndex As Integer
-		Dim perp As clsFileDirEntry
+		Dim DirEntry As clsFileDirEntry
 		
 		If Not blnMade OrElse meintType <> menuDirType.FileDir Then
 			UnexpectedCase("")
@@ -3155,9 +3155,9 @@ Friend Class clsChapDirs
 		vstrFile = UCase(WithSuffixVTCur(vstrFile))
 		FileDirEntry = Nothing
 		For intIndex = 1 To mintNChapDir
-			perp = mChapDir(intIndex).mFileDirEntry
-			If UCase(perp.mstrFolder) = vstrFolder AndAlso UCase(perp.mstrFile) = vstrFile Then
-				FileDirEntry = perp
+			DirEntry = mChapDir(intIndex).mFileDirEntry
+			If UCase(DirEntry.mstrFolder) = vstrFolder AndAlso UCase(DirEntry.mstrFile) = vstrFile Then
+				FileDirEntry = DirEntry
 				Exit For
 			End If
 		Next intIndex
@@ -3197,7 +3197,7 @@ Friend Class clsChapDirs
 	
 	Friend Sub FoldersToCbo(ByVal cbo As ComboBox)
 		Dim intIndex As Integer
-		Dim perp As clsFileDirEntry
+		Dim DirEntry As clsFileDirEntry
 		
 		If Not blnMade Or Not meintType = menuDirType.FileDir Then
 			UnexpectedCase("")
@@ -3206,9 +3206,9 @@ Friend Class clsChapDirs
 		
 		If mintNChapDir > 0 Then
 			For intIndex = 1 To mintNChapDir
-				perp = mChapDir(intIndex).mFileDirEntry
-				If perp.IsFolderLang Then
-					cbo.Items.Add(perp.mstrFolder)
+				DirEntry = mChapDir(intIndex).mFileDirEntry
+				If DirEntry.IsFolderLang Then
+					cbo.Items.Add(DirEntry.mstrFolder)
 				End If
 			Next intIndex
 		End If
@@ -3218,7 +3218,7 @@ Friend Class clsChapDirs
 	Friend Sub FilesToLst(ByVal lst As ListBox, ByVal vAct As clsAct, ByVal veintFileType As clsFileDirEntry.menuFileType, ByVal vblnIncludeInstalledFiles As Boolean, ByVal vInstallInfo As clsInstallInfo)
 		
 		Dim intIndex As Integer
-		Dim perp As clsFileDirEntry
+		Dim DirEntry As clsFileDirEntry
 		
 		If Not blnMade Or Not meintType = menuDirType.FileDir Then
 			UnexpectedCase("")
@@ -3235,21 +3235,21 @@ Friend Class clsChapDirs
 		End If
 		
 		For intIndex = 1 To mintNChapDir
-			perp = mChapDir(intIndex).mFileDirEntry
-			If perp.meintType = veintFileType Then
+			DirEntry = mChapDir(intIndex).mFileDirEntry
+			If DirEntry.meintType = veintFileType Then
 				If Not vAct Is Nothing Then
-					If vAct.IsSamePathFileAs(perp.PathFile) Then
+					If vAct.IsSamePathFileAs(DirEntry.PathFile) Then
 						Continue For
 					End If
 				End If
 				' Entries without a path are skipped.
-				If String.IsNullOrEmpty(perp.mstrPath) Then
+				If String.IsNullOrEmpty(DirEntry.mstrPath) Then
 					Continue For
 				End If
-				If perp.meintLocation = clsFile.menuLocation.Installed And Not vblnIncludeInstalledFiles Then
+				If DirEntry.meintLocation = clsFile.menuLocation.Installed And Not vblnIncludeInstalledFiles Then
 					Continue For
 				End If
-				lst.Items.Add(clsFile.Prefix(perp.meintLocation) & perp.FileWithoutSuffix)
+				lst.Items.Add(clsFile.Prefix(DirEntry.meintLocation) & DirEntry.FileWithoutSuffix)
 			End If
 		Next intIndex
 	End Sub
