@@ -1428,21 +1428,21 @@ Friend Class clsChapDirs
 		Dim intDirFieldIndex As Integer
 		Dim ChapDirExtract As clsChapDirExtract
 		
-		Dim ValreaDat As DataRow
-		ValreaDat = vVF.mdtabVoc.Rows.Find(vintVocID)
-		If ValreaDat Is Nothing Then Exit Sub 'should never occur
+		Dim drowVoc As DataRow
+		drowVoc = vVF.mdtabVoc.Rows.Find(vintVocID)
+		If drowVoc Is Nothing Then Exit Sub 'should never occur
 		
 		' With no fields there is one extract for all entries, filled through AddStat and
 		' AddVocID. The leaf path below adds to the sums directly instead.
 		If mintNField = 0 Then
 			ChapDirExtract = CreateFindChapDirExtract(-1)
 			ChapDirExtract.AddStat(vintEntryValue, vintEntryAge, vintEntryUnitCount)
-			ChapDirExtract.AddVocID(vintVocID, clsVF.Hash(ValreaDat))
+			ChapDirExtract.AddVocID(vintVocID, clsVF.Hash(drowVoc))
 			Exit Sub
 		End If
 		
 		For intIndex = 1 To mintNField
-			mField(intIndex).CalcID(ValreaDat, vintEntryTutBox)
+			mField(intIndex).CalcID(drowVoc, vintEntryTutBox)
 			mField(intIndex).ResetIID()
 		Next intIndex
 		
@@ -1477,7 +1477,7 @@ Friend Class clsChapDirs
 						.mintSumSmiley = .mintSumSmiley + vintEntryValue
 						.mintSumAge = .mintSumAge + vintEntryAge
 						.mintSumUnit = .mintSumUnit + vintEntryUnitCount
-						.AddVocID(vintVocID, clsVF.Hash(ValreaDat))
+						.AddVocID(vintVocID, clsVF.Hash(drowVoc))
 					End With
 				End If
 			Else
