@@ -32,13 +32,13 @@ Friend Class clsChapDirFlags
             ' Sized for every file, but only the first mintNFlag slots are filled, since invalid
             ' files are skipped.
             ReDim mFlag((astrPathFiles.GetUpperBound(0)))
-            Dim FFehler As clsChapDirFlag
-            Dim pathFile As String
+            Dim ChapDirFlag As clsChapDirFlag
+            Dim strPathFile As String
             '
-            For Each pathFile In astrPathFiles
-                FFehler = New clsChapDirFlag(pathFile, clsFile.menuType.DirFlag_)
-                If FFehler.IsValid Then
-                    mFlag(mintNFlag) = FFehler
+            For Each strPathFile In astrPathFiles
+                ChapDirFlag = New clsChapDirFlag(strPathFile, clsFile.menuType.DirFlag_)
+                If ChapDirFlag.IsValid Then
+                    mFlag(mintNFlag) = ChapDirFlag
                     mintNFlag = mintNFlag + 1
                 End If
             Next
@@ -50,16 +50,16 @@ Friend Class clsChapDirFlags
     ''' </summary>
     Friend Function Flag(ByVal vISOLang As clsISOLang) As clsChapDirFlag
         Dim intI As Integer
-        Dim FHits As clsChapDirFlag = Nothing
+        Dim ChapDirFlag As clsChapDirFlag = Nothing
 
         For intI = 0 To (mintNFlag - 1)
             If mFlag(intI).mISOLang.IsEqual(vISOLang, True) Then
-                FHits = mFlag(intI)
+                ChapDirFlag = mFlag(intI)
                 Exit For
             End If
         Next
         '
-        Return FHits
+        Return ChapDirFlag
     End Function
 End Class
 
