@@ -512,7 +512,7 @@ Partial Friend Class frmFrame
         'User:
         mmuUserSettings.Visible = gShow.UserSettings
         mmuUserLevel.Visible = gAccess.UserLevelSymbolAndMenu
-        For intA = 0 To 3
+        For intA = clsShow.menuLevel.L0 To clsShow.menuLevel.L3
             mmuUserLevelL(intA).Visible = gAccess.UserLevel_Show(CType(intA, clsShow.menuLevel))
         Next
 
