@@ -3714,7 +3714,6 @@ Friend Class clsInstallInfo
 		ConjLa = 13
 		ConjSp = 10
 		VocLa_WELRONOR = 11
-		VocLa_LKG = VocLa_WELRONOR
 		VocL0FrCouleursA1 = 14
 		VocL0FrCouleursA2 = 15
 		VocL0SpEnVivoA1 = 16

@@ -46,8 +46,8 @@ Friend Class clsKnownVFs
         Add(New clsKnownVF("Spanisch", "Konjugationen", clsKnownVF.menuType.Verbs, clsISOLang.Spanish, clsISOLang.German, 1, clsInstallInfo.menuProduct.VocSp, genuVersion.V4, genuVersion.V5))
         AddProduct(New clsKnownVFProduct(clsInstallInfo.menuProduct.ConjSp, genuVersion.V4, genuVersion.V4))
 
-        Add(New clsKnownVF("Latein", "Grundwortschatz", clsKnownVF.menuType.GruWo, clsISOLang.Latin, clsISOLang.German, 1, clsInstallInfo.menuProduct.VocLa_LKG, genuVersion.V6, genuVersion.V5))
-        Add(New clsKnownVF("Latein", "Konjugationen", clsKnownVF.menuType.Verbs, clsISOLang.Latin, clsISOLang.German, 1, clsInstallInfo.menuProduct.VocLa_LKG, genuVersion.V6, genuVersion.V5))
+        Add(New clsKnownVF("Latein", "Grundwortschatz", clsKnownVF.menuType.GruWo, clsISOLang.Latin, clsISOLang.German, 1, clsInstallInfo.menuProduct.VocLa_WELRONOR, genuVersion.V6, genuVersion.V5))
+        Add(New clsKnownVF("Latein", "Konjugationen", clsKnownVF.menuType.Verbs, clsISOLang.Latin, clsISOLang.German, 1, clsInstallInfo.menuProduct.VocLa_WELRONOR, genuVersion.V6, genuVersion.V5))
         AddProduct(New clsKnownVFProduct(clsInstallInfo.menuProduct.ConjLa, genuVersion.V4, genuVersion.V4))
 
         Add(New clsKnownVF("Latein", "Compendium Vocabulorum", clsKnownVF.menuType.GruWo, clsISOLang.Latin, clsISOLang.German, 1, clsInstallInfo.menuProduct.VocTh, genuVersion.V2, genuVersion.V5))
