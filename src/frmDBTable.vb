@@ -288,7 +288,7 @@ Friend Class frmDBTable
 	
 	Friend Sub RefreshView()
 		Dim sMsg As String
-		Dim Complete As clsVPComposeFormat
+		Dim objComposeFormat As clsVPComposeFormat
 		
         ' Events raised while the constructor runs (the designer and the Maximum assignments can
         ' fire ValueChanged) must not reach the preview, which is only ready once CallShow has
@@ -307,14 +307,14 @@ Friend Class frmDBTable
             mVPPreview.VEntry = New clsVEntry(1, sMsg, True, True, True, True, mVF, -1, False, "")
             mVPPreview.CreateNewFillIns()
 
-            Complete = New clsVPComposeFormat
-            Complete.Clear()
-            Complete.SetLinMainForEdit()
-            Complete.SetLinAddForEdit(gWinOpt.mblnEditViewWithRigWro, gWinOpt.mblnEditViewWithRigWro, gWinOpt.mblnEditViewWithInf, gWinOpt.mblnEditViewWithPuz, mVF.Stys)
-            Complete.SetLinMediaForEdit(False, False, mVF.Stys)
-            Complete.SetMedStyle(False, True, clsVP.menuMedStyle.LargeSymbol, clsVP.menuIPAStyle.Text, True, clsVP.menuSortStyle.Delete, "")
-            Complete.SetGapStyle(True, True, clsVP.menuGapCont.Solution, clsVP.menuGapStyle.Block, "", "")
-            mVPPreview.Compose(genuCT.Irrelevant, Complete, clsVP.menuGapWizard.CreateFillIns, 0, clsAbf.menuCont.Translation, False)
+            objComposeFormat = New clsVPComposeFormat
+            objComposeFormat.Clear()
+            objComposeFormat.SetLinMainForEdit()
+            objComposeFormat.SetLinAddForEdit(gWinOpt.mblnEditViewWithRigWro, gWinOpt.mblnEditViewWithRigWro, gWinOpt.mblnEditViewWithInf, gWinOpt.mblnEditViewWithPuz, mVF.Stys)
+            objComposeFormat.SetLinMediaForEdit(False, False, mVF.Stys)
+            objComposeFormat.SetMedStyle(False, True, clsVP.menuMedStyle.LargeSymbol, clsVP.menuIPAStyle.Text, True, clsVP.menuSortStyle.Delete, "")
+            objComposeFormat.SetGapStyle(True, True, clsVP.menuGapCont.Solution, clsVP.menuGapStyle.Block, "", "")
+            mVPPreview.Compose(genuCT.Irrelevant, objComposeFormat, clsVP.menuGapWizard.CreateFillIns, 0, clsAbf.menuCont.Translation, False)
             mVPPreview.Layout(genuCT.QU, picPreview, mVPLayoutArgs, mVPLayoutScale, False, gColors)
 
             ' The scroll bar range follows the laid-out height; Paint takes its position from
