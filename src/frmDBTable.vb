@@ -287,7 +287,7 @@ Friend Class frmDBTable
 	End Sub
 	
 	Friend Sub RefreshView()
-		Dim sMsg As String
+		Dim strVEntry As String
 		Dim objComposeFormat As clsVPComposeFormat
 		
         ' Events raised while the constructor runs (the designer and the Maximum assignments can
@@ -302,9 +302,9 @@ Friend Class frmDBTable
             mOpt.GetFromFrm(Me)
             ' The table text is wrapped as one entry, e.g. CRLF "[ent]" CRLF " [/wrd]" + VText +
             ' CRLF " [/wrd]" CRLF "[/ent]", so the preview renders it as a vocabulary entry would.
-            sMsg = vbCrLf & "[ent]" & vbCrLf & " [/wrd]" & mOpt.VText & vbCrLf & " [/wrd]" & vbCrLf & "[/ent]"
+            strVEntry = vbCrLf & "[ent]" & vbCrLf & " [/wrd]" & mOpt.VText & vbCrLf & " [/wrd]" & vbCrLf & "[/ent]"
 
-            mVPPreview.VEntry = New clsVEntry(1, sMsg, True, True, True, True, mVF, -1, False, "")
+            mVPPreview.VEntry = New clsVEntry(1, strVEntry, True, True, True, True, mVF, -1, False, "")
             mVPPreview.CreateNewFillIns()
 
             objComposeFormat = New clsVPComposeFormat
