@@ -26,6 +26,7 @@ Partial Friend Class frmFileInfo
         Dim mobjEnteredFolder, mobjEnteredTargetGroup As clsLanguage
         Dim HAPILang As clsHAPI.menuLang
         Dim strMsgText As String
+        Dim strOldSetChapDir As String
         Dim shoOldMainCS As Int16
         Dim sbTrain As StringBuilder
         Dim blnTrainType() As Boolean
@@ -187,10 +188,10 @@ Partial Friend Class frmFileInfo
                 mAct.mOpt.mblnTutActive = False
                 mAct.mOpt.mblnEditEmpty = True
 
-                ' strMsgText is reused here to hold the chapter setting from the loaded options.
-                ' The new file's own value replaces it, and the old one comes back only if the
-                ' setting is still empty after the categories are created.
-                strMsgText = mAct.mOpt.mstrSetChapDir
+                ' The chapter setting from the loaded options is kept. The new file's own value
+                ' replaces it, and the old one comes back only if the setting is still empty after
+                ' the categories are created.
+                strOldSetChapDir = mAct.mOpt.mstrSetChapDir
                 mAct.mOpt.mstrSetChapDir = mVF.mstrSetChapDir
 
                 If meintMode = menuMode.NewFileCopy Then
@@ -270,7 +271,7 @@ Partial Friend Class frmFileInfo
 NextCategory:
                 Next
 
-                If mAct.mOpt.mstrSetChapDir = "" Then mAct.mOpt.mstrSetChapDir = strMsgText
+                If mAct.mOpt.mstrSetChapDir = "" Then mAct.mOpt.mstrSetChapDir = strOldSetChapDir
 
                 ' Ancient, extinct or historical languages on either side reset the unit options.
                 If gLangInfos.IsAncientOrExtinctOrHistorical(cboLang(1).Text) Or gLangInfos.IsAncientOrExtinctOrHistorical(cboLang(2).Text) Then mVF.ResetUnitOpt(True, clsUnitOptSpecific.menuSpecialVF.None)
