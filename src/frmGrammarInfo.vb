@@ -161,13 +161,13 @@ Friend Class frmGrammarInfo
     End Sub
 
     Private Sub GetFromFrmCurInfo()
-        Dim blnDummy As Boolean
+        Dim blnDeactivate As Boolean
 
         If mInfos Is Nothing Then Exit Sub
         If mCurInfo Is Nothing Then Exit Sub
-        mCurInfo.GetFromFrm(Me, blnDummy)
+        mCurInfo.GetFromFrm(Me, blnDeactivate)
         ' The flag that GetFromFrm reports is stored in mInfos for this entry.
-        mInfos(mCurInfo) = blnDummy
+        mInfos(mCurInfo) = blnDeactivate
     End Sub
 
     Private Sub EnableControls()
