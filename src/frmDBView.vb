@@ -182,7 +182,7 @@ Friend Class frmDBView
         Dim strFCat As String
         Dim strFName As String
         Dim strPart As String
-        Dim strFieldCaption As String = ""
+        Dim strFVoc As String = ""
 
         ' Window options are read back before the form is hidden.
         Call OptionsGet()
@@ -210,7 +210,7 @@ Friend Class frmDBView
                 ' For example, a Voc column "Word" gives "{Voc.[" & alias & "]}". The list order
                 ' becomes the column order.
                 strPart = "{" & IIfStr(mVF.VocColumnExists(strFName), "Voc", strFName) & ".[" & mVF.FieldNameAlias(strFName) & "]}"
-                strFieldCaption = strFieldCaption & strPart
+                strFVoc = strFVoc & strPart
 
                 ' The Add and Cat settings only take tokens that appear literally in their allowed
                 ' strings.
@@ -224,11 +224,11 @@ Friend Class frmDBView
             Next
 
             With mAct.mOpt
-                .mstrSetEditVoc = strFieldCaption
+                .mstrSetEditVoc = strFVoc
                 .mstrSetEditAdd = strFImport
                 .mstrSetEditCat = strFCat
             End With
-            mVF.mstrSetEditVoc = strFieldCaption
+            mVF.mstrSetEditVoc = strFVoc
             mVF.mstrSetEditAdd = strFImport
             mVF.mstrSetEditCat = strFCat
 
