@@ -127,7 +127,7 @@ Friend Class frmExtract
 
     ''' <summary>Refresh-Timer</summary>
     ''' <history>04.01.2008	created</history>
-    Private Sub tmrRefresh_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles timDuration.Tick
+    Private Sub timDuration_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles timDuration.Tick
         Dim strTask As String
 
         If Not mblnStarted Then Exit Sub
