@@ -146,7 +146,7 @@ Partial Class uctConnect
         Me.cmdViewBoth.Location = New System.Drawing.Point(304, 239)
         Me.cmdViewBoth.Name = "cmdViewBoth"
         Me.cmdViewBoth.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.cmdViewBoth.Size = New System.Drawing.Size(mintM_PIC, mintM_PIC)
+        Me.cmdViewBoth.Size = New System.Drawing.Size(40, 40)
         Me.cmdViewBoth.TabIndex = 3
         Me.cmdViewBoth.TabStop = False
         Me.cmdViewBoth.TextAlign = System.Drawing.ContentAlignment.BottomCenter
@@ -164,7 +164,7 @@ Partial Class uctConnect
         Me.cmdViewRight.Location = New System.Drawing.Point(360, 239)
         Me.cmdViewRight.Name = "cmdViewRight"
         Me.cmdViewRight.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.cmdViewRight.Size = New System.Drawing.Size(mintM_PIC, mintM_PIC)
+        Me.cmdViewRight.Size = New System.Drawing.Size(40, 40)
         Me.cmdViewRight.TabIndex = 4
         Me.cmdViewRight.TabStop = False
         Me.cmdViewRight.TextAlign = System.Drawing.ContentAlignment.BottomCenter
@@ -182,7 +182,7 @@ Partial Class uctConnect
         Me.cmdViewLeft.Location = New System.Drawing.Point(248, 239)
         Me.cmdViewLeft.Name = "cmdViewLeft"
         Me.cmdViewLeft.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.cmdViewLeft.Size = New System.Drawing.Size(mintM_PIC, mintM_PIC)
+        Me.cmdViewLeft.Size = New System.Drawing.Size(40, 40)
         Me.cmdViewLeft.TabIndex = 2
         Me.cmdViewLeft.TabStop = False
         Me.cmdViewLeft.TextAlign = System.Drawing.ContentAlignment.BottomCenter
@@ -894,7 +894,7 @@ Partial Class uctConnect
         Me.lblInfo_4.Name = "lblInfo_4"
         Me.lblInfo_4.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.lblInfo_4.Size = New System.Drawing.Size(61, 17)
-        Me.lblInfo_4.TabIndex = mintM_PIC
+        Me.lblInfo_4.TabIndex = 40
         Me.lblInfo_4.TextAlign = System.Drawing.ContentAlignment.TopRight
         '
         'lblInfo_1
