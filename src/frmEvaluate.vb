@@ -1064,7 +1064,7 @@ Friend Class frmEvaluate
                         ' for the mouse handlers. It grows with 10 spare slots.
                         mshoNEDIcon = mshoNEDIcon + 1
                         If mshoNEDIcon > UBound(mintEDIconNr) Then
-                            ReDim Preserve mintEDIconNr(mshoNEDIcon + mintCAPT_GAP_PX)
+                            ReDim Preserve mintEDIconNr(mshoNEDIcon + 10)
                         End If
                         mintEDIconNr(mshoNEDIcon) = intColumn
 
@@ -1139,7 +1139,7 @@ Friend Class frmEvaluate
                                         ' Non-tutorial values get 10 − 2·length leading spaces,
                                         ' clamped to 0..10, as a rough right alignment. "7%" gets
                                         ' 6 spaces and "100%" gets 2.
-                                        strVocID = VB.Left("          ", MinMaxInt(mintCAPT_GAP_PX - 2 * Len(strVocID), 0, mintCAPT_GAP_PX)) & strVocID
+                                        strVocID = VB.Left("          ", MinMaxInt(10 - 2 * Len(strVocID), 0, 10)) & strVocID
                                         intColX = intColX
                                     End If
 
