@@ -99,12 +99,9 @@ Friend Class clsFourier
 		'Step 1&2 - bit reversal
 		
 		intJ = 0
-		Const intN_2 As Integer = 2
-		Const intN_1 As Integer = 1
-		Const intN0 As Integer = 0
 		
 		' The last index reverses to itself, so the loop stops at N - 2.
-		For intI = intN0 To N - intN_2
+		For intI = 0 To N - 2
 			If intI < intJ Then
 				dblTPr = vdblX(intI)
 				dblTPi = vdblY(intI)
