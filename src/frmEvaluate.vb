@@ -42,7 +42,7 @@ Friend Class frmEvaluate
     Private mblnChangingTab As Boolean
     Private mintDiaUnit(1) As Integer
     ''' <summary>
-    ''' The gap between the two caption columns. It is also reused as padding width and array slack.
+    ''' The gap between the two caption columns.
     ''' </summary>
     Private Const mintCAPT_GAP_PX As Integer = 10
     ''' <summary>
