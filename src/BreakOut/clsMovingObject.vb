@@ -188,7 +188,7 @@ Friend Class clsMovingObject
                     ByVal vdtmLastRefresh As DateTime) _
                     As clsFirstCollision1OfFixObj
 
-        Dim dblCollDistSquare As Double
+        Dim dblCollDist As Double
         Dim VertEdgeTL As clsVector
         Dim VertEdgeBR As clsVector
         Dim LocalMovement As clsMovement
@@ -222,14 +222,13 @@ Friend Class clsMovingObject
             LocalMovement = New clsMovement(mSpeed.Subtract(vBat.mSpeed))
         End If
 
-        ' Despite its name this is a distance; it is squared below. Example: radius 5, relative
-        ' speed 200, 0.05 s, half length 40 gives 5 + 10 + 0.5 + 40 = 55.5.
-        dblCollDistSquare = mdblRadius + LocalMovement.mdblSpeedLength * vdblTestUntil_s _
+        ' Example: radius 5, relative speed 200, 0.05 s, half length 40 gives 5 + 10 + 0.5 + 40 = 55.5.
+        dblCollDist = mdblRadius + LocalMovement.mdblSpeedLength * vdblTestUntil_s _
                                        + mdblSPIN + vBat.mdblHalfLength
 
         mlngCollTotal += 1
         ' Cheap bounding-circle reject before any line or circle test.
-        If vBat.mCentre.DistanceSquare(mCentre) > dblCollDistSquare * dblCollDistSquare Then
+        If vBat.mCentre.DistanceSquare(mCentre) > dblCollDist * dblCollDist Then
             mlngCollShort += 1
             Return FirstCollision
         End If
