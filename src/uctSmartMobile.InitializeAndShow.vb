@@ -414,11 +414,11 @@ Partial Friend Class uctSmartMobile
                     Tx("~1 ~2 -> ~3", modMain.Ty("Erst V+n{{keywords}}, dann Sätze§09368§"), strLang2, strLang1), True))
             End If
             If (mVF.AllowsWrdForms(1)) Then
-                .Add(New clsSmartMobileCont(frmUnit.menuContBlock.WrdFormGapA, frmUnit.menuDirecSel.None, _
+                .Add(New clsSmartMobileCont(frmUnit.menuContBlock.Form, frmUnit.menuDirecSel.None, _
                     Tx(modMain.Ty("Formen in ~1§08730§"), strLang1), False))
             End If
             If (mVF.AllowsWrdForms(2)) Then
-                .Add(New clsSmartMobileCont(frmUnit.menuContBlock.WrdFormGapA, frmUnit.menuDirecSel.Reverse, _
+                .Add(New clsSmartMobileCont(frmUnit.menuContBlock.Form, frmUnit.menuDirecSel.Reverse, _
                     Tx(modMain.Ty("Formen in ~1§08731§"), strLang2), False))
             End If
             If (mVF.AllowsPhrGaps(1)) Then
@@ -440,11 +440,11 @@ Partial Friend Class uctSmartMobile
             If (mVF.AllowsWrdForms(1) And mVF.AllowsPhrGaps(1)) Then
                 ' As above, the True flag is all that separates this entry from the plain forms
                 ' entry, which also uses WrdFormGapA with the same direction.
-                .Add(New clsSmartMobileCont(frmUnit.menuContBlock.WrdFormGapA, frmUnit.menuDirecSel.None, _
+                .Add(New clsSmartMobileCont(frmUnit.menuContBlock.Form, frmUnit.menuDirecSel.None, _
                     Tx(modMain.Ty("Erst Formen, dann Lücken in ~1§09369§"), strLang1), True))
             End If
             If (mVF.AllowsWrdForms(2) And mVF.AllowsPhrGaps(2)) Then
-                .Add(New clsSmartMobileCont(frmUnit.menuContBlock.WrdFormGapA, frmUnit.menuDirecSel.Reverse, _
+                .Add(New clsSmartMobileCont(frmUnit.menuContBlock.Form, frmUnit.menuDirecSel.Reverse, _
                     Tx(modMain.Ty("Erst Formen, dann Lücken in ~1§09370§"), strLang2), True))
             End If
         End With
