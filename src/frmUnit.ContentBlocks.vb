@@ -35,7 +35,6 @@ Partial Friend Class frmUnit
         ''' <summary>
         ''' The names the smart mobile export uses for Form, Gap and FormAndGap.
         ''' </summary>
-        PhrGapA = Gap
         WrdFormPhrGapA = FormAndGap
 
     End Enum

@@ -422,11 +422,11 @@ Partial Friend Class uctSmartMobile
                     Tx(modMain.Ty("Formen in ~1§08731§"), strLang2), False))
             End If
             If (mVF.AllowsPhrGaps(1)) Then
-                .Add(New clsSmartMobileCont(frmUnit.menuContBlock.PhrGapA, frmUnit.menuDirecSel.None, _
+                .Add(New clsSmartMobileCont(frmUnit.menuContBlock.Gap, frmUnit.menuDirecSel.None, _
                     Tx(modMain.Ty("Lücken in ~1§08732§"), strLang1), False))
             End If
             If (mVF.AllowsPhrGaps(2)) Then
-                .Add(New clsSmartMobileCont(frmUnit.menuContBlock.PhrGapA, frmUnit.menuDirecSel.Reverse, _
+                .Add(New clsSmartMobileCont(frmUnit.menuContBlock.Gap, frmUnit.menuDirecSel.Reverse, _
                     Tx(modMain.Ty("Lücken in ~1§08733§"), strLang2), False))
             End If
             If (mVF.AllowsWrdForms(1) And mVF.AllowsPhrGaps(1)) Then
