@@ -32,10 +32,6 @@ Partial Friend Class frmUnit
         Form = 3
         Gap = 4
         FormAndGap = 5
-        ''' <summary>
-        ''' The names the smart mobile export uses for Form, Gap and FormAndGap.
-        ''' </summary>
-        WrdFormPhrGapA = FormAndGap
 
     End Enum
 

@@ -430,11 +430,11 @@ Partial Friend Class uctSmartMobile
                     Tx(modMain.Ty("Lücken in ~1§08733§"), strLang2), False))
             End If
             If (mVF.AllowsWrdForms(1) And mVF.AllowsPhrGaps(1)) Then
-                .Add(New clsSmartMobileCont(frmUnit.menuContBlock.WrdFormPhrGapA, frmUnit.menuDirecSel.None, _
+                .Add(New clsSmartMobileCont(frmUnit.menuContBlock.FormAndGap, frmUnit.menuDirecSel.None, _
                     Tx(modMain.Ty("Formen + Lücken in ~1§08734§"), strLang1), False))
             End If
             If (mVF.AllowsWrdForms(2) And mVF.AllowsPhrGaps(2)) Then
-                .Add(New clsSmartMobileCont(frmUnit.menuContBlock.WrdFormPhrGapA, frmUnit.menuDirecSel.Reverse, _
+                .Add(New clsSmartMobileCont(frmUnit.menuContBlock.FormAndGap, frmUnit.menuDirecSel.Reverse, _
                     Tx(modMain.Ty("Formen + Lücken in ~1§08735§"), strLang2), False))
             End If
             If (mVF.AllowsWrdForms(1) And mVF.AllowsPhrGaps(1)) Then
