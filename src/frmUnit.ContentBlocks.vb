@@ -40,7 +40,6 @@ Partial Friend Class frmUnit
         Lang1ToLang2 = 0 '<-->Direc=83 'Lang1 To Lang2
         Lang2ToLang1 = 1 '<-->Direc=49 'Lang2 To Lang1
         Both = 3 '<-->Direc=51 'Both
-        Reverse = Lang2ToLang1
     End Enum
 
 

@@ -383,7 +383,7 @@ Partial Friend Class uctSmartMobile
                     Tx("~1 ~2 -> ~3", modMain.Ty("V+n{{keywords}}§08724§"), strLang1, strLang2), False))
             End If
             If (mVF.AllowsWrdTranslation(2)) Then
-                .Add(New clsSmartMobileCont(frmUnit.menuContBlock.Wrd, frmUnit.menuDirecSel.Reverse, _
+                .Add(New clsSmartMobileCont(frmUnit.menuContBlock.Wrd, frmUnit.menuDirecSel.Lang2ToLang1, _
                     Tx("~1 ~2 -> ~3", modMain.Ty("V+n{{keywords}}§08725§"), strLang2, strLang1), False))
             End If
             If (mVF.AllowsPhrTranslation(1)) Then
@@ -391,7 +391,7 @@ Partial Friend Class uctSmartMobile
                     Tx("~1 ~2 -> ~3", modMain.Ty("Sätze§08726§"), strLang1, strLang2), False))
             End If
             If (mVF.AllowsPhrTranslation(2)) Then
-                .Add(New clsSmartMobileCont(frmUnit.menuContBlock.Phr, frmUnit.menuDirecSel.Reverse, _
+                .Add(New clsSmartMobileCont(frmUnit.menuContBlock.Phr, frmUnit.menuDirecSel.Lang2ToLang1, _
                     Tx("~1 ~2 -> ~3", modMain.Ty("Sätze§08727§"), strLang2, strLang1), False))
             End If
             ' Combined entries need both parts to be allowed in the same direction.
@@ -400,7 +400,7 @@ Partial Friend Class uctSmartMobile
                     Tx("~1 ~2 -> ~3", modMain.Ty("V+n{{keywords}} + Sätze§08728§"), strLang1, strLang2), False))
             End If
             If (mVF.AllowsWrdTranslation(2) And mVF.AllowsPhrTranslation(2)) Then
-                .Add(New clsSmartMobileCont(frmUnit.menuContBlock.WrdAndPhr, frmUnit.menuDirecSel.Reverse, _
+                .Add(New clsSmartMobileCont(frmUnit.menuContBlock.WrdAndPhr, frmUnit.menuDirecSel.Lang2ToLang1, _
                     Tx("~1 ~2 -> ~3", modMain.Ty("V+n{{keywords}} + Sätze§08729§"), strLang2, strLang1), False))
             End If
             If (mVF.AllowsWrdTranslation(1) And mVF.AllowsPhrTranslation(1)) Then
@@ -410,7 +410,7 @@ Partial Friend Class uctSmartMobile
                     Tx("~1 ~2 -> ~3", modMain.Ty("Erst V+n{{keywords}}, dann Sätze§09367§"), strLang1, strLang2), True))
             End If
             If (mVF.AllowsWrdTranslation(2) And mVF.AllowsPhrTranslation(2)) Then
-                .Add(New clsSmartMobileCont(frmUnit.menuContBlock.Wrd, frmUnit.menuDirecSel.Reverse, _
+                .Add(New clsSmartMobileCont(frmUnit.menuContBlock.Wrd, frmUnit.menuDirecSel.Lang2ToLang1, _
                     Tx("~1 ~2 -> ~3", modMain.Ty("Erst V+n{{keywords}}, dann Sätze§09368§"), strLang2, strLang1), True))
             End If
             If (mVF.AllowsWrdForms(1)) Then
@@ -418,7 +418,7 @@ Partial Friend Class uctSmartMobile
                     Tx(modMain.Ty("Formen in ~1§08730§"), strLang1), False))
             End If
             If (mVF.AllowsWrdForms(2)) Then
-                .Add(New clsSmartMobileCont(frmUnit.menuContBlock.Form, frmUnit.menuDirecSel.Reverse, _
+                .Add(New clsSmartMobileCont(frmUnit.menuContBlock.Form, frmUnit.menuDirecSel.Lang2ToLang1, _
                     Tx(modMain.Ty("Formen in ~1§08731§"), strLang2), False))
             End If
             If (mVF.AllowsPhrGaps(1)) Then
@@ -426,7 +426,7 @@ Partial Friend Class uctSmartMobile
                     Tx(modMain.Ty("Lücken in ~1§08732§"), strLang1), False))
             End If
             If (mVF.AllowsPhrGaps(2)) Then
-                .Add(New clsSmartMobileCont(frmUnit.menuContBlock.Gap, frmUnit.menuDirecSel.Reverse, _
+                .Add(New clsSmartMobileCont(frmUnit.menuContBlock.Gap, frmUnit.menuDirecSel.Lang2ToLang1, _
                     Tx(modMain.Ty("Lücken in ~1§08733§"), strLang2), False))
             End If
             If (mVF.AllowsWrdForms(1) And mVF.AllowsPhrGaps(1)) Then
@@ -434,17 +434,17 @@ Partial Friend Class uctSmartMobile
                     Tx(modMain.Ty("Formen + Lücken in ~1§08734§"), strLang1), False))
             End If
             If (mVF.AllowsWrdForms(2) And mVF.AllowsPhrGaps(2)) Then
-                .Add(New clsSmartMobileCont(frmUnit.menuContBlock.FormAndGap, frmUnit.menuDirecSel.Reverse, _
+                .Add(New clsSmartMobileCont(frmUnit.menuContBlock.FormAndGap, frmUnit.menuDirecSel.Lang2ToLang1, _
                     Tx(modMain.Ty("Formen + Lücken in ~1§08735§"), strLang2), False))
             End If
             If (mVF.AllowsWrdForms(1) And mVF.AllowsPhrGaps(1)) Then
                 ' As above, the True flag is all that separates this entry from the plain forms
-                ' entry, which also uses WrdFormGapA with the same direction.
+                ' entry, which also uses Form with the same direction.
                 .Add(New clsSmartMobileCont(frmUnit.menuContBlock.Form, frmUnit.menuDirecSel.None, _
                     Tx(modMain.Ty("Erst Formen, dann Lücken in ~1§09369§"), strLang1), True))
             End If
             If (mVF.AllowsWrdForms(2) And mVF.AllowsPhrGaps(2)) Then
-                .Add(New clsSmartMobileCont(frmUnit.menuContBlock.Form, frmUnit.menuDirecSel.Reverse, _
+                .Add(New clsSmartMobileCont(frmUnit.menuContBlock.Form, frmUnit.menuDirecSel.Lang2ToLang1, _
                     Tx(modMain.Ty("Erst Formen, dann Lücken in ~1§09370§"), strLang2), True))
             End If
         End With
