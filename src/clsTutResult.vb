@@ -304,18 +304,6 @@ Friend Class clsTutResult
 
     End Function
 
-    ''' <summary>
-    ''' TutBoxCaption under the name the vocabulary table uses.
-    ''' </summary>
-    Friend Property Box(ByVal vGraphStyleTut As clsGraphStyle) As String
-        Get
-            Return TutBoxCaption(vGraphStyleTut)
-        End Get
-        Set(ByVal Value As String)
-            TutBoxCaption(vGraphStyleTut) = Value
-        End Set
-    End Property
-
     Friend Property TutBoxCaption(ByVal vGraphStyleTut As clsGraphStyle) As String
         Get
 

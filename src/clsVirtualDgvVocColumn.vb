@@ -104,7 +104,7 @@ Friend Class clsVirtualDgvVocColumn
                         If vAct.mTutResults IsNot Nothing Then lTutResult = vAct.mTutResults.ItemOfVocID(vintVocID, False)
 
                         Select Case meintFT
-                            Case genuFT.TutBox : If lTutResult Is Nothing Then Return clsTutResult.TutBoxDefaultCaption Else Return lTutResult.Box(vGraphStyleTut)
+                            Case genuFT.TutBox : If lTutResult Is Nothing Then Return clsTutResult.TutBoxDefaultCaption Else Return lTutResult.TutBoxCaption(vGraphStyleTut)
                             Case Else : UnexpectedCase("") : Return Nothing
                         End Select
 
@@ -173,7 +173,7 @@ Friend Class clsVirtualDgvVocColumn
                         If vAct.mTutResults IsNot Nothing Then lTutResult = vAct.mTutResults.ItemOfVocID(vintVocID, True)
 
                         Select Case meintFT
-                            Case modMain.genuFT.TutBox : If lTutResult IsNot Nothing Then lTutResult.Box(vGraphStyleTut) = ObjStr(value)
+                            Case modMain.genuFT.TutBox : If lTutResult IsNot Nothing Then lTutResult.TutBoxCaption(vGraphStyleTut) = ObjStr(value)
                             Case Else : UnexpectedCase("")
                         End Select
 
