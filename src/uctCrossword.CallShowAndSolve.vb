@@ -123,7 +123,7 @@ Partial Friend Class uctCrossword
     Friend Sub CallShow(ByVal vAct As clsAct, ByVal vUnitOpt As clsUnitOpt, ByVal vblnContinueUnit As Boolean)
         Dim i As Short
         Dim intWu As Integer
-        Dim ivi() As Integer
+        Dim intQuestionHash() As Integer
         Dim vWord As clsCrossAbf
         Dim vCheck As clsCrossAbf
         Dim lng As Integer
@@ -199,10 +199,10 @@ Partial Friend Class uctCrossword
             Me.SetFontSize()
             Me.SetLstStyle()
 
-            ' ivi holds a hash code for each question. Slots at or below mintToEnter are not used.
-            ReDim ivi(mAbfs.Count)
+            ' Slots at or below mintToEnter are not used.
+            ReDim intQuestionHash(mAbfs.Count)
             For lng = mCAbfs.mintToEnter + 1 To mAbfs.Count
-                ivi(lng) = mCAbfs.mCAbf(lng).mstrQuestion.GetHashCode
+                intQuestionHash(lng) = mCAbfs.mCAbf(lng).mstrQuestion.GetHashCode
             Next lng
 
             For lng = mCAbfs.mintToEnter + 1 To mAbfs.Count
@@ -215,10 +215,10 @@ Partial Friend Class uctCrossword
                         For intWu = mCAbfs.mintToEnter + 1 To lng - 1
                             ' Hash codes are only a cheap pre-filter. Equal hashes can still come
                             ' from different texts, so the strings are compared before padding.
-                            If ivi(intWu) = ivi(lng) Then
+                            If intQuestionHash(intWu) = intQuestionHash(lng) Then
                                 If mCAbfs.mCAbf(intWu).mstrQuestion = vWord.mstrQuestion Then
                                     vWord.mstrQuestion &= " "
-                                    ivi(lng) = vWord.mstrQuestion.GetHashCode
+                                    intQuestionHash(lng) = vWord.mstrQuestion.GetHashCode
                                     ' After padding, the scan restarts so the new text is checked
                                     ' against every earlier entry again.
                                     Continue Do
