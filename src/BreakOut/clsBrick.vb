@@ -117,8 +117,8 @@ Class clsBrick
         Dim blnPhotoDraw As Boolean = False
         ' Every valid photo position touching the brick draws its part of the photo over the fill.
         ' If any photo is drawn, the photo border pens are used instead.
-        For uijPhotoPos = 0 To vScreen.mintNPhotoPos - 1
-          With vScreen.mPhotoPos(uijPhotoPos)
+        For intIPhotoPos = 0 To vScreen.mintNPhotoPos - 1
+          With vScreen.mPhotoPos(intIPhotoPos)
             If .IsValid AndAlso .Touches(Me) Then
               g.DrawImage(CType(.PhotoBitmap, Image), vArgs.RectangleOfEdges(mEdgeTL, mEdgeBR, True, False), .SourceRectangle(Me), GraphicsUnit.Pixel)
               blnPhotoDraw = True
