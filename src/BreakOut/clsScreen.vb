@@ -1826,7 +1826,7 @@ Namespace BreakOut
                         ' found above is resolved, and the next search starts from this point.
                         mdtmLastRefresh = dtmSimulateUntil
 
-                        Dim algSimulLevel5AllObjects As clsCollision = fcFirstCollision3AllObjects.mCollision
+                        Dim CollisionAllObjects As clsCollision = fcFirstCollision3AllObjects.mCollision
                         Dim intFixObjIndex As Integer = fcFirstCollision3AllObjects.mintFixObjIndex
                         Dim intMovingObjIndex As Integer = fcFirstCollision3AllObjects.mintMovingObjIndex
 
@@ -1847,7 +1847,7 @@ Namespace BreakOut
                                             bralltemp.mblnWeak = mBat(intFixObjIndex).mblnWeakenBalls
                                             bralltemp.mHitByBat = mBat(intFixObjIndex)
                                             bralltemp.mintHitByPlayer = mBat(intFixObjIndex).mintPlayer
-                                            bralltemp.mSpeed = algSimulLevel5AllObjects.mNewSpeed
+                                            bralltemp.mSpeed = CollisionAllObjects.mNewSpeed
                                             bralltemp.SetLastCollision(mBat(intFixObjIndex), dtmSimulateUntil, .Time)
                                         Case menuFixObjType.Brick
                                             Dim blnBonus As Boolean = False
@@ -1902,7 +1902,7 @@ Namespace BreakOut
                                             ' hard bricks remain, it queues a NewLevel task.
                                             CheckIfBricksLeft(dtmSimulateUntil, vGame)
                                             If blnNewSpeed Then
-                                                bralltemp.mSpeed = algSimulLevel5AllObjects.mNewSpeed
+                                                bralltemp.mSpeed = CollisionAllObjects.mNewSpeed
                                             End If
                                             ' bric still refers to the brick after DeleteBrick
                                             ' removed it from mBrick, so the bonus starts from its
@@ -1913,7 +1913,7 @@ Namespace BreakOut
                                         Case menuFixObjType.Glass
                                             Dim gl As clsGlass = mGlass(intFixObjIndex)
                                             bralltemp.SetLastCollision(gl, dtmSimulateUntil, .Time)
-                                            bralltemp.mSpeed = algSimulLevel5AllObjects.mNewSpeed
+                                            bralltemp.mSpeed = CollisionAllObjects.mNewSpeed
                                             bralltemp.mblnIgnoreGlass = True
                                         Case menuFixObjType.Transmitter
                                             Dim transSource As clsTransmitter = mTransmitter(intFixObjIndex)
@@ -1937,7 +1937,7 @@ Namespace BreakOut
                                                 mLastTrap = wa
                                                 DeleteBall(intMovingObjIndex, vArgs, vGame, dtmSimulateUntil)
                                             Else
-                                                bralltemp.mSpeed = algSimulLevel5AllObjects.mNewSpeed
+                                                bralltemp.mSpeed = CollisionAllObjects.mNewSpeed
                                                 bralltemp.SetLastCollision(wa, dtmSimulateUntil, .Time)
                                             End If
                                         Case Else
