@@ -1833,7 +1833,7 @@ Namespace BreakOut
                         With fcFirstCollision3AllObjects
                             Select Case .meintMovingObjType
                                 Case menuMovingObjType.Ball
-                                    Dim bralltemp As clsBall = mBall(intMovingObjIndex)
+                                    Dim braBall As clsBall = mBall(intMovingObjIndex)
                                     Dim blnNewSpeed As Boolean
 
                                     Select Case .meintFixObjType
@@ -1842,36 +1842,36 @@ Namespace BreakOut
                                             ' the bat's weakening, and later brick hits are
                                             ' credited to the bat's player.
                                             If mBat(intFixObjIndex).mblnGlue Then
-                                                bralltemp.mGluedToBat = mBat(intFixObjIndex)
+                                                braBall.mGluedToBat = mBat(intFixObjIndex)
                                             End If
-                                            bralltemp.mblnWeak = mBat(intFixObjIndex).mblnWeakenBalls
-                                            bralltemp.mHitByBat = mBat(intFixObjIndex)
-                                            bralltemp.mintHitByPlayer = mBat(intFixObjIndex).mintPlayer
-                                            bralltemp.mSpeed = CollisionAllObjects.mNewSpeed
-                                            bralltemp.SetLastCollision(mBat(intFixObjIndex), dtmSimulateUntil, .Time)
+                                            braBall.mblnWeak = mBat(intFixObjIndex).mblnWeakenBalls
+                                            braBall.mHitByBat = mBat(intFixObjIndex)
+                                            braBall.mintHitByPlayer = mBat(intFixObjIndex).mintPlayer
+                                            braBall.mSpeed = CollisionAllObjects.mNewSpeed
+                                            braBall.SetLastCollision(mBat(intFixObjIndex), dtmSimulateUntil, .Time)
                                         Case menuFixObjType.Brick
                                             Dim blnBonus As Boolean = False
                                             Dim bric As clsBrick = mBrick(intFixObjIndex)
-                                            bralltemp.SetLastCollision(bric, dtmSimulateUntil, .Time)
+                                            braBall.SetLastCollision(bric, dtmSimulateUntil, .Time)
                                             Select Case bric.meintType
                                                 ' A ball never breaks a hard brick, including a
                                                 ' monster. It bounces, and the player gets the touch
                                                 ' points.
                                                 Case clsBrick.menuType.Hard
                                                     blnNewSpeed = True
-                                                    vGame.mPlayers.GivePoints(bric.PointsForTouch, bralltemp.mintHitByPlayer)
+                                                    vGame.mPlayers.GivePoints(bric.PointsForTouch, braBall.mintHitByPlayer)
                                                 Case clsBrick.menuType.Soft
                                                     ' A weakened ball bounces off a soft brick without
                                                     ' breaking it. A normal ball breaks it and gets a
                                                     ' bonus chance of msngBONUS_PROBABILITY_SOFT_BRICK,
                                                     ' and UseNewSpeed decides whether it bounces. Either
                                                     ' way the brick-hit timer restarts.
-                                                    If bralltemp.mblnWeak Then
+                                                    If braBall.mblnWeak Then
                                                         blnNewSpeed = True
                                                     Else
-                                                        DeleteBrick(intFixObjIndex, vArgs, vGame, bralltemp.mintHitByPlayer)
+                                                        DeleteBrick(intFixObjIndex, vArgs, vGame, braBall.mintHitByPlayer)
                                                         blnBonus = RndBool(msngBONUS_PROBABILITY_SOFT_BRICK)
-                                                        blnNewSpeed = bralltemp.UseNewSpeed
+                                                        blnNewSpeed = braBall.UseNewSpeed
                                                     End If
                                                     mdtmLastBrickHit = dtmSimulateUntil
                                                     clsGame.PlaySound()
@@ -1880,19 +1880,19 @@ Namespace BreakOut
                                                     ' touches, capped at mintMaxTouches. Example: a
                                                     ' brick with mintMaxTouches 3 breaks on the second
                                                     ' such hit (touches 2, then 3) instead of the third.
-                                                    If bralltemp.mintBreakBricks > 0 Then
+                                                    If braBall.mintBreakBricks > 0 Then
                                                         bric.mintTouches = MinInt(bric.mintTouches + 2, bric.mintMaxTouches)
                                                     Else
                                                         bric.mintTouches += 1
                                                     End If
                                                     mdtmLastBrickHit = dtmSimulateUntil
                                                     If bric.mintTouches >= bric.mintMaxTouches Then
-                                                        DeleteBrick(intFixObjIndex, vArgs, vGame, bralltemp.mintHitByPlayer)
+                                                        DeleteBrick(intFixObjIndex, vArgs, vGame, braBall.mintHitByPlayer)
                                                         blnBonus = RndBool(msngBONUS_PROBABILITY_MULTIPLE_BRICK)
-                                                        blnNewSpeed = bralltemp.UseNewSpeed
+                                                        blnNewSpeed = braBall.UseNewSpeed
                                                     Else
                                                         bric.InvalidateRegion(vArgs)
-                                                        vGame.mPlayers.GivePoints(bric.PointsForTouch, bralltemp.mintHitByPlayer)
+                                                        vGame.mPlayers.GivePoints(bric.PointsForTouch, braBall.mintHitByPlayer)
                                                         blnNewSpeed = True
                                                     End If
                                                 Case Else
@@ -1902,19 +1902,19 @@ Namespace BreakOut
                                             ' hard bricks remain, it queues a NewLevel task.
                                             CheckIfBricksLeft(dtmSimulateUntil, vGame)
                                             If blnNewSpeed Then
-                                                bralltemp.mSpeed = CollisionAllObjects.mNewSpeed
+                                                braBall.mSpeed = CollisionAllObjects.mNewSpeed
                                             End If
                                             ' bric still refers to the brick after DeleteBrick
                                             ' removed it from mBrick, so the bonus starts from its
                                             ' centre.
                                             If blnBonus Then
-                                                CreateBonus(bric, bralltemp)
+                                                CreateBonus(bric, braBall)
                                             End If
                                         Case menuFixObjType.Glass
                                             Dim gl As clsGlass = mGlass(intFixObjIndex)
-                                            bralltemp.SetLastCollision(gl, dtmSimulateUntil, .Time)
-                                            bralltemp.mSpeed = CollisionAllObjects.mNewSpeed
-                                            bralltemp.mblnIgnoreGlass = True
+                                            braBall.SetLastCollision(gl, dtmSimulateUntil, .Time)
+                                            braBall.mSpeed = CollisionAllObjects.mNewSpeed
+                                            braBall.mblnIgnoreGlass = True
                                         Case menuFixObjType.Transmitter
                                             Dim transSource As clsTransmitter = mTransmitter(intFixObjIndex)
                                             Dim itran As clsTransmitter = DestTransmitter(transSource)
@@ -1923,22 +1923,22 @@ Namespace BreakOut
                                             ' corner (12, 5) and destination corner (30, 18) give
                                             ' (30.3, 18.5). The last collision is set to the
                                             ' destination, not the source.
-                                            bralltemp.Transmit(bralltemp.mCentre.Subtract(transSource.mEdgeTL).Add(itran.mEdgeTL), vArgs)
-                                            bralltemp.SetLastCollision(itran, dtmSimulateUntil, .Time)
-                                            bralltemp.mblnIgnoreTransmitter = True
+                                            braBall.Transmit(braBall.mCentre.Subtract(transSource.mEdgeTL).Add(itran.mEdgeTL), vArgs)
+                                            braBall.SetLastCollision(itran, dtmSimulateUntil, .Time)
+                                            braBall.mblnIgnoreTransmitter = True
                                         Case menuFixObjType.Wall
                                             Dim wa As clsWall = mWall(intFixObjIndex)
                                             ' Traps, and walls for which TreatAsTrap holds,
                                             ' swallow the ball. mLastTrap is kept for
                                             ' DecreaseLives when the NewBall task runs. DeleteBall
-                                            ' moves another ball into this index, so bralltemp
+                                            ' moves another ball into this index, so braBall
                                             ' must not be used afterwards.
                                             If wa.TreatAsTrap Then
                                                 mLastTrap = wa
                                                 DeleteBall(intMovingObjIndex, vArgs, vGame, dtmSimulateUntil)
                                             Else
-                                                bralltemp.mSpeed = CollisionAllObjects.mNewSpeed
-                                                bralltemp.SetLastCollision(wa, dtmSimulateUntil, .Time)
+                                                braBall.mSpeed = CollisionAllObjects.mNewSpeed
+                                                braBall.SetLastCollision(wa, dtmSimulateUntil, .Time)
                                             End If
                                         Case Else
                                             UnexpectedCase("")
