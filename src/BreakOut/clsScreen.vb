@@ -1917,14 +1917,14 @@ Namespace BreakOut
                                             braBall.mblnIgnoreGlass = True
                                         Case menuFixObjType.Transmitter
                                             Dim transSource As clsTransmitter = mTransmitter(intFixObjIndex)
-                                            Dim itran As clsTransmitter = DestTransmitter(transSource)
+                                            Dim trDest As clsTransmitter = DestTransmitter(transSource)
                                             ' The ball keeps its offset from the transmitter's
                                             ' top-left corner. Example: centre (12.3, 5.5), source
                                             ' corner (12, 5) and destination corner (30, 18) give
                                             ' (30.3, 18.5). The last collision is set to the
                                             ' destination, not the source.
-                                            braBall.Transmit(braBall.mCentre.Subtract(transSource.mEdgeTL).Add(itran.mEdgeTL), vArgs)
-                                            braBall.SetLastCollision(itran, dtmSimulateUntil, .Time)
+                                            braBall.Transmit(braBall.mCentre.Subtract(transSource.mEdgeTL).Add(trDest.mEdgeTL), vArgs)
+                                            braBall.SetLastCollision(trDest, dtmSimulateUntil, .Time)
                                             braBall.mblnIgnoreTransmitter = True
                                         Case menuFixObjType.Wall
                                             Dim wa As clsWall = mWall(intFixObjIndex)
