@@ -108,7 +108,7 @@ Partial Friend Class uctConnect
 		If gHAPI.IsInitialized And Me.mUnitOpt.mblnHapiUse Then
 			' Declare object for result
 			Dim oHalfs() As clsHalf = Nothing
-			Dim oeintThisCon As Integer
+			Dim intThisCon As Integer
 
 			' Determine 'ConID' in which audio is being recorded
 			Select Case Me.mUnitOpt.meintTrainType
@@ -118,17 +118,17 @@ Partial Friend Class uctConnect
 
 				Case genuTT.MChoice
 					oHalfs = mHalfAN
-					oeintThisCon = mintThisConAn
+					intThisCon = mintThisConAn
 
 				Case genuTT.Connect
 					' Zero means no left half is chosen yet, so the words expected are the
 					' left halves. Otherwise the answers are expected.
 					If Me.mintLinkFrom = 0 Then
 						oHalfs = mHalfQU
-						oeintThisCon = mintThisConQu
+						intThisCon = mintThisConQu
 					Else
 						oHalfs = mHalfAN
-						oeintThisCon = mintThisConAn
+						intThisCon = mintThisConAn
 					End If
 
 				Case Else ' Not possible in this form
@@ -145,7 +145,7 @@ Partial Friend Class uctConnect
 
 				Dim astrVMedsSignatures() As String ' Independing of the portion, some of the following vocs are always expected to be pronounced
 
-				For iPic As Integer = 1 To oeintThisCon
+				For iPic As Integer = 1 To intThisCon
 					' The signature sum is a NUL-separated list. Empty pieces, such as those
 					' from a trailing separator, are skipped below.
 					astrVMedsSignatures = Split(oHalfs(iPic).mstrVMedsSignatureSum, vbNullChar)
