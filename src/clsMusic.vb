@@ -69,11 +69,11 @@ Friend Class clsMusic
 
     Friend Sub Clear()
 
-        Dim intult As Integer
+        Dim intI As Integer
 
-        For intult = 0 To 2
-            mstrInfoFile(intult) = ""
-        Next intult
+        For intI = 0 To 2
+            mstrInfoFile(intI) = ""
+        Next intI
         mCurFile = Nothing
         ' Array capacity and old entries are kept, and Add overwrites them.
         mintNFile = 0
@@ -88,7 +88,7 @@ Friend Class clsMusic
 
     Friend Sub CreateFileList(ByVal vUser As clsUser, ByVal vstrMusicDisableInstalledOrCommon As String, ByVal vstrMusicDisablePrivate As String)
 
-        Dim intult As Integer
+        Dim intI As Integer
         Dim eLocation As clsFile.menuLocation
         Dim strPath As String
         Dim strDsbl As String
@@ -108,8 +108,8 @@ Friend Class clsMusic
 
             ''. Load file collection
             mintNFile = 0
-            For intult = 0 To 2
-                eLocation = CType(intult, clsFile.menuLocation)
+            For intI = 0 To 2
+                eLocation = CType(intI, clsFile.menuLocation)
                 ' The common location is skipped unless its path differs, so the same files
                 ' are not listed twice. Its mstrInfoFile slot then keeps its previous value.
                 If eLocation = clsFile.menuLocation.Common And Not gInstallInfo.PathsDiffer(clsFile.menuFolder.Data_Mid) Then
@@ -117,7 +117,7 @@ Friend Class clsMusic
                 End If
 
                 iofAct = gInstallInfo.File(eLocation, clsFile.menuType.Music, vUser, False)
-                mstrInfoFile(intult) = iofAct.PathFile
+                mstrInfoFile(intI) = iofAct.PathFile
 
                 Select Case eLocation
                     Case clsFile.menuLocation.Installed : strDsbl = vstrMusicDisableInstalledOrCommon
@@ -166,7 +166,7 @@ Friend Class clsMusic
                     Loop
                     coll.Dispose()
                 Next strResult
-            Next intult
+            Next intI
 
             Call LoadInfo(genuVersion.V5, 1)
             ' Runs after LoadInfo, so captions are built once the stored details are set.
@@ -180,12 +180,12 @@ Friend Class clsMusic
 
     Private Sub CalcFileCaption(ByVal vintStartFrom As Integer)
 
-        Dim intult As Integer
+        Dim intI As Integer
 
         ' The upper bound is inclusive. A vintStartFrom of mintNFile + 1 does nothing.
-        For intult = vintStartFrom To mintNFile
-            Call mFile(intult).CalcCaption()
-        Next intult
+        For intI = vintStartFrom To mintNFile
+            Call mFile(intI).CalcCaption()
+        Next intI
 
     End Sub
 
@@ -210,7 +210,7 @@ Friend Class clsMusic
     Private Sub LoadVT2Info(ByVal vintStartFrom As Integer)
 
         Dim strInfo As String
-        Dim intult As Integer
+        Dim intI As Integer
         Dim intFile As Integer
         Dim strFile As String
         Dim intNFile As Integer
@@ -229,10 +229,10 @@ Friend Class clsMusic
         Try
 
             ''. Read disable and version and create collection
-            For intult = 0 To 1
+            For intI = 0 To 1
 
                 ' Only the installed and personal info files are read.
-                Select Case intult
+                Select Case intI
                     Case 0 : strInfo = mstrInfoFile(0)
                     Case 1 : strInfo = mstrInfoFile(2)
                 End Select
@@ -275,7 +275,7 @@ Friend Class clsMusic
                     Loop
                     FileClose(intFile)
                 End If
-            Next intult
+            Next intI
 
         Catch eX As Exception
         End Try
@@ -285,7 +285,7 @@ Friend Class clsMusic
     Private Sub LoadInfo(ByVal veintVersion As genuVersion, ByVal vintStartFrom As Integer)
 
         Dim strInfo As String
-        Dim intult As Integer
+        Dim intI As Integer
         Dim intmp As Integer
         Dim SR As IO.StreamReader
         Dim FS As IO.FileStream
@@ -309,13 +309,13 @@ Friend Class clsMusic
         FS = Nothing
         SR = Nothing
         strInfo = ""
-        For intult = 0 To 2
+        For intI = 0 To 2
 
-            If CType(intult, clsFile.menuLocation) = clsFile.menuLocation.Common And Not gInstallInfo.PathsDiffer(clsFile.Folder(genuVersion.V5, clsFile.menuType.Music)) Then
+            If CType(intI, clsFile.menuLocation) = clsFile.menuLocation.Common And Not gInstallInfo.PathsDiffer(clsFile.Folder(genuVersion.V5, clsFile.menuType.Music)) Then
                 Continue For
             End If
 
-            strInfo = mstrInfoFile(intult)
+            strInfo = mstrInfoFile(intI)
             If Not FileExists(strInfo) Then Continue For
 
             Try
@@ -362,7 +362,7 @@ Friend Class clsMusic
             Finally
                 SecureClose(SR, FS)
             End Try
-        Next intult
+        Next intI
 
     End Sub
 
@@ -420,7 +420,7 @@ Friend Class clsMusic
 
         Dim blnActive As Boolean
         Dim crsvOld As Cursor
-        Dim intult As Integer
+        Dim intI As Integer
         Dim intFile As Integer
         Dim intRnd As Integer
         Dim intEnabled As Integer
@@ -448,9 +448,9 @@ Friend Class clsMusic
 
             intEnabled = 0
             If mintNFile > 0 Then
-                For intult = 1 To mintNFile
-                    If mFile(intult).mblnEnabled Then intEnabled += 1
-                Next intult
+                For intI = 1 To mintNFile
+                    If mFile(intI).mblnEnabled Then intEnabled += 1
+                Next intI
             End If
             If intEnabled = 0 Then Exit Sub
 
@@ -458,12 +458,12 @@ Friend Class clsMusic
             ' Picks the n-th enabled entry. For example, with enabled entries at indices 2, 5
             ' and 7 and intRnd = 2, intFile becomes 5.
             intRnd = RndInt(1, intEnabled)
-            For intult = 1 To mintNFile
-                If mFile(intult).mblnEnabled Then
+            For intI = 1 To mintNFile
+                If mFile(intI).mblnEnabled Then
                     intRnd -= 1
-                    If intRnd = 0 Then intFile = intult : Exit For
+                    If intRnd = 0 Then intFile = intI : Exit For
                 End If
-            Next intult
+            Next intI
             ' Guards against a draw outside 1 to intEnabled, which would leave no entry
             ' chosen.
             If intFile = 0 Then Exit Sub
@@ -472,15 +472,15 @@ Friend Class clsMusic
             If mFile(intFile).meintFormat = clsMusicFile.menuFormat.Mid Then
                 ' If the pick is MIDI, the first enabled non-MIDI entry with the same base
                 ' name replaces it. If there is none, the MIDI entry is played.
-                For intult = 1 To mintNFile
-                    If intult = intFile Then Continue For
-                    If Not mFile(intult).mblnEnabled Then Continue For
-                    If mFile(intult).meintFormat <> clsMusicFile.menuFormat.Mid Then
-                        If mFile(intult).mstrFileBase <> mFile(intFile).mstrFileBase Then Continue For
-                        intFile = intult
+                For intI = 1 To mintNFile
+                    If intI = intFile Then Continue For
+                    If Not mFile(intI).mblnEnabled Then Continue For
+                    If mFile(intI).meintFormat <> clsMusicFile.menuFormat.Mid Then
+                        If mFile(intI).mstrFileBase <> mFile(intFile).mstrFileBase Then Continue For
+                        intFile = intI
                         Exit For
                     End If
-                Next intult
+                Next intI
             End If
 
             crsvOld = MousePointerCurrent
@@ -553,15 +553,15 @@ Friend Class clsMusic
 
         ''. 0 = OK, i.e. container changed / -1 = Error or transient file
 
-        Dim intult As Integer
+        Dim intI As Integer
         Dim intErrNo As Integer
-        Dim intult2 As Integer
+        Dim intI2 As Integer
         Dim objtmp As clsMusicFile
         Dim strFile As String
 
         intErrNo = -1
-        For intult = 1 To mintNFile
-            objtmp = mFile(intult)
+        For intI = 1 To mintNFile
+            objtmp = mFile(intI)
             If objtmp.meintLocation <> clsFile.menuLocation.Personal Then Continue For
             If objtmp.Caption <> vstrCaption Then Continue For
 
@@ -572,10 +572,10 @@ Friend Class clsMusic
             Call SecureKill(strFile)
 
             ' Later entries shift down one slot, keeping the list contiguous and in order.
-            If intult < mintNFile Then
-                For intult2 = intult To mintNFile - 1
-                    mFile(intult2) = mFile(intult2 + 1)
-                Next intult2
+            If intI < mintNFile Then
+                For intI2 = intI To mintNFile - 1
+                    mFile(intI2) = mFile(intI2 + 1)
+                Next intI2
             End If
 
             ' Capacity stays the same and the freed slot is cleared.
@@ -584,7 +584,7 @@ Friend Class clsMusic
 
             intErrNo = 0
             Exit For
-        Next intult
+        Next intI
 
         Return intErrNo
 
@@ -594,19 +594,19 @@ Friend Class clsMusic
 
         ''. * FileName  *  FileName  *....* (* at start and end)
 
-        Dim intult As Integer
+        Dim intI As Integer
         Dim sb As New StringBuilder
         Dim FileTmp As clsMusicFile
 
         ' Disabled "a.mp3" and "b.mid" give "*a.mp3*b.mid*", and no disabled file gives "*".
         ' The asterisks at both ends let CreateFileList find each name with InStr on "*name*".
         sb.Append("*")
-        For intult = 1 To mintNFile
-            FileTmp = mFile(intult)
+        For intI = 1 To mintNFile
+            FileTmp = mFile(intI)
             If FileTmp.IsPrivate <> vblnPrivate Then Continue For
             If FileTmp.mblnEnabled Then Continue For
             sb.Append(FileTmp.File & "*")
-        Next intult
+        Next intI
 
         Return sb.ToString
 
@@ -662,55 +662,55 @@ Friend Class clsMusic
 
         ''. Use count for index, not convert to array: Use indexes, not contained files, because sequence is meaningful for multiple instances of the same file
 
-        Dim intult As Integer
+        Dim intI As Integer
         Dim File As clsMusicFile
         Dim blnAdd As Boolean
-        Dim intult2 As Integer
+        Dim intI2 As Integer
 
         If mintNFile = 0 Then Exit Sub
 
-        For intult = 1 To mintNFile
-            File = mFile(intult)
+        For intI = 1 To mintNFile
+            File = mFile(intI)
             If File.IsPrivate <> vblnPrivate Then Continue For
 
             blnAdd = True
             ' An entry that matches an earlier entry by CaptionAndPrivateMatch is left out, so
             ' each caption appears once, at its first position.
-            For intult2 = 1 To intult - 1
-                If File.CaptionAndPrivateMatch(mFile(intult2)) Then blnAdd = False : Exit For
-            Next intult2
+            For intI2 = 1 To intI - 1
+                If File.CaptionAndPrivateMatch(mFile(intI2)) Then blnAdd = False : Exit For
+            Next intI2
 
             If Not blnAdd Then Continue For
             lst.Items.Add(File.Caption, File.mblnEnabled)
-        Next intult
+        Next intI
 
     End Sub
 
     Friend Sub LstRead(ByVal lst As CheckedListBox, ByVal vblnPrivate As Boolean)
 
-        Dim intult As Integer
-        Dim intult2 As Integer
+        Dim intI As Integer
+        Dim intI2 As Integer
         Dim intHash As Integer
         Dim strCaption As String
         Dim File As clsMusicFile
 
         If lst.Items.Count <= 0 Then Exit Sub
 
-        For intult = 0 To lst.Items.Count - 1
-            strCaption = ObjStr(lst.Items(intult), "", "")
+        For intI = 0 To lst.Items.Count - 1
+            strCaption = ObjStr(lst.Items(intI), "", "")
             ' The hash is a quick filter before the string compare. mintCaptionHash must hold
             ' String.GetHashCode of the caption from this process, otherwise no entry matches.
             intHash = strCaption.GetHashCode
-            For intult2 = 1 To mintNFile
-                File = mFile(intult2)
+            For intI2 = 1 To mintNFile
+                File = mFile(intI2)
                 If File.IsPrivate <> vblnPrivate Then Continue For
                 If File.mintCaptionHash <> intHash Then Continue For
                 If File.Caption <> strCaption Then Continue For
                 ' Every entry with this caption takes the check state, so duplicates hidden by
                 ' LstFill change together.
-                File.mblnEnabled = lst.GetItemChecked(intult)
-            Next intult2
-        Next intult
+                File.mblnEnabled = lst.GetItemChecked(intI)
+            Next intI2
+        Next intI
 
     End Sub
 
