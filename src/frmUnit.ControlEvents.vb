@@ -394,8 +394,8 @@ nextir:
         ' Work on a copy and write it back at the end. Only the shared fields and those of the
         ' current training type return to their defaults, and the common options of other types
         ' keep their current values.
-        Dim muoctmp As New clsUnitOptCommon
-        muoctmp.CopyFrom(mCurUnitOptCommon)
+        Dim tuoTmp As New clsUnitOptCommon
+        tuoTmp.CopyFrom(mCurUnitOptCommon)
 
         ' Specific options for indices 0 and 1 come from the vocabulary file when its set is
         ' active, and from the global defaults otherwise.
@@ -418,52 +418,52 @@ nextir:
         End If
         ' meintCont is indexed by training type, so an invalid type is skipped here.
         If IsValidTrainType(meintCurTrainType) Then
-            muoctmp.meintCont(CShort(meintCurTrainType)) = tuoDef.meintCont(CShort(meintCurTrainType))
+            tuoTmp.meintCont(CShort(meintCurTrainType)) = tuoDef.meintCont(CShort(meintCurTrainType))
         End If
 
-        muoctmp.mshoUkus = tuoDef.mshoUkus
-        muoctmp.mblnMixAbfLearn = tuoDef.mblnMixAbfLearn
-        muoctmp.mblnMixAbfExam = tuoDef.mblnMixAbfExam
+        tuoTmp.mshoUkus = tuoDef.mshoUkus
+        tuoTmp.mblnMixAbfLearn = tuoDef.mblnMixAbfLearn
+        tuoTmp.mblnMixAbfExam = tuoDef.mblnMixAbfExam
         '-Train Specific-
 
 
         Select Case meintCurTrainType
             Case genuTT.View
-                muoctmp.mshoViewPairs = tuoDef.mshoViewPairs
+                tuoTmp.mshoViewPairs = tuoDef.mshoViewPairs
             Case genuTT.Super
-                muoctmp.mblnSuperKeepQu = tuoDef.mblnSuperKeepQu
+                tuoTmp.mblnSuperKeepQu = tuoDef.mblnSuperKeepQu
                 For ic = 0 To 5
-                    muoctmp.mshoSuperTime(ic) = tuoDef.mshoSuperTime(ic)
+                    tuoTmp.mshoSuperTime(ic) = tuoDef.mshoSuperTime(ic)
                 Next
             Case genuTT.Train
-                muoctmp.mblnGapFixAltNumUse = tuoDef.mblnGapFixAltNumUse
-                muoctmp.mblnGapAddWrongUse = tuoDef.mblnGapAddWrongUse
-                muoctmp.mblnGapMisGenUse = tuoDef.mblnGapMisGenUse
-                muoctmp.mblnGapMisGenIfNec = tuoDef.mblnGapMisGenIfNec
+                tuoTmp.mblnGapFixAltNumUse = tuoDef.mblnGapFixAltNumUse
+                tuoTmp.mblnGapAddWrongUse = tuoDef.mblnGapAddWrongUse
+                tuoTmp.mblnGapMisGenUse = tuoDef.mblnGapMisGenUse
+                tuoTmp.mblnGapMisGenIfNec = tuoDef.mblnGapMisGenIfNec
                 For intTmp = 0 To 2
-                    muoctmp.mshoGapPerc(intTmp) = tuoDef.mshoGapPerc(intTmp)
+                    tuoTmp.mshoGapPerc(intTmp) = tuoDef.mshoGapPerc(intTmp)
                 Next intTmp
 
-                muoctmp.mshoGapFixAltNum = tuoDef.mshoGapFixAltNum
-                muoctmp.mshoGapAddWrong = tuoDef.mshoGapAddWrong
+                tuoTmp.mshoGapFixAltNum = tuoDef.mshoGapFixAltNum
+                tuoTmp.mshoGapAddWrong = tuoDef.mshoGapAddWrong
             Case genuTT.Connect
                 For i = intIniLo To intIniHi
-                    muoctmp.mblnConOnlyOne(i) = tuoDef.mblnConOnlyOne(i)
-                    muoctmp.mshoConPairs(i) = tuoDef.mshoConPairs(i)
-                    muoctmp.mshoConWrongL(i) = tuoDef.mshoConWrongL(i)
-                    muoctmp.mshoConWrongR(i) = tuoDef.mshoConWrongR(i)
+                    tuoTmp.mblnConOnlyOne(i) = tuoDef.mblnConOnlyOne(i)
+                    tuoTmp.mshoConPairs(i) = tuoDef.mshoConPairs(i)
+                    tuoTmp.mshoConWrongL(i) = tuoDef.mshoConWrongL(i)
+                    tuoTmp.mshoConWrongR(i) = tuoDef.mshoConWrongR(i)
                 Next i
-                muoctmp.mblnConAltWrong = tuoDef.mblnConAltWrong
-                muoctmp.mblnConAltMisGen = tuoDef.mblnConAltMisGen
-                muoctmp.mblnConAltOtherEntries = tuoDef.mblnConAltOtherEntries
-                muoctmp.mblnConAltThisUnit_OLD = tuoDef.mblnConAltThisUnit_OLD
+                tuoTmp.mblnConAltWrong = tuoDef.mblnConAltWrong
+                tuoTmp.mblnConAltMisGen = tuoDef.mblnConAltMisGen
+                tuoTmp.mblnConAltOtherEntries = tuoDef.mblnConAltOtherEntries
+                tuoTmp.mblnConAltThisUnit_OLD = tuoDef.mblnConAltThisUnit_OLD
             Case genuTT.MChoice
-                muoctmp.mblnMcAltWrong = tuoDef.mblnMcAltWrong
-                muoctmp.mblnMcAltMisGen = tuoDef.mblnMcAltMisGen
-                muoctmp.mblnMcAltOtherEntries = tuoDef.mblnMcAltOtherEntries
-                muoctmp.mblnMcAltThisUnit_OLD = tuoDef.mblnMcAltThisUnit_OLD
+                tuoTmp.mblnMcAltWrong = tuoDef.mblnMcAltWrong
+                tuoTmp.mblnMcAltMisGen = tuoDef.mblnMcAltMisGen
+                tuoTmp.mblnMcAltOtherEntries = tuoDef.mblnMcAltOtherEntries
+                tuoTmp.mblnMcAltThisUnit_OLD = tuoDef.mblnMcAltThisUnit_OLD
                 For i = intIniLo To intIniHi
-                    muoctmp.mshoMCnAlt(i) = tuoDef.mshoMCnAlt(i)
+                    tuoTmp.mshoMCnAlt(i) = tuoDef.mshoMCnAlt(i)
                 Next i
             ' These types have no common options of their own beyond the shared ones copied above.
             Case genuTT.Memo
@@ -473,7 +473,7 @@ nextir:
         End Select
 
         'copy only those now used, not all
-        mCurUnitOptCommon.CopyFrom(muoctmp)
+        mCurUnitOptCommon.CopyFrom(tuoTmp)
 
         OptionsSet(True)
         ShowControls()
