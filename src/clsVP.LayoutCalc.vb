@@ -780,17 +780,16 @@ Partial Friend Class clsVP
         '
         ' Get min and max index for this fill in
         '
-        lintIPPMin = lintIPP
-        ' Despite its name, lintIPPMin ends as the last run of the fill-in.
-        Do While lintIPPMin < mintNPrePrin
-          If mPrePrin(lintIPPMin + 1).mintFillIn <> lintFIPrinDef Then Exit Do
-          lintIPPMin = lintIPPMin + 1
+        lintIPPMax = lintIPP
+        Do While lintIPPMax < mintNPrePrin
+          If mPrePrin(lintIPPMax + 1).mintFillIn <> lintFIPrinDef Then Exit Do
+          lintIPPMax = lintIPPMax + 1
         Loop
         '
         ' simplify code with the fixed min width twice
         '
         lintPrinTextLen = 0
-        For lintIPPStart = lintIPP To lintIPPMin
+        For lintIPPStart = lintIPP To lintIPPMax
           With mPrePrin(lintIPPStart)
             lPrinSty.Calc(Nothing, mPrePrin(lintIPPStart), mStys, mintScaleAdd, lMask, vColors)
             '
@@ -816,7 +815,7 @@ Partial Friend Class clsVP
         '
         ' store gap len
         '
-        With mPrePrin(lintIPPMin)
+        With mPrePrin(lintIPPMax)
           ' Keeps the measured text width from before any padding.
           .mintLayoutTrueWidth_px = .mintLayoutWidth_px
         End With
@@ -824,7 +823,7 @@ Partial Friend Class clsVP
         ' add gaplen to last fill in prin
         '
         If lintPrinTextLen < lintGapLen Then
-          With mPrePrin(lintIPPMin)
+          With mPrePrin(lintIPPMax)
             .mintLayoutWidth_px = .mintLayoutWidth_px + lintGapLen - lintPrinTextLen
             If .mintLayoutTrueWidth_px = 0 Then
               .mstrText = " "
@@ -832,11 +831,11 @@ Partial Friend Class clsVP
           End With
         End If
         ' mintGapLen is the padded width of the last run only, not of the whole fill-in.
-        lFillIn.mintGapLen = mPrePrin(lintIPPMin).mintLayoutWidth_px
+        lFillIn.mintGapLen = mPrePrin(lintIPPMax).mintLayoutWidth_px
         '
         ' next prin which is not a fill in
         '
-        lintIPP = lintIPPMin + 1
+        lintIPP = lintIPPMax + 1
         '
       End If
       '
