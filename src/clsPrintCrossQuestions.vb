@@ -140,7 +140,7 @@ Friend Class clsPrintCrossQuestions
         Dim intBorderLeft_px As Integer
         Dim intRowHeight_px As Integer, intList As Integer, intHeightMax As Integer, intPart As Integer
         Dim intTopRaw_px As Integer, intBottomRaw_px As Integer, intLeftRaw_px As Integer, intRightRaw_px As Integer, intXSub_px As Integer, intYSub_px As Integer
-        Dim sngGapWidth As Single, sngColWidth As Single, intGapHeight As Integer, intColLeft_px As Integer, intColRight_px As Integer
+        Dim sngGapWidth As Single, sngColWidth As Single, intElemGapWidth As Integer, intColLeft_px As Integer, intColRight_px As Integer
         Dim intFontsizeShiftToMin As Integer
         Dim blnLastList As Boolean, strText As String
         Dim strLine As String, strDashes As String
@@ -194,7 +194,7 @@ Friend Class clsPrintCrossQuestions
             ' 700 px between margins, 2 columns and a 30 px gap give (700 - 30) / 2 = 335 px.
             sngColWidth = ((intRightRaw_px - intLeftRaw_px) - (sngNCol - 1) * sngGapWidth) / sngNCol
 
-            intGapHeight = CinOfCm(msngELEM_GAP_WIDTH_cm) * sngDPI_X
+            intElemGapWidth = CinOfCm(msngELEM_GAP_WIDTH_cm) * sngDPI_X
 
 
             If vUnitOpt.meintTrainType = genuTT.Search Then
@@ -205,7 +205,7 @@ Friend Class clsPrintCrossQuestions
 
                 ' For Search there is a single list. intDx_px(1) acts as an end marker, so the
                 ' width loop below yields the full column width.
-                intDx_px(intNList) = CInt(sngColWidth) + intGapHeight
+                intDx_px(intNList) = CInt(sngColWidth) + intElemGapWidth
             Else
                 intNList = 2
 
@@ -216,19 +216,19 @@ Friend Class clsPrintCrossQuestions
 
                 ' List 0 holds the speaker number. It is sized for the widest number,
                 ' SpeakerCount, plus 10 %. The check below enforces a minimum width.
-                intDx_px(1) = CInt(mTextRenderer.Width(CultStr(vField.SpeakerCount)) * 1.1) + intGapHeight
+                intDx_px(1) = CInt(mTextRenderer.Width(CultStr(vField.SpeakerCount)) * 1.1) + intElemGapWidth
                 intCT(1) = 0
-                If intDx_px(1) - intGapHeight < CinOfCm(msngELEM_GAP_WIDTH_cm) Then
-                    intDx_px(1) = CInt(CinOfCm(msngELEM_GAP_WIDTH_cm)) + intGapHeight
+                If intDx_px(1) - intElemGapWidth < CinOfCm(msngELEM_GAP_WIDTH_cm) Then
+                    intDx_px(1) = CInt(CinOfCm(msngELEM_GAP_WIDTH_cm)) + intElemGapWidth
                 End If
 
-                intDx_px(intNList) = CInt(sngColWidth) + intGapHeight
+                intDx_px(intNList) = CInt(sngColWidth) + intElemGapWidth
             End If
 
             For intList = 0 To intNList - 1
                 ' Each part's width is its distance to the next offset minus one gap. Example: gap
                 ' 20 and offsets 0, 53 and 355 give widths 33 and 282.
-                intWidth_px(intList) = intDx_px(intList + 1) - intDx_px(intList) - intGapHeight
+                intWidth_px(intList) = intDx_px(intList + 1) - intDx_px(intList) - intElemGapWidth
             Next intList
 
             ' This is the distance, in gFontSizes index steps, between the chosen print size and
@@ -302,7 +302,7 @@ Friend Class clsPrintCrossQuestions
 
                         mTextRenderer.Font = PrintPageTextFont(vVF, 0, gFontSizes.IndexOfSize(vOpt.msngFontSize), True)
 
-                        intDx_px(1) = CInt(mTextRenderer.Width(CultStr(vField.SpeakerCount)) * 1.1) + intGapHeight
+                        intDx_px(1) = CInt(mTextRenderer.Width(CultStr(vField.SpeakerCount)) * 1.1) + intElemGapWidth
                         If mTextRenderer.Width("-") <= 0 Then
                             strDashes = " "
                         Else
