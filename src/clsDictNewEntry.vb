@@ -18,12 +18,6 @@ Friend Class clsDictNewEntry
     Private mCatChapter As clsCat
     Private mCatItem As clsCatItem
     Friend mblnEntryAddedToVF As Boolean
-    ''' <summary>
-    ''' Info matrix (vintInfoMx) passed to clsVEntry; Invalid (-1) records none.
-    ''' </summary>
-    Private Enum menuTextParamValues
-        Invalid = -1
-    End Enum
 
     Private Sub New()
     End Sub
@@ -166,7 +160,7 @@ Friend Class clsDictNewEntry
             End If
 
             'klassische Behandlung als Wort:
-            Dim vVEntry As New clsVEntry(intp, mstrPart(intp), False, False, False, False, Nothing, menuTextParamValues.Invalid,
+            Dim vVEntry As New clsVEntry(intp, mstrPart(intp), False, False, False, False, Nothing, -1,
                                            False, "")
 
             ' The style tag is part of the compared text, so the same word with a different tag is
