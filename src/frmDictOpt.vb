@@ -4,11 +4,6 @@ Option Explicit On
 Friend Class frmDictOpt
     Inherits System.Windows.Forms.Form
     Const meintForm As genuForm = genuForm.DictOpt
-    ' List indexes of the entries that CboFill selects first.
-    Private Enum CboEntryOf
-        Second = 1
-        ThirdDict = 2
-    End Enum
 
     Private mblnInitializeDone As Boolean
 
@@ -60,9 +55,9 @@ Friend Class frmDictOpt
         CboFill(cboMedPlay, Ty("Sofort inkl. Blättern#Sofort beim Suchen#Nur auf Mausklick#Nie§00956§"), 0)
         CboFill(cboFocusAfterSearch, Ty("Liste der Suchergebnisse#Wörterbucheintrag#Auswahl zum Speichern#Blättern-Liste#Textfeld für neuen Suchbegriff§09298§"), 0)
 
-        CboFill(Me.cboEnterConjPatterns, Ty("Nicht eintragen#Als Lernhilfen eintragen#Als kursiven Text eintragen§09657§"), CboEntryOf.Second)
-        CboFill(Me.cboEnterGrammarHints, Ty("Nicht eintragen#Als Lernhilfen eintragen#Als kursiven Text eintragen§09658§"), CboEntryOf.Second)
-        CboFill(Me.cboEnterForms, Ty("Nicht eintragen#Als Lernhilfen eintragen#Als Formen eintragen#Als Stichwörter eintragen§09659§"), CboEntryOf.ThirdDict)
+        CboFill(Me.cboEnterConjPatterns, Ty("Nicht eintragen#Als Lernhilfen eintragen#Als kursiven Text eintragen§09657§"), 1)
+        CboFill(Me.cboEnterGrammarHints, Ty("Nicht eintragen#Als Lernhilfen eintragen#Als kursiven Text eintragen§09658§"), 1)
+        CboFill(Me.cboEnterForms, Ty("Nicht eintragen#Als Lernhilfen eintragen#Als Formen eintragen#Als Stichwörter eintragen§09659§"), 2)
 
         mblnInitializeDone = True
     End Sub
