@@ -332,8 +332,8 @@ Partial Friend Class clsVP
             Case enuILang.Std, enuILang.VF
                 vshoXAlign = IIfSho(mLayoutOpts.mblnVFAlignMirror(mVEntry.mintILang), shoAlignOfL1, vshoXAlign)
         End Select
-        ' xNone and smaller values mean no horizontal alignment.
-        If vshoXAlign <= eshoXAlign.xNone Then Exit Sub
+        ' Left and smaller values mean no horizontal alignment.
+        If vshoXAlign <= eshoXAlign.Left Then Exit Sub
 
         If mintNPrinPar > 1 And Not mLayoutOpts.mblnOpAlignSent Then
             '* If there is more then one Par and it is not required to align it sentence by sentence, then align it par by par only at once. *
