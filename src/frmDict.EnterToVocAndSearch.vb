@@ -277,7 +277,7 @@ Partial Friend Class frmDict
         Dim blnSearchIsLang1, blnSearchIsLang2 As Boolean
         Dim bytSearchLangs As Short
         Dim stluLicLangCourse As clsLicence.menuLicLang
-        Dim intUtr As Integer
+        Dim intItem As Integer
         Dim objDict As clsDict
         Dim objEDict As clsEDict
         Dim vntSearchResults As clsDictSearchResults
@@ -326,16 +326,16 @@ Partial Friend Class frmDict
                 ' An existing equal history item is removed here and reinserted at the top below,
                 ' so the history holds no duplicates and the latest search is first.
                 If cboSearch.Items.Count > 0 Then
-                    For intUtr = 0 To cboSearch.Items.Count - 1
-                        If ObjStr(cboSearch.Items.Item(intUtr), "", "") = strSearchKey Then
+                    For intItem = 0 To cboSearch.Items.Count - 1
+                        If ObjStr(cboSearch.Items.Item(intItem), "", "") = strSearchKey Then
                             mintChanging = mintChanging + 1
-                            cboSearch.Items.RemoveAt(intUtr)
+                            cboSearch.Items.RemoveAt(intItem)
                             cboSearch.Text = strSearchKey
                             mintChanging = mintChanging - 1
                             blnSavedInComboBox = True
                             Exit For
                         End If
-                    Next intUtr
+                    Next intItem
                 End If
                 If Not blnSavedInComboBox Then
                     ' Caps the history: with 101 items the last is dropped before the new key is
