@@ -209,7 +209,7 @@ Partial Friend Class clsVP
     '****
     Private Sub LayoutSetBaseLine()
         Dim lngPrin As Integer
-        Dim lngPrin1stInLin As Integer
+        Dim lngPrinLastInLin As Integer
         Dim lngPrinCont As Integer
         Dim lngYPosLin As Integer
         Dim lngYEndLin As Integer
@@ -226,23 +226,21 @@ Partial Friend Class clsVP
         mPrin(mintNPrin + 1).mintLin = -1
 
         lngPrin = 1
-        lngPrin1stInLin = 1
+        lngPrinLastInLin = 1
         Do
             Dim lngYBase As Integer
             Dim lngHeightLin As Integer
             Dim lngHeightText As Integer
             lngLin = mPrin(lngPrin).mintLin
-            ' After this scan lngPrin1stInLin holds the last Prin of the current line, not the
-            ' first.
-            lngPrin1stInLin = lngPrin + 1
-            ' And does not short-circuit, so mPrin(lngPrin1stInLin) is read even one past
+            lngPrinLastInLin = lngPrin + 1
+            ' And does not short-circuit, so mPrin(lngPrinLastInLin) is read even one past
             ' mintNPrin; the Lin -1 sentinel written above makes that read valid and ends the
             ' scan.
-            Do While mPrin(lngPrin1stInLin).mintLin = mPrin(lngPrin).mintLin And lngPrin1stInLin <= mintNPrin
-                lngPrin1stInLin = lngPrin1stInLin + 1
+            Do While mPrin(lngPrinLastInLin).mintLin = mPrin(lngPrin).mintLin And lngPrinLastInLin <= mintNPrin
+                lngPrinLastInLin = lngPrinLastInLin + 1
             Loop
-            lngPrin1stInLin = lngPrin1stInLin - 1
-            If lngPrin1stInLin <= lngPrin Then
+            lngPrinLastInLin = lngPrinLastInLin - 1
+            If lngPrinLastInLin <= lngPrin Then
                 '* Only one Prin in this Lin. *
                 lngPrin = lngPrin + 1
             Else
@@ -256,7 +254,7 @@ Partial Friend Class clsVP
                 lngYEndText = vPrinLin.mintYEndText
                 lngMaxAscent = vPrinLin.mintMaxAscent
                 lngMaxDescent = vPrinLin.mintMaxDescent
-                For lngPrinCont = lngPrin To lngPrin1stInLin
+                For lngPrinCont = lngPrin To lngPrinLastInLin
                     vPrinCont = mPrin(lngPrinCont)
                     lngYPosLin = MinInt(lngYPosLin, vPrinCont.mintYPos)
                     lngYEndLin = MaxInt(lngYEndLin, vPrinCont.mintYEnd)
@@ -270,7 +268,7 @@ Partial Friend Class clsVP
                 lngYBase = lngMaxAscent
 
                 '* Add space for all not picture Prins. *
-                For lngPrinCont = lngPrin To lngPrin1stInLin
+                For lngPrinCont = lngPrin To lngPrinLastInLin
                     vPrin = mPrin(lngPrinCont)
                     ' Prins that already reach the line bottom are not moved.
                     If vPrin.mintYEnd < lngYEndLin Then
@@ -297,7 +295,7 @@ Partial Friend Class clsVP
                         vPrin.MoveY(lngYShift)
                     End If
                 Next
-                lngPrin = lngPrin1stInLin + 1
+                lngPrin = lngPrinLastInLin + 1
             End If
         Loop Until lngPrin > mintNPrin
     End Sub
