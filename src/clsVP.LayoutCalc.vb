@@ -747,7 +747,6 @@ Partial Friend Class clsVP
     '
     Dim lintFIPrinDef As Integer
     Dim lFillIn As clsFillIn
-    Dim lintIPPMin As Integer
     Dim lintIPPMax As Integer
     Dim lintIPPStart As Integer
     Dim lintIPPHGlo As Integer
