@@ -231,7 +231,7 @@ Partial Class uctFilter
         Me.pnlSel.Location = New System.Drawing.Point(16, 612)
         Me.pnlSel.Name = "pnlSel"
         Me.pnlSel.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.pnlSel.Size = New System.Drawing.Size(mintPNL_CHAP_DIR_WIDTH_PX, 52)
+        Me.pnlSel.Size = New System.Drawing.Size(649, 52)
         Me.pnlSel.TabIndex = 58
         '
         'lblSel
@@ -514,7 +514,7 @@ Partial Class uctFilter
         Me.pnlChapter.Location = New System.Drawing.Point(96, 36)
         Me.pnlChapter.Name = "pnlChapter"
         Me.pnlChapter.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.pnlChapter.Size = New System.Drawing.Size(mintPNL_FURTHER_FILTER2_WIDTH_PX, 25)
+        Me.pnlChapter.Size = New System.Drawing.Size(552, 25)
         Me.pnlChapter.TabIndex = 80
         Me.pnlChapter.Visible = False
         '
@@ -639,7 +639,7 @@ Partial Class uctFilter
         Me.pnlFurtherFilter1.Location = New System.Drawing.Point(96, 11)
         Me.pnlFurtherFilter1.Name = "pnlFurtherFilter1"
         Me.pnlFurtherFilter1.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.pnlFurtherFilter1.Size = New System.Drawing.Size(mintPNL_FURTHER_FILTER2_WIDTH_PX, 24)
+        Me.pnlFurtherFilter1.Size = New System.Drawing.Size(552, 24)
         Me.pnlFurtherFilter1.TabIndex = 64
         Me.pnlFurtherFilter1.Visible = False
         '
@@ -897,7 +897,7 @@ Partial Class uctFilter
         Me.pnlCrit.Location = New System.Drawing.Point(16, 32)
         Me.pnlCrit.Name = "pnlCrit"
         Me.pnlCrit.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.pnlCrit.Size = New System.Drawing.Size(mintPNL_CHAP_DIR_WIDTH_PX, 580)
+        Me.pnlCrit.Size = New System.Drawing.Size(649, 580)
         Me.pnlCrit.TabIndex = 48
         Me.pnlCrit.Visible = False
         '
