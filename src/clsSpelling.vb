@@ -487,20 +487,20 @@ ALSO_KONK:
 
                     '-  output of results. if Score > 0 exists then select * which are > 0
 
-                    Dim my_borrower As New StringBuilder : my_borrower.Append(CChar(vbNullChar))
+                    Dim sbTextUsed As New StringBuilder : sbTextUsed.Append(CChar(vbNullChar))
                     intUSED = 0
 
                     For lngTJ = lngTJMin To lngTJMax
 
                         If aRights(lngTJ).meintUsage = clsSpellCheckVariant.menuUsage.IsUsed Then
                             intUSED = intUSED + 1
-                            my_borrower.Append(aRights(lngTJ).mstrText)
-                            my_borrower.Append(CChar(vbNullChar))
+                            sbTextUsed.Append(aRights(lngTJ).mstrText)
+                            sbTextUsed.Append(CChar(vbNullChar))
                         End If
 
                     Next lngTJ
 
-                    rstrTextUsed = my_borrower.ToString()
+                    rstrTextUsed = sbTextUsed.ToString()
 
                     ' If nothing was chosen, every variant is readmitted without the half-match
                     ' quota. The selection is retried only if some score is positive.
