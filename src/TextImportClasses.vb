@@ -178,7 +178,7 @@ Friend Class clsTextImportEntry
         'Return VEntry or ""
         Dim strVEntry As String
         Dim stsVEntry As clsStyString
-        Dim wind As System.Text.StringBuilder
+        Dim sbVEntry As System.Text.StringBuilder
         Dim blnError As Boolean
         Dim objVEntry As clsVEntry
         Dim VF As clsVF
@@ -187,31 +187,31 @@ Friend Class clsTextImportEntry
         If Not mblnUseVLang(vintLang) Then Return ""
 
 
-        wind = New System.Text.StringBuilder
-        wind.Append(vbCrLf & "[ent]")
+        sbVEntry = New System.Text.StringBuilder
+        sbVEntry.Append(vbCrLf & "[ent]")
         If mssbVWrd(vintLang).Length > 0 Then
             stsVEntry = New clsStyString(mssbVWrd(vintLang))
-            wind.Append(vbCrLf & " [wrd]")
-            wind.Append(modEntry.StyleSimplify(stsVEntry.VText( _
+            sbVEntry.Append(vbCrLf & " [wrd]")
+            sbVEntry.Append(modEntry.StyleSimplify(stsVEntry.VText( _
                   vStys, vblnSourceWasPlainText)))
-            wind.Append(vbCrLf & " [/wrd]")
+            sbVEntry.Append(vbCrLf & " [/wrd]")
         End If
         If mssbVPhr(vintLang).Length > 0 Then
             stsVEntry = New clsStyString(mssbVPhr(vintLang))
-            wind.Append(vbCrLf & " [phr]")
-            wind.Append(modEntry.StyleSimplify(stsVEntry.VText( _
+            sbVEntry.Append(vbCrLf & " [phr]")
+            sbVEntry.Append(modEntry.StyleSimplify(stsVEntry.VText( _
                   vStys, vblnSourceWasPlainText)))
-            wind.Append(vbCrLf & " [/phr]")
+            sbVEntry.Append(vbCrLf & " [/phr]")
         End If
-        wind.Append(vbCrLf & "[/ent]")
+        sbVEntry.Append(vbCrLf & "[/ent]")
         If Not vblnUseTrim Then
-            Return wind.ToString
+            Return sbVEntry.ToString
         End If
-        objVEntry = New clsVEntry(vintLang, wind.ToString, _
+        objVEntry = New clsVEntry(vintLang, sbVEntry.ToString, _
               False, False, False, False, Nothing, -1, False, "")
         ' If trimming fails, the untrimmed markup is returned rather than nothing.
         If objVEntry.Trim(blnError) Then Return objVEntry.ToStringV(False)
-        Return wind.ToString
+        Return sbVEntry.ToString
     End Function
 
 End Class
