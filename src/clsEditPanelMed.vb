@@ -233,14 +233,14 @@ Friend Class clsEditPanelMed
   End Sub
 
   Private Sub TxtMedRead(ByVal txt As TextBox, ByVal e As System.ComponentModel.CancelEventArgs)
-    Dim scrn As Short
+    Dim shoIndex As Short
 
     If Not Initialized Then Exit Sub
 
-    scrn = IndexOfName(txt.Name)
+    shoIndex = IndexOfName(txt.Name)
     ' The order matters: read the box into the entry, rebuild the media list, then save the part
     ' and refresh the view.
-    mCurEntry.ReadFocusedTxtMed(txt, scrn)
+    mCurEntry.ReadFocusedTxtMed(txt, shoIndex)
     mCurEntry.CreateMedsList(True)
     SavePartAndRefresh()
   End Sub
