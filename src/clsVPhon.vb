@@ -679,25 +679,25 @@ Friend Class clsVPhon
         Dim lPosSep As Integer
         If vPhonSources Is Nothing Then Return ""
 
-        Dim tJDB As String = vPhonSources.GetPhon(vstrText, True)
+        Dim strPhon As String = vPhonSources.GetPhon(vstrText, True)
 
         Select Case veintHAPILang
             Case clsHAPI.menuLang.UK
-                lPosSep = InStr(tJDB, mstrPHON_DIALECT_SEP)
+                lPosSep = InStr(strPhon, mstrPHON_DIALECT_SEP)
                 If lPosSep > 0 Then
-                    Return Left(tJDB, lPosSep - 1)
+                    Return Left(strPhon, lPosSep - 1)
                 Else
-                    Return tJDB
+                    Return strPhon
                 End If
             Case clsHAPI.menuLang.US
-                lPosSep = InStr(tJDB, mstrPHON_DIALECT_SEP)
+                lPosSep = InStr(strPhon, mstrPHON_DIALECT_SEP)
                 If lPosSep > 0 Then
-                    Return Mid(tJDB, lPosSep + mstrPHON_DIALECT_SEP.Length)
+                    Return Mid(strPhon, lPosSep + mstrPHON_DIALECT_SEP.Length)
                 Else
-                    Return tJDB
+                    Return strPhon
                 End If
             Case Else
-                Return tJDB
+                Return strPhon
         End Select
 
     End Function
