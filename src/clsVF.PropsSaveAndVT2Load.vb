@@ -262,31 +262,31 @@ Partial Friend Class clsVF
         ' mstrAllowEditVoc, mstrAllowEditAdd, mstrAllowEditCat, mstrTrainFile
 
         Dim intHelp As Integer
-        Dim intOpo As Integer
+        Dim intI As Integer
 
         ' Datei-Eigenschaften
 
         mblnForDemo = vOpt.mblnForDemo
 
         ' All three indices, 0 to 2, are copied here, including index 0.
-        For intOpo = 0 To 2
-            mblnImeSupport(intOpo) = vOpt.mblnImeSupport(intOpo)
-            mblnAlignMirror(intOpo) = vOpt.mblnAlignMirror(intOpo)
-        Next intOpo
+        For intI = 0 To 2
+            mblnImeSupport(intI) = vOpt.mblnImeSupport(intI)
+            mblnAlignMirror(intI) = vOpt.mblnAlignMirror(intI)
+        Next intI
 
         mblnEnterAuthor = vOpt.mblnEnterAuthor
 
         ' Voreinstellungen für Styleeigenschaften
         '
-        For intOpo = 0 To 2
+        For intI = 0 To 2
             ' VT2 stores the default style one higher than used here, so a stored 1 becomes 0.
             ' Phrase and additional-info styles copy the word style because VT2 has only one style
             ' per language.
-            mintDefStyWrd(intOpo) = vOpt.mintDefSty(intOpo) - 1
-            mintDefStyPhr(intOpo) = mintDefStyWrd(intOpo)
-            mintDefStyAddInf(intOpo) = mintDefStyWrd(intOpo)
-            mshoMainCS(intOpo) = vOpt.mshoMainCS(intOpo)
-        Next intOpo
+            mintDefStyWrd(intI) = vOpt.mintDefSty(intI) - 1
+            mintDefStyPhr(intI) = mintDefStyWrd(intI)
+            mintDefStyAddInf(intI) = mintDefStyWrd(intI)
+            mshoMainCS(intI) = vOpt.mshoMainCS(intI)
+        Next intI
 
         meintDirection = vOpt.meintDirection
         meintCurTrainType = vOpt.meintCurTrainType
@@ -323,8 +323,8 @@ Partial Friend Class clsVF
             ' Vid, Txt, Pho, in the order SaveProp writes them) start with the language's own ISO
             ' language.
             If intHelp > 0 Then
-                For intOpo = 0 To 4
-                    mUseMediaColls(intOpo, intHelp) = mLang(intHelp).ISOLang
+                For intI = 0 To 4
+                    mUseMediaColls(intI, intHelp) = mLang(intHelp).ISOLang
                 Next
 
             End If
@@ -415,17 +415,17 @@ Partial Friend Class clsVF
         'CHANGE 8.0.13: new
         mUnitOptCommon.FromStringVT2(vOpt.mstrTrain(0))
         ' disable TV2Unit, which does not exist in VT2
-        For intOpo = 1 To 10
+        For intI = 1 To 10
             For intHelp = 0 To 1
-                mUnitOptSpecific(intOpo, intHelp).IsActive = False
+                mUnitOptSpecific(intI, intHelp).IsActive = False
             Next
         Next
         ' MinInt(20, 10) always yields 10, so this loop covers units 1 to 10. Source index 2 *
-        ' intOpo - 1 + intHelp runs from 1 (unit 1, part 0) to 20 (unit 10, part 1), so
+        ' intI - 1 + intHelp runs from 1 (unit 1, part 0) to 20 (unit 10, part 1), so
         ' vOpt.mstrTrain needs indices 0 to 20, with 0 taken by the common options above.
-        For intOpo = 1 To MinInt(20, 10)
+        For intI = 1 To MinInt(20, 10)
             For intHelp = 0 To 1
-                mUnitOptSpecific(intOpo, intHelp).FromStringVT2(vOpt.mstrTrain(2 * intOpo - 1 + intHelp))
+                mUnitOptSpecific(intI, intHelp).FromStringVT2(vOpt.mstrTrain(2 * intI - 1 + intHelp))
             Next
         Next
         '
@@ -461,9 +461,9 @@ Partial Friend Class clsVF
         End If
 
         ' Voreinstellungen für automatisch gestarteten Text
-        For intOpo = 1 To 2
-            mAutoTexts(intOpo).SetPrefs()
-        Next intOpo
+        For intI = 1 To 2
+            mAutoTexts(intI).SetPrefs()
+        Next intI
 
         ' Voreinstellung für alle AddInfsSymbols: Normal (wegen Abwärtskompatibilität)
         meintAddInfSymbol(1) = clsVP.menuAddInfSymbol.Normal
