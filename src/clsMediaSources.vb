@@ -136,12 +136,6 @@ Friend Class clsMediaSources
         End Get
     End Property
 
-    Friend ReadOnly Property MT(ByVal veintMedType As modMain.genuMT) As clsMediaTypeSources
-        Get
-            Return mMediaType(veintMedType)
-        End Get
-    End Property
-
     Friend Function HasFileOrString(ByVal vstrFileOrKey As String, ByVal veintMedType As modMain.genuMT) As Boolean
         Return mMediaType(veintMedType).HasFileOrString(vstrFileOrKey)
     End Function

@@ -188,7 +188,7 @@ Partial Friend Class clsVF
 		Dim intINr As Integer
 		For intILang = 1 To 2
 			For intMT = 0 To 4
-				With mMediaSources(intILang).MT(intMT)
+				With mMediaSources(intILang)(intMT)
 					If (.Count > 0) Then
 						For intINr = 1 To .Count
 							With .mSource(intINr)
