@@ -1238,7 +1238,7 @@ Friend Class clsInstallInfo
 			mts = Nothing
 			For intMS = 1 To mintNMediaSources
 				If mMediaSourcesISOLang(intMS).IsEqual(vISOLang, True) Then
-					mts = mMediaSources(intMS).mMediaType(veintMT)
+					mts = mMediaSources(intMS)(veintMT)
 					Exit For
 				End If
 			Next intMS

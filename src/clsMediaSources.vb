@@ -9,17 +9,17 @@ Friend Class clsMediaSources
     ''' <summary>
     ''' Upper bound 4 gives five slots, 0 to 4.
     ''' </summary>
-    Friend mMediaType(4) As clsMediaTypeSources
+    Private mSourcesOfType(4) As clsMediaTypeSources
 
     Private mstrBasePath As String = ""
 
     Friend Sub New()
 
         Dim lintMedType As Integer
-        For lintMedType = 0 To UBound(mMediaType)
+        For lintMedType = 0 To UBound(mSourcesOfType)
             ' The slot index is cast to genuMT, so each collection is told the type whose slot it
             ' occupies.
-            mMediaType(lintMedType) = New clsMediaTypeSources(Me, CType(lintMedType, modMain.genuMT))
+            mSourcesOfType(lintMedType) = New clsMediaTypeSources(Me, CType(lintMedType, modMain.genuMT))
         Next
 
     End Sub
@@ -27,8 +27,8 @@ Friend Class clsMediaSources
     Friend Sub Clear()
 
         Dim lintMedType As Integer
-        For lintMedType = 0 To UBound(mMediaType)
-            mMediaType(lintMedType).Clear()
+        For lintMedType = 0 To UBound(mSourcesOfType)
+            mSourcesOfType(lintMedType).Clear()
         Next
 
     End Sub
@@ -40,8 +40,8 @@ Friend Class clsMediaSources
 
         Dim lintMedType As Integer
 
-        For lintMedType = 0 To UBound(mMediaType)
-            mMediaType(lintMedType).CopyFrom(vSource.mMediaType(lintMedType), vblnAlsoDynamicSources)
+        For lintMedType = 0 To UBound(mSourcesOfType)
+            mSourcesOfType(lintMedType).CopyFrom(vSource.mSourcesOfType(lintMedType), vblnAlsoDynamicSources)
         Next
 
     End Sub
@@ -52,8 +52,8 @@ Friend Class clsMediaSources
 
         ' Stops at the first media type that differs; later types are not compared.
         IsEqualTo = True
-        For lintMedType = 0 To UBound(mMediaType)
-            If Not mMediaType(lintMedType).IsEqualTo(vComp.mMediaType(lintMedType), vblnAlsoDynamicSources) Then
+        For lintMedType = 0 To UBound(mSourcesOfType)
+            If Not mSourcesOfType(lintMedType).IsEqualTo(vComp.mSourcesOfType(lintMedType), vblnAlsoDynamicSources) Then
                 IsEqualTo = False
                 Exit For
             End If
@@ -67,8 +67,8 @@ Friend Class clsMediaSources
 
         ' The list is cleared once, then each type appends its entries in type order.
         lst.Items.Clear()
-        For lintMedType = 0 To UBound(mMediaType)
-            mMediaType(lintMedType).FillLst(lst)
+        For lintMedType = 0 To UBound(mSourcesOfType)
+            mSourcesOfType(lintMedType).FillLst(lst)
         Next
 
     End Sub
@@ -81,10 +81,10 @@ Friend Class clsMediaSources
         Dim lintMedType As Integer
 
         AddSources = False
-        For lintMedType = 0 To UBound(mMediaType)
+        For lintMedType = 0 To UBound(mSourcesOfType)
             ' Or rather than OrElse, so every type is merged even after one has reported True; the
             ' result is True if any type's merge returned True.
-            AddSources = AddSources Or mMediaType(lintMedType).AddSources(vMediaSources.mMediaType(lintMedType), vblnAlsoDynamicSources)
+            AddSources = AddSources Or mSourcesOfType(lintMedType).AddSources(vMediaSources.mSourcesOfType(lintMedType), vblnAlsoDynamicSources)
         Next
 
     End Function
@@ -96,8 +96,8 @@ Friend Class clsMediaSources
 
         ' The other of the two languages: 1 gives 2, and any other value gives 1.
         intILang2 = IIfInt(intILang = 1, 2, 1)
-        For lintMedType = 0 To UBound(mMediaType)
-            mMediaType(lintMedType).AddDynamicSources(vVF, _
+        For lintMedType = 0 To UBound(mSourcesOfType)
+            mSourcesOfType(lintMedType).AddDynamicSources(vVF, _
                           vVF.UseMediaColls(lintMedType, intILang), _
                           vVF.UseMediaColls(lintMedType, intILang2), _
                           vInstallInfo)
@@ -108,10 +108,10 @@ Friend Class clsMediaSources
 
         Dim lintMedType As genuMT
 
-        For lintMedType = 0 To UBound(mMediaType)
+        For lintMedType = 0 To UBound(mSourcesOfType)
             ' This overload passes no vocabulary file and no second language, only the ISO
             ' language.
-            mMediaType(lintMedType).AddDynamicSources(Nothing, vISOLang, Nothing, vInstallInfo)
+            mSourcesOfType(lintMedType).AddDynamicSources(Nothing, vISOLang, Nothing, vInstallInfo)
         Next
     End Sub
 
@@ -132,12 +132,12 @@ Friend Class clsMediaSources
     Default Friend ReadOnly Property Item(ByVal veintMedType As modMain.genuMT) As clsMediaTypeSources
         Get
             ' Indexed directly by the enum value, with no range check.
-            Return mMediaType(veintMedType)
+            Return mSourcesOfType(veintMedType)
         End Get
     End Property
 
     Friend Function HasFileOrString(ByVal vstrFileOrKey As String, ByVal veintMedType As modMain.genuMT) As Boolean
-        Return mMediaType(veintMedType).HasFileOrString(vstrFileOrKey)
+        Return mSourcesOfType(veintMedType).HasFileOrString(vstrFileOrKey)
     End Function
 
 #End Region
