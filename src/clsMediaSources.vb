@@ -136,10 +136,6 @@ Friend Class clsMediaSources
         End Get
     End Property
 
-    Friend Function HasFileOrString(ByVal vstrFileOrKey As String, ByVal veintMedType As modMain.genuMT) As Boolean
-        Return mSourcesOfType(veintMedType).HasFileOrString(vstrFileOrKey)
-    End Function
-
 #End Region
 
 End Class

@@ -495,7 +495,7 @@ ExitForVMedTypeTreatLang:
                             ' The phonetic helper is released as soon as its check is done.
                             vPhon.Dispose()
                         Case Else
-                            blnAllWordsKnown = mMediaSources(vintLang).HasFileOrString(strAutoMedia(0), vVMedType.Type)
+                            blnAllWordsKnown = mMediaSources(vintLang)(vVMedType.Type).HasFileOrString(strAutoMedia(0))
                     End Select
 
                     If blnAllWordsKnown Then
