@@ -29,11 +29,11 @@ Friend Class clsMediaCollManager
 
   Friend Sub SaveAllChanges(Optional ByVal vblnKeepDataWriteStreamsOpen As Boolean = False)
     With Me
-      For intose As Integer = 1 To .mintNColl
-        If .mColl(intose).Changed Then
-          .mColl(intose).Save(vblnKeepDataWriteStreamsOpen)
+      For intIColl As Integer = 1 To .mintNColl
+        If .mColl(intIColl).Changed Then
+          .mColl(intIColl).Save(vblnKeepDataWriteStreamsOpen)
         End If
-      Next intose
+      Next intIColl
     End With
   End Sub
 
@@ -240,17 +240,17 @@ Friend Class clsMediaCollManager
   ''' Linear, case-insensitive search, where 0 means not open.
   ''' </summary>
   Private Function CollIndOfPathFile(ByVal vstrPathFile As String) As Integer
-    Dim intose As Integer
+    Dim intIColl As Integer
     Dim intMedColl As Integer = 0
 
     vstrPathFile = vstrPathFile.ToUpper()
     With Me
-      For intose = 1 To Me.mintNColl
-        If Me.mstrCollPathFileUCase(intose) = vstrPathFile Then
-          intMedColl = intose
+      For intIColl = 1 To Me.mintNColl
+        If Me.mstrCollPathFileUCase(intIColl) = vstrPathFile Then
+          intMedColl = intIColl
           Exit For
         End If
-      Next intose
+      Next intIColl
     End With
 
     Return intMedColl
@@ -290,11 +290,11 @@ Friend Class clsMediaCollCache
   ''' </summary>
   Friend Sub ClearAll()
     With Me
-      For intose As Integer = 1 To .mintNEntry
-        If .mEntry(intose).mblnIsTempFile Then
-          .mEntry(intose).DeleteTempFile()
+      For intI As Integer = 1 To .mintNEntry
+        If .mEntry(intI).mblnIsTempFile Then
+          .mEntry(intI).DeleteTempFile()
         End If
-      Next intose
+      Next intI
       .mintNEntry = 0
       .mintNTempFile = 0
       .mintCachePos = 0
@@ -332,7 +332,7 @@ Friend Class clsMediaCollCache
                  ByVal vstrRetVal As String, _
                  ByVal vblnIsTempFile As Boolean)
     Dim intIEntry As Integer
-    Dim intose As Integer
+    Dim intI As Integer
 
 'Ist Cache zu gross geworden? Lösche älteste Datei
     If vblnIsTempFile And Me.mintNTempFile > mintMAX_TEMP_FILE_COUNT Then
@@ -379,9 +379,9 @@ Friend Class clsMediaCollCache
 
         If intIEntry < .mintNEntry Then
   'Einfügen und verschieben
-          For intose = .mintNEntry To intIEntry + 1 Step -1
-            .mEntry(intose) = .mEntry(intose - 1)
-          Next intose
+          For intI = .mintNEntry To intIEntry + 1 Step -1
+            .mEntry(intI) = .mEntry(intI - 1)
+          Next intI
         End If
         .mEntry(intIEntry) = NewEntry
         If vblnIsTempFile Then .mintNTempFile += 1
@@ -405,7 +405,7 @@ Friend Class clsMediaCollCache
   Private Sub DeleteEntry(ByVal vintIEntry As Integer)
 'Verschiebt die nachfolgenden Items nach oben.
 
-    Dim intose As Integer
+    Dim intI As Integer
 
     ' Index 0, meaning LowestEntry found nothing, is ignored.
     If vintIEntry > 0 Then
@@ -414,9 +414,9 @@ Friend Class clsMediaCollCache
           .mEntry(vintIEntry).DeleteTempFile()
           .mintNTempFile -= 1
         End If
-        For intose = vintIEntry To .mintNEntry - 1
-          .mEntry(intose) = .mEntry(intose + 1)
-        Next intose
+        For intI = vintIEntry To .mintNEntry - 1
+          .mEntry(intI) = .mEntry(intI + 1)
+        Next intI
         .mEntry(.mintNEntry) = Nothing
         .mintNEntry -= 1
       End With
@@ -432,14 +432,14 @@ Friend Class clsMediaCollCache
     ' files are held.
     Dim intLowestPos As Integer = Integer.MaxValue
     With Me
-      For intose As Integer = 1 To .mintNEntry
-        If (.mEntry(intose).mblnIsTempFile _
+      For intI As Integer = 1 To .mintNEntry
+        If (.mEntry(intI).mblnIsTempFile _
             Or Not vblnOnlyTempFiles) _
-        AndAlso .mEntry(intose).mintCachePos < intLowestPos Then
-          intLowestPos = .mEntry(intose).mintCachePos
-          intLowestEntry = intose
+        AndAlso .mEntry(intI).mintCachePos < intLowestPos Then
+          intLowestPos = .mEntry(intI).mintCachePos
+          intLowestEntry = intI
         End If
-      Next intose
+      Next intI
       intIEntry = intLowestEntry
     End With
     Return intIEntry
