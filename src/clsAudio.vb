@@ -52,11 +52,11 @@ Friend Class clsAudio
     Friend Shared Sub PlayBreakGong()
         '-----------------------------
         Dim intCount As Integer
-        Dim vll As clsFile.menuLocation
+        Dim eintLocation As clsFile.menuLocation
         Dim strPath As String
         Dim astrPathFile() As String = Nothing
         Dim strPathFile As String
-        Dim vir As Integer
+        Dim intILoc As Integer
 
         If mAudioQueue Is Nothing Then
             Exit Sub
@@ -65,14 +65,14 @@ Friend Class clsAudio
             Try
                 intCount = 0
                 ' Scans menuLocation values 0 to 2 for gong files.
-                For vir = 0 To 2
-                    vll = CType(vir, clsFile.menuLocation)
+                For intILoc = 0 To 2
+                    eintLocation = CType(intILoc, clsFile.menuLocation)
                     ' When the common path equals another location's path, scanning it again would
                     ' list each gong twice and skew the random pick.
-                    If vll = clsFile.menuLocation.Common And Not gInstallInfo.PathsDiffer(clsFile.menuFolder.Data_Wav) Then
+                    If eintLocation = clsFile.menuLocation.Common And Not gInstallInfo.PathsDiffer(clsFile.menuFolder.Data_Wav) Then
                         ' no need to process common folder twice
                     Else
-                        strPath = gInstallInfo.Path(vll, clsFile.Folder(genuVersion.V5, clsFile.menuType.Gong_), gUser)
+                        strPath = gInstallInfo.Path(eintLocation, clsFile.Folder(genuVersion.V5, clsFile.menuType.Gong_), gUser)
                         Dim objFiles() As String = SecureGetFiles(strPath, clsFile.FileName(genuVersion.V5, clsFile.menuType.Gong_) & "*.*")
                         If objFiles Is Nothing Then ' no gongs found
                          Else
@@ -87,7 +87,7 @@ Friend Class clsAudio
                             Next strPathFile
                         End If
                     End If
-                Next vir
+                Next intILoc
                 If intCount = 0 Then
                     ' With no gong file found, the system beep is used instead.
                     Call VB.Beep()
