@@ -622,13 +622,12 @@ Friend Class clsMediaColl
 
     ' Media types used
 
-    intHeadPos = intHeadPos + mintFORMAT_ENTRY_CHARS
+    intHeadPos = intHeadPos + 16
 
     ' Set the offsets for the main part
 
     mintFormatOffset = intHeadPos
-    ' The 16 media-type bytes are counted with mintFORMAT_ENTRY_CHARS, which equals
-    ' mintMED_TYPE_MAX + 1. Example: with 2 formats the formats start at 60 + 16 = 76 and end at
+    ' Example: with 2 formats the formats start at 60 + 16 = 76 and end at
     ' 76 + 2 * 32 - 1 = 139.
     intHeadPos = intHeadPos + (mintFORMAT_ENTRY_BYTES * mintNFormat)
     mintFormatEnd = intHeadPos - 1
