@@ -176,9 +176,9 @@ Partial Friend Class frmMediaEdit
 
         ' Column 0 takes whatever width is left. For example, a client width of 600 with 30 and 20
         ' px for the bookmark and blank widths leaves 600 - 160 - 50 = 390; never below 0 (see New).
-        lvwKey.Columns(0).Width = MaxInt(lvwKey.ClientRectangle.Width - 80 - 80 - mintCOL_WIDTH_BOOKMARK_PX - mintCOL_WIDTH_BLANK_PX, 0)
-        lvwKey.Columns(1).Width = 80
-        lvwKey.Columns(2).Width = 80
+        lvwKey.Columns(0).Width = MaxInt(lvwKey.ClientRectangle.Width - mintCOL_WIDTH_DATE_PX - mintCOL_WIDTH_STATUS_PX - mintCOL_WIDTH_BOOKMARK_PX - mintCOL_WIDTH_BLANK_PX, 0)
+        lvwKey.Columns(1).Width = mintCOL_WIDTH_DATE_PX
+        lvwKey.Columns(2).Width = mintCOL_WIDTH_STATUS_PX
         lvwKey.Columns(3).Width = mintCOL_WIDTH_BOOKMARK_PX
     End Sub
 

@@ -91,9 +91,9 @@ Partial Friend Class frmMediaEdit
             ' The text column takes whatever width the fixed columns leave. For example, a client
             ' width of 600 with date and status at 80 each and bookmark plus blank at 100 leaves
             ' 340; never below 0, which Mono would size from the items a virtual list does not hold.
-            .Add(modMain.Ty("Text§06173§"), MaxInt(lvwKey.ClientRectangle.Width - 80 - 80 - mintCOL_WIDTH_BOOKMARK_PX - mintCOL_WIDTH_BLANK_PX, 0), HorizontalAlignment.Left)
-            .Add(modMain.Ty("Datum§06174§"), 80, HorizontalAlignment.Right)
-            .Add(modMain.Ty("Status§06175§"), 80, HorizontalAlignment.Center)
+            .Add(modMain.Ty("Text§06173§"), MaxInt(lvwKey.ClientRectangle.Width - mintCOL_WIDTH_DATE_PX - mintCOL_WIDTH_STATUS_PX - mintCOL_WIDTH_BOOKMARK_PX - mintCOL_WIDTH_BLANK_PX, 0), HorizontalAlignment.Left)
+            .Add(modMain.Ty("Datum§06174§"), mintCOL_WIDTH_DATE_PX, HorizontalAlignment.Right)
+            .Add(modMain.Ty("Status§06175§"), mintCOL_WIDTH_STATUS_PX, HorizontalAlignment.Center)
             .Add(modMain.Ty("Lesezeichen§06176§"), mintCOL_WIDTH_BOOKMARK_PX, HorizontalAlignment.Center)
         End With
 
