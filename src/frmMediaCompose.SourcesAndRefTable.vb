@@ -537,8 +537,8 @@ Partial Friend Class frmMediaCompose
             ' The width without the scrollbar is split evenly. For example, a client width of 424
             ' px minus 24 px leaves 400 px, giving 200 px per column, never less than 40 px
             ' (scaled by Pix).
-            .Columns(0).Width = MaxInt(intWidth * 0.5, Pix(mintWIDTH_MIN_px))
-            .Columns(1).Width = MaxInt(intWidth * 0.5, Pix(mintWIDTH_MIN_px))
+            .Columns(0).Width = MaxInt(intWidth * msngWIDTH_COL_KEY, Pix(mintWIDTH_MIN_px))
+            .Columns(1).Width = MaxInt(intWidth * msngWIDTH_COL_FILE, Pix(mintWIDTH_MIN_px))
         End With
     End Sub
 
