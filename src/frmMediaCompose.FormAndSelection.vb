@@ -99,7 +99,7 @@ Partial Friend Class frmMediaCompose
                 .cboVersion.Items.Clear()
                 ' One entry is added per version, from 3 up to V5. Index 2 therefore selects
                 ' the third entry, counted from version 3.
-                For i As Integer = 3 To CInt(genuVersion.V5)
+                For i As Integer = mintCBO_VERSION_START To CInt(genuVersion.V5)
                     .cboVersion.Items.Add(Tx(Ty("Version ~1.0§09246§"), CultStr(i, False)))
                 Next i
                 SetCbo(.cboVersion, 2)
