@@ -375,7 +375,7 @@ Friend Class clsAudioList
     Dim intNRemoved As Integer
     Dim intFI As Integer
     Dim intNNew As Integer
-    Dim lngFT As clsAudioListItem
+    Dim objItem As clsAudioListItem
 
     If mintNItem = 0 Then
       Return 0
@@ -385,14 +385,14 @@ Friend Class clsAudioList
     intNNew = 0
 
     For intFI = 1 To mintNItem
-      lngFT = mItem(intFI)
+      objItem = mItem(intFI)
       ' The slot is cleared before the kept item is written back; intNNew never passes intFI, so a
       ' kept item may land in this same slot, and that write must come last.
       mItem(intFI) = Nothing
 
-      If Not vMediaColl.HasMed(genuMT.Aud, lngFT.mstrText) Then
+      If Not vMediaColl.HasMed(genuMT.Aud, objItem.mstrText) Then
         intNNew = intNNew + 1
-        mItem(intNNew) = lngFT
+        mItem(intNNew) = objItem
       End If
     Next intFI
 
@@ -412,7 +412,7 @@ Friend Class clsAudioList
     Dim intNRemoved As Integer
     Dim intFI As Integer
     Dim intNNew As Integer
-    Dim lngFT As clsAudioListItem
+    Dim objItem As clsAudioListItem
 
     If mintNItem = 0 Then
       Return 0
@@ -422,12 +422,12 @@ Friend Class clsAudioList
     intNNew = 0
 
     For intFI = 1 To mintNItem
-      lngFT = mItem(intFI)
+      objItem = mItem(intFI)
       mItem(intFI) = Nothing
 
-      If vAudioList.ItemID(lngFT.mstrText, False) < 0 Then
+      If vAudioList.ItemID(objItem.mstrText, False) < 0 Then
         intNNew = intNNew + 1
-        mItem(intNNew) = lngFT
+        mItem(intNNew) = objItem
       End If
     Next intFI
 
@@ -446,7 +446,7 @@ Friend Class clsAudioList
     Dim intNRemoved As Integer
     Dim intFI As Integer
     Dim intNNew As Integer
-    Dim lngFT As clsAudioListItem
+    Dim objItem As clsAudioListItem
 
     If mintNItem = 0 Then
       Return 0
@@ -456,12 +456,12 @@ Friend Class clsAudioList
     intNNew = 0
 
     For intFI = 1 To mintNItem
-      lngFT = mItem(intFI)
+      objItem = mItem(intFI)
       mItem(intFI) = Nothing
 
-      If vAudioTable.FileOfKey(lngFT.mstrText, True, veintStatusCondition, Nothing) Is Nothing Then
+      If vAudioTable.FileOfKey(objItem.mstrText, True, veintStatusCondition, Nothing) Is Nothing Then
         intNNew = intNNew + 1
-        mItem(intNNew) = lngFT
+        mItem(intNNew) = objItem
       End If
     Next intFI
 
