@@ -622,19 +622,19 @@ PlayIt:
       ' The language list is normalised to NUL-separated upper-case tokens so that matching is by
       ' whole token. Worked example: ` "en", fr ` becomes NUL EN NUL FR NUL. Caption "fr" then
       ' matches, while "f" or "fra" do not.
-      Dim shoLangs As String = vbNullChar & UCase(Trim$(vOptionsOpt.mstrSuppressAudioLang)) & vbNullChar
-      shoLangs = SReplace(shoLangs, ChrW(34), "", False)
-      shoLangs = SReplace(shoLangs, ",", vbNullChar, False)
-      shoLangs = SReplace(shoLangs, ";", vbNullChar, False)
+      Dim strLangs As String = vbNullChar & UCase(Trim$(vOptionsOpt.mstrSuppressAudioLang)) & vbNullChar
+      strLangs = SReplace(strLangs, ChrW(34), "", False)
+      strLangs = SReplace(strLangs, ",", vbNullChar, False)
+      strLangs = SReplace(strLangs, ";", vbNullChar, False)
       ' Repeated so that runs of spaces next to a separator all disappear. One pass of SReplace
       ' removes only one space per separator.
-      Do While InStr(shoLangs, vbNullChar & " ") > 0
-        shoLangs = SReplace(shoLangs, vbNullChar & " ", vbNullChar, False)
+      Do While InStr(strLangs, vbNullChar & " ") > 0
+        strLangs = SReplace(strLangs, vbNullChar & " ", vbNullChar, False)
       Loop
-      Do While InStr(shoLangs, " " & vbNullChar) > 0
-        shoLangs = SReplace(shoLangs, " " & vbNullChar, vbNullChar, False)
+      Do While InStr(strLangs, " " & vbNullChar) > 0
+        strLangs = SReplace(strLangs, " " & vbNullChar, vbNullChar, False)
       Loop
-      If InStr(shoLangs, vbNullChar & UCase(vVF.Lang(vintILang).Caption) & vbNullChar) > 0 Then
+      If InStr(strLangs, vbNullChar & UCase(vVF.Lang(vintILang).Caption) & vbNullChar) > 0 Then
         ' Suppression only sets the play time to None. TreatType still looks the file up, and
         ' TreatTypeAud returns True without queuing anything.
         ePlayTimeAudio = menuPlayTimeAudio.None
