@@ -128,22 +128,22 @@ Friend Class clsVMeds
 
   Friend Sub DelMedType(veintMedType As modMain.genuMT,
                         Optional ByVal vblnTransformHomographs As Boolean = False)
-    Dim vintMT As clsVMedType
+    Dim vVMedType As clsVMedType
     Dim blnIsOk As Boolean
     Dim inti As Integer
     Dim strAudioFile As String
     ' --
     If vblnTransformHomographs Then
 
-      vintMT = Me.mType(CType(veintMedType, Integer))
+      vVMedType = Me.mType(CType(veintMedType, Integer))
       ' inti only advances when an element is kept, because DelElem shifts the later elements down
       ' into the current slot.
-      inti = 0 : Do While inti < vintMT.mintNElem
+      inti = 0 : Do While inti < vVMedType.mintNElem
         blnIsOk = True
         strAudioFile = ""
         ' Text is compared in upper case. A listed file is renamed to its mapped text and kept.
         ' Any other file is deleted from this type.
-        Select Case vintMT.mElem(inti).mstrText.ToUpper
+        Select Case vVMedType.mElem(inti).mstrText.ToUpper
           Case "02\EN-0207-01.WAV" : strAudioFile = "wound_s"
           Case "03\EN-0368-01.WAV" : strAudioFile = "wind_v"
           Case "03\EN-0368-03.WAV" : strAudioFile = "wound_p"
@@ -194,10 +194,10 @@ Friend Class clsVMeds
           Case Else : blnIsOk = False
         End Select
         If blnIsOk Then
-          vintMT.mElem(inti).mstrText = strAudioFile
+          vVMedType.mElem(inti).mstrText = strAudioFile
           inti += 1
         Else
-          vintMT.DelElem(inti)
+          vVMedType.DelElem(inti)
         End If
       Loop
 
