@@ -205,7 +205,7 @@ Partial Friend Class frmAudioMain
     Private Sub RefreshLang()
         ' Holds the selected entry as text from StrOfCbo, so the same language can be selected
         ' again after the items are rebuilt.
-        Dim vintCurLangIdx As String
+        Dim vstrCurLang As String
         Dim vstrLang As String
         Dim udtLang As clsSortedArray(Of String, clsLanguage)
         Dim vstrPath As String
@@ -216,7 +216,7 @@ Partial Friend Class frmAudioMain
 
         'this function assumes that the audio tables folder is public
 
-        vintCurLangIdx = StrOfCbo(Me.cboLang)
+        vstrCurLang = StrOfCbo(Me.cboLang)
 
         Me.cboLang.Items.Clear()
 
@@ -267,7 +267,7 @@ Partial Friend Class frmAudioMain
             Me.pnlList.Visible = False
         Else
             udtLang.ToCbo(Me.cboLang, True)
-            SetCbo(Me.cboLang, vintCurLangIdx, True)
+            SetCbo(Me.cboLang, vstrCurLang, True)
             Me.pnlList.Visible = True
             SecureSetFocus(Me.cboLang)
         End If
