@@ -32,27 +32,27 @@ Friend Class clsWikiApiPageInfos
         'Load the XML string, without an XML error log
 
         'Get the XML node containing the page titles
-        Dim CqmPages As clsXMLTag = _
+        Dim XmlTagPages As clsXMLTag = _
          New clsXMLTag(vstrWebPostResult, clsXMLTag.menuType.WikiApiPageInfos, Nothing, Nothing, Nothing). _
           ChildChildTag(New String() {mstrTAG_API, mstrTAG_QUERY, mstrTAG_PAGES}, Nothing)
         ' Without the api/query/pages path the object stays empty: mPage is Nothing and
         ' mintPageCount is 0.
-        If CqmPages Is Nothing Then Exit Sub
+        If XmlTagPages Is Nothing Then Exit Sub
 
         'Get all sub nodes containing the page infos
-        Dim intQmPage As Integer
-        Dim CqmPage As clsXMLTag
+        Dim intPage As Integer
+        Dim XmlTagPage As clsXMLTag
         Dim CPage As clsWikiApiPageInfo
-        For intQmPage = 0 To (CqmPages.ChildTagCount - 1)
+        For intPage = 0 To (XmlTagPages.ChildTagCount - 1)
 
             'Get the current XML node containing infos on one page
-            CqmPage = CqmPages.ChildTag(intQmPage)
+            XmlTagPage = XmlTagPages.ChildTag(intPage)
 
-            Select Case CqmPage.mstrName
+            Select Case XmlTagPage.mstrName
 
                 Case mstrTAG_PAGE
                     'Create local page info object
-                    CPage = New clsWikiApiPageInfo(CqmPage, vblnQueryGetsLastRevision)
+                    CPage = New clsWikiApiPageInfo(XmlTagPage, vblnQueryGetsLastRevision)
                     Me.Add(CPage)
 
                 Case Else
@@ -62,7 +62,7 @@ Friend Class clsWikiApiPageInfos
 
             End Select
 
-        Next intQmPage
+        Next intPage
 
     End Sub
 
@@ -153,25 +153,25 @@ Friend Class clsWikiApiPageInfo
 
         'Get the XML node containing the page protection infos
         'stored in <pr> child nodes
-        Dim CqmProtections As clsXMLTag = _
+        Dim XmlTagProtections As clsXMLTag = _
          vXMLTag.ChildTag(mstrTAG_PROTECTIONS, Nothing)
-        If CqmProtections IsNot Nothing Then
+        If XmlTagProtections IsNot Nothing Then
 
             'Get all sub nodes containing one protection element each
-            Dim intQmProtection As Integer
-            Dim CqmProtection As clsXMLTag
+            Dim intProtection As Integer
+            Dim XmlTagProtection As clsXMLTag
             Dim CProtection As clsWikiApiPageInfoProtection
-            For intQmProtection = 0 To (CqmProtections.ChildTagCount() - 1)
+            For intProtection = 0 To (XmlTagProtections.ChildTagCount() - 1)
 
                 'Get the current XML node containing infos on one protection
-                CqmProtection = CqmProtections.ChildTag(intQmProtection)
+                XmlTagProtection = XmlTagProtections.ChildTag(intProtection)
 
-                Select Case CqmProtection.mstrName
+                Select Case XmlTagProtection.mstrName
 
                     Case mstrTAG_PROTECTION
 
                         'Create and store a local element containing infos on one page protection
-                        CProtection = New clsWikiApiPageInfoProtection(CqmProtection)
+                        CProtection = New clsWikiApiPageInfoProtection(XmlTagProtection)
                         ' mProtection stays Nothing when the reply holds no protection entries.
                         ReDim Preserve Me.mProtection(Me.mintProtectionCount)
                         Me.mProtection(Me.mintProtectionCount) = CProtection
@@ -182,7 +182,7 @@ Friend Class clsWikiApiPageInfo
 
                 End Select
 
-            Next intQmProtection
+            Next intProtection
 
         End If
 
@@ -192,19 +192,19 @@ Friend Class clsWikiApiPageInfo
 
         'Get the XML node containing the revisions
         'stored in <rev> child nodes
-        Dim CqmRevisions As clsXMLTag = _
+        Dim XmlTagRevisions As clsXMLTag = _
          vXMLTag.ChildTag(mstrTAG_REVISIONS, Nothing)
-        If CqmRevisions IsNot Nothing Then
+        If XmlTagRevisions IsNot Nothing Then
 
             'Parse each <rev> node and its content
-            Dim intQmRevision As Integer
-            Dim CqmRevision As clsXMLTag
-            For intQmRevision = 0 To (CqmRevisions.ChildTagCount() - 1)
+            Dim intRevision As Integer
+            Dim XmlTagRevision As clsXMLTag
+            For intRevision = 0 To (XmlTagRevisions.ChildTagCount() - 1)
 
                 'Get the current XML node containing infos on one revision
-                CqmRevision = CqmRevisions.ChildTag(intQmRevision)
+                XmlTagRevision = XmlTagRevisions.ChildTag(intRevision)
 
-                Select Case CqmRevision.mstrName
+                Select Case XmlTagRevision.mstrName
 
                     Case mstrTAG_REVISION
 
@@ -212,7 +212,7 @@ Friend Class clsWikiApiPageInfo
                         ReDim Preserve mRevision(mintRevisionCount)
                         ' Each revision keeps a reference to this page object, which is passed in
                         ' before the revision is stored.
-                        mRevision(mintRevisionCount) = New clsWikiApiRevisionInfo(Me, CqmRevision)
+                        mRevision(mintRevisionCount) = New clsWikiApiRevisionInfo(Me, XmlTagRevision)
                         mintRevisionCount = (mintRevisionCount + 1)
 
                     Case Else
@@ -220,7 +220,7 @@ Friend Class clsWikiApiPageInfo
 
                 End Select
 
-            Next intQmRevision
+            Next intRevision
 
 
             'If required by the calling routine, detect if the last revision has been returned as current revision only
@@ -521,16 +521,16 @@ Friend Class clsWikiApiEditResult
     Friend Sub New(ByVal vstrWebPostResult As String)
 
         'Get the XML node containing the result
-        Dim CqmEdit As clsXMLTag = _
+        Dim XmlTagEdit As clsXMLTag = _
          New clsXMLTag(vstrWebPostResult, clsXMLTag.menuType.WikiApiEditResult, Nothing, Nothing, Nothing). _
           ChildChildTag(New String() {mstrTAG_API, mstrTAG_EDIT}, Nothing)
         ' Without an api/edit node the constructor stops early, and every field keeps its initial
         ' value.
-        If CqmEdit Is Nothing Then Exit Sub
+        If XmlTagEdit Is Nothing Then Exit Sub
 
 
         'Store the edit result data
-        Select Case CqmEdit.AttrValue(mstrATTR_RESULT)
+        Select Case XmlTagEdit.AttrValue(mstrATTR_RESULT)
             ' The result attribute is compared with the enum names "Success" and "Failure" under
             ' binary (case-sensitive) comparison.
             Case menuResult.Success.ToString() : Me.meintResult = menuResult.Success
@@ -538,10 +538,10 @@ Friend Class clsWikiApiEditResult
             ' Any other value, including a missing attribute, is reported and stored as Unknown.
             Case Else : UnexpectedCase("") : Me.meintResult = menuResult.Unknown
         End Select
-        Me.mstrPageID = CqmEdit.AttrValue(mstrATTR_PAGE_ID)
-        Me.mstrTitle = CqmEdit.AttrValue(mstrATTR_TITLE)
-        Me.mstrOldRevID = CqmEdit.AttrValue(mstrATTR_OLD_REV_ID)
-        Me.mstrNewRevID = CqmEdit.AttrValue(mstrATTR_NEW_REV_ID)
+        Me.mstrPageID = XmlTagEdit.AttrValue(mstrATTR_PAGE_ID)
+        Me.mstrTitle = XmlTagEdit.AttrValue(mstrATTR_TITLE)
+        Me.mstrOldRevID = XmlTagEdit.AttrValue(mstrATTR_OLD_REV_ID)
+        Me.mstrNewRevID = XmlTagEdit.AttrValue(mstrATTR_NEW_REV_ID)
 
     End Sub
 
