@@ -97,11 +97,11 @@ Friend Class frmHallOfFame
 		
 		Dim strPathAndFileUser As String
 		
-		Dim ahstrPathUser() As String
-		Dim hstrPathUser As String
+		Dim astrPathUser() As String
+		Dim strPathUser As String
 		
-		Dim husCurU As clsUser
-		Dim hfusuCurU As clsHallOfFameUser
+		Dim objUser As clsUser
+		Dim objHallOfFameUser As clsHallOfFameUser
 		
         ' Restoring the saved options may change the combo selection before the rankings are
         ' rebuilt.
@@ -111,22 +111,22 @@ Friend Class frmHallOfFame
 		
 		' Benutzerdatei ermitteln:
 		mintNUser = 0
-		If modCommonFile.PathExists(gInstallInfo.mstrPathUser) Then ahstrPathUser = System.IO.Directory.GetDirectories(gInstallInfo.mstrPathUser)
+		If modCommonFile.PathExists(gInstallInfo.mstrPathUser) Then astrPathUser = System.IO.Directory.GetDirectories(gInstallInfo.mstrPathUser)
 		' With no user folders the form is not shown and the rankings stay as they were.
-		If ahstrPathUser Is Nothing OrElse ahstrPathUser.Length <= 0 Then
+		If astrPathUser Is Nothing OrElse astrPathUser.Length <= 0 Then
 			modCommonControl.MousePointerDefault()
 			Exit Sub
 		End If
-		For	Each hstrPathUser In ahstrPathUser
+		For	Each strPathUser In astrPathUser
 			' A folder without a user file is skipped.
-			strPathAndFileUser = modCommonFile.PathAndFile(modCommonFile.PathAndPath(hstrPathUser, clsInstallInfo.FolderNameData(modMain.genuVersion.V5)), clsFile.FileName(modMain.genuVersion.V5, clsFile.menuType.User))
+			strPathAndFileUser = modCommonFile.PathAndFile(modCommonFile.PathAndPath(strPathUser, clsInstallInfo.FolderNameData(modMain.genuVersion.V5)), clsFile.FileName(modMain.genuVersion.V5, clsFile.menuType.User))
 			If Not modCommonFile.FileExists(strPathAndFileUser) Then
 				' Kein neuer Benutzer.
 			Else
-				husCurU = New clsUser(gInstallInfo)
+				objUser = New clsUser(gInstallInfo)
 				' A profile that fails to load is skipped and not counted.
-				If husCurU.Load(genuVersion.V5, strPathAndFileUser, False) = hkError.Success Then
-					hfusuCurU = husCurU.ToHallOfFameUser()
+				If objUser.Load(genuVersion.V5, strPathAndFileUser, False) = hkError.Success Then
+					objHallOfFameUser = objUser.ToHallOfFameUser()
 					' Increment first so the first user lands at index 1.
 					mintNUser = mintNUser + 1
 					' Platz machen:
@@ -135,12 +135,12 @@ Friend Class frmHallOfFame
 						' upper bound 3.
 						ReDim Preserve mUser(CInt(mintNUser * 1.5))
 					End If
-					mUser(mintNUser) = hfusuCurU
+					mUser(mintNUser) = objHallOfFameUser
 				End If
 				' Disposed whether or not loading succeeded; only the summary object is kept.
-				husCurU.Dispose()
+				objUser.Dispose()
 			End If
-		Next hstrPathUser
+		Next strPathUser
 		
 		' Rangliste erstellen:
 		lngNRank = MinMaxInt(mintNUser, 1, mintN_RANK_MAX)
@@ -279,7 +279,7 @@ Friend Class frmHallOfFame
 	
 	Private Sub ShowCurList()
 		
-		Dim husfuCurD As clsHallOfFameDiscipline
+		Dim objDiscipline As clsHallOfFameDiscipline
 		
 		If mDiscipline Is Nothing Then
             modMain.UnexpectedCase("")
@@ -287,10 +287,10 @@ Friend Class frmHallOfFame
 		End If
 		
 		' SelectedIndex is -1 with nothing selected, which falls back to the first discipline.
-		husfuCurD = mDiscipline(MaxInt(cboHallOfFame.SelectedIndex, 0))
+		objDiscipline = mDiscipline(MaxInt(cboHallOfFame.SelectedIndex, 0))
         ' Elements stay Nothing until CallShow has built them.
-        If husfuCurD IsNot Nothing Then
-            husfuCurD.ToLvw(lvwHallOfFame)
+        If objDiscipline IsNot Nothing Then
+            objDiscipline.ToLvw(lvwHallOfFame)
         End If
 		
 	End Sub
