@@ -405,7 +405,7 @@ Friend Class frmInfoUser
 		Dim i, intIndex, intChanging, lngHash As Integer
 		
 		Dim hash As clsHashItem
-		Dim resul As clsTrainResult
+		Dim objTrainResult As clsTrainResult
 		Dim vsf As clsFilterSort
 		
 		Try
@@ -495,9 +495,9 @@ Friend Class frmInfoUser
 							lngHash = vsf.mintLastHash
 							
 							' entspricht den Filter-Bedingungen?
-							resul = gUser.mTrainResults.ItemOfHash(lngHash, False)
+							objTrainResult = gUser.mTrainResults.ItemOfHash(lngHash, False)
 							' Only entries with a training result count as learned.
-							If Not resul Is Nothing Then
+							If Not objTrainResult Is Nothing Then
 								' vHash counts each hash once across all files, so an entry listed
 								' in several files is counted only in the folder of the first file
 								' that lists it.
@@ -506,11 +506,11 @@ Friend Class frmInfoUser
 
 									With mStat(intBlockIndex)
 										.mintNLearned = .mintNLearned + 1
-										.mintValueSum = .mintValueSum + resul.Value
-										.mintUnitSum = .mintUnitSum + resul.Units
+										.mintValueSum = .mintValueSum + objTrainResult.Value
+										.mintUnitSum = .mintUnitSum + objTrainResult.Units
 										' Adds the days since the entry was last learned; learned
 										' 3 days ago adds 3.
-										.mintAgeSum = .mintAgeSum + (intToday - IntOfDtm(resul.LastLearned.Date))
+										.mintAgeSum = .mintAgeSum + (intToday - IntOfDtm(objTrainResult.LastLearned.Date))
 									End With
 								End If
 							End If
