@@ -86,7 +86,7 @@ Friend Class clsImportWebFolders
 
 		Dim bTargetGroupChecked As Boolean
 		Dim i As Integer
-		Dim lpdtOldTargetGroupCaption As String
+		Dim strOldTargetGroupCaption As String
 		Dim id As Integer
 
 		Try
@@ -123,7 +123,7 @@ Friend Class clsImportWebFolders
 
 		vlst.Items.Clear()
 		' This starting caption differs from real captions, so the first row opens a group.
-		lpdtOldTargetGroupCaption = mstrSELECTION_SEP & mstrSELECTION_SEP & mstrSELECTION_SEP & mstrSELECTION_SEP & mstrSELECTION_SEP
+		strOldTargetGroupCaption = mstrSELECTION_SEP & mstrSELECTION_SEP & mstrSELECTION_SEP & mstrSELECTION_SEP & mstrSELECTION_SEP
 		bTargetGroupChecked = False
 
 		For i = 1 To mintNFolder
@@ -131,11 +131,11 @@ Friend Class clsImportWebFolders
 
 				' The first row of each caption is its header, because headers sort first. Its
 				' folders are listed only while the header is checked.
-				If StrComp(.mstrTargetGroup, lpdtOldTargetGroupCaption) <> 0 Then
+				If StrComp(.mstrTargetGroup, strOldTargetGroupCaption) <> 0 Then
 					Dim bChecked As Boolean = (InStr(vstrSelection, mstrSELECTION_SEP & .Signature & mstrSELECTION_SEP) > 0)
 
 					vlst.Items.Add(mFolder(i), bChecked)
-					lpdtOldTargetGroupCaption = .mstrTargetGroup
+					strOldTargetGroupCaption = .mstrTargetGroup
 					bTargetGroupChecked = bChecked
 				ElseIf bTargetGroupChecked Then
 					Dim bChecked As Boolean = (InStr(vstrSelection, mstrSELECTION_SEP & .Signature & mstrSELECTION_SEP) > 0)
