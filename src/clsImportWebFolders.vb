@@ -164,38 +164,38 @@ Friend Class clsImportWebFolders
 		Dim i As Integer
 		Dim strSignature As String
 		Dim sb As New System.Text.StringBuilder
-		Dim dactSelected As New clsSortedStringArray(CompareMethod.Text)
-		Dim dactDeselected As New clsSortedStringArray(CompareMethod.Text)
+		Dim ssaSelected As New clsSortedStringArray(CompareMethod.Text)
+		Dim ssaDeselected As New clsSortedStringArray(CompareMethod.Text)
 
 		For i = 0 To vlst.Items.Count - 1
 			With CType(vlst.Items(i), clsImportWebFolder)
 				If vlst.GetItemChecked(i) Then
-					dactSelected.Add(.Signature, False)
+					ssaSelected.Add(.Signature, False)
 				Else
-					dactDeselected.Add(.Signature, False)
+					ssaDeselected.Add(.Signature, False)
 				End If
 			End With
 		Next i
 
 		For Each strSignature In Split(vstrOldSelection, mstrSELECTION_SEP)
 			If String.IsNullOrEmpty(strSignature) Then Continue For
-			If Not dactDeselected.Contains(strSignature) Then dactSelected.Add(strSignature, False)
+			If Not ssaDeselected.Contains(strSignature) Then ssaSelected.Add(strSignature, False)
 		Next strSignature
 
 		rTopItem = Nothing
 		If vlst.TopIndex >= 0 And vlst.TopIndex < vlst.Items.Count Then rTopItem = CType(vlst.Items(vlst.TopIndex), clsImportWebFolder)
-		Return mstrSELECTION_SEP & dactSelected.ToText(mstrSELECTION_SEP, False) & mstrSELECTION_SEP
+		Return mstrSELECTION_SEP & ssaSelected.ToText(mstrSELECTION_SEP, False) & mstrSELECTION_SEP
 	End Function
 
 	Friend Function ActiveFolders(ByVal vlst As CheckedListBox) As clsSortedStringArray
 		Dim i As Integer
-		Dim dact As New clsSortedStringArray(CompareMethod.Text)
+		Dim ssaActiveFolder As New clsSortedStringArray(CompareMethod.Text)
 
 		For i = 0 To vlst.Items.Count - 1
-			If vlst.GetItemChecked(i) Then dact.Add(CType(vlst.Items(i), clsImportWebFolder).Signature, False)
+			If vlst.GetItemChecked(i) Then ssaActiveFolder.Add(CType(vlst.Items(i), clsImportWebFolder).Signature, False)
 		Next i
 
-		Return dact
+		Return ssaActiveFolder
 	End Function
 
 	''' <summary>
