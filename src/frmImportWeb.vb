@@ -1177,14 +1177,14 @@ Friend Class frmImportWeb
             ' if mNews is stored oldest first.
             If mWebDir.NewsCount > 0 Then
                 For j = mWebDir.NewsCount To 1 Step -1
-                    Dim vBzg As clsWebDirNews = mWebDir.mNews(j)
-                    blnShowNews = vBzg.AudienceMatchesCompilation()
+                    Dim objNews As clsWebDirNews = mWebDir.mNews(j)
+                    blnShowNews = objNews.AudienceMatchesCompilation()
                     If blnShowNews Then
                         ' dtmMax tracks the newest matching message even when it is older than the
                         ' cut-off date, so the "nothing new since" message can name it.
-                        dtmMax = MaxDtm(dtmMax, vBzg.mdtmDate)
-                        If vBzg.mdtmDate >= dtmNews Then
-                            strHead = Tx(Ty("Nachricht vom ~1§02007§"), CultStr(vBzg.mdtmDate, False))
+                        dtmMax = MaxDtm(dtmMax, objNews.mdtmDate)
+                        If objNews.mdtmDate >= dtmNews Then
+                            strHead = Tx(Ty("Nachricht vom ~1§02007§"), CultStr(objNews.mdtmDate, False))
                             ' The underline is 1.6 times the header length, for example 32 dashes
                             ' under a 20-character header.
                             strHead &= vbNewLine & New String("-"c, CInt(Len(strHead) * 1.6)) & vbNewLine
@@ -1193,11 +1193,11 @@ Friend Class frmImportWeb
                             If stb.Length > 0 Then stb.Append(vbNewLine & vbNewLine & vbNewLine)
                             ' Stops before the text would pass 32000 characters. The remaining,
                             ' older messages are replaced by "[...]".
-                            If stb.Length + Len(strHead) + Len(vBzg.mstrMsg) > 32000 Then
+                            If stb.Length + Len(strHead) + Len(objNews.mstrMsg) > 32000 Then
                                 stb.Append("[...]" & vbNewLine & vbNewLine)
                                 Exit For
                             End If
-                            stb.Append(strHead & vBzg.mstrMsg)
+                            stb.Append(strHead & objNews.mstrMsg)
                         End If
                     End If
                 Next j
