@@ -217,10 +217,10 @@ Friend Class frmSubmitStat
         cmdSubmitStat.Enabled = False
         MousePointerHourglass()
         CalcSubmitCode()
-        Dim clsDL As New clsDownload
+        Dim objDownload As New clsDownload
         ' The code already begins with "?stat=" and is appended directly to the address.
-        Dim lngDLResult As Long = clsDL.DownloadFile(clsURL.SubmitStat(genuVersion.V5) & mstrSubmitCode, "", Nothing, Nothing)
-        clsDL.Dispose()
+        Dim lngDLResult As Long = objDownload.DownloadFile(clsURL.SubmitStat(genuVersion.V5) & mstrSubmitCode, "", Nothing, Nothing)
+        objDownload.Dispose()
         MousePointerDefault()
         ' Only a result of 0 counts as success. Every other result shows the connection-failure
         ' message.
