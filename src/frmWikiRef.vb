@@ -73,9 +73,9 @@ Friend Class frmWikiRef
             Else
                SetCbo(cboLocation, 0)
             End If
-            Dim lintAccount As clsWikiAccount
-            lintAccount = gUser.WikiAccount(vWikiRef.mstrBaseURL)
-            If lintAccount IsNot Nothing Then lintAccount.SetToFrm(Me)
+            Dim lAccount As clsWikiAccount
+            lAccount = gUser.WikiAccount(vWikiRef.mstrBaseURL)
+            If lAccount IsNot Nothing Then lAccount.SetToFrm(Me)
          Case Else
             UnexpectedCase()
       End Select
@@ -146,8 +146,8 @@ Friend Class frmWikiRef
    End Sub
 
    Private Sub cmdOK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdOK.Click
-      Dim lintNewRefUser As clsWikiRef        'Auch für mCall_WikiRef.meintType = clsWikiRef.menuType.Official verwendet.
-      Dim lintWikiAccount As clsWikiAccount
+      Dim lNewRefUser As clsWikiRef        'Auch für mCall_WikiRef.meintType = clsWikiRef.menuType.Official verwendet.
+      Dim lWikiAccount As clsWikiAccount
 
       OptionsGet()
 
@@ -155,7 +155,7 @@ Friend Class frmWikiRef
       If mCall_WikiRef.meintType = clsWikiRef.menuType.Official Then
          'Nothing
          '-------
-         lintNewRefUser = mCall_WikiRef
+         lNewRefUser = mCall_WikiRef
       ElseIf mCall_WikiRef.meintType = clsWikiRef.menuType.CreateNew Then
          'Testen, ob die Daten bzw. die Kombination aus Daten schon vorhanden sind.
          '--------------------------------------------------------------------------
@@ -171,10 +171,10 @@ Friend Class frmWikiRef
             Exit Sub
          End If
 
-         lintNewRefUser = New clsWikiRef(Me, gUser, gWikiRefs.mUserRef)
+         lNewRefUser = New clsWikiRef(Me, gUser, gWikiRefs.mUserRef)
          ' Duplicates are detected by the file path of the new reference, not by comparing URL
          ' text.
-         If FileExists(lintNewRefUser.mstrPF) Then
+         If FileExists(lNewRefUser.mstrPF) Then
             'Eine Caption könnte auch schon auf der alphabetischen Liste der offiziellen Wiki
             'finden sein, aber genau diese BaseURL zu diesem "Eigenen Wiki".
             MsgBoxWithProgramTitle(TY("Zu dieser URL wurde bereits ein Wiki eingerichtet!§08878§"))
@@ -189,16 +189,16 @@ Friend Class frmWikiRef
             Exit Sub
          End If
 
-         lintNewRefUser.Save("")
+         lNewRefUser.Save("")
       Else
          'Die Dateinameneigenschaften dürfen eingesehen aber nicht mehr geändert werden!
          '-------------------------------------------------------------------------------
-         lintNewRefUser = New clsWikiRef(Me, gUser, mCall_WikiRef)
+         lNewRefUser = New clsWikiRef(Me, gUser, mCall_WikiRef)
          ' Paths are compared case-insensitively, so a change that only alters letter case is not
          ' treated as a move. On a case-insensitive file system the existence check would
          ' otherwise find the file itself and refuse.
-         If UCase(mCall_WikiRef.mstrPF) <> UCase(lintNewRefUser.mstrPF) Then
-            If FileExists(lintNewRefUser.mstrPF) Then
+         If UCase(mCall_WikiRef.mstrPF) <> UCase(lNewRefUser.mstrPF) Then
+            If FileExists(lNewRefUser.mstrPF) Then
                MsgBoxWithProgramTitle(TY("Zu dieser URL wurde bereits ein Wiki eingerichtet!§08880§"))
                Exit Sub
             End If
@@ -206,17 +206,17 @@ Friend Class frmWikiRef
             ' Save writes the new one. If the target is taken, nothing is deleted.
             SecureKill(mCall_WikiRef.mstrPF)
          End If
-         lintNewRefUser.Save("")
+         lNewRefUser.Save("")
       End If
 
       ' Accounts are keyed by base URL. An existing entry is updated from the form; otherwise a
       ' new one is added.
-      lintWikiAccount = gUser.WikiAccount(lintNewRefUser.mstrBaseURL)
-      If lintWikiAccount Is Nothing Then
-         lintWikiAccount = New clsWikiAccount(CurBaseURL, txtUserName.Text, txtPassword.Text)
-         gUser.AddWikiAccount(lintWikiAccount)
+      lWikiAccount = gUser.WikiAccount(lNewRefUser.mstrBaseURL)
+      If lWikiAccount Is Nothing Then
+         lWikiAccount = New clsWikiAccount(CurBaseURL, txtUserName.Text, txtPassword.Text)
+         gUser.AddWikiAccount(lWikiAccount)
       Else
-         lintWikiAccount.GetFromForm(Me)
+         lWikiAccount.GetFromForm(Me)
       End If
       ' The user settings are saved for every type, including Official, because the account data
       ' lives there.
@@ -285,13 +285,13 @@ Friend Class frmWikiRef
    End Property
 
    Private Sub cmdDeleteWikiAccount_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdDeleteWikiAccount.Click
-      Dim lintWikiAccount As clsWikiAccount
+      Dim lWikiAccount As clsWikiAccount
 
       ' The account entry is kept; only its name and password are cleared. The lookup uses the
       ' current URL text.
-      lintWikiAccount = gUser.WikiAccount(CurBaseURL)
-      If lintWikiAccount IsNot Nothing Then
-         lintWikiAccount.ClearUserNameAndPassword()
+      lWikiAccount = gUser.WikiAccount(CurBaseURL)
+      If lWikiAccount IsNot Nothing Then
+         lWikiAccount.ClearUserNameAndPassword()
          gUser.Save()
       End If
 
@@ -304,32 +304,32 @@ Friend Class frmWikiRef
    End Sub
 
    Private Sub cmdWikiTest_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdWikiTest.Click
-      Dim lintWikiApi As clsWikiApi
-      Dim lintSiteInfo As clsWikiApiSiteInfo
+      Dim lWikiApi As clsWikiApi
+      Dim lSiteInfo As clsWikiApiSiteInfo
 
       'Url testen: Daran wird sich erst zeigen, ob die URL sinnvoll ist und
       'ob die Wiki-Einstellung $wgEnableAPI gesetzt ist.
       '---------------------------------------------------------------------
       MousePointerHourglass()
-      lintWikiApi = New clsWikiApi(CurBaseURL)
-      lintSiteInfo = lintWikiApi.SiteInfo(Nothing)
+      lWikiApi = New clsWikiApi(CurBaseURL)
+      lSiteInfo = lWikiApi.SiteInfo(Nothing)
       ' An empty main page counts as failure. For Official the URL is fixed, so the message points
       ' to the firewall instead.
-      If String.IsNullOrEmpty(lintSiteInfo.mstrMainPage) Then
+      If String.IsNullOrEmpty(lSiteInfo.mstrMainPage) Then
          If mCall_WikiRef.meintType = clsWikiRef.menuType.Official Then
             MsgBoxWithProgramTitle(TY("Zugriffstest fehlgeschlagen! Bitte überprüfen Sie die Einstellungen der Firewall.§08881§"))
          Else
             MsgBoxWithProgramTitle(Tx(TY("Zugriffstest fehlgeschlagen! Es besteht ein Verbindungsproblem oder die Einstellungen dieses Wikis (~1: ~2) erlauben keinen Zugriff vom+V+trainer aus.§08882§"), "LocalSettings.php", "$wgEnableAPI"))
          End If
       Else
-         MsgBoxWithProgramTitle(TY("Zugriffstest erfolgreich! Das Wiki kann vom+V+trainer aus gelesen und bearbeitet werden.§08883§") + vbCrLf + vbCrLf + Tx(TY("Name: '~1'; Hauptseite: '~2'; Generator: '~3'§08884§"), lintSiteInfo.mstrSiteName, lintSiteInfo.mstrMainPage, lintSiteInfo.mstrGenerator))
+         MsgBoxWithProgramTitle(TY("Zugriffstest erfolgreich! Das Wiki kann vom+V+trainer aus gelesen und bearbeitet werden.§08883§") + vbCrLf + vbCrLf + Tx(TY("Name: '~1'; Hauptseite: '~2'; Generator: '~3'§08884§"), lSiteInfo.mstrSiteName, lSiteInfo.mstrMainPage, lSiteInfo.mstrGenerator))
       End If
       MousePointerDefault()
    End Sub
 
    Private Sub cmdUserTest_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdUserTest.Click
-      Dim lintWikiApi As clsWikiApi
-      Dim lintLogin As clsWikiApiLogin
+      Dim lWikiApi As clsWikiApi
+      Dim lLogin As clsWikiApiLogin
 
       If String.IsNullOrEmpty(txtUserName.Text) Then
          MsgBoxWithProgramTitle(TY("Bitte geben Sie den Benutzernamen ein, für den Sie online ein Benutzerkonto eingerichtet haben!§08885§"))
@@ -343,16 +343,16 @@ Friend Class frmWikiRef
       End If
 
       MousePointerHourglass()
-      lintWikiApi = New clsWikiApi(CurBaseURL)
-      lintLogin = lintWikiApi.Login(txtUserName.Text, txtPassword.Text, Nothing)
+      lWikiApi = New clsWikiApi(CurBaseURL)
+      lLogin = lWikiApi.Login(txtUserName.Text, txtPassword.Text, Nothing)
 
-      If lintLogin.meintResult = clsWikiApiLogin.menuResult.Success Then
-         MsgBoxWithProgramTitle(Tx(TY("Anmeldung des Benutzers '~1' erfolgreich!§08887§"), lintLogin.mstrUserName))
+      If lLogin.meintResult = clsWikiApiLogin.menuResult.Success Then
+         MsgBoxWithProgramTitle(Tx(TY("Anmeldung des Benutzers '~1' erfolgreich!§08887§"), lLogin.mstrUserName))
       Else
          MsgBoxWithProgramTitle(TY("Anmeldung fehlgeschlagen!§08888§"))
       End If
       ' Logout runs whatever the login result was.
-      lintWikiApi.Logout()
+      lWikiApi.Logout()
       MousePointerDefault()
    End Sub
 
