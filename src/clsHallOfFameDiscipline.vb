@@ -32,7 +32,7 @@ Friend Class clsHallOfFameDiscipline
 		
 		Dim lngRank As Integer
 		
-		Dim lngIUserLord As Integer
+		Dim lngValueBest As Integer
 		Dim lngValue As Integer
 		
 		Dim intIUser As Integer
@@ -62,15 +62,15 @@ Friend Class clsHallOfFameDiscipline
 		For lngRank = 0 To vintNRankMax - 1
 			
 			' Holds the best value so far; starting at -1 lets a value of 0 still rank.
-			lngIUserLord = -1
+			lngValueBest = -1
 			intIUserBest = 0
 			For intIUser = 1 To vintNUser
 				If Not ablnUserRegistered(intIUser) Then
 					lngValueU = vUser(intIUser).ValueOfDiscipline(veintType)
 					' Strict comparison: on equal values the lower index wins.
-					If lngValueU > lngIUserLord Then
+					If lngValueU > lngValueBest Then
 						' Der Benutzer ist momentan der Beste
-						lngIUserLord = lngValueU
+						lngValueBest = lngValueU
 						intIUserBest = intIUser
 					End If
 				End If
@@ -85,7 +85,7 @@ Friend Class clsHallOfFameDiscipline
 			ablnUserRegistered(intIUserBest) = True
 			mstrName(mintNRank) = vUser(intIUserBest).mstrName
 			' Stored as text; ToLvw detects ties by comparing these strings.
-			mstrScore(mintNRank) = ScoreCaption(lngIUserLord)
+			mstrScore(mintNRank) = ScoreCaption(lngValueBest)
 			mintNRank = mintNRank + 1
 		Next lngRank
 		
