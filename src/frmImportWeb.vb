@@ -971,13 +971,13 @@ Friend Class frmImportWeb
 
         If mWebDir.FileCount = 0 Then Exit Sub
 
-        Dim pos As System.Windows.Forms.Cursor
+        Dim crsPrevious As System.Windows.Forms.Cursor
         Dim blnExists As Boolean
         Dim j As Integer
 
         Try
 
-            pos = MousePointerCurrent
+            crsPrevious = MousePointerCurrent
             MousePointerHourglass()
 
             For j = 1 To mWebDir.FileCount
@@ -996,7 +996,7 @@ Friend Class frmImportWeb
 
             lvwWeb.Refresh()
 
-            MousePointerCurrent = pos
+            MousePointerCurrent = crsPrevious
 
         Catch e As Exception
 
