@@ -82,12 +82,12 @@ Friend Class clsWikiDownload
             Exit Sub
         End If
 
-        Dim tdaoErr As Exception = Nothing
+        Dim texcError As Exception = Nothing
         tWikiApi = New clsWikiApi(tstrWikiBaseURL)
 
         If tWikiRef.mblnLoginRequiredForRead Then
             tWikiAccount = gUser.WikiAccount(tstrWikiBaseURL)
-            Call tWikiApi.Login(tWikiAccount.mstrUserName, tWikiAccount.mstrPassword, tdaoErr)
+            Call tWikiApi.Login(tWikiAccount.mstrUserName, tWikiAccount.mstrPassword, texcError)
         End If
 
         If tarbgw.CancellationPending Then
@@ -109,7 +109,7 @@ Friend Class clsWikiDownload
             tarbgw.ReportProgress(0, New clsWikiDownloadBgwUserState(tintStatus, Ty("Letztes Bearbeitungsdatum ermitteln ...§08994§")))
             ' This first query skips the content and only reads revision and size, so an unchanged
             ' page costs no download.
-            tapiPageInfo = tWikiApi.PageInfo(tstrPageName, False, False, tdaoErr, False, -1)
+            tapiPageInfo = tWikiApi.PageInfo(tstrPageName, False, False, texcError, False, -1)
 
             If tapiPageInfo Is Nothing Then
                 tstrMsg = Tx(Ty("Fehler{{error}} beim Abrufen der Seite '~1'. Die V+datei konnte nicht aktualisiert werden.§08995§"), tstrPageName)
@@ -147,7 +147,7 @@ Friend Class clsWikiDownload
 
             ' This second query asks for content. mLastRevision must be set, or there is nothing
             ' to convert.
-            tapiPageInfo = tWikiApi.PageInfo(tstrPageName, False, False, tdaoErr, True, -1)
+            tapiPageInfo = tWikiApi.PageInfo(tstrPageName, False, False, texcError, True, -1)
 
             If tapiPageInfo Is Nothing OrElse tapiPageInfo.mLastRevision Is Nothing Then
                 tstrMsg = Tx(Ty("Fehler{{error}} beim Abrufen der Seite '~1'. Die V+datei konnte nicht aktualisiert werden.§09000§"), tstrPageName)
