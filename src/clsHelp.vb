@@ -1431,43 +1431,43 @@ Friend Class clsHelp
 
             Case menuTopic.Convert
                 ' The Convert hint always names V4 as the version to transfer from.
-                Dim vintVersion As genuVersion = genuVersion.V4
+                Dim eintVersion As genuVersion = genuVersion.V4
                 Hint = Tx(Ty("Daten aus Version ~1 übertragen#Bitte klicken Sie auf 'Daten übertragen', wenn Sie eine Version ~1.x des+V+trainers auf Ihrem Computer installiert haben.§08185§"), _
-                        clsInstallInfo.MainVersionString(vintVersion)) & " "
+                        clsInstallInfo.MainVersionString(eintVersion)) & " "
                 Hint &= Ty("Daten, die Sie übertragen, werden in die neue Version des+V+trainers kopiert, d.h. die alte Version bleibt unverändert lauffähig.§04587§")
             Case menuTopic.ConvertVT1
-                Dim vintVersion As genuVersion = genuVersion.V1
+                Dim eintVersion As genuVersion = genuVersion.V1
                 Hint = Tx(Ty("Datenimport aus Version ~1#Bitte stellen Sie zuerst den Dateiordner der alten Version des+V+trainers ein; markieren Sie dann die V+dateien, die Sie übertragen möchten, und klicken Sie auf 'Übertragung beginnen'.§04588§"), _
-                        clsInstallInfo.MainVersionString(vintVersion)) & vbCrLf & vbCrLf
+                        clsInstallInfo.MainVersionString(eintVersion)) & vbCrLf & vbCrLf
                 Hint &= Ty("Die Optionen, die an der rechten Seite erscheinen, sind - wie alle Optionen im+V+trainer - für die meisten V+dateien bereits sinnvoll eingestellt.§04589§")
             Case menuTopic.ConvertVT2
-                Dim vintVersion As genuVersion = genuVersion.V2
+                Dim eintVersion As genuVersion = genuVersion.V2
                 Hint = Tx(Ty("Datenimport aus Version ~1#Bitte stellen Sie zuerst den Dateiordner der alten Version des+V+trainers ein; markieren Sie dann die V+dateien, die Sie übertragen möchten, und klicken Sie auf 'Übertragung beginnen'.§04590§"), _
-                        clsInstallInfo.MainVersionString(vintVersion)) & vbCrLf & vbCrLf
+                        clsInstallInfo.MainVersionString(eintVersion)) & vbCrLf & vbCrLf
                 Hint &= Tx(Ty("Die Registerkarte 'Alle Daten übertragen' sollte in der Regel nur ganz am Beginn Ihrer Arbeit mit der neuen V+trainer-Version verwendet werden, um alle öffentlichen und persönlichen Daten aus Version ~1 zu importieren.§04591§"), _
-                            clsInstallInfo.MainVersionString(vintVersion))
+                            clsInstallInfo.MainVersionString(eintVersion))
             Case menuTopic.ConvertVT3
-                Dim vintVersion As genuVersion = genuVersion.V3
+                Dim eintVersion As genuVersion = genuVersion.V3
                 Hint = Tx(Ty("Datenimport aus Version ~1#Bitte stellen Sie zuerst den Dateiordner der alten Version des+V+trainers ein; markieren Sie dann die V+dateien, die Sie übertragen möchten, und klicken Sie auf 'Übertragung beginnen'.§07244§"), _
-                        clsInstallInfo.MainVersionString(vintVersion)) & vbCrLf & vbCrLf
+                        clsInstallInfo.MainVersionString(eintVersion)) & vbCrLf & vbCrLf
                 Hint &= Tx(Ty("Die Registerkarte 'Alle Daten übertragen' sollte in der Regel nur ganz am Beginn Ihrer Arbeit mit der neuen V+trainer-Version verwendet werden, um alle öffentlichen und persönlichen Daten aus Version ~1 zu importieren.§07245§"), _
-                            clsInstallInfo.MainVersionString(vintVersion))
+                            clsInstallInfo.MainVersionString(eintVersion))
             Case menuTopic.ConvertVT4, menuTopic.ConvertVT5
-                Dim vintVersion As genuVersion
+                Dim eintVersion As genuVersion
                 ' The source version comes from the topic itself, because menuTopic keeps
                 ' ConvertVT4 and ConvertVT5 apart even though one form serves both.
                 Select Case veintTopic
                     Case menuTopic.ConvertVT4
-                        vintVersion = genuVersion.V4
+                        eintVersion = genuVersion.V4
                     Case menuTopic.ConvertVT5
-                        vintVersion = genuVersion.V5
+                        eintVersion = genuVersion.V5
                     Case Else
                         UnexpectedCase("")
                 End Select
                 Hint = Tx(Ty("Datenimport aus Version ~1#Bitte stellen Sie zuerst den Dateiordner der alten Version des+V+trainers ein; markieren Sie dann die V+dateien, die Sie übertragen möchten, und klicken Sie auf 'Übertragung beginnen'.§08793§"), _
-                        clsInstallInfo.MainVersionString(vintVersion)) & vbCrLf & vbCrLf
+                        clsInstallInfo.MainVersionString(eintVersion)) & vbCrLf & vbCrLf
                 Hint &= Tx(Ty("Die Registerkarte 'Alle Daten übertragen' sollte in der Regel nur ganz am Beginn Ihrer Arbeit mit der neuen V+trainer-Version verwendet werden, um alle öffentlichen und persönlichen Daten aus Version ~1 zu importieren.§08794§"), _
-                            clsInstallInfo.MainVersionString(vintVersion))
+                            clsInstallInfo.MainVersionString(eintVersion))
             Case menuTopic.NewShortcut
                 Hint = ""
             Case menuTopic.Title
