@@ -240,16 +240,16 @@ Friend Class frmWikiRef
    Private Sub OptionsGet()
    End Sub
 
-   Private Sub lblURLPublisher_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblURLCreateAccount.Click
+   Private Sub lblURLCreateAccount_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblURLCreateAccount.Click
       ' The link is built from the current URL text, so it works before the reference is saved.
       clsURL.Show(clsWikiRef.UserLoginURLOfBaseURL(CurBaseURL))
    End Sub
 
-   Private Sub lblURLPublisher_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblURLCreateAccount.MouseEnter
+   Private Sub lblURLCreateAccount_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblURLCreateAccount.MouseEnter
       lblURLCreateAccount.ForeColor = gColors(clsColors.menuType.URLMouseOver)
    End Sub
 
-   Private Sub lblURLPublisher_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblURLCreateAccount.MouseLeave
+   Private Sub lblURLCreateAccount_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblURLCreateAccount.MouseLeave
       lblURLCreateAccount.ForeColor = gColors(clsColors.menuType.URL)
    End Sub
 
