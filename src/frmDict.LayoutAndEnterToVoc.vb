@@ -536,7 +536,7 @@ EnterNewChapterEntry:
         End If
     End Sub
 
-    Private Sub lblURLPublisher_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblURLDownloadDict.MouseEnter
+    Private Sub lblURLDownloadDict_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblURLDownloadDict.MouseEnter
         lblURLDownloadDict.ForeColor = gColors(clsColors.menuType.URLMouseOver)
     End Sub
 
