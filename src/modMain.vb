@@ -329,9 +329,7 @@ Friend Module modMain
         gMedType(1) = New clsMedType(genuMTView.Pic, gstrSfMed(1), 2, New String() {".bmp", ".jpg", ".gif", ".png", ".wmf", ".emf", ".ico"})
         gMedType(2) = New clsMedType(genuMTView.Vid, gstrSfMed(2), 4, New String() {".avi", ".mpg", ".mpeg"})
         gMedType(3) = New clsMedType(genuMTView.Txt, gstrSfMed(3), 8, New String() {".txt", ".rtf"})
-        ' gintM_BOX is 16 here, which fits the sequence 1, 2, 4, 8, 16, 32 of the neighbouring
-        ' entries. Changing gintM_BOX changes this argument too.
-        gMedType(4) = New clsMedType(genuMTView.PhoHAPI, gstrSfMed(4), gintM_BOX, New String() {".pho"})
+        gMedType(4) = New clsMedType(genuMTView.PhoHAPI, gstrSfMed(4), 16, New String() {".pho"})
         ' Both phonetic views register the same ".pho" extension, so the extension alone does
         ' not tell them apart.
         gMedType(5) = New clsMedType(genuMTView.PhoIPA, gstrSfMed(5), 32, New String() {".pho"})
