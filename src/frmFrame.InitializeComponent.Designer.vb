@@ -887,7 +887,7 @@ Partial Class frmFrame
         '
         Me.picLogo.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
         Me.picLogo.Cursor = System.Windows.Forms.Cursors.Default
-        Me.picLogo.Location = New System.Drawing.Point(62, mintPIC_FILE_HEIGHT_NEW_CONT_MIN_px)
+        Me.picLogo.Location = New System.Drawing.Point(62, 272)
         Me.picLogo.Name = "picLogo"
         Me.picLogo.Size = New System.Drawing.Size(49, 50)
         Me.picLogo.TabIndex = 55
@@ -2398,13 +2398,13 @@ Partial Class frmFrame
         'cmuVFileRename
         '
         Me.cmuVFileRename.Name = "cmuVFileRename"
-        Me.cmuVFileRename.Size = New System.Drawing.Size(mintPIC_FILE_HEIGHT_NEW_CONT_MIN_px, 22)
+        Me.cmuVFileRename.Size = New System.Drawing.Size(272, 22)
         Me.cmuVFileRename.Text = "Datei &umbenennen§01756§"
         '
         'cmuVFileDelete
         '
         Me.cmuVFileDelete.Name = "cmuVFileDelete"
-        Me.cmuVFileDelete.Size = New System.Drawing.Size(mintPIC_FILE_HEIGHT_NEW_CONT_MIN_px, 22)
+        Me.cmuVFileDelete.Size = New System.Drawing.Size(272, 22)
         Me.cmuVFileDelete.Text = "Datei &löschen§01757§"
         '
         'cmuSep15
@@ -2416,7 +2416,7 @@ Partial Class frmFrame
         '
         Me.cmuVFileMove.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.cmuVFileMoveFolder, Me.cmuVFileMovePrivate, Me.cmuVFileMovePublic})
         Me.cmuVFileMove.Name = "cmuVFileMove"
-        Me.cmuVFileMove.Size = New System.Drawing.Size(mintPIC_FILE_HEIGHT_NEW_CONT_MIN_px, 22)
+        Me.cmuVFileMove.Size = New System.Drawing.Size(272, 22)
         Me.cmuVFileMove.Text = "Datei &verschieben§01758§"
         '
         'cmuVFileMoveFolder
@@ -2441,7 +2441,7 @@ Partial Class frmFrame
         '
         Me.cmuVFileCopy.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.cmuVFileCopyFolder, Me.cmuVFileCopyPrivate, Me.cmuVFileCopyPublic, Me.cmuVFileCopyName})
         Me.cmuVFileCopy.Name = "cmuVFileCopy"
-        Me.cmuVFileCopy.Size = New System.Drawing.Size(mintPIC_FILE_HEIGHT_NEW_CONT_MIN_px, 22)
+        Me.cmuVFileCopy.Size = New System.Drawing.Size(272, 22)
         Me.cmuVFileCopy.Text = "Datei &kopieren§01762§"
         '
         'cmuVFileCopyFolder
@@ -2476,7 +2476,7 @@ Partial Class frmFrame
         'cmuVFileInfo
         '
         Me.cmuVFileInfo.Name = "cmuVFileInfo"
-        Me.cmuVFileInfo.Size = New System.Drawing.Size(mintPIC_FILE_HEIGHT_NEW_CONT_MIN_px, 22)
+        Me.cmuVFileInfo.Size = New System.Drawing.Size(272, 22)
         Me.cmuVFileInfo.Text = "Datei-&Informationen anzeigen§01767§"
         '
         'picTrain
