@@ -35,8 +35,7 @@ Friend Class frmPrgInfo
     '==========================================================
     Private Const mintM_TITLE As Integer = 4
     ''' <summary>
-    ''' Indexed 1 to 4, with index 0 unused. mintX, mintY and mintZ also serve as title indices 1 to
-    ''' 3.
+    ''' Indexed 1 to 4, with index 0 unused.
     ''' </summary>
     Private lblTitle(mintM_TITLE) As Label
     '==========================================================
@@ -149,9 +148,9 @@ Friend Class frmPrgInfo
 
 
 
-        lblTitle(mintX) = lblTitle_1
-        lblTitle(mintY) = lblTitle_2
-        lblTitle(mintZ) = lblTitle_3
+        lblTitle(1) = lblTitle_1
+        lblTitle(2) = lblTitle_2
+        lblTitle(3) = lblTitle_3
         lblTitle(4) = lblTitle_4
 
 
@@ -193,51 +192,51 @@ Friend Class frmPrgInfo
         Dim Y As Integer = picLogo.Top
         Dim i As Integer
         ' All titles are cleared first so that the layout loop can hide the unused ones.
-        For i = mintX To mintM_TITLE
+        For i = 1 To mintM_TITLE
             lblTitle(i).Text = ""
         Next  ' i
         Dim strTitle As String = gInstallInfo.ProgramTitle(True, True, gAccess)
         Select Case strTitle
             Case Ty("Vokabeltrainer§02736§"), Ty("Wellerels Vokabeltrainer§02737§"), Ty("Wellerel Vokabeltrainer§02738§")
-                i = mintX
+                i = 1
                 If mblnWELRONOR Then
                     lblTitle(i).Text = Ty("Wellerel§02739§")
                     i += 1
                 End If
                 lblTitle(i).Text = Ty("Vokabeltrainer§02740§")
             Case Ty("Wortschatztrainer§02741§"), Ty("Wellerels Wortschatztrainer§02742§"), Ty("Wellerel Wortschatztrainer§02743§")
-                lblTitle(mintX).Text = Ty("Wellerel§02744§")
-                lblTitle(mintY).Text = Ty("Wortschatztrainer§02745§")
+                lblTitle(1).Text = Ty("Wellerel§02744§")
+                lblTitle(2).Text = Ty("Wortschatztrainer§02745§")
             Case Ty("Business English Wortschatztrainer§02746§"), Ty("Business English Wortschatztrainer (Demoversion)§02747§")
-                lblTitle(mintX).Text = Ty("Wellerel§02748§")
-                lblTitle(mintY).Text = Ty("Business English§02749§")
-                lblTitle(mintZ).Text = Ty("Wortschatztrainer§02750§")
+                lblTitle(1).Text = Ty("Wellerel§02748§")
+                lblTitle(2).Text = Ty("Business English§02749§")
+                lblTitle(3).Text = Ty("Wortschatztrainer§02750§")
             Case Ty("Business Englisch Wortschatztrainer§02751§"), Ty("Business Englisch Wortschatztrainer (Demoversion)§02752§")
-                lblTitle(mintX).Text = Ty("Wellerel§02753§")
-                lblTitle(mintY).Text = Ty("Business Englisch§02754§")
-                lblTitle(mintZ).Text = Ty("Wortschatztrainer§02755§")
+                lblTitle(1).Text = Ty("Wellerel§02753§")
+                lblTitle(2).Text = Ty("Business Englisch§02754§")
+                lblTitle(3).Text = Ty("Wortschatztrainer§02755§")
             Case Ty("Vokabeltrainer Hebräisch • Griechisch • Lateinisch§02756§")
-                lblTitle(mintX).Text = Ty("Vokabeltrainer§02757§")
-                lblTitle(mintY).Text = New String(" "c, 2) & "· " & Ty("Hebräisch§02758§")
-                lblTitle(mintZ).Text = New String(" "c, 4) & "· " & Ty("Griechisch§02759§")
+                lblTitle(1).Text = Ty("Vokabeltrainer§02757§")
+                lblTitle(2).Text = New String(" "c, 2) & "· " & Ty("Hebräisch§02758§")
+                lblTitle(3).Text = New String(" "c, 4) & "· " & Ty("Griechisch§02759§")
                 lblTitle(4).Text = New String(" "c, 6) & "· " & Ty("Lateinisch§02760§")
             Case Ty("Vokabeltrainer Hebräisch • Griechisch • Lateinisch (Demoversion)§02761§")
-                lblTitle(mintX).Text = Ty("Vokabeltrainer-Demo§02762§")
-                lblTitle(mintY).Text = New String(" "c, 2) & "· " & Ty("Hebräisch§02763§")
-                lblTitle(mintZ).Text = New String(" "c, 4) & "· " & Ty("Griechisch§02764§")
+                lblTitle(1).Text = Ty("Vokabeltrainer-Demo§02762§")
+                lblTitle(2).Text = New String(" "c, 2) & "· " & Ty("Hebräisch§02763§")
+                lblTitle(3).Text = New String(" "c, 4) & "· " & Ty("Griechisch§02764§")
                 lblTitle(4).Text = New String(" "c, 6) & "· " & Ty("Lateinisch§02765§")
             Case Else
                 ' Delete assumed precursers:
                 Dim strPrecurser As String = Ty("Vokabeltrainer§02766§") & " "
                 If StrBeginsWith(strTitle, strPrecurser, True) Then
-                    lblTitle(mintX).Text = Trim(strPrecurser)
-                    lblTitle(mintY).Text = Mid(strTitle, Len(strPrecurser) + 1)
+                    lblTitle(1).Text = Trim(strPrecurser)
+                    lblTitle(2).Text = Mid(strTitle, Len(strPrecurser) + 1)
                 Else
-                    lblTitle(mintX).Text = strTitle
+                    lblTitle(1).Text = strTitle
                 End If
         End Select
 
-        For i = mintX To mintM_TITLE
+        For i = 1 To mintM_TITLE
             lblTitle(i).Visible = Not String.IsNullOrEmpty(lblTitle(i).Text)
             ' Visible titles are stacked 30 px apart, while empty ones are hidden and take no
             ' space. Example: two titles starting at Y = 16 leave Y = 76.
@@ -245,7 +244,7 @@ Friend Class frmPrgInfo
         Next  ' i
         ' Adds 16 px after a two-line title and 2 px otherwise, then keeps at least 16 px below
         ' the logo.
-        Y += IIfInt(String.IsNullOrEmpty(lblTitle(mintY).Text), Pix(2), Pix(16))
+        Y += IIfInt(String.IsNullOrEmpty(lblTitle(2).Text), Pix(2), Pix(16))
         Y = MaxInt(Y, picLogo.Bottom + Pix(16))
 
         lblVersion.Top = Y : lblVersion.Text = Tx(Ty("Version ~1§02767§"), New String() {clsInstallInfo.VersionString(40050, clsInstallInfo.menuVersionFormat.VersionSubBuild, 1) & ""})
@@ -377,7 +376,7 @@ Friend Class frmPrgInfo
         If lngRight <= Pix(80) Then Exit Sub
         picLogo.Left = lngRight
         Dim i As Short
-        For i = mintX To mintM_TITLE
+        For i = 1 To mintM_TITLE
             ' Titles sit right of the logo when it shows, otherwise at the logo's left edge.
             lblTitle(i).Left = IIfInt(picLogo.Visible, picLogo.Right + Pix(8), picLogo.Left)
         Next  ' i
