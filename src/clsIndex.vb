@@ -19,7 +19,7 @@ Friend Class clsIndex
     ''' One general header block plus one 64-byte block per language makes 192 bytes. LoadHeader
     ''' seeks to offset 64 for language 1 and offset 128 for language 2.
     ''' </summary>
-    Private Const mintHEADER_LEN = mintHEADER_GENERAL_LEN + 2 * mintHEADER_GENERAL_LEN
+    Private Const mintHEADER_LEN = mintHEADER_GENERAL_LEN + 2 * clsIndexLang.mintHEADER_LANG_LEN
     Private Const mintENTRY_LEN_VF = 13
     Private Const mintENTRY_LEN_EDICT = 9
     Private Const mintENTRY_LEN_XML = 11
@@ -766,7 +766,7 @@ Friend Class clsIndex
                     For i = 1 To 2
                         ' Each language header sits in its own 64-byte block after the general
                         ' header.
-                        SetFileStreamPosition(brd.BaseStream, mintHEADER_GENERAL_LEN + (i - 1) * mintHEADER_GENERAL_LEN) 'Mit Seek berechnen, wegen der Data-Offsets
+                        SetFileStreamPosition(brd.BaseStream, mintHEADER_GENERAL_LEN + (i - 1) * clsIndexLang.mintHEADER_LANG_LEN) 'Mit Seek berechnen, wegen der Data-Offsets
                         mLang(i) = New clsIndexLang(Me, i, brd, intVersion)
                     Next i
                     mstrPathFile = vstrPathFile
