@@ -438,7 +438,7 @@ Partial Friend Class frmFrame
         Else
             strLogText = Tx(Ty("Fehler{{errors}} und Meldungen beim Importieren der Datei ~1 - ~2 (~3 V+einträge)§01915§"), _
                             mAct.mstrFolder, mAct(False), CultStr(intNVocNew, True))
-            frmMedShow.CallShowText(strExcelContent, strLogText, TriState.False, True, Pix(mintSTART_WIDTH_px), Pix(600))
+            frmMedShow.CallShowText(strExcelContent, strLogText, TriState.False, True, Pix(1024), Pix(600))
         End If
 
     End Sub
@@ -558,7 +558,7 @@ Partial Friend Class frmFrame
             Exit Sub
         End If
 
-        frmMedShow.CallShowText(strLogText, Ty("Fehler{{errors}} und Meldungen beim Import der Benutzeroberfläche§06004§"), TriState.False, True, Pix(mintSTART_WIDTH_px), Pix(600))
+        frmMedShow.CallShowText(strLogText, Ty("Fehler{{errors}} und Meldungen beim Import der Benutzeroberfläche§06004§"), TriState.False, True, Pix(1024), Pix(600))
 
     End Sub
 

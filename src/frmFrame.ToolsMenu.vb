@@ -669,7 +669,7 @@ Partial Friend Class frmFrame
 
             strMsg = Tx(Ty("Fehler{{errors}} und Meldungen beim Importieren der Datei ~1 - ~2 (~3 V+einträge)§08528§"), _
                         New String() {mAct.mstrFolder, mAct(False), CultStr(intNVoc, True)})
-            frmMedShow.CallShowText(strPathFileLog, strMsg, TriState.False, True, Pix(mintSTART_WIDTH_px), Pix(600))
+            frmMedShow.CallShowText(strPathFileLog, strMsg, TriState.False, True, Pix(1024), Pix(600))
         End If
     End Sub
 
