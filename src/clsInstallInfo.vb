@@ -2239,13 +2239,13 @@ Friend Class clsInstallInfo
 	''' Counts the installed products among indices 1 to 21.
 	''' </summary>
 	Friend Function ProductInstalledCount() As Integer
-		Dim intProductESIFCPOS As Integer
+		Dim intProduct As Integer
 		Dim intN As Integer
 
 		intN = 0
 
-		For intProductESIFCPOS = 1 To mintN_PRODUCT
-			If mblnProductInstalled(intProductESIFCPOS) Then
+		For intProduct = 1 To mintN_PRODUCT
+			If mblnProductInstalled(intProduct) Then
 				intN = intN + 1
 			End If
 		Next
@@ -2258,15 +2258,15 @@ Friend Class clsInstallInfo
 	''' VocMultiple as soon as a second one turns up.
 	''' </summary>
 	Friend Function ProductInstalled() As clsInstallInfo.menuProduct
-		Dim intProductESIFCPOS As Integer
+		Dim intProduct As Integer
 		Dim eintProduct As menuProduct
 
 		eintProduct = clsInstallInfo.menuProduct.None
 
-		For intProductESIFCPOS = 1 To mintN_PRODUCT
-			If mblnProductInstalled(intProductESIFCPOS) Then
+		For intProduct = 1 To mintN_PRODUCT
+			If mblnProductInstalled(intProduct) Then
 				If eintProduct = clsInstallInfo.menuProduct.None Then
-					eintProduct = CType(intProductESIFCPOS, menuProduct)
+					eintProduct = CType(intProduct, menuProduct)
 				Else
 					eintProduct = clsInstallInfo.menuProduct.VocMultiple
 					Exit For
