@@ -1148,13 +1148,13 @@ Hash1:
 
         Dim strPathFileWav As String
         Dim strPathFileMp3 As String
-        Dim wavor As clsWavFile
+        Dim wavNormalized As clsWavFile
         Dim wavInfo As clsWavInfo
 
         strPathFileWav = PathAndFile(mstrBasePathNorm, vFile.mstrFolderFile & mstrSUFFIX_WAV)
         strPathFileMp3 = PathAndFile(mstrBasePathMp3AsRef, vFile.mstrFolderFile & mstrSUFFIX_MP3)
         wavInfo = vFile.WavInfo
-        wavor = New clsWavFile(strPathFileWav, False, True)
+        wavNormalized = New clsWavFile(strPathFileWav, False, True)
 
         If FileExists(strPathFileMp3) Then
             SecureKill(strPathFileMp3)
@@ -1176,8 +1176,8 @@ Hash1:
 
         vFile.mintStepDone = 3
 
-        wavor.Close()
-        wavor.Dispose(True)
+        wavNormalized.Close()
+        wavNormalized.Dispose(True)
 
     End Sub
 
