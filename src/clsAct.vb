@@ -323,7 +323,7 @@ Friend Class clsAct
         Dim objResults As clsResults_OLD
         Dim blnImportFilterSort As Boolean
         Dim blnImportTutKeys As Boolean
-        Dim vir As Integer
+        Dim intVocID As Integer
         Dim objVocRow As DataRow
         Dim lngHash As Integer
         Dim objResult As clsResult_OLD
@@ -371,22 +371,22 @@ Friend Class clsAct
 
                     ' Old results are indexed by vocabulary ID 1..intNResult. IDs whose row no
                     ' longer exists are skipped. Imported entries are keyed by the row hash.
-                    For vir = 1 To objResults.intNResult
-                        objResult = objResults.Result(vir)
-                        objVocRow = mVF.mdtabVoc.Rows.Find(vir)
+                    For intVocID = 1 To objResults.intNResult
+                        objResult = objResults.Result(intVocID)
+                        objVocRow = mVF.mdtabVoc.Rows.Find(intVocID)
                         If Not objVocRow Is Nothing Then
                             lngHash = clsVF.Hash(objVocRow)
                             If objResult.IsTrained Then
                                 Call mParentUser.mTrainResults.ItemOfHash(lngHash, True).ImportFromResult(objResult)
                             End If
                             If blnImportFilterSort AndAlso objResult.HasFilterSortBook Then
-                                Call mFilterSorts.ItemOfVocID(vir, True).ImportFromResult(objResult, lngHash)
+                                Call mFilterSorts.ItemOfVocID(intVocID, True).ImportFromResult(objResult, lngHash)
                             End If
                             If blnImportTutKeys AndAlso objResult.HasTutResult Then
-                                Call mTutResults.ItemOfVocID(vir, True).ImportFromResult(objResult, lngHash)
+                                Call mTutResults.ItemOfVocID(intVocID, True).ImportFromResult(objResult, lngHash)
                             End If
                         End If
-                    Next vir
+                    Next intVocID
 
                     ' After saving, the collection is dropped; LoadFilterSorts then reads it back
                     ' from the new file.
