@@ -681,7 +681,7 @@ Partial Friend Class frmFrame
                               ByVal e As System.EventArgs) _
                               Handles cmdBook.Click
 
-        Dim fsna As clsFilterSort
+        Dim objFilterSort As clsFilterSort
 
         ' Valid IDs run from 1 to mintVocIDMax. Any other ID only plays the error sound.
         If Me.BookVocID <= 0 Or Me.BookVocID > mAct.mVF.mintVocIDMax Then
@@ -693,8 +693,8 @@ Partial Friend Class frmFrame
 
         Else
 
-            fsna = mAct.mFilterSorts.ItemOfVocID(Me.BookVocID, True)
-            fsna.Bookmark = Not fsna.Bookmark
+            objFilterSort = mAct.mFilterSorts.ItemOfVocID(Me.BookVocID, True)
+            objFilterSort.Bookmark = Not objFilterSort.Bookmark
 
             ' Assigning the same value runs the property setter again after the bookmark toggled.
             Me.BookVocID = Me.BookVocID
