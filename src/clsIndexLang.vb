@@ -407,14 +407,14 @@ Friend Class clsIndexLang
             If vStatus.CancellationPending Then Exit Sub
         End If
         ' Maps old entry index to new entry index. Example: an entry that moved from slot 7 to
-        ' slot 2 gives inotMIEntry(7) = 2.
-        Dim inotMIEntry(mintNEntry) As Integer
+        ' slot 2 gives aintNewEntry(7) = 2.
+        Dim aintNewEntry(mintNEntry) As Integer
         For iEntry1 = 1 To mintNEntry
-            inotMIEntry(mEntry(iEntry1).mintRefPos) = iEntry1
+            aintNewEntry(mEntry(iEntry1).mintRefPos) = iEntry1
         Next iEntry1
         For iWord = 1 To mintNWord
             With mWord(iWord)
-                .mintSourceEntry = inotMIEntry(.mintSourceEntry)
+                .mintSourceEntry = aintNewEntry(.mintSourceEntry)
             End With
         Next
         If Not vStatus Is Nothing Then vStatus.Progress100 = vdblStatusOffset + vdblStatusRange
