@@ -1872,7 +1872,7 @@ Module modCommonFile
     '                 vstrFile   Gewünschter Datei-Name
     ' Ausgabe      :  Verfügbarer Datei-Name in eindeutiger Form; "" im Fehlerfall
     '------------------------------------------------------------------------------------------------------------------
-    Const strUFF0 As String = "_"
+    Const strUNDERSCORE As String = "_"
     Dim l_blnCarried As Boolean
     Dim l_intFileNameBitIndex As Integer, l_intStringPos As Integer, l_intI As Integer
     Dim l_strSearchFile As String, l_strFileName As String, l_strSearchExtension As String, l_strNumber As String, _
@@ -1928,7 +1928,7 @@ Module modCommonFile
       End If
 
       ' Wenn der Unterstrich fehlt, wird er mit einer Nummer ergänzt.
-      If InStr(l_strFileName, strUFF0) = 0 Then
+      If InStr(l_strFileName, strUNDERSCORE) = 0 Then
         ' Without an underscore, the wished name is used as given if it is free. This check uses
         ' vstrFile exactly, not the ".*" search form. Counting starts at "_001" only when the name
         ' is taken, so a taken "list.xml" leads to "list_001.xml" or a later number.
@@ -1942,7 +1942,7 @@ Module modCommonFile
       ' Finds the last underscore. Everything after it is the counter, so "a_b_07" counts on "07"
       ' and keeps "a_b_" unchanged.
       For l_intFileNameBitIndex = Len(l_strFileName) To 1 Step -1
-        If StrContainsAt(l_strFileName, l_intFileNameBitIndex, strUFF0, True, 0) Then Exit For
+        If StrContainsAt(l_strFileName, l_intFileNameBitIndex, strUNDERSCORE, True, 0) Then Exit For
       Next l_intFileNameBitIndex
       l_strNumber = LCase(Mid(l_strFileName, l_intFileNameBitIndex + 1))
       ' A base ending in "_" starts the counter at "0000", so "list_.xml" first tries
