@@ -1772,35 +1772,35 @@ Friend Class clsShow
         Get
             ' The premium link requires at least V5 and a URL config that has the premium download
             ' link.
-            Dim intHwP As Boolean = gAccess.VersionMin(genuVersion.V5)
-            Dim strURL As Integer
+            Dim blnAllowed As Boolean = gAccess.VersionMin(genuVersion.V5)
+            Dim intHasLink As Integer
             If gfrmFrame.mURLConfig Is Nothing Then
-                strURL = 0
+                intHasLink = 0
             Else
-                strURL = IIf(gfrmFrame.mURLConfig.HasPremiumDownloadLink, 1, 0)
+                intHasLink = IIf(gfrmFrame.mURLConfig.HasPremiumDownloadLink, 1, 0)
             End If
 
-            ' intHwP becomes -1 or 0 and strURL is 1 or 0. The bitwise And is nonzero only when
-            ' both hold, for example -1 And 1 = 1, which gives True. A missing URL config always
+            ' blnAllowed becomes -1 or 0 and intHasLink is 1 or 0. The bitwise And is nonzero only
+            ' when both hold, for example -1 And 1 = 1, which gives True. A missing URL config always
             ' gives False.
-            Return (intHwP And strURL)
+            Return (blnAllowed And intHasLink)
         End Get
     End Property
 
     Friend ReadOnly Property DictDownloadLink() As Boolean
         Get
-            Dim intHwP As Boolean = gAccess.VersionMin(genuVersion.V5) _
+            Dim blnAllowed As Boolean = gAccess.VersionMin(genuVersion.V5) _
                     And (Not clsMonoProblem.EDictsForWinOnlyProblem())
-            Dim strURL As Integer
+            Dim intHasLink As Integer
             If gfrmFrame.mURLConfig Is Nothing Then
-                strURL = 0
+                intHasLink = 0
             Else
-                strURL = IIf(gfrmFrame.mURLConfig.HasLinkOfType(clsURLConfigLink.menuTextType.Download_Dicts), 1, 0)
+                intHasLink = IIf(gfrmFrame.mURLConfig.HasLinkOfType(clsURLConfigLink.menuTextType.Download_Dicts), 1, 0)
             End If
 
             ' The arithmetic matches PremiumDownloadLink. -1 And 1 = 1 gives True, and every other
             ' combination gives 0, which gives False.
-            Return (intHwP And strURL)
+            Return (blnAllowed And intHasLink)
         End Get
     End Property
 
