@@ -38,20 +38,19 @@ Partial Friend Class frmFrame
     Private Const mintSTART_WIDTH_px As Integer = 1024
     Private Const mintSTART_HEIGHT_px As Integer = 768
     ''' <summary>
-    ''' Despite the mstr prefix, these are Integer constants. Every OFF is 0 and every ON is 1, so
-    ''' the value alone does not tell which button a state belongs to. A state can be flipped as 1 -
-    ''' state (1 - 0 = 1, 1 - 1 = 0).
+    ''' Every OFF is 0 and every ON is 1, so the value alone does not tell which button a state
+    ''' belongs to. A state can be flipped as 1 - state (1 - 0 = 1, 1 - 1 = 0).
     ''' </summary>
-    Private Const mstrCMD_STATE_BOOK_OFF As Integer = 0
-    Private Const mstrCMD_STATE_BOOK_ON As Integer = 1
-    Private Const mstrCMD_STATE_FULL_SCREEN_OFF As Integer = 0
-    Private Const mstrCMD_STATE_FULL_SCREEN_ON As Integer = 1
-    Private Const mstrCMD_STATE_PHON_OFF As Integer = 0
-    Private Const mstrCMD_STATE_PHON_ON As Integer = 1
-    Private Const mstrCMD_STATE_TEXT_OFF As Integer = 0
-    Private Const mstrCMD_STATE_TEXT_ON As Integer = 1
-    Private Const mstrCMD_STATE_TRAZ_FULL_SCREEN_OFF As Integer = 0
-    Private Const mstrCMD_STATE_TRAZ_FULL_SCREEN_ON As Integer = 1
+    Private Const mintCMD_STATE_BOOK_OFF As Integer = 0
+    Private Const mintCMD_STATE_BOOK_ON As Integer = 1
+    Private Const mintCMD_STATE_FULL_SCREEN_OFF As Integer = 0
+    Private Const mintCMD_STATE_FULL_SCREEN_ON As Integer = 1
+    Private Const mintCMD_STATE_PHON_OFF As Integer = 0
+    Private Const mintCMD_STATE_PHON_ON As Integer = 1
+    Private Const mintCMD_STATE_TEXT_OFF As Integer = 0
+    Private Const mintCMD_STATE_TEXT_ON As Integer = 1
+    Private Const mintCMD_STATE_TRAZ_FULL_SCREEN_OFF As Integer = 0
+    Private Const mintCMD_STATE_TRAZ_FULL_SCREEN_ON As Integer = 1
     ''' <summary>
     ''' The value is zero, so it adds no inset wherever it is used as a margin around the client
     ''' area.
