@@ -24,18 +24,18 @@ Friend Class clsChapDirCbos
         Dim strZwischen As String
         Dim intI As Integer
         Dim intN As Integer
-        Dim strLevel As Short
+        Dim shoLevel As Short
         Dim MAXN_COL As Integer
         Dim strArCol() As String = Nothing
 
         blnCommunityVersion = Not vVF.TableExists(clsChapDirGroup.strGroupPre1Table)
         Const strTrenn As String = "-----------"
         '
-        For strLevel = 0 To mintN_CBO - 1
-            cbo(strLevel).Items.Clear()
+        For shoLevel = 0 To mintN_CBO - 1
+            cbo(shoLevel).Items.Clear()
             ' Item 0 of every selector is the numbered level placeholder, so index 0 means no
             ' level chosen.
-            cbo(strLevel).Items.Add(Tx(Ty("(~1.Verzeichnisebene)§04299§"), New String() {CultStr(strLevel + 1)}))
+            cbo(shoLevel).Items.Add(Tx(Ty("(~1.Verzeichnisebene)§04299§"), New String() {CultStr(shoLevel + 1)}))
         Next
         '
         intN = 0
@@ -72,22 +72,22 @@ Friend Class clsChapDirCbos
         If intN > 0 Then
             ' Only slots 1 to intN are sorted, with a binary, case-sensitive comparison.
             clsSort(Of String).Sort(strArCol, 1, intN, New clsSortCompareString(CompareMethod.Binary), Nothing, 0.0, 100.0)
-            For strLevel = 0 To mintN_CBO - 1
+            For shoLevel = 0 To mintN_CBO - 1
                 For j = 1 To intN
                     ' All four selectors get the same list, so one index means the same entry in
                     ' each; SetContent and GetContent rely on this.
-                    cbo(strLevel).Items.Add(strArCol(j))
+                    cbo(shoLevel).Items.Add(strArCol(j))
                 Next j
-            Next strLevel
+            Next shoLevel
         End If
         '
-        For strLevel = 0 To mintN_CBO - 1
-            If cbo(strLevel).Items.Count > 1 Then _
-                cbo(strLevel).Items.Add(strTrenn)
+        For shoLevel = 0 To mintN_CBO - 1
+            If cbo(shoLevel).Items.Count > 1 Then _
+                cbo(shoLevel).Items.Add(strTrenn)
             ' The group entries must come last, because GetContent finds them by counting back
             ' intNGroup + 1 items from the end.
-            clsChapDirGroup.GroupListToCbo(cbo(strLevel), blnCommunityVersion)
-        Next strLevel
+            clsChapDirGroup.GroupListToCbo(cbo(shoLevel), blnCommunityVersion)
+        Next shoLevel
     End Sub
     
     Friend Sub SetContent(ByVal vstrSetChapDir As String, ByVal vVF As clsVF, ByVal vWinOpt As clsWinOpt)
