@@ -218,9 +218,8 @@ Friend Class clsChapDirs
 	Shared Sub New()
 		
 		intEXTRA_FILE_DIR_LINE_INSET(1) = 0
-		intEXTRA_FILE_DIR_LINE_INSET(2) = intCHAP_DIR_ICON_GAP_PX
-		' 4 * 8 + 20 = 52 px.
-		intCHAP_DIR_TEXT_OFFSET_PX = 4 * intCHAP_DIR_ICON_GAP_PX + 20
+		intEXTRA_FILE_DIR_LINE_INSET(2) = 8
+		intCHAP_DIR_TEXT_OFFSET_PX = 52
 		
 		mimgDirDownload = gInstallInfo.LoadImage(clsFile.menuType.DirDownload, "", "")
 		
@@ -2341,8 +2340,6 @@ Friend Class clsChapDirs
 					End If
 					
 					For intIndex1 = 1 To intNCutLen
-						' intEXTRA_FILE_DIR_LINE_INSET indents the second piece by
-						' intCHAP_DIR_ICON_GAP_PX (8 px).
 						intLineX = intTextLeft_px + intEXTRA_FILE_DIR_LINE_INSET(intIndex1)
 						If intIndex1 = 1 And aintCutLen(intIndex1) >= Len(strCaption) Then
 							strText = strCaption
