@@ -1705,16 +1705,16 @@ Friend Module modForms
     End Function
 
     ''' <summary>
-    ''' Same as NewWidth, using the vertical factor for vintWidth.
+    ''' Same as NewWidth, using the vertical factor.
     ''' </summary>
-    Friend Function NewHeight(ByVal vintWidth As Integer,
+    Friend Function NewHeight(ByVal vintHeight As Integer,
                               ByVal frm As Form,
                               Optional vblnInitializeDone As Boolean = True) As Integer
         Select Case frm.AutoScaleMode
             Case AutoScaleMode.Dpi
-                Return CInt(vintWidth * gsngCUR_DPI_FAC_Y)
+                Return CInt(vintHeight * gsngCUR_DPI_FAC_Y)
             Case Else
-                Return vintWidth
+                Return vintHeight
         End Select
     End Function
 
