@@ -530,7 +530,7 @@ Partial Class frmAccount
         Me.chkGroupRemote_PriCfgDefSetSty.Name = "chkGroupRemote_PriCfgDefSetSty"
         Me.chkGroupRemote_PriCfgDefSetSty.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.chkGroupRemote_PriCfgDefSetSty.Size = New System.Drawing.Size(248, 18)
-        Me.chkGroupRemote_PriCfgDefSetSty.TabIndex = mintN_PART
+        Me.chkGroupRemote_PriCfgDefSetSty.TabIndex = 11
         Me.chkGroupRemote_PriCfgDefSetSty.Text = "Menü-Einstellungen und Lernsysteme§00034§"
         Me.chkGroupRemote_PriCfgDefSetSty.UseVisualStyleBackColor = False
         '
@@ -802,7 +802,7 @@ Partial Class frmAccount
         Me.chkGroupLocal_PriCfgDefSetSty.Name = "chkGroupLocal_PriCfgDefSetSty"
         Me.chkGroupLocal_PriCfgDefSetSty.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.chkGroupLocal_PriCfgDefSetSty.Size = New System.Drawing.Size(248, 18)
-        Me.chkGroupLocal_PriCfgDefSetSty.TabIndex = mintN_PART
+        Me.chkGroupLocal_PriCfgDefSetSty.TabIndex = 11
         Me.chkGroupLocal_PriCfgDefSetSty.Text = "Menü-Einstellungen und Lernsysteme§00044§"
         Me.chkGroupLocal_PriCfgDefSetSty.UseVisualStyleBackColor = False
         '
@@ -905,7 +905,7 @@ Partial Class frmAccount
         Me.chkOverwrite.Name = "chkOverwrite"
         Me.chkOverwrite.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.chkOverwrite.Size = New System.Drawing.Size(258, 18)
-        Me.chkOverwrite.TabIndex = mintN_PART
+        Me.chkOverwrite.TabIndex = 11
         Me.chkOverwrite.Text = "Dateien ohne Nachfrage überschreiben§00053§"
         Me.chkOverwrite.UseVisualStyleBackColor = False
         Me.chkOverwrite.Visible = False
