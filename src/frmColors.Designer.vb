@@ -436,7 +436,7 @@ Partial Class frmColors
     Me.cmdExample_1.ForeColor = System.Drawing.SystemColors.HighlightText
     Me.cmdExample_1.Location = New System.Drawing.Point(16, 216)
     Me.cmdExample_1.Name = "cmdExample_1"
-    Me.cmdExample_1.Size = New System.Drawing.Size(104, mintWIDTH_VSB_px)
+    Me.cmdExample_1.Size = New System.Drawing.Size(104, 24)
     Me.cmdExample_1.TabIndex = 13
     Me.cmdExample_1.Text = "Beispiel 1§06301§"
     Me.cmdExample_1.UseVisualStyleBackColor = False
@@ -457,7 +457,7 @@ Partial Class frmColors
     Me.cmdExample_2.ForeColor = System.Drawing.SystemColors.HighlightText
     Me.cmdExample_2.Location = New System.Drawing.Point(128, 216)
     Me.cmdExample_2.Name = "cmdExample_2"
-    Me.cmdExample_2.Size = New System.Drawing.Size(104, mintWIDTH_VSB_px)
+    Me.cmdExample_2.Size = New System.Drawing.Size(104, 24)
     Me.cmdExample_2.TabIndex = 14
     Me.cmdExample_2.Text = "Beispiel 2§06303§"
     Me.cmdExample_2.UseVisualStyleBackColor = False
@@ -533,7 +533,7 @@ Partial Class frmColors
     Me.cmdExample_3.ForeColor = System.Drawing.SystemColors.HighlightText
     Me.cmdExample_3.Location = New System.Drawing.Point(240, 216)
     Me.cmdExample_3.Name = "cmdExample_3"
-    Me.cmdExample_3.Size = New System.Drawing.Size(112, mintWIDTH_VSB_px)
+    Me.cmdExample_3.Size = New System.Drawing.Size(112, 24)
     Me.cmdExample_3.TabIndex = 15
     Me.cmdExample_3.Text = "Beispiel 3§06313§"
     Me.cmdExample_3.UseVisualStyleBackColor = False
@@ -554,7 +554,7 @@ Partial Class frmColors
     Me.cmdExample_0.ForeColor = System.Drawing.SystemColors.ControlText
     Me.cmdExample_0.Location = New System.Drawing.Point(252, 376)
     Me.cmdExample_0.Name = "cmdExample_0"
-    Me.cmdExample_0.Size = New System.Drawing.Size(136, mintWIDTH_VSB_px)
+    Me.cmdExample_0.Size = New System.Drawing.Size(136, 24)
     Me.cmdExample_0.TabIndex = 5
     Me.cmdExample_0.Text = "Beispiel-Schaltfläche§06315§"
     Me.cmdExample_0.UseVisualStyleBackColor = False
@@ -663,7 +663,7 @@ Partial Class frmColors
     Me.lblFrameTrain_0.Cursor = System.Windows.Forms.Cursors.Default
     Me.lblFrameTrain_0.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold)
     Me.lblFrameTrain_0.ForeColor = System.Drawing.SystemColors.ControlText
-    Me.lblFrameTrain_0.Location = New System.Drawing.Point(336, mintWIDTH_VSB_px)
+    Me.lblFrameTrain_0.Location = New System.Drawing.Point(336, 24)
     Me.lblFrameTrain_0.Name = "lblFrameTrain_0"
     Me.lblFrameTrain_0.RightToLeft = System.Windows.Forms.RightToLeft.No
     Me.lblFrameTrain_0.Size = New System.Drawing.Size(93, 14)
@@ -715,7 +715,7 @@ Partial Class frmColors
     Me.lblFrameSymbol.Font = New System.Drawing.Font("Arial", 8.25!)
     Me.lblFrameSymbol.Location = New System.Drawing.Point(0, 264)
     Me.lblFrameSymbol.Name = "lblFrameSymbol"
-    Me.lblFrameSymbol.Size = New System.Drawing.Size(406, mintWIDTH_SAMPLE_px)
+    Me.lblFrameSymbol.Size = New System.Drawing.Size(406, 40)
     Me.lblFrameSymbol.TabIndex = 5
     '
     'cmdChangesSave
@@ -767,7 +767,7 @@ Partial Class frmColors
     '
     Me.lblFile.AutoSize = True
     Me.lblFile.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold)
-    Me.lblFile.Location = New System.Drawing.Point(mintWIDTH_VSB_px, 29)
+    Me.lblFile.Location = New System.Drawing.Point(24, 29)
     Me.lblFile.Name = "lblFile"
     Me.lblFile.Size = New System.Drawing.Size(120, 14)
     Me.lblFile.TabIndex = 0
@@ -845,7 +845,7 @@ Partial Class frmColors
     Me.cmdFileCopy.Cursor = System.Windows.Forms.Cursors.Default
     Me.cmdFileCopy.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
     Me.cmdFileCopy.ForeColor = System.Drawing.SystemColors.HighlightText
-    Me.cmdFileCopy.Location = New System.Drawing.Point(272, mintWIDTH_VSB_px)
+    Me.cmdFileCopy.Location = New System.Drawing.Point(272, 24)
     Me.cmdFileCopy.Name = "cmdFileCopy"
     Me.cmdFileCopy.RightToLeft = System.Windows.Forms.RightToLeft.No
     Me.cmdFileCopy.Size = New System.Drawing.Size(144, 25)
@@ -860,7 +860,7 @@ Partial Class frmColors
     Me.lblInfo.Font = New System.Drawing.Font("Arial", 8.25!)
     Me.lblInfo.Location = New System.Drawing.Point(456, 328)
     Me.lblInfo.Name = "lblInfo"
-    Me.lblInfo.Size = New System.Drawing.Size(190, mintWIDTH_SAMPLE_px)
+    Me.lblInfo.Size = New System.Drawing.Size(190, 40)
     Me.lblInfo.TabIndex = 5
     Me.lblInfo.Text = "Hinweis: Im Menü 'Anwender / Name, Sprache, Farbschema, Passwort' können Sie best" &
         "immen, welches Farbschema Sie verwenden möchten.§06331§"
@@ -907,7 +907,7 @@ Partial Class frmColors
     Me.chkShowHSB.AutoSize = True
     Me.chkShowHSB.Checked = True
     Me.chkShowHSB.CheckState = System.Windows.Forms.CheckState.Checked
-    Me.chkShowHSB.Location = New System.Drawing.Point(mintWIDTH_VSB_px, 206)
+    Me.chkShowHSB.Location = New System.Drawing.Point(24, 206)
     Me.chkShowHSB.Name = "chkShowHSB"
     Me.chkShowHSB.Size = New System.Drawing.Size(279, 18)
     Me.chkShowHSB.TabIndex = 9
@@ -920,7 +920,7 @@ Partial Class frmColors
     Me.chkShowRGB.AutoSize = True
     Me.chkShowRGB.Checked = True
     Me.chkShowRGB.CheckState = System.Windows.Forms.CheckState.Checked
-    Me.chkShowRGB.Location = New System.Drawing.Point(mintWIDTH_VSB_px, 186)
+    Me.chkShowRGB.Location = New System.Drawing.Point(24, 186)
     Me.chkShowRGB.Name = "chkShowRGB"
     Me.chkShowRGB.Size = New System.Drawing.Size(219, 18)
     Me.chkShowRGB.TabIndex = 8
@@ -931,7 +931,7 @@ Partial Class frmColors
     '
     Me.chkSortByHue.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
     Me.chkSortByHue.AutoSize = True
-    Me.chkSortByHue.Location = New System.Drawing.Point(mintWIDTH_VSB_px, 246)
+    Me.chkSortByHue.Location = New System.Drawing.Point(24, 246)
     Me.chkSortByHue.Name = "chkSortByHue"
     Me.chkSortByHue.Size = New System.Drawing.Size(283, 18)
     Me.chkSortByHue.TabIndex = 11
@@ -942,7 +942,7 @@ Partial Class frmColors
     '
     Me.chkIgnoreBlack.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
     Me.chkIgnoreBlack.AutoSize = True
-    Me.chkIgnoreBlack.Location = New System.Drawing.Point(mintWIDTH_VSB_px, 226)
+    Me.chkIgnoreBlack.Location = New System.Drawing.Point(24, 226)
     Me.chkIgnoreBlack.Name = "chkIgnoreBlack"
     Me.chkIgnoreBlack.Size = New System.Drawing.Size(295, 18)
     Me.chkIgnoreBlack.TabIndex = 10
@@ -954,7 +954,7 @@ Partial Class frmColors
     Me.cmdCategoryNone.ForeColor = System.Drawing.SystemColors.HighlightText
     Me.cmdCategoryNone.Location = New System.Drawing.Point(144, 92)
     Me.cmdCategoryNone.Name = "cmdCategoryNone"
-    Me.cmdCategoryNone.Size = New System.Drawing.Size(120, mintWIDTH_VSB_px)
+    Me.cmdCategoryNone.Size = New System.Drawing.Size(120, 24)
     Me.cmdCategoryNone.TabIndex = 6
     Me.cmdCategoryNone.Text = "Keine§06335§"
     Me.cmdCategoryNone.UseVisualStyleBackColor = False
@@ -962,9 +962,9 @@ Partial Class frmColors
     'cmdCategoryAll
     '
     Me.cmdCategoryAll.ForeColor = System.Drawing.SystemColors.HighlightText
-    Me.cmdCategoryAll.Location = New System.Drawing.Point(mintWIDTH_VSB_px, 92)
+    Me.cmdCategoryAll.Location = New System.Drawing.Point(24, 92)
     Me.cmdCategoryAll.Name = "cmdCategoryAll"
-    Me.cmdCategoryAll.Size = New System.Drawing.Size(120, mintWIDTH_VSB_px)
+    Me.cmdCategoryAll.Size = New System.Drawing.Size(120, 24)
     Me.cmdCategoryAll.TabIndex = 5
     Me.cmdCategoryAll.Text = "Alle§06336§"
     Me.cmdCategoryAll.UseVisualStyleBackColor = False
@@ -974,7 +974,7 @@ Partial Class frmColors
     Me.Label1.AutoSize = True
     Me.Label1.Font = New System.Drawing.Font("Arial", 8.25!)
     Me.Label1.ForeColor = System.Drawing.SystemColors.HighlightText
-    Me.Label1.Location = New System.Drawing.Point(mintWIDTH_VSB_px, 72)
+    Me.Label1.Location = New System.Drawing.Point(24, 72)
     Me.Label1.Name = "Label1"
     Me.Label1.Size = New System.Drawing.Size(178, 14)
     Me.Label1.TabIndex = 4
@@ -986,7 +986,7 @@ Partial Class frmColors
                 Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
     Me.lstCategory.CheckOnClick = True
     Me.lstCategory.FormattingEnabled = True
-    Me.lstCategory.Location = New System.Drawing.Point(mintWIDTH_VSB_px, 124)
+    Me.lstCategory.Location = New System.Drawing.Point(24, 124)
     Me.lstCategory.Name = "lstCategory"
     Me.lstCategory.Size = New System.Drawing.Size(240, 49)
     Me.lstCategory.TabIndex = 7
