@@ -62,7 +62,7 @@ Partial Friend Class frmColors
 						.Estimate(mSysLearn, clsSystems.menuType.Learn, False, False, 30, 0, mint0)
 						' The two counts set after Estimate replace what it computed for index 0
 						' and for the index after the last box (mintNBox + 1).
-						.mintVocCount(0) = mintWIDTH_VSB_px
+						.mintVocCount(0) = 24
 						.mintVocCount(mSysLearn.mintNBox + 1) = 16
 					End With
 				End If
@@ -351,7 +351,7 @@ Partial Friend Class frmColors
 			Case menuExample.MemoCards
 				If mMemoCard Is Nothing Then
 					'Memory-Karten bilden
-					mintMMemoCard = mintWIDTH_VSB_px
+					mintMMemoCard = 24
 					' ReDim to 24 gives indices 0 to 24. Index 0 stays empty and cards are stored
 					' from 1, which the loops in RefreshExample and picExample_Paint rely on.
 					ReDim mMemoCard(mintMMemoCard)
@@ -561,10 +561,7 @@ Partial Friend Class frmColors
 						' 600 the share is 100 and the gap 10.
 						Dim mintOffsetBetween As Integer = CInt(Int(0.10000002384185791 * (mintXMax / 6) + 0.5))
 						
-						' The card count is bound to mintWIDTH_VSB_px, the same bound used when
-						' the cards were built. Changing one without the other leaves cards
-						' missing or unplaced.
-						For mintItemMemoCard = 1 To mintWIDTH_VSB_px
+						For mintItemMemoCard = 1 To 24
 							mMemoCard1 = mMemoCard(mintItemMemoCard)
 							
 							'Zielraum teilen in Karten und Lücken dazwischen
@@ -714,7 +711,7 @@ Partial Friend Class frmColors
 					'Memory-Karten zeichnen (die Zielraum-Rechtecke müssen zuvor berechnet sein)
 					Dim mintItemMemoCard As Integer
 					Dim mMemoCard1 As clsMemoCard
-					For mintItemMemoCard = 1 To mintWIDTH_VSB_px
+					For mintItemMemoCard = 1 To 24
 						mMemoCard1 = mMemoCard(mintItemMemoCard)
 						mMemoCard1.Paint(e.Graphics, True)
 					Next mintItemMemoCard
