@@ -387,7 +387,7 @@ Partial Friend Class frmColors
 
                 'Farbgebung aus Palette anfordern:
                 sbrBrush = New SolidBrush(clsColors.ColTransition(gColors(clsColors.menuType.SystemWindow), _
-                    gColors(clsColors.menuType.SystemWindowText), msngHAPI_RESULT_RATIO))
+                    gColors(clsColors.menuType.SystemWindowText), 0.2!))
                 'lassen Füllung einfärben:
                 e.Graphics.FillRectangle(sbrBrush, e.Bounds)
                 sbrBrush.Dispose()
