@@ -1469,7 +1469,7 @@ Friend Class clsUser
         Select Case meintProgramLevel
 
             Case clsShow.menuLevel.L0
-                If (mintSession < 5 Or vWinOpt.mintUserLevelHintShown >= 5) And (mintSession < clsUser.mintM_LOAD_LAST Or vWinOpt.mintUserLevelHintShown >= clsUser.mintM_LOAD_LAST) Then Exit Sub
+                If (mintSession < 5 Or vWinOpt.mintUserLevelHintShown >= 5) And (mintSession < 10 Or vWinOpt.mintUserLevelHintShown >= 10) Then Exit Sub
                 If Not gAccess.UserLevel_Allow(clsShow.menuLevel.L1) Or mintSession < vWinOpt.mintUserLevelHintShown + 5 Then Exit Sub
                 strMsg = strMsg & Ty("Wenn Sie sich mit den Grundfunktionen des Programms vertraut gemacht haben, ist es empfehlenswert, nun vom 'Basis-Modus' auf den 'Einsteigermodus' umzuschalten, damit Sie weitere Funktionen nutzen können.§08455§") & " "
                 strMsg = strMsg & Ty("Mit Hilfe des 3-Stufen-Symbols unten rechts in der Symbolleiste können Sie den Anwendermodus jederzeit ändern.§08456§")
@@ -1477,8 +1477,8 @@ Friend Class clsUser
                 strTitle = Ty("Empfehlung: Einsteigermodus§08458§")
 
             Case clsShow.menuLevel.L1
-                If (mintSession < clsUser.mintM_LOAD_LAST Or vWinOpt.mintUserLevelHintShown >= clsUser.mintM_LOAD_LAST) And (mintSession < 20 Or vWinOpt.mintUserLevelHintShown >= 20) Then Exit Sub
-                If Not gAccess.UserLevel_Allow(clsShow.menuLevel.L2) Or mintSession < vWinOpt.mintUserLevelHintShown + clsUser.mintM_LOAD_LAST Then Exit Sub
+                If (mintSession < 10 Or vWinOpt.mintUserLevelHintShown >= 10) And (mintSession < 20 Or vWinOpt.mintUserLevelHintShown >= 20) Then Exit Sub
+                If Not gAccess.UserLevel_Allow(clsShow.menuLevel.L2) Or mintSession < vWinOpt.mintUserLevelHintShown + 10 Then Exit Sub
                 strMsg = strMsg & Ty("Wenn Sie sich mit den Grundfunktionen des Programms vertraut gemacht haben, ist es empfehlenswert, nun vom 'Einsteigermodus' auf den 'Normalmodus' umzuschalten, damit Sie weitere Funktionen nutzen können.§07444§") & " "
                 strMsg = strMsg & Ty("Mit Hilfe des 3-Stufen-Symbols unten rechts in der Symbolleiste können Sie den Anwendermodus jederzeit ändern.§07445§")
                 strMsg = strMsg & vbNewLine & vbNewLine & Ty("Möchten Sie jetzt in den 'Normalmodus' wechseln?§01521§")
@@ -1486,7 +1486,7 @@ Friend Class clsUser
 
             Case clsShow.menuLevel.L2
                 If mintSession < 25 Or vWinOpt.mintUserLevelHintShown >= 25 Then Exit Sub
-                If Not gAccess.UserLevel_Allow(clsShow.menuLevel.L3) Or mintSession < vWinOpt.mintUserLevelHintShown + clsUser.mintM_LOAD_LAST Then Exit Sub
+                If Not gAccess.UserLevel_Allow(clsShow.menuLevel.L3) Or mintSession < vWinOpt.mintUserLevelHintShown + 10 Then Exit Sub
                 strMsg = strMsg & Ty("Wenn Sie noch weitere Funktionen des Programms nutzen möchten, können Sie vom 'Normalmodus' in den 'Expertenmodus' umschalten.§07446§") & " "
                 strMsg = strMsg & Ty("Mit Hilfe des 3-Stufen-Symbols unten rechts in der Symbolleiste können Sie den Anwendermodus jederzeit ändern.§07447§")
                 strMsg = strMsg & vbNewLine & vbNewLine & Ty("Möchten Sie jetzt in den 'Expertenmodus' wechseln?§01526§")
