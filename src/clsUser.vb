@@ -1457,11 +1457,7 @@ Friend Class clsUser
 
     Friend Sub SuggestHigherUserLevel(ByVal vWinOpt As clsWinOpt)
 
-        Dim Levels As String = Ty("Sie haben jetzt ~1-mal mit dem+V+trainer trainiert.§01518§")
-
-        Dim vThisPart As String() = {CultStr(mintSession)}
-
-        Dim strMsg As String = Tx(Levels, vThisPart)
+        Dim strMsg As String = Tx(Ty("Sie haben jetzt ~1-mal mit dem+V+trainer trainiert.§01518§"), CultStr(mintSession))
         Dim strTitle As String
 
         strMsg = strMsg & " "
