@@ -22,28 +22,28 @@ Friend Class clsLastUser
     ''' lines in that order.
     ''' </summary>
     Private Sub Save(ByVal vstrPathFile As String)
-        Dim efilVocFile As System.IO.FileStream = Nothing
-        Dim ewrPrefs As System.IO.StreamWriter = Nothing
+        Dim fs As System.IO.FileStream = Nothing
+        Dim swr As System.IO.StreamWriter = Nothing
         Try
             CreateDirTree(vstrPathFile, True)
-            efilVocFile = New System.IO.FileStream(vstrPathFile, System.IO.FileMode.Create, System.IO.FileAccess.Write, System.IO.FileShare.None)
-            ewrPrefs = New System.IO.StreamWriter(efilVocFile, gencIO)
-            ewrPrefs.WriteLine(DataStr(30000))
-            ewrPrefs.WriteLine(DataStr(40050))
-            ewrPrefs.WriteLine(IOText(mstrShortcut))
-        Catch enumError As Exception
+            fs = New System.IO.FileStream(vstrPathFile, System.IO.FileMode.Create, System.IO.FileAccess.Write, System.IO.FileShare.None)
+            swr = New System.IO.StreamWriter(fs, gencIO)
+            swr.WriteLine(DataStr(30000))
+            swr.WriteLine(DataStr(40050))
+            swr.WriteLine(IOText(mstrShortcut))
+        Catch ex As Exception
             ' A write failure is reported and not rethrown.
-            ErrorMsg(genuErrorLevel.OnlyForDeveloper, enumError, vstrPathFile, "")
+            ErrorMsg(genuErrorLevel.OnlyForDeveloper, ex, vstrPathFile, "")
         Finally
-            SecureClose(ewrPrefs, efilVocFile)
+            SecureClose(swr, fs)
         End Try
     End Sub
 
     Private Sub Load(ByVal veintVersion As genuVersion, ByVal vblnSetPrefsIfNotFound As Boolean, ByVal vFile As clsFile)
         Dim vintFileVersion As Integer
         Dim vintFileRevision As Integer
-        Dim vrdPrefs As System.IO.StreamReader = Nothing
-        Dim vfilVocFile As System.IO.FileStream = Nothing
+        Dim srd As System.IO.StreamReader = Nothing
+        Dim fs As System.IO.FileStream = Nothing
         Select Case veintVersion
             Case genuVersion.V1, genuVersion.V2
                 UnexpectedCase("")
@@ -55,16 +55,16 @@ Friend Class clsLastUser
                     Exit Sub
                 End If
                 Try
-                    vfilVocFile = New System.IO.FileStream(vFile.PathFile, System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.Read)
-                    vrdPrefs = New System.IO.StreamReader(vfilVocFile, gencIO)
-                    vintFileVersion = DataInt(vrdPrefs.ReadLine, 0)
-                    vintFileRevision = DataInt(vrdPrefs.ReadLine, 0)
+                    fs = New System.IO.FileStream(vFile.PathFile, System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.Read)
+                    srd = New System.IO.StreamReader(fs, gencIO)
+                    vintFileVersion = DataInt(srd.ReadLine, 0)
+                    vintFileRevision = DataInt(srd.ReadLine, 0)
                     ' A file written by a newer version is rejected, and the shortcut is reset.
                     If 40050 < vintFileVersion Then VersionError(vFile.PathFile, vintFileVersion) : SetPrefs() : Exit Try
-                    mstrShortcut = IOTextRestore(vrdPrefs.ReadLine)
-                Catch enumError As Exception
+                    mstrShortcut = IOTextRestore(srd.ReadLine)
+                Catch ex As Exception
                 Finally
-                    SecureClose(vrdPrefs, vfilVocFile)
+                    SecureClose(srd, fs)
                 End Try
         End Select
     End Sub
