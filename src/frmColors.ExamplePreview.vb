@@ -19,7 +19,7 @@ Partial Friend Class frmColors
 		Dim mstrInstruction, mstrFrag As String
 		Dim meintTrainTypeTT As genuTT
 		Dim meintPuzzleFieldForm As clsCrossField.menuType
-		Dim mintMSngFieldSizeRatio As Double
+		Dim mdblFieldSizeRatio As Double
 		Dim mintYMax As Integer
 		Dim mintItemIsolated As Integer
 		Dim mintItemCAbf, mintItemCAbfChar As Integer
@@ -235,8 +235,8 @@ Partial Friend Class frmColors
 				End If
 				
 				'Feldgröße für beliebige Größe berechnen aus der festgelegten Feld-Breite
-				mintMSngFieldSizeRatio = 20 / picExample.ClientRectangle.Width
-				mintYMax = CInt(mintMSngFieldSizeRatio * picExample.ClientRectangle.Height)
+				mdblFieldSizeRatio = 20 / picExample.ClientRectangle.Width
+				mintYMax = CInt(mdblFieldSizeRatio * picExample.ClientRectangle.Height)
 				
 				'Kreuzwort-Feld bilden
 				mCrossField = New clsCrossField
