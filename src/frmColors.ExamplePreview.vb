@@ -14,7 +14,7 @@ Partial Friend Class frmColors
 	''' </summary>
 	Private Sub cboExample_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboPicExample.SelectedIndexChanged
 		
-		Dim mint0 As Integer
+		Dim mintNMoves As Integer
 		Dim mvarQU As clsVPComposeFormat
 		Dim mstrInstruction, mstrFrag As String
 		Dim meintTrainTypeTT As genuTT
@@ -59,7 +59,7 @@ Partial Friend Class frmColors
 				If mGraphStateLearn Is Nothing Then
 					mGraphStateLearn = New clsGraphState
 					With mGraphStateLearn
-						.Estimate(mSysLearn, clsSystems.menuType.Learn, False, False, 30, 0, mint0)
+						.Estimate(mSysLearn, clsSystems.menuType.Learn, False, False, 30, 0, mintNMoves)
 						' The two counts set after Estimate replace what it computed for index 0
 						' and for the index after the last box (mintNBox + 1).
 						.mintVocCount(0) = 24
@@ -86,7 +86,7 @@ Partial Friend Class frmColors
 				If mGraphStateTut Is Nothing Then
 					mGraphStateTut = New clsGraphState
 					With mGraphStateTut
-						.Estimate(mSysTut, clsSystems.menuType.Tut, False, False, 30, 20, mint0)
+						.Estimate(mSysTut, clsSystems.menuType.Tut, False, False, 30, 20, mintNMoves)
 						.mintVocCount(0) = 136
 						.mintVocCount(mSysTut.mintNBox + 1) = 42
 						' Splits the count of box 1 into marked parts of 60 % and 40 %, e.g. 50
