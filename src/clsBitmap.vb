@@ -164,8 +164,7 @@ Friend Class clsBitmap
                             bytG = (shoTemp \ 4 And 248) 'the highest 5 bits (>=248)
                             bytR = (shoTemp \ 128 And 248) 'the highest 5 bits (>=248)
                             bytA = 255
-                        ' Matches 24 only as long as the save constant is 24.
-                        Case mshoBITS_PER_PIXEL_SAVE
+                        Case 24
                             '24 bit: R 8, G 8, B 8, A -
                             bytB = vbrd.ReadByte()
                             bytG = vbrd.ReadByte()
