@@ -226,8 +226,8 @@ Partial Friend Class frmColors
             ' The name column gets the rest. Width 400 with RGB and HSB shown: 400 - 40 - 24 - 80
             ' - 80 - 40 = 136.
             intWidth = lvwColors.Width - mintWIDTH_SAMPLE_px - mintWIDTH_VSB_px
-            If mblnShowingRGB Then intWidth -= 80
-            If mblnShowingHSB Then intWidth -= 80
+            If mblnShowingRGB Then intWidth -= mintWIDTH_RGB_px
+            If mblnShowingHSB Then intWidth -= mintWIDTH_HSB_px
             If mblnShowingRGB Or mblnShowingHSB Then intWidth -= mintWIDTH_SAMPLE_px
             ' Assumes the existing columns match the current checkboxes. The order must stay
             ' sample, name, RGB, HSB, trailing sample, as in the rebuild branch.
@@ -237,11 +237,11 @@ Partial Friend Class frmColors
                 intColumn = 1
                 If mblnShowingRGB Then
                     intColumn += 1
-                    lvwColors.Columns(intColumn).Width = Pix(80)
+                    lvwColors.Columns(intColumn).Width = Pix(mintWIDTH_RGB_px)
                 End If
                 If mblnShowingHSB Then
                     intColumn += 1
-                    lvwColors.Columns(intColumn).Width = Pix(80)
+                    lvwColors.Columns(intColumn).Width = Pix(mintWIDTH_HSB_px)
                 End If
                 If mblnShowingRGB Or mblnShowingHSB Then
                     intColumn += 1
@@ -253,8 +253,8 @@ Partial Friend Class frmColors
                     .Add(" ", Pix(mintWIDTH_SAMPLE_px), HorizontalAlignment.Left)
                     .Add(Ty("Farbe§06372§"), intWidth, HorizontalAlignment.Left)
                 End With
-                If mblnShowingRGB Then lvwColors.Columns.Add(Ty("RGB§06373§"), Pix(80), HorizontalAlignment.Left)
-                If mblnShowingHSB Then lvwColors.Columns.Add(Ty("FSH§06374§"), Pix(80), HorizontalAlignment.Left)
+                If mblnShowingRGB Then lvwColors.Columns.Add(Ty("RGB§06373§"), Pix(mintWIDTH_RGB_px), HorizontalAlignment.Left)
+                If mblnShowingHSB Then lvwColors.Columns.Add(Ty("FSH§06374§"), Pix(mintWIDTH_HSB_px), HorizontalAlignment.Left)
                 If mblnShowingRGB Or mblnShowingHSB Then lvwColors.Columns.Add("", Pix(mintWIDTH_SAMPLE_px), HorizontalAlignment.Left)
             End If
         Catch ex As Exception
