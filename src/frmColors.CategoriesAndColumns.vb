@@ -102,7 +102,7 @@ Partial Friend Class frmColors
         lstCategory_ItemCheck(lstCategory, Nothing)
     End Sub
     Private Sub lstCategory_ItemCheck(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemCheckEventArgs) Handles lstCategory.ItemCheck
-        Dim iCategory As Integer
+        Dim iType As Integer
         Dim eintCategory As clsColors.menuCategory
         Dim eintType As clsColors.menuType
         Dim colCurrent As System.Drawing.Color
@@ -129,15 +129,14 @@ Partial Friend Class frmColors
         blnIgnoreBlack = BlnOfChk(chkIgnoreBlack)
         mblnChangingLvwColors = True
         mintNItem = 0
-        ' iCategory runs over color types here, not categories; each type is kept only if it is
-        ' used, has a category, and that category is checked.
-        For iCategory = 1 To 299
-            mintItemOfColor(iCategory) = -1
-            eintCategory = gColors.Category(iCategory)
-            If Not clsColors.mblnColorUsed(iCategory) OrElse eintCategory = clsColors.menuCategory.None OrElse Not blnCheck(eintCategory) Then
+        ' Each type is kept only if it is used, has a category, and that category is checked.
+        For iType = 1 To 299
+            mintItemOfColor(iType) = -1
+            eintCategory = gColors.Category(iType)
+            If Not clsColors.mblnColorUsed(iType) OrElse eintCategory = clsColors.menuCategory.None OrElse Not blnCheck(eintCategory) Then
                 '(nothing to do)
             Else
-                eintType = CType(iCategory, clsColors.menuType)
+                eintType = CType(iType, clsColors.menuType)
                 If blnIgnoreBlack Then
                     colCurrent = gColors.Item(eintType)
                     ' Only R, G and B are compared, so black with any alpha is hidden.
@@ -151,8 +150,8 @@ Partial Friend Class frmColors
         If BlnOfChk(Me.chkSortByHue) Then clsSort(Of clsColors.menuType).Sort(meintColorOfItem, 0, mintNItem, New clsCompareByHSB, Nothing, 0, 100)
         ' Sorting moves rows, so the reverse map is rebuilt only after the sort. Types not listed
         ' keep -1.
-        For iCategory = 1 To 299
-            mintItemOfColor(iCategory) = -1
+        For iType = 1 To 299
+            mintItemOfColor(iType) = -1
         Next
         For i = 0 To mintNItem - 1
             mintItemOfColor(CInt(meintColorOfItem(i))) = i
