@@ -809,7 +809,7 @@ Partial Friend Class frmOptions
 
     Private Sub cmdHapiTest_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdHapiTest.Click
 
-        Dim testUser As clsOptionsOpt
+        Dim objOptionsOpt As clsOptionsOpt
         Dim strErrorMsg As String
         Dim strTestFile As String
         Dim fs As IO.FileStream
@@ -831,12 +831,12 @@ Partial Friend Class frmOptions
 
         ' The test uses a separate options object built from the current, unsaved form values, and
         ' gOptionsOpt stays unchanged. It is disposed as soon as the test returns.
-        testUser = New clsOptionsOpt()
-        testUser.GetFromFrm(Me, gMusic)
+        objOptionsOpt = New clsOptionsOpt()
+        objOptionsOpt.GetFromFrm(Me, gMusic)
 
-        gHAPI.Test(strTestFile, gInstallInfo, gUser, testUser, Me)
+        gHAPI.Test(strTestFile, gInstallInfo, gUser, objOptionsOpt, Me)
 
-        testUser.Dispose()
+        objOptionsOpt.Dispose()
 
         timHapiTest.Enabled = False
         strErrorMsg = Tx(Ty("Test beendet. Der Testbericht wurde in die Datei '~1' gespeichert.§07994§"), strTestFile, clsURL.TestResultEMail)
