@@ -114,7 +114,7 @@ Partial Friend Class clsWinOpt
         Dim intType As Short
         Dim shoSize As Short
         Dim shoPos As Short
-        Dim shoHoriSize As Short
+        Dim shoEntry As Short
         Dim shoVertSize As Short
         Dim shoShowMistakes As Short
 
@@ -143,17 +143,16 @@ Partial Friend Class clsWinOpt
         shoVertSize = MinMaxSho(mshoCrwdTextSize(intType), 0, 4)
 
         shoSize = MinMaxSho(mshoCrwdFontSize(intType), 0, 5)
-        ' Each loop checks the one matching entry and clears all others. shoHoriSize is only a
-        ' counter shared by the three groups.
-        For shoHoriSize = 0 To 5
-            frm.mmuFontSize(shoHoriSize).Checked = (shoHoriSize = shoSize)
-        Next shoHoriSize
-        For shoHoriSize = 0 To 3
-            frm.mmuTextPos(shoHoriSize).Checked = (shoHoriSize = shoPos)
-        Next shoHoriSize
-        For shoHoriSize = 0 To 4
-            frm.mmuTextSize(shoHoriSize).Checked = (shoHoriSize = shoVertSize)
-        Next shoHoriSize
+        ' Each loop checks the one matching entry and clears all others.
+        For shoEntry = 0 To 5
+            frm.mmuFontSize(shoEntry).Checked = (shoEntry = shoSize)
+        Next shoEntry
+        For shoEntry = 0 To 3
+            frm.mmuTextPos(shoEntry).Checked = (shoEntry = shoPos)
+        Next shoEntry
+        For shoEntry = 0 To 4
+            frm.mmuTextSize(shoEntry).Checked = (shoEntry = shoVertSize)
+        Next shoEntry
 
     End Sub
 
@@ -166,7 +165,7 @@ Partial Friend Class clsWinOpt
         'History: 2003 06 25
 
         Dim intType As Short
-        Dim intHoriSize As Short
+        Dim shoEntry As Short
         ' These start values are stored when no entry of a group is checked: text position 3, text
         ' size 1, font size 1.
         Dim shoPos As Short = 3
@@ -188,15 +187,15 @@ Partial Friend Class clsWinOpt
             mblnCrwdShowMistakes(intType) = frm.mmuShowMistakes.Checked
 
             ' If several entries of a group are checked, the highest index wins.
-            For intHoriSize = 0 To 5
-                If frm.mmuFontSize(intHoriSize).Checked Then shoSize = intHoriSize
-            Next intHoriSize
-            For intHoriSize = 0 To 3
-                If frm.mmuTextPos(intHoriSize).Checked Then shoPos = intHoriSize
-            Next intHoriSize
-            For intHoriSize = 0 To 4
-                If frm.mmuTextSize(intHoriSize).Checked Then shoCrwdVertSize = intHoriSize
-            Next intHoriSize
+            For shoEntry = 0 To 5
+                If frm.mmuFontSize(shoEntry).Checked Then shoSize = shoEntry
+            Next shoEntry
+            For shoEntry = 0 To 3
+                If frm.mmuTextPos(shoEntry).Checked Then shoPos = shoEntry
+            Next shoEntry
+            For shoEntry = 0 To 4
+                If frm.mmuTextSize(shoEntry).Checked Then shoCrwdVertSize = shoEntry
+            Next shoEntry
 
             mshoCrwdTextPos(intType) = shoPos
             mshoCrwdTextSize(intType) = shoCrwdVertSize
