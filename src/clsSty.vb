@@ -486,14 +486,12 @@ Friend Class clsSty
 	Friend Sub LoadVT2(ByVal vintNFile As Integer)
 		Dim eintColor As Integer
 		Dim eshoBool As Short
-		Dim estrFixStyle As String = ""
+		Dim estrMisc As String = ""
 		
 		Clear()
-		' estrFixStyle serves as a read buffer for the text fields before it receives the
-		' fix-style string itself.
-		Input(vintNFile, estrFixStyle) : mstrStyleName = IOTextVT2Restore(estrFixStyle)
-		Input(vintNFile, estrFixStyle) : mstrShortcut = IOTextVT2Restore(estrFixStyle)
-		Input(vintNFile, estrFixStyle) : mstrName = IOTextVT2Restore(estrFixStyle)
+		Input(vintNFile, estrMisc) : mstrStyleName = IOTextVT2Restore(estrMisc)
+		Input(vintNFile, estrMisc) : mstrShortcut = IOTextVT2Restore(estrMisc)
+		Input(vintNFile, estrMisc) : mstrName = IOTextVT2Restore(estrMisc)
 		Input(vintNFile, msngSize)
 		Input(vintNFile, eintColor) : mcolColor = System.Drawing.ColorTranslator.FromOle(eintColor)
 		Input(vintNFile, eshoBool) : mblnBold = BlnOfShoVT2(eshoBool)
@@ -504,7 +502,7 @@ Friend Class clsSty
 		Input(vintNFile, eshoBool) : mblnSubScript = BlnOfShoVT2(eshoBool)
 		Input(vintNFile, eshoBool) : mblnHidden = BlnOfShoVT2(eshoBool)
 		Input(vintNFile, eshoBool) : mblnReverse = BlnOfShoVT2(eshoBool)
-		Input(vintNFile, estrFixStyle) : FixStyleFromString(estrFixStyle)
+		Input(vintNFile, estrMisc) : FixStyleFromString(estrMisc)
 		
 		' VT1 and VT2 text files carry no auto-delete flags. UpgradeToV3 turns all four on, then
 		' the later upgrades add colour type and right-to-left.
