@@ -194,13 +194,13 @@ End Sub
             g.FillRectangle(SolidBrush, 0, 0, CInt(mintColMinVal(i - 1) / 100 * pic.ClientRectangle.Width), pic.ClientRectangle.Height)
             SolidBrush.Dispose()
         Next
-        Dim sngPen As New Pen(gColors(clsColors.menuType.ResultSkal))
+        Dim penSkal As New Pen(gColors(clsColors.menuType.ResultSkal))
         ' Ticks mark every tenth of the width. The middle one at 50% is drawn 25% of the height
         ' long, the others 10%.
         For i As Integer = 1 To 9
-            g.DrawLine(sngPen, CInt(i / 10 * pic.ClientRectangle.Width), 0, CInt(i / 10 * pic.ClientRectangle.Width), IIfInt(i = 5, CInt(0.25 * pic.ClientRectangle.Height), CInt(0.1 * pic.ClientRectangle.Height)))
+            g.DrawLine(penSkal, CInt(i / 10 * pic.ClientRectangle.Width), 0, CInt(i / 10 * pic.ClientRectangle.Width), IIfInt(i = 5, CInt(0.25 * pic.ClientRectangle.Height), CInt(0.1 * pic.ClientRectangle.Height)))
         Next
-        sngPen.Dispose()
+        penSkal.Dispose()
     End Sub
 
 
