@@ -868,12 +868,12 @@ Partial Friend Class frmOptions
 
     Private Sub timHapiTest_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles timHapiTest.Tick
 
-        Dim intSeconds As Double
+        Dim dblSeconds As Double
 
         ' Elapsed time since the test started. Example: 12.34 seconds is shown with one decimal as
         ' 12.3.
-        intSeconds = Now.Subtract(mdtmHapiTestStart).TotalSeconds
-        cmdHapiTest.Text = Tx(Ty("Test läuft: ~1 Sek. {{Statusanzeige}}§07999§"), CultStr(intSeconds, 1, True))
+        dblSeconds = Now.Subtract(mdtmHapiTestStart).TotalSeconds
+        cmdHapiTest.Text = Tx(Ty("Test läuft: ~1 Sek. {{Statusanzeige}}§07999§"), CultStr(dblSeconds, 1, True))
         ' Refresh repaints the caption at once instead of waiting for the next paint.
         cmdHapiTest.Refresh()
 
