@@ -622,12 +622,12 @@ Partial Friend Class frmStyle
                 ' The private set is rebuilt as a fresh copy of the shared set, with the earlier
                 ' private set's properties overlaid on top. Later changes to the shared set then
                 ' reach the private set wherever it has no values of its own.
-                Dim stysFlagLevelLessUser As clsStys
-                stysFlagLevelLessUser = mStysUser
+                Dim stysUserOld As clsStys
+                stysUserOld = mStysUser
                 mStysUser = New clsStys
                 mStysUser.CopyFrom(mStysCommon)
-                If stysFlagLevelLessUser IsNot Nothing Then
-                    mStysUser.OverlayProps(stysFlagLevelLessUser)
+                If stysUserOld IsNot Nothing Then
+                    mStysUser.OverlayProps(stysUserOld)
                 End If
                 mCurStys = mStysUser
             End If
