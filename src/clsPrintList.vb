@@ -487,6 +487,7 @@ Friend Class clsPrintList
         Dim lngXStartOfCol As Integer
         Dim lngXEndOfCol As Integer
         Dim lngTempX As Integer
+        Dim lngXOfColLine As Integer
 
         'Find out if the columns with id's 1 or 2 have only one entry
         lngNRows(1) = 0
@@ -657,12 +658,12 @@ Friend Class clsPrintList
                 If vblnPrintThisPage And veintTask <> menuTask.Count Then
                     If vOpt.mintCols > 1 And vOpt.mblnLine And iCol > 1 Then
                         'Vertical line to the left of the current column
-                        lngTempX = lngXStartOfCol - CInt(msngColGapWidth_Px / 2)
+                        lngXOfColLine = lngXStartOfCol - CInt(msngColGapWidth_Px / 2)
                         ' Pixels are divided by the same DPI factor that produced them. The line
                         ' lies halfway across the gap to the left of the column.
                         e.Graphics.DrawLine(clsColors.PrintPenBlack _
-                            , lngTempX / vsngDpiFacX, mintYMin_Px / vsngDpiFacY _
-                            , lngTempX / vsngDpiFacX, mintYMax_Px / vsngDpiFacY _
+                            , lngXOfColLine / vsngDpiFacX, mintYMin_Px / vsngDpiFacY _
+                            , lngXOfColLine / vsngDpiFacX, mintYMax_Px / vsngDpiFacY _
                             )
                     End If
                 End If
