@@ -486,7 +486,7 @@ Friend Class clsPrintList
         Dim pVP As clsVP
         Dim lngXStartOfCol As Integer
         Dim lngXEndOfCol As Integer
-        Dim lngTempX As Integer
+        Dim lngYOfRow As Integer
         Dim lngXOfColLine As Integer
 
         'Find out if the columns with id's 1 or 2 have only one entry
@@ -514,8 +514,7 @@ Friend Class clsPrintList
                 lngXStartOfCol = mintXMin_Px + CInt((iCol - 1) * (msngColGapWidth_Px + msngColWidth_Px))
                 lngXEndOfCol = lngXStartOfCol + CInt(msngColWidth_Px)
                 blnTableCut = False
-                ' lngTempX holds the top of the current row and starts at the top border.
-                lngTempX = mintYMin_Px
+                lngYOfRow = mintYMin_Px
                 Do
 
                     '    -Run the following once for each row:
@@ -553,7 +552,7 @@ Friend Class clsPrintList
                         pVP.Compose(genuCT.QU, pOutSimpleOpt.CalcComposeMask(iLang, pVP.PicStyleEmbedded, mStys), clsVP.menuGapWizard.CreateFillIns, 0, clsAbf.menuCont.Translation, False)
                         ' Layout gets only the height left above the bottom border and sets
                         ' mblnTooSmall if the entry does not fit.
-                        pVP.Layout(genuCT.QU, mintWidth_Px(lngIList), mintYMax_Px - lngTempX _
+                        pVP.Layout(genuCT.QU, mintWidth_Px(lngIList), mintYMax_Px - lngYOfRow _
                                     , vOpt.mElem(lngIList + 1).mshoAlignment, 0 _
                                     , mshoExpNorm, mshoExpNorm, mshoExpNorm _
                                     , veintTask <> menuTask.Preview, vOpt.msngParaFact, False, blnExpand _
@@ -607,7 +606,7 @@ Friend Class clsPrintList
                                 pVP = PrintPageChooseText(vOpt, vVF, pdrow, iLang, rintISelItem, lngIList, lngErrorPos, blnExpand, pOutSimpleOpt)
                                 lngErrorPos = 14
                                 pVP.Compose(genuCT.QU, pOutSimpleOpt.CalcComposeMask(iLang, pVP.PicStyleEmbedded, mStys), clsVP.menuGapWizard.CreateFillIns, 0, clsAbf.menuCont.Translation, False)
-                                pVP.Layout(genuCT.QU, mintWidth_Px(lngIList), mintYMax_Px - lngTempX _
+                                pVP.Layout(genuCT.QU, mintWidth_Px(lngIList), mintYMax_Px - lngYOfRow _
                                             , vOpt.mElem(lngIList + 1).mshoAlignment, 0,
                                             mshoExpNorm, mshoExpNorm, mshoExpNorm _
                                             , veintTask <> menuTask.Preview, vOpt.msngParaFact, False, blnExpand _
@@ -618,9 +617,9 @@ Friend Class clsPrintList
                             lngErrorPos = 16
                             pVP.Paint(genuCT.QU, True, e.Graphics _
                                     , Nothing _
-                                    , lngXStartOfCol + mintLeft_Px(lngIList), lngTempX _
+                                    , lngXStartOfCol + mintLeft_Px(lngIList), lngYOfRow _
                                     , mVPLayoutArgs, clsVPPaintArgs.menuOutOfCanvasAction.PrintIfClipable _
-                                    , mintWidth_Px(lngIList), mintYMax_Px - lngTempX, True, "", "" _
+                                    , mintWidth_Px(lngIList), mintYMax_Px - lngYOfRow, True, "", "" _
                                     , pOutSimpleOpt.GapContEmpty, False, False, True _
                                     , 1 _
                                     , clsColors.PrintColorWhite _
@@ -648,10 +647,10 @@ Friend Class clsPrintList
 
                     ' A row height plus distance of zero or less leaves the position unchanged.
                     ' The loop still ends because every pass uses up an entry.
-                    If maxHigh + mintRowDist_Px > 0 Then lngTempX += maxHigh + mintRowDist_Px
+                    If maxHigh + mintRowDist_Px > 0 Then lngYOfRow += maxHigh + mintRowDist_Px
 
                     'Make sure not to print beyond the bottom margin
-                Loop While lngTempX < mintYMax_Px
+                Loop While lngYOfRow < mintYMax_Px
 
                 '    -Draw a vertical line between the columns if required
                 lngErrorPos = 5
