@@ -471,7 +471,7 @@ Friend Class clsPrintList
 
         'Function used by the print routine: Prints Rows and returns -1 if cancelled or -2 if an error occured (0 otherwise)
 
-        Dim blnPrintThisPage As Boolean
+        Dim blnOneEntryPerLang As Boolean
         Dim pdrow As DataRow
         Dim lngErrorPos As Integer
         Dim iCol As Integer
@@ -492,7 +492,7 @@ Friend Class clsPrintList
         'Find out if the columns with id's 1 or 2 have only one entry
         lngNRows(1) = 0
         lngNRows(2) = 0
-        blnPrintThisPage = True
+        blnOneEntryPerLang = True
         For lngIList = 0 To mintNEntry - 1
             Select Case vOpt.mElem(lngIList + 1).mstrContent
                 Case "[1]"
@@ -505,7 +505,7 @@ Friend Class clsPrintList
         ' in the layout pass, reused for painting and aligned by AdjustPhrYPos. Otherwise a later
         ' element with the same language would have overwritten the first, so every element is
         ' composed again right before it is painted.
-        blnPrintThisPage = (lngNRows(1) <= 1 And lngNRows(2) <= 1)
+        blnOneEntryPerLang = (lngNRows(1) <= 1 And lngNRows(2) <= 1)
 
         Try
 
@@ -570,7 +570,7 @@ Friend Class clsPrintList
                     Next
 
                     ' Alignment runs only when both languages have printed content.
-                    If blnPrintThisPage And vOpt.mblnAdjustPhrYPos And mVP(1).mintNPrin > 0 And mVP(2).mintNPrin > 0 Then
+                    If blnOneEntryPerLang And vOpt.mblnAdjustPhrYPos And mVP(1).mintNPrin > 0 And mVP(2).mintNPrin > 0 Then
                         clsVP.AdjustPhrYPos(mVP(1), mVP(2), Nothing)
                         If mVP(1).mblnTooSmall Or mVP(2).mblnTooSmall Then
                             rintISelItem -= 1
@@ -589,7 +589,7 @@ Friend Class clsPrintList
                             pVP = Nothing
 
                             pblnIsHeading = True
-                            If blnPrintThisPage Then
+                            If blnOneEntryPerLang Then
                                 Select Case vOpt.mElem(lngIList + 1).mstrContent
                                     Case "[1]"
                                         pVP = mVP(1)
