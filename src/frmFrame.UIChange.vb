@@ -404,7 +404,7 @@ Partial Friend Class frmFrame
         Dim blnMenuStep12 As Boolean
         Dim intA As Integer
         Dim intNL As Integer
-        Dim intNLMax As Integer
+        Dim intNLPlay As Integer
         Dim intNLTrain As Integer
 
         mmuSepSaveAs.Visible = gShow.SaveAs
@@ -471,15 +471,15 @@ Partial Friend Class frmFrame
         'UnitStart:
         Call picTask.Invalidate()
 
-        ' intA holds the count of Learn tasks here, and intNLMax the count of Play tasks.
+        ' intA holds the count of Learn tasks here.
         intA = mTasks.Group(clsTaskGroup.menuTypeFrame.Learn).VisibleTasks()
         intNLTrain = mTasks.Group(clsTaskGroup.menuTypeFrame.Train).VisibleTasks()
-        intNLMax = mTasks.Group(clsTaskGroup.menuTypeFrame.Play).VisibleTasks()
+        intNLPlay = mTasks.Group(clsTaskGroup.menuTypeFrame.Play).VisibleTasks()
 
         ' The first separator needs Learn tasks above it and Train or Play tasks below it. The
         ' second needs something above it and Play tasks below it.
-        mmuSepUnitStart1.Visible = intA > 0 And (intNLTrain > 0 Or intNLMax > 0)
-        mmuSepUnitStart2.Visible = (intA > 0 Or intNLTrain > 0) And intNLMax > 0
+        mmuSepUnitStart1.Visible = intA > 0 And (intNLTrain > 0 Or intNLPlay > 0)
+        mmuSepUnitStart2.Visible = (intA > 0 Or intNLTrain > 0) And intNLPlay > 0
 
         'Unit:
         mmuUnitContinue.Visible = gShow.ContUnit
