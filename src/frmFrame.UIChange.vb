@@ -403,6 +403,7 @@ Partial Friend Class frmFrame
         Dim blnTrain As Boolean
         Dim blnMenuStep12 As Boolean
         Dim intA As Integer
+        Dim intNLLearn As Integer
         Dim intNL As Integer
         Dim intNLPlay As Integer
         Dim intNLTrain As Integer
@@ -471,15 +472,14 @@ Partial Friend Class frmFrame
         'UnitStart:
         Call picTask.Invalidate()
 
-        ' intA holds the count of Learn tasks here.
-        intA = mTasks.Group(clsTaskGroup.menuTypeFrame.Learn).VisibleTasks()
+        intNLLearn = mTasks.Group(clsTaskGroup.menuTypeFrame.Learn).VisibleTasks()
         intNLTrain = mTasks.Group(clsTaskGroup.menuTypeFrame.Train).VisibleTasks()
         intNLPlay = mTasks.Group(clsTaskGroup.menuTypeFrame.Play).VisibleTasks()
 
         ' The first separator needs Learn tasks above it and Train or Play tasks below it. The
         ' second needs something above it and Play tasks below it.
-        mmuSepUnitStart1.Visible = intA > 0 And (intNLTrain > 0 Or intNLPlay > 0)
-        mmuSepUnitStart2.Visible = (intA > 0 Or intNLTrain > 0) And intNLPlay > 0
+        mmuSepUnitStart1.Visible = intNLLearn > 0 And (intNLTrain > 0 Or intNLPlay > 0)
+        mmuSepUnitStart2.Visible = (intNLLearn > 0 Or intNLTrain > 0) And intNLPlay > 0
 
         'Unit:
         mmuUnitContinue.Visible = gShow.ContUnit
