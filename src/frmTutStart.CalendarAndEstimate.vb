@@ -349,7 +349,7 @@ Partial Friend Class frmTutStart
                 ' Zero or negative entries per day give no end date. Only the day count is shown
                 ' as unknown, while the other figures show 0.
                 If intAllVocsPerDay <= 0 Then
-                    lblEndDate.Text = mstrUNKNOWN
+                    lblEndDate.Text = mstrUnknown
                     EstimateShowResult(-2, 0, 0, 0)
                 Else
 
@@ -393,7 +393,7 @@ Partial Friend Class frmTutStart
                 intRemainingLearnDays = objGraphState.EstimateLeitnerRemainingDays(mTutorialTemp.TutSys, BlnOfChk(Me.chkThrowBack), sngRefuseTrait, intNewVocsMinMin, intNewVocsMaxMax, intEstimatedDay_NewVocs_Zero)
 
                 If intRemainingLearnDays <= 0 Then
-                    lblEndDate.Text = mstrUNKNOWN
+                    lblEndDate.Text = mstrUnknown
                 Else
                     lblEndDate.Text = CultStr(DtmOfInt(mintTodayDate + intRemainingLearnDays - 1), False)
                 End If
@@ -417,7 +417,7 @@ Partial Friend Class frmTutStart
         ' Negative values show as unknown. The unit text is still chosen from the number passed
         ' in.
         If vintRemainingDays < 0 Then
-            lblRemainingLearnDays.Text = mstrUNKNOWN
+            lblRemainingLearnDays.Text = mstrUnknown
         Else
             lblRemainingLearnDays.Text = CultStr(vintRemainingDays, True)
         End If
@@ -425,7 +425,7 @@ Partial Friend Class frmTutStart
         lblRemainingLearnDaysUnit.Text = SingOrPl(Ty("Tag§03778§"), Ty("Tage§03779§"), vintRemainingDays)
 
         If vintVocsPerDay < 0 Then
-            lblEstimatedVocSum.Text = mstrUNKNOWN
+            lblEstimatedVocSum.Text = mstrUnknown
         Else
             lblEstimatedVocSum.Text = CultStr(vintVocsPerDay, True)
         End If
@@ -433,7 +433,7 @@ Partial Friend Class frmTutStart
         lblEstimatedVocSumUnit.Text = SingOrPl(Ty("Eintrag§03780§"), Ty("Einträge§03781§"), vintVocsPerDay)
 
         If vintNewVocsPerDay < 0 Then
-            lblEstimatedNewVocs.Text = mstrUNKNOWN
+            lblEstimatedNewVocs.Text = mstrUnknown
         Else
             lblEstimatedNewVocs.Text = CultStr(vintNewVocsPerDay, True)
         End If
@@ -441,7 +441,7 @@ Partial Friend Class frmTutStart
         lblEstimatedNewVocsUnit.Text = SingOrPl(Ty("Eintrag§03782§"), Ty("Einträge§03783§"), vintNewVocsPerDay)
 
         If vintRepeatVocsPerDay < 0 Then
-            lblEstimatedRepeatVocs.Text = mstrUNKNOWN
+            lblEstimatedRepeatVocs.Text = mstrUnknown
         Else
             lblEstimatedRepeatVocs.Text = CultStr(vintRepeatVocsPerDay, True)
         End If

@@ -73,7 +73,7 @@ Partial Friend Class frmTutStart
 
         mGraphData = New clsGraphData(gColors(clsColors.menuType.SystemHighlight))
 
-        mstrUNKNOWN = Ty("??§03692§")
+        mstrUnknown = Ty("??§03692§")
 
         Ty(Me, ToolTip1, genuForm.TutStart, Ty("Einstellungen zum Tutorium§03691§"),
            clsUserInterface.menuResolveMode.FirstTime)

@@ -87,11 +87,7 @@ Partial Friend Class frmTutStart
     Private Const mchrIntensity As Char = "|"
 
     Private Const mintMOVE_REPETITION_MAX As Integer = 365
-    ''' <summary>
-    ''' Despite the upper-case name this is a variable, not a constant, and it is Nothing until it
-    ''' is assigned.
-    ''' </summary>
-    Private mstrUNKNOWN As String
+    Private mstrUnknown As String
 
     Private mAct As clsAct
     Private mVF As clsVF
