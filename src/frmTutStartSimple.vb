@@ -6,7 +6,7 @@ Public Class frmTutStartSimple
     Private mblnInitializeDone As Boolean
     Private mblnAllowEvents As Boolean
 
-    Private mstrUNKNOWN As String
+    Private mstrUnknown As String
 
     Private mAct As clsAct
     Private mVF As clsVF
@@ -53,7 +53,7 @@ Public Class frmTutStartSimple
         'Dieser Code wird nach dem Aufruf von "Windows Form-Designer InitializeComponent(InitializeComponent)" ausgeführt. Code hier ablegen.
         Call clsMonoProblem.InitializeComponent2(Me)
 
-        mstrUNKNOWN = Ty("??§08400§")
+        mstrUnknown = Ty("??§08400§")
 
         ' These date bounds are placeholders only. RefreshPlan sets mdtmMinValue, mdtmMaxValue and
         ' mdtmErrorValue from the tutorial before the field is filled.
@@ -679,9 +679,9 @@ Public Class frmTutStartSimple
         vintRepeatVocsPerDay = MinInt(vintRepeatVocsPerDay, mVF.mintNVoc)
         vintNewVocsPerDay = MaxInt(vintVocsPerDay - vintRepeatVocsPerDay, 0)
 
-        ' Zero or negative days show as mstrUNKNOWN.
+        ' Zero or negative days show as mstrUnknown.
         If vintEstimatedRemainingDays <= 0 Then
-            vstrEndDate = mstrUNKNOWN
+            vstrEndDate = mstrUnknown
         Else
             ' Today counts as the first learning day, so 1 remaining day ends today and 10 end
             ' nine days from today.
@@ -689,7 +689,7 @@ Public Class frmTutStartSimple
         End If
 
         If vintVocsPerDay < 0 Then
-            vstrVocsPerDay = mstrUNKNOWN
+            vstrVocsPerDay = mstrUnknown
         ElseIf vintVocsPerDay = 1 Then
             vstrVocsPerDay = Ty("1 V+eintrag§08412§")
         Else
