@@ -318,7 +318,7 @@ Partial Friend Class frmTutStart
                 ' back to 30 entries per day.
                 If intRemainingLearnDays <= 0 Then
                     EstimateShowResult(-2, -2, -2, -2)
-                    intNewVocsPerDay = 30
+                    intAllVocsPerDay = 30
                 Else
 
                     intEstimatedAskCount = mTutorialTemp.EstimatedAskCount(objGraphState, BlnOfChk(Me.chkThrowBack))
@@ -328,15 +328,12 @@ Partial Friend Class frmTutStart
                     intAllVocsPerDay = CInt(intEstimatedAskCount / intRemainingLearnDays)
                     intNewVocsPerDay = CInt(intAllAskCountNow / intRemainingLearnDays)
                     EstimateShowResult(intRemainingLearnDays, intAllVocsPerDay, intNewVocsPerDay, intAllVocsPerDay - intNewVocsPerDay)
-                    ' From here on the graph and tooltip get the total per day, not the new
-                    ' entries only.
-                    intNewVocsPerDay = intAllVocsPerDay
                 End If
 
 
-                mGraphState.Estimate(mTutorialTemp.TutSys, clsSystems.menuType.Tut, BlnOfChk(Me.chkThrowBack), False, sngRefuseTrait, intNewVocsPerDay, intEstimateResult)
+                mGraphState.Estimate(mTutorialTemp.TutSys, clsSystems.menuType.Tut, BlnOfChk(Me.chkThrowBack), False, sngRefuseTrait, intAllVocsPerDay, intEstimateResult)
 
-                Me.ToolTip1.SetToolTip(Me.picBox, mGraphState.ToolTipText(clsSystems.menuType.Tut, sngRefuseTrait, intNewVocsPerDay))
+                Me.ToolTip1.SetToolTip(Me.picBox, mGraphState.ToolTipText(clsSystems.menuType.Tut, sngRefuseTrait, intAllVocsPerDay))
                 ShowTutSys() 'ShowPic
 
             Case clsTutorial.menuModel.VocsPerDay
