@@ -25,20 +25,19 @@ Partial Friend Class clsColors
                      ByVal vstrInternalName As String, _
                      ByVal vstrName As String, _
                      Optional ByVal vblnCurrentlyUsed As Boolean = True)
-        Dim intGermanNameLCaseHash As Integer
+        Dim intNameLCaseHash As Integer
         Dim i As Integer
         i = CInt(veintType)
         meintCategory(i) = veintCategory
         mstrInternalName(i) = vstrInternalName
         mstrName(i) = vstrName
-        intGermanNameLCaseHash = LCase(vstrName).GetHashCode
+        intNameLCaseHash = LCase(vstrName).GetHashCode
         ' The German hash table is filled only while the interface language is formal German.
         ' Otherwise that entry is left as it was.
         If clsISOLang.German_Formal.IsEqual(gUserInterface.CurISOLang, False) Then
-            mintGermanNameLCaseHash(i) = intGermanNameLCaseHash
+            mintGermanNameLCaseHash(i) = intNameLCaseHash
         End If
-        ' This holds the hash of the display name passed in, in whatever language it is given.
-        mintCurNameLCaseHash(i) = intGermanNameLCaseHash
+        mintCurNameLCaseHash(i) = intNameLCaseHash
         mblnColorUsed(i) = vblnCurrentlyUsed
     End Sub
     Friend Function Name(ByVal veintType As menuType) As String
