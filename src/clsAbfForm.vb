@@ -61,6 +61,7 @@ Friend Class clsAbfForm
             Dim intStatH_Px As Integer
             Dim intElemCtrl_Px As Integer
             Dim intElemStat_Px As Integer
+            Dim intNGaps As Integer
             Dim intHalf_Px As Integer
             Dim i As Short
             Dim shoPosElem(3) As Short
@@ -214,9 +215,9 @@ Friend Class clsAbfForm
 
                     intCtrlW_Px = pnlControls.Width + pnlInfo.Width
                     ' Natural strip width assumes a picture as wide as the controls panel, plus
-                    ' two gaps. intElemStat_Px is the number of gaps.
+                    ' two gaps.
                     intElemCtrl_Px = 2 * pnlControls.Width + pnlInfo.Width + 2 * intGap_Px
-                    intElemStat_Px = 2
+                    intNGaps = 2
 
                 Else
 
@@ -225,7 +226,7 @@ Friend Class clsAbfForm
                     intCtrlH_Px = MaxInt(intCtrlH_Px, pnlControls.Height + pnlInfo.Height + intGap_Px)
                     intCtrlW_Px = MaxInt(pnlControls.Width, pnlInfo.Width)
                     intElemCtrl_Px = intCtrlW_Px + pnlControls.Width + intGap_Px
-                    intElemStat_Px = 1
+                    intNGaps = 1
 
                 End If
 
@@ -238,28 +239,28 @@ Friend Class clsAbfForm
                     ' divided by the strip height, capped at 3 (ELASTIC_GAP + 1). Example: width
                     ' 1000, panels 500, two gaps of 8, height 100 gives 4.84, capped to 3, so the
                     ' picture is 300 x 100.
-                    sngCtrlMaxFct = MinSng(CSng((rintElemW_Px - (intCtrlW_Px + intElemStat_Px * intGap_Px)) / intCtrlH_Px), ELASTIC_GAP + 1)
+                    sngCtrlMaxFct = MinSng(CSng((rintElemW_Px - (intCtrlW_Px + intNGaps * intGap_Px)) / intCtrlH_Px), ELASTIC_GAP + 1)
                     intStatW_Px = intCtrlH_Px * sngCtrlMaxFct
                     intStatH_Px = intCtrlH_Px
 
                     If sngCtrlMinFct < 1 Then intStatH_Px = intCtrlH_Px * sngCtrlMinFct
 
-                    ' From here intElemStat_Px holds the spacing, not the gap count: leftover
-                    ' width shared across the gaps. For the example, (1000 - 800) / 2 = 100.
-                    intElemStat_Px = (rintElemW_Px - (intStatW_Px + intCtrlW_Px)) / intElemStat_Px
+                    ' The spacing is the leftover width shared across the gaps. For the example,
+                    ' (1000 - 800) / 2 = 100.
+                    intElemStat_Px = (rintElemW_Px - (intStatW_Px + intCtrlW_Px)) / intNGaps
 
                 Else
 
                     ' Not enough width to centre the natural strip. The ratio is floored at 2/3,
                     ' the spacing stays at intGap_Px and the strip is centred at its computed
                     ' width.
-                    sngCtrlMaxFct = MaxSng(CSng((intBrdWNet_Px - (intCtrlW_Px + intElemStat_Px * intGap_Px)) / intCtrlH_Px), 0.6666667!)
+                    sngCtrlMaxFct = MaxSng(CSng((intBrdWNet_Px - (intCtrlW_Px + intNGaps * intGap_Px)) / intCtrlH_Px), 0.6666667!)
                     intStatW_Px = intCtrlH_Px * sngCtrlMaxFct
                     intStatH_Px = intCtrlH_Px
 
                     If sngCtrlMinFct < 1 Then intStatH_Px = intCtrlH_Px * sngCtrlMinFct
 
-                    intElemCtrl_Px = intStatW_Px + intCtrlW_Px + intElemStat_Px * intGap_Px
+                    intElemCtrl_Px = intStatW_Px + intCtrlW_Px + intNGaps * intGap_Px
 
                     rintElemX_Px = vintBrdL_Px + (intBrdWNet_Px - intElemCtrl_Px) / 2
                     rintElemW_Px = intElemCtrl_Px
@@ -367,14 +368,14 @@ Friend Class clsAbfForm
                     ' up.
                     intCtrlH_Px = pnlControls.Height + pnlInfo.Height
                     intElemCtrl_Px = 2 * pnlControls.Height + pnlInfo.Height + 2 * intGap_Px
-                    intElemStat_Px = 2
+                    intNGaps = 2
 
                 Else
 
                     intCtrlW_Px = MaxInt(intCtrlW_Px, pnlControls.Width + pnlInfo.Width + intGap_Px)
                     intCtrlH_Px = MaxInt(pnlControls.Height, pnlInfo.Height)
                     intElemCtrl_Px = intCtrlH_Px + pnlControls.Height + intGap_Px
-                    intElemStat_Px = 1
+                    intNGaps = 1
 
                 End If
 
@@ -385,23 +386,23 @@ Friend Class clsAbfForm
 
                     ' Vertical ratio is picture height over strip width, capped at 1.5, with a
                     ' floor of 1/3 in the narrow case below.
-                    sngCtrlMaxFct = MinSng(CSng((rintElemH_Px - (intCtrlH_Px + intElemStat_Px * intGap_Px)) / intCtrlW_Px), 1.5!)
+                    sngCtrlMaxFct = MinSng(CSng((rintElemH_Px - (intCtrlH_Px + intNGaps * intGap_Px)) / intCtrlW_Px), 1.5!)
                     intStatH_Px = intCtrlW_Px * sngCtrlMaxFct
                     intStatW_Px = intCtrlW_Px
 
                     If sngCtrlMinFct < 1 Then intStatW_Px = intCtrlW_Px * sngCtrlMinFct
 
-                    intElemStat_Px = (rintElemH_Px - (intStatH_Px + intCtrlH_Px)) / intElemStat_Px
+                    intElemStat_Px = (rintElemH_Px - (intStatH_Px + intCtrlH_Px)) / intNGaps
 
                 Else
 
-                    sngCtrlMaxFct = MaxSng(CSng((intBrdHNet_Px - (intCtrlH_Px + intElemStat_Px * intGap_Px)) / intCtrlW_Px), 0.33333334!)
+                    sngCtrlMaxFct = MaxSng(CSng((intBrdHNet_Px - (intCtrlH_Px + intNGaps * intGap_Px)) / intCtrlW_Px), 0.33333334!)
                     intStatH_Px = intCtrlW_Px * sngCtrlMaxFct
                     intStatW_Px = intCtrlW_Px
 
                     If sngCtrlMinFct < 1 Then intStatW_Px = intCtrlW_Px * sngCtrlMinFct
 
-                    intElemCtrl_Px = intStatH_Px + intCtrlH_Px + intElemStat_Px * intGap_Px
+                    intElemCtrl_Px = intStatH_Px + intCtrlH_Px + intNGaps * intGap_Px
 
                     rintElemY_Px = vintBrdT_Px + (intBrdHNet_Px - intElemCtrl_Px) / 2
                     rintElemH_Px = intElemCtrl_Px
