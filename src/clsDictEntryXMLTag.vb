@@ -1761,6 +1761,7 @@ Friend Class clsDictEntryXMLTag
         Dim intEnd As Integer, intClose As Integer
         Dim intOpenBraces As Integer
         Dim intCloseBraces As Integer, strSearchBracket As String, strReplaceBracket As String
+        Dim intExampleBegin As Integer, intExampleEnd As Integer
         Dim strReplace As String
         Dim strMargin As String
         Dim strSearch As String
@@ -2018,16 +2019,14 @@ Friend Class clsDictEntryXMLTag
                     Do While True
                         intSt = InStr(intSt + 1, vstrLine, strSearch)
                         If intSt = 0 Then Exit Do
-                        ' intOpenBraces and intCloseBraces are reused here as positions: the
-                        ' start of the example text and the start of its closing tag.
-                        intOpenBraces = intSt + strSearch.Length
-                        intCloseBraces = InStr(intOpenBraces, vstrLine, strReplace)
+                        intExampleBegin = intSt + strSearch.Length
+                        intExampleEnd = InStr(intExampleBegin, vstrLine, strReplace)
                         ' Without a closing tag, the rewrite for this pattern stops.
-                        If intCloseBraces = 0 Then Exit Do
+                        If intExampleEnd = 0 Then Exit Do
                         If blnSplitLine Then
-                            vstrLine = Left(vstrLine, intSt - 1) & Tx("</~1>~2<lem.form>", strBeginMarginSymbol, strMargin) & Mid(vstrLine, intOpenBraces, intCloseBraces - intOpenBraces) & "</lem.form>" & Mid(vstrLine, intCloseBraces + strReplace.Length)
+                            vstrLine = Left(vstrLine, intSt - 1) & Tx("</~1>~2<lem.form>", strBeginMarginSymbol, strMargin) & Mid(vstrLine, intExampleBegin, intExampleEnd - intExampleBegin) & "</lem.form>" & Mid(vstrLine, intExampleEnd + strReplace.Length)
                         Else
-                            vstrLine = Left(vstrLine, intSt - 1) & strSearchBracket & Mid(vstrLine, intOpenBraces, intCloseBraces - intOpenBraces) & Tx("</~1>", strBeginMarginSymbol) & Mid(vstrLine, intCloseBraces + strReplace.Length)
+                            vstrLine = Left(vstrLine, intSt - 1) & strSearchBracket & Mid(vstrLine, intExampleBegin, intExampleEnd - intExampleBegin) & Tx("</~1>", strBeginMarginSymbol) & Mid(vstrLine, intExampleEnd + strReplace.Length)
                         End If
                     Loop
                 Next
