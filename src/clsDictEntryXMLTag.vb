@@ -1761,6 +1761,7 @@ Friend Class clsDictEntryXMLTag
         Dim intEnd As Integer, intClose As Integer
         Dim intOpenBraces As Integer
         Dim intCloseBraces As Integer, strSearchBracket As String, strReplaceBracket As String
+        Dim strSepText As String
         Dim intExampleBegin As Integer, intExampleEnd As Integer
         Dim strReplace As String
         Dim strMargin As String
@@ -1975,24 +1976,24 @@ Friend Class clsDictEntryXMLTag
                 Not vEDict Is Nothing AndAlso vEDict.Type = clsEDict.menuType.HW_LAT_DEU _
                 Then
             ' The four separator forms are: a comma; a comma and a space; a comma followed by
-            ' a "Gen." label; and homonym number 1 with a comma. strSearchBracket holds the
-            ' plain-text form of the same separator.
+            ' a "Gen." label; and homonym number 1 with a comma. strSepText holds the plain-text
+            ' form of the same separator.
             For intGr = 1 To 4
-                strSearchBracket = ""
+                strSepText = ""
                 strMargin = ""
                 Select Case intGr
                     Case 1
                         strMargin = "<sep>,</sep>"
-                        strSearchBracket = ","
+                        strSepText = ","
                     Case 2
                         strMargin = "<sep>, </sep>"
-                        strSearchBracket = ", "
+                        strSepText = ", "
                     Case 3
                         strMargin = "<sep>,</sep><italic> Gen.</italic>"
-                        strSearchBracket = ", Gen."
+                        strSepText = ", Gen."
                     Case 4
                         strMargin = "<hom.num>1</hom.num><sep>,</sep>"
-                        strSearchBracket = "1,"
+                        strSepText = "1,"
                 End Select
                 ' After a lemma or lem.var the example becomes a lem.form. After an example,
                 ' the two examples are merged into one, with the separator written as text
@@ -2026,7 +2027,7 @@ Friend Class clsDictEntryXMLTag
                         If blnSplitLine Then
                             vstrLine = Left(vstrLine, intSt - 1) & Tx("</~1>~2<lem.form>", strBeginMarginSymbol, strMargin) & Mid(vstrLine, intExampleBegin, intExampleEnd - intExampleBegin) & "</lem.form>" & Mid(vstrLine, intExampleEnd + strReplace.Length)
                         Else
-                            vstrLine = Left(vstrLine, intSt - 1) & strSearchBracket & Mid(vstrLine, intExampleBegin, intExampleEnd - intExampleBegin) & Tx("</~1>", strBeginMarginSymbol) & Mid(vstrLine, intExampleEnd + strReplace.Length)
+                            vstrLine = Left(vstrLine, intSt - 1) & strSepText & Mid(vstrLine, intExampleBegin, intExampleEnd - intExampleBegin) & Tx("</~1>", strBeginMarginSymbol) & Mid(vstrLine, intExampleEnd + strReplace.Length)
                         End If
                     Loop
                 Next
