@@ -11,6 +11,7 @@ Partial Friend Class frmUnit
 		Dim blnTranslation As Boolean
 		Dim blnHAPIVoices() As Boolean
 		Dim blnOnlyOne As Boolean
+		Dim blnOnlyOneDirec As Boolean
 		Dim blnTabDelete As Boolean
 		Dim blnHAPILangSpec As Boolean
 		Dim blnWithHAPI As Boolean
@@ -237,13 +238,12 @@ Partial Friend Class frmUnit
 			' current "3" selects index 2.
 			SetCbo(cboDirec(intQA), InStr(mstrDirecPoss(intQA), mchrDirecCur(intQA)) - 1)
 			
-			' blnOnlyOne is reused here for the direction combo.
-			blnOnlyOne = (cboDirec(intQA).Items.Count = 1)
+			blnOnlyOneDirec = (cboDirec(intQA).Items.Count = 1)
 			If cboDirec(intQA).Items.Count = 1 Then
 				lblDirec(intQA).Text = cboDirec(intQA).Items(0).ToString()
 			End If
-			cboDirec(intQA).Visible = mblnDirecVis(intQA) And Not blnOnlyOne
-			lblDirec(intQA).Visible = mblnDirecVis(intQA) And blnOnlyOne
+			cboDirec(intQA).Visible = mblnDirecVis(intQA) And Not blnOnlyOneDirec
+			lblDirec(intQA).Visible = mblnDirecVis(intQA) And blnOnlyOneDirec
 			
 			strToolTip = ""
 			If meintCurTrainType = genuTT.Dictation Or meintCurCont = clsAbf.menuCont.FormOrGap Then
