@@ -411,11 +411,10 @@ Partial Friend Class uctFilter
 
         If Not mblnInitializeDone Then Exit Sub
 
-        ' This holds the index just selected. At 0 (no limit) the limit becomes the current
-        ' selection count from lblSel. Otherwise the count kept from the last collection is
-        ' restored.
-        Dim intOld As Integer = Me.cboLimitCrit.SelectedIndex
-        If intOld = 0 Then
+        ' At 0 (no limit) the limit becomes the current selection count from lblSel. Otherwise
+        ' the count kept from the last collection is restored.
+        Dim intSelIndex As Integer = Me.cboLimitCrit.SelectedIndex
+        If intSelIndex = 0 Then
             mTxtLimit.FromSng(CultSng(Me.lblSel.Text, 0), True)      'Der eine maximal mögliche Wert
         Else
             mTxtLimit.FromInt(Me.mintLimitCopy, True)             'Der Wert aus der letzten Kollektion
