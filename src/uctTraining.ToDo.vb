@@ -90,6 +90,7 @@ Partial Friend Class uctTraining
 		Dim R As Integer
 		Dim sysMakingNoMatch As clsSys
 		Dim intAddMisses As Integer
+		Dim intFirstPhrLine As Integer
 		Dim dblFactorWrong As Double
 		Dim intAbfNo As Integer
 		Dim intWrongFrom As Integer
@@ -220,21 +221,21 @@ Partial Friend Class uctTraining
 				blnSptFirst = vintIntoBox < mSysGroup.BoxLearned And vintIntoBox > intPreviousBox
 				blnSptSecond = vintIntoBox = mSysGroup.BoxLearned
 			Else
-				' Build one fate letter per non-comment line; intAddMisses briefly holds the index
-				' of the first phrase line, or -1 if there is none.
+				' Build one fate letter per non-comment line; intFirstPhrLine stays -1 if there is no
+				' phrase line.
 				strTMFate = ""
-				intAddMisses = -1
+				intFirstPhrLine = -1
 				For UNo = 0 To mVP(genuCT.QU).VEntry.mintNVLin - 1
-					If intAddMisses = -1 And mVP(genuCT.QU).VEntry.LinIsPhr(UNo) Then intAddMisses = UNo
+					If intFirstPhrLine = -1 And mVP(genuCT.QU).VEntry.LinIsPhr(UNo) Then intFirstPhrLine = UNo
 					Select Case mVP(genuCT.QU).VEntry.mVLin(UNo).Type
 						Case clsVLin.menuType.Comment, clsVLin.menuType.GeneralComment
 						Case Else
 							strTMFate = strTMFate & Mid(mstrTMFate, UNo + 1, 1)
 					End Select
 				Next 
-				If intAddMisses >= 0 Then
-					strTMFatePhr = VB.Left(strTMFate, intAddMisses)
-					strTMFateGap = Mid(strTMFate, intAddMisses + 1)
+				If intFirstPhrLine >= 0 Then
+					strTMFatePhr = VB.Left(strTMFate, intFirstPhrLine)
+					strTMFateGap = Mid(strTMFate, intFirstPhrLine + 1)
 				Else
 					strTMFatePhr = strTMFate
 					strTMFateGap = ""
