@@ -7,6 +7,7 @@ Partial Friend Class uctCrossword
         Dim intI As Integer
         Dim intIDirec As Integer
         Dim intSpeakerX, intSpeakerY As Integer
+        Dim intFirstX, intFirstY As Integer
         Dim objCurrentCAbf As clsCrossAbf
         Dim objSpeaker As clsCrossFieldSpeaker
 
@@ -42,10 +43,9 @@ Partial Friend Class uctCrossword
                                                 mDisplay.PaintOrInvalidateField(picCrossword, mVF.Stys, mField, intSpeakerX, intSpeakerY, False, False, mUnitOpt)
                                             End If
                                         End If
-                                        ' vintX and vintY are ByVal and are only reused here to
-                                        ' move the cursor to the word's first letter.
-                                        Call .GetFirstPos(vintX, vintY)
-                                        mState.SetCur(vintX, vintY)
+                                        ' The cursor moves to the word's first letter.
+                                        Call .GetFirstPos(intFirstX, intFirstY)
+                                        mState.SetCur(intFirstX, intFirstY)
                                         ' The word's direction is taken over because the speaker
                                         ' cell may lie where words of two directions meet.
                                         mState.meintCurDirec = .meintDirec  'For cases where word bridges vertical and horizontal word
