@@ -776,7 +776,7 @@ Partial Friend Class uctTraining
         ' Each answer adds medium code of 1 interlocutor
         ' each correct answer in dictation and oral adds 1 complete phrase plus InsideInf
 
-        Dim blnHideText As Boolean, blnOneTime As Boolean
+        Dim blnHideText As Boolean, blnShowIPA As Boolean
         Dim intNTodoSent As Integer
         Dim ptpComp As clsVPComposeFormat
         Dim strVocMx As String, strSentMx As String
@@ -791,18 +791,18 @@ Partial Friend Class uctTraining
 
             'Structure of QU is also used in AN
             Select Case veintCT
-                Case genuCT.QU : blnHideText = mUnitOpt.mblnHideTextQU : blnOneTime = mUnitOpt.mblnShowIPAQU
+                Case genuCT.QU : blnHideText = mUnitOpt.mblnHideTextQU : blnShowIPA = mUnitOpt.mblnShowIPAQU
                 Case genuCT.AN
                     ' When the translation may be shown, the answer is composed without gaps or
                     ' IPA.
                     If mblnMayShowTranslation Then
                         'Translation without gap
-                        blnHideText = False : blnOneTime = False
+                        blnHideText = False : blnShowIPA = False
                     Else
-                        blnHideText = mUnitOpt.mblnHideTextAN : blnOneTime = mUnitOpt.mblnShowIPAAN
+                        blnHideText = mUnitOpt.mblnHideTextAN : blnShowIPA = mUnitOpt.mblnShowIPAAN
                     End If
                 Case genuCT.TR
-                    blnHideText = mUnitOpt.mblnHideTextAN : blnOneTime = mUnitOpt.mblnShowIPAAN
+                    blnHideText = mUnitOpt.mblnHideTextAN : blnShowIPA = mUnitOpt.mblnShowIPAAN
                 Case Else : UnexpectedCase("")
             End Select
 
@@ -811,7 +811,7 @@ Partial Friend Class uctTraining
                 .Clear()
                 .SetLinMainForTrain(mVP(veintCT).VEntry, strVocMx, strSentMx)
                 .SetLinAddForTrain(mVF.Stys)
-                .SetLinMediaForTrain(mUnitOpt.mblnHapiUse, blnOneTime, gOptionsOpt.mblnHideIPAPhr, _
+                .SetLinMediaForTrain(mUnitOpt.mblnHapiUse, blnShowIPA, gOptionsOpt.mblnHideIPAPhr, _
                                      gOptionsOpt.mblnShowMedSymbolAud Or blnHideText, mVF.Stys)
 
                 .SetMedStyle(True, False, clsVP.menuMedStyle.SmallSymbol, clsVP.menuIPAStyle.Text, True, clsVP.menuSortStyle.Delete, "")
