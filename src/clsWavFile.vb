@@ -1721,7 +1721,7 @@ Friend Class clsWavFile
     ''' </summary>
     Friend ReadOnly Property FirstSampleAfterSettlingTime() As Integer
         Get
-            Dim blnAboveZero As Boolean
+            Dim blnBelowZero As Boolean
             Dim lngISample As Integer
             Dim lngISampleOfStart As Integer
             Dim lngISampleOfEnd As Integer
@@ -1735,12 +1735,11 @@ Friend Class clsWavFile
             lngISampleOfStart = 0
             lngSpanMax = 0
             lngISampleOfEnd = 0
-            blnAboveZero = (GetSample(lngISampleOfEnd) < 0)
+            blnBelowZero = (GetSample(lngISampleOfEnd) < 0)
             For lngISample = 0 To lngSampleMaxToCheck
                 shoAmp = GetSample(lngISample)
-                ' blnAboveZero holds whether the reference sample was negative; zero counts as
-                ' non-negative.
-                If blnAboveZero = (shoAmp < 0) Then
+                ' Zero counts as non-negative.
+                If blnBelowZero = (shoAmp < 0) Then
                     Continue For
                 End If
                 ' A stretch still running at the last checked sample is never compared.
@@ -1749,7 +1748,7 @@ Friend Class clsWavFile
                     lngSpanMax = lngISample - lngISampleOfEnd
                 End If
                 lngISampleOfEnd = lngISample
-                blnAboveZero = (shoAmp < 0)
+                blnBelowZero = (shoAmp < 0)
             Next lngISample
             If lngSpanMax / mintSamplesPerSec < 0.07 Then Exit Property
             If lngISampleOfStart > CInt(lngSpanMax * 0.2) Then
