@@ -231,7 +231,7 @@ Friend Class clsWavClickGraph
         Dim dblPreviousSharpened As Double
 
         Dim intStartSmp As Integer
-        Dim intCntSmp As Integer
+        Dim intLastSmp As Integer
         Dim dblRange As Double
 
         Dim dblValues() As Double
@@ -246,16 +246,15 @@ Friend Class clsWavClickGraph
         End If
 
         intStartSmp = vdblStart_sec * vWavFile.mintSamplesPerSec
-        ' intCntSmp is the last index, not a count, and is clipped so reading stops at
-        ' mintSampleMax.
-        intCntSmp = MinInt(mintTestWidth_smp - 1, vWavFile.mintSampleMax - intStartSmp)
+        ' It is clipped so reading stops at mintSampleMax.
+        intLastSmp = MinInt(mintTestWidth_smp - 1, vWavFile.mintSampleMax - intStartSmp)
 
         intValueMaxAmp = vWavFile.MaxPossibleAmp
 
-        ReDim dblValues(intCntSmp)
-        ReDim dblSharpened(intCntSmp)
+        ReDim dblValues(intLastSmp)
+        ReDim dblSharpened(intLastSmp)
 
-        For i = 0 To intCntSmp
+        For i = 0 To intLastSmp
             ' Both signals are divided by the plain file's MaxPossibleAmp, so their values share
             ' one scale.
             dblValues(i) = vWavFile.GetSample(intStartSmp + i) / intValueMaxAmp
@@ -266,7 +265,7 @@ Friend Class clsWavClickGraph
         dblSharpenedMax = Double.MinValue
 
         'NOW CALCULATE RMS AND SPAN OF THE SHARPENED SIGNAL
-        For i = 0 To intCntSmp
+        For i = 0 To intLastSmp
             dblValue = dblValues(i)
             dblSampleRMS += dblValue * dblValue
 
@@ -292,7 +291,7 @@ Friend Class clsWavClickGraph
         'NOW COUNT NUMBER OF CROSSOVERS WITH A MARKED INTERSECTION
         dblRange = 0.0008
         stZ1 = TriState.UseDefault
-        For i = 0 To intCntSmp
+        For i = 0 To intLastSmp
             dblValueSharpened = dblSharpened(i)
 
             If i > 0 Then
