@@ -1199,7 +1199,7 @@ Friend Class frmDBCat
         Dim mintLenght As Integer
         Dim msngP As Single
         Dim msngPMax As Single
-        Dim mintRowPosFirst As Integer
+        Dim mintSourceCatID As Integer
         Dim mintSelCount As Integer
         Dim mintRow As Integer
         Dim mintPercent As Integer
@@ -1253,9 +1253,8 @@ Friend Class frmDBCat
         msngPMax = 0.0!
         mintDestMin = 0
 
-        ' Here mintRowPosFirst is a cursor over category IDs in mintRefCount, not a grid position.
-        ' It only moves forward, so sources are handed out in ascending ID order.
-        mintRowPosFirst = 0
+        ' mintSourceCatID only moves forward, so sources are handed out in ascending ID order.
+        mintSourceCatID = 0
         For mintRow = 0 To mintLenght - 1
 
             'Quelle: immer diejenige Kategorie verwenden, die am meisten aktuelle Vokabeln umfasst
@@ -1274,31 +1273,31 @@ Friend Class frmDBCat
             While (mintPercentOld > 0)
 
                 'Quellkategorie bestimmen: überspringen, wenn keine Treffer vorhanden
-                While (mintRefCount(mintRowPosFirst) = 0) And (mintRowPosFirst < mintCatIDMax)
-                    mintRowPosFirst += 1
+                While (mintRefCount(mintSourceCatID) = 0) And (mintSourceCatID < mintCatIDMax)
+                    mintSourceCatID += 1
                 End While
 
                 ' Every ID is used up, so any share still open stays short and that row gets a
                 ' smaller count.
-                If mintRefCount(mintRowPosFirst) = 0 Then
+                If mintRefCount(mintSourceCatID) = 0 Then
                     'Alle ungültigen Kategorien abarbeiten
                     Exit While
                 End If
 
                 'Quellkategorie anzeigen
-                If mintRefCount(mintRowPosFirst) < mintPercentOld Then
+                If mintRefCount(mintSourceCatID) < mintPercentOld Then
                     'Quellkategorie aufbereiten
-                    mintCountNew += mintRefCount(mintRowPosFirst)
-                    mstrNew.Append(DataStr(mintRowPosFirst) & _
-                                                        "/" & DataStr(mintRefCount(mintRowPosFirst)) & "/")
-                    mintPercentOld -= mintRefCount(mintRowPosFirst)
-                    mintRefCount(mintRowPosFirst) = 0
+                    mintCountNew += mintRefCount(mintSourceCatID)
+                    mstrNew.Append(DataStr(mintSourceCatID) & _
+                                                        "/" & DataStr(mintRefCount(mintSourceCatID)) & "/")
+                    mintPercentOld -= mintRefCount(mintSourceCatID)
+                    mintRefCount(mintSourceCatID) = 0
                 Else
                     'Mehr Vokabeln in zugewiesen Kategorien als für den aktuellen Schub notwendig!
                     mintCountNew += mintPercentOld
-                    mstrNew.Append(DataStr(mintRowPosFirst) & _
+                    mstrNew.Append(DataStr(mintSourceCatID) & _
                                 "/" & DataStr(mintPercentOld) & "/")
-                    mintRefCount(mintRowPosFirst) -= mintPercentOld
+                    mintRefCount(mintSourceCatID) -= mintPercentOld
                     mintPercentOld = 0
                 End If
             End While
