@@ -1385,7 +1385,7 @@ Friend Class clsTutorial
     Friend Sub PlanCalc(ByVal vblnTodayPlanKeep As Boolean, ByVal vintPlanOffset As Integer)
 
         Dim intI0 As Integer
-        Dim sngC0, sngC1, sngC2, sngPar0, sngPar1, sngPar2, sngSum0, sngSum1, sngStart As Single
+        Dim sngC0, sngC1, sngC2, sngPar0, sngPar1, sngPar2, sngSum0, sngDayPrev, sngStart As Single
         Dim sngDay(), sngDayB2z, sngDayNullToB, sngDayB1z, sngSum1Norm As Single
 
         'Stützstellen:
@@ -1418,19 +1418,19 @@ Friend Class clsTutorial
         sngSum0 = 0
         'Alle vergangenen Lerntage bleiben unangetastet
         sngStart = vintPlanOffset
-        ' sngSum1 holds the previous day index. The first remaining day is therefore weighted
-        ' by the curve value at the last past day (vintPlanOffset).
-        sngSum1 = sngStart
+        ' The first remaining day is weighted by the curve value at the previous day, the last
+        ' past day (vintPlanOffset).
+        sngDayPrev = sngStart
         ReDim sngDay(mintNDayPlan)
         For intI0 = vintPlanOffset + 1 To mintNDayPlan
             If mshoDayPlanIntensity(intI0) > 0 Then
                 ' Example: intensity 3 at a curve value of 0.5 gives (3 + 4) × 1.0 = 7. Days
                 ' with intensity 0 add nothing, so their target repeats the one before.
                 sngSum0 = sngSum0 + CSng((mshoDayPlanIntensity(intI0) + mshoDAY_INTENSITY_OFFSET) * _
-                (0.5 + sngPar0 * sngSum1 * sngSum1 + sngPar1 * sngSum1 + sngPar2))
+                (0.5 + sngPar0 * sngDayPrev * sngDayPrev + sngPar1 * sngDayPrev + sngPar2))
             End If
             sngDay(intI0) = sngSum0
-            sngSum1 = intI0
+            sngDayPrev = intI0
         Next intI0
         ' The graph state is refreshed here because the branch that does not keep today's plan
         ' reads the current progress.
