@@ -1467,20 +1467,19 @@ Friend Class clsTutorial
     ''' </summary>
     Friend Sub PaintCurve(ByVal g As System.Drawing.Graphics, ByVal pic As PictureBox)
         'Zeichnet die Parabel durch die drei Kurvenpunkte
-        Dim Par0, Par1, Par2, x0_d, y0_d, xr_d, yr_d, x_d, _
+        Dim Par0, Par1, Par2, x0_d, y0_d, xr_d, yr_d, x1_d, x_d, _
         sngDayB2z, sngDayNullToB, sngDayB1z As Single
         Dim objGrayPen As Pen
 
         'Parameter berechnen:
         x0_d = 0
         xr_d = CSng((pic.ClientRectangle.Width - 1) / 2)
-        ' yr_d holds the right x coordinate here; it becomes a y value only inside the loop.
-        yr_d = pic.ClientRectangle.Width - 1
+        x1_d = pic.ClientRectangle.Width - 1
         sngDayB2z = pic.ClientRectangle.Height * (1 - msngCurve(0))
         sngDayNullToB = pic.ClientRectangle.Height * (1 - msngCurve(1))
         sngDayB1z = pic.ClientRectangle.Height * (1 - msngCurve(2))
-        Par0 = ((sngDayB2z - sngDayNullToB) / (x0_d - xr_d) - (sngDayNullToB - sngDayB1z) / (xr_d - yr_d)) / _
-        ((x0_d * x0_d - xr_d * xr_d) / (x0_d - xr_d) - (xr_d * xr_d - yr_d * yr_d) / (xr_d - yr_d))
+        Par0 = ((sngDayB2z - sngDayNullToB) / (x0_d - xr_d) - (sngDayNullToB - sngDayB1z) / (xr_d - x1_d)) / _
+        ((x0_d * x0_d - xr_d * xr_d) / (x0_d - xr_d) - (xr_d * xr_d - x1_d * x1_d) / (xr_d - x1_d))
         Par1 = (sngDayB2z - sngDayNullToB - Par0 * (x0_d * x0_d - xr_d * xr_d)) / (x0_d - xr_d)
         Par2 = sngDayB2z - Par0 * x0_d * x0_d - Par1 * x0_d
         y0_d = sngDayB2z
