@@ -2961,6 +2961,7 @@ Friend Class clsTutorial
         ' vsngCheckValue at indices 0 to 27, so the array must hold at least 28 entries.
         Dim intD As Integer
         Dim intNewDoneDayCompare As Integer
+        Dim intNLearnDay As Integer
         Dim intIDayDoneLast, intIDayDoneAct As Integer
 
         intNewDoneDayCompare = IntOfNow
@@ -2991,24 +2992,22 @@ Friend Class clsTutorial
         vsngCheckValue(16) = 100
         vsngCheckValue(17) = mintEndDate - intNewDoneDayCompare
         'Lerntage zählen
-        intNewDoneDayCompare = 0
-        ' intNewDoneDayCompare is reused from here on to count learning days (intensity above
-        ' 0) up to each day of interest.
+        intNLearnDay = 0
         intIDayDoneLast = mintNextRegDate - mintStartDate + 1
         intIDayDoneAct = mintNextNecDate - mintStartDate + 1
         For intD = 1 To mintNDayPlan
-            If mshoDayPlanIntensity(intD) > 0 Then intNewDoneDayCompare = intNewDoneDayCompare + 1
-            If intD = vsngCheckValue(2) Then vsngCheckValue(18) = intNewDoneDayCompare
-            If intD = intIDayDoneLast Then vsngCheckValue(20) = intNewDoneDayCompare
-            If intD = intIDayDoneAct Then vsngCheckValue(21) = intNewDoneDayCompare
-            If intD = vsngCheckValue(11) Then vsngCheckValue(22) = intNewDoneDayCompare
+            If mshoDayPlanIntensity(intD) > 0 Then intNLearnDay = intNLearnDay + 1
+            If intD = vsngCheckValue(2) Then vsngCheckValue(18) = intNLearnDay
+            If intD = intIDayDoneLast Then vsngCheckValue(20) = intNLearnDay
+            If intD = intIDayDoneAct Then vsngCheckValue(21) = intNLearnDay
+            If intD = vsngCheckValue(11) Then vsngCheckValue(22) = intNLearnDay
         Next intD
         ' Indices 20 and 21 first hold learning-day counts up to the next regular and next
         ' necessary day. Here they become differences to today.
         vsngCheckValue(19) = vsngCheckValue(22) - vsngCheckValue(18)
         vsngCheckValue(20) = vsngCheckValue(22) - vsngCheckValue(20)
         vsngCheckValue(21) = vsngCheckValue(22) - vsngCheckValue(21)
-        vsngCheckValue(23) = intNewDoneDayCompare
+        vsngCheckValue(23) = intNLearnDay
         vsngCheckValue(24) = vsngCheckValue(23) - vsngCheckValue(22)
         vsngCheckValue(25) = vsngCheckValue(13) - vsngCheckValue(12) + 1
         vsngCheckValue(26) = msngDayPlanPerc(MinMaxInt(CInt(vsngCheckValue(11)) - 1, 1, mintNDayPlan)) * 100 - vsngCheckValue(12) + 1
