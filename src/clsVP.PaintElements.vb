@@ -20,7 +20,7 @@ Partial Friend Class clsVP
         Dim lngPar As Integer
         Dim lngCol As Integer
         Dim lngTab As Integer
-        Dim x As Integer
+        Dim yTo As Integer
         Dim y As Integer
         Dim vPrinPar As clsPrinPar
         Dim vPrinTab As clsPrinTab
@@ -47,11 +47,10 @@ Partial Friend Class clsVP
                         colFull = gColors(clsColors.menuType.TableCell)
                     End If
                     y = vPrinPar.mintYPos - vArgs.mintCurTop
-                    ' x holds the bottom row of the cell, not a horizontal position.
-                    ' PaintRangeVisible may clip both y and x because cells can be drawn partly.
-                    x = vPrinPar.mintYEnd - 1 - vArgs.mintCurTop
-                    If PaintRangeVisible(y, x, vArgs, vLayoutArgs, mintPrintError, True) Then
-                        PaintFillRect(colFull, vPrinCol.mintLeft, y, vPrinCol.Right - vArgs.mintPrinterSubX, x, vArgs)
+                    ' PaintRangeVisible may clip both y and yTo because cells can be drawn partly.
+                    yTo = vPrinPar.mintYEnd - 1 - vArgs.mintCurTop
+                    If PaintRangeVisible(y, yTo, vArgs, vLayoutArgs, mintPrintError, True) Then
+                        PaintFillRect(colFull, vPrinCol.mintLeft, y, vPrinCol.Right - vArgs.mintPrinterSubX, yTo, vArgs)
                         vbln = False
                         For lngPrinGap = 1 To mintNPrinGap
                             vPrinGap = mPrinGap(lngPrinGap)
@@ -95,7 +94,7 @@ Partial Friend Class clsVP
                                     vPrinCol.mintLeft + 1, _
                                     y + 1, _
                                     vPrinCol.Right - vArgs.mintPrinterSubX - 1, _
-                                    x - 1, vArgs)
+                                    yTo - 1, vArgs)
                             End If
                         End If
                     End If
