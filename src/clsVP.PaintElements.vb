@@ -31,6 +31,7 @@ Partial Friend Class clsVP
         Dim vPrinGap As clsPrinGap
         Dim vPrin As clsPrin
         Dim vbln As Boolean
+        Dim vblnPlainText As Boolean
         Dim colTrans As Color
         Dim colFull As Color
 
@@ -70,24 +71,23 @@ Partial Friend Class clsVP
                                 End If
                             End If
                         Next lngPrinGap
-                        ' vbln is reused here to mean the cell has plain text that is neither a
-                        ' fill-in nor a symbol. The inner area is tinted with the gap colour only
-                        ' when no such text exists.
+                        ' The inner area is tinted with the gap colour only when the cell has no
+                        ' plain text, that is text that is neither a fill-in nor a symbol.
                         If vbln Then
-                            vbln = False
+                            vblnPlainText = False
                             For lngPrin = 1 To mintNPrin
                                 vPrin = mPrin(lngPrin)
 
                                 If vPrin.BelongsToTableParCol(lngTab, lngPar, lngCol) Then
                                     If vPrin.mintFillIn <= 0 Then
                                         If Not vPrin.IsSymbol Then
-                                            vbln = True
+                                            vblnPlainText = True
                                             Exit For
                                         End If
                                     End If
                                 End If
                             Next lngPrin
-                            If Not vbln Then
+                            If Not vblnPlainText Then
                                 ' Tinting starts 1 px inside the cell so the cell colour drawn
                                 ' above stays visible as a frame.
                                 PaintFillRect(colTrans, _
