@@ -188,6 +188,7 @@ Friend Class clsSpelling
 
             Dim mstrQQQ As String, intQQ As Integer
             Dim intSYMB_BIT As Integer
+            Dim intPos As Integer
             Dim intDoesOccur As Integer
 
             For intSYMB_BIT = 1 To mintBIT_LEN_MAX
@@ -646,10 +647,9 @@ ALSO_KONK:
             '-----------------------------------------------------------------------------------
             '-  if mshoScore remains, the first variant in a row is added with its additional symbols
 
-            intSYMB_BIT = 1
+            intPos = 1
             ' Walks the typed text from position 1. At each position it consumes the longest used
-            ' variant that matches there and ends at the text end or at punctuation. intSYMB_BIT
-            ' serves as the text position here.
+            ' variant that matches there and ends at the text end or at punctuation.
             Do
 
                 Dim mintNr As Integer = 0, mintLenMax As Integer = 0, lngIYmax As Integer = 0
@@ -660,9 +660,9 @@ ALSO_KONK:
 
                         lngILen = Len(aRights(lngTJ).mstrText)
 
-                        If Mid(vstrTxt, intSYMB_BIT, lngILen) = CheckSpace(aRights(lngTJ).mstrText, mblnShiftSensitive, mblnCS_Accents, vblnRateAccents, vblnRateCapitals) Then
+                        If Mid(vstrTxt, intPos, lngILen) = CheckSpace(aRights(lngTJ).mstrText, mblnShiftSensitive, mblnCS_Accents, vblnRateAccents, vblnRateCapitals) Then
                             If lngILen > lngIYmax Then lngIYmax = lngILen
-                            If (intSYMB_BIT + lngILen > lngLen) Or (InStr(mstrPUNCTUATION, Mid(vstrTxt, intSYMB_BIT + lngILen, 1)) > 0) Then        '  at punctuation
+                            If (intPos + lngILen > lngLen) Or (InStr(mstrPUNCTUATION, Mid(vstrTxt, intPos + lngILen, 1)) > 0) Then        '  at punctuation
                                 If lngILen > mintLenMax Then
                                     mintNr = lngTJ
                                     mintLenMax = lngILen
@@ -676,13 +676,13 @@ ALSO_KONK:
 
                 If mintNr > 0 Then
 
-                    intSYMB_BIT = intSYMB_BIT + mintLenMax
+                    intPos = intPos + mintLenMax
                     ' WasUsed keeps a variant from being consumed twice. The group check below
                     ' also counts it as matched.
                     aRights(mintNr).meintUsage = clsSpellCheckVariant.menuUsage.WasUsed
-                    If intSYMB_BIT <= lngLen Then                   'skip further punctuation
-                        Do While intSYMB_BIT <= lngLen And InStr(mstrPUNCTUATION, Mid(vstrTxt, intSYMB_BIT, 1)) > 0
-                            intSYMB_BIT = intSYMB_BIT + 1
+                    If intPos <= lngLen Then                   'skip further punctuation
+                        Do While intPos <= lngLen And InStr(mstrPUNCTUATION, Mid(vstrTxt, intPos, 1)) > 0
+                            intPos = intPos + 1
                         Loop
                     End If
 
@@ -695,9 +695,9 @@ ALSO_KONK:
                     ' variant is found. The first char after it is the first error.
                     Do
                         mblnEqualFound = False : lngLenQQ = lngLenQQ + 1
-                        If intSYMB_BIT + lngLenQQ - 1 > lngLen Then Exit Do
+                        If intPos + lngLenQQ - 1 > lngLen Then Exit Do
 
-                        Dim mstrYPiece As String = Mid(vstrTxt, intSYMB_BIT, lngLenQQ)
+                        Dim mstrYPiece As String = Mid(vstrTxt, intPos, lngLenQQ)
 
                         For lngTJ = lngTJMin To lngTJMax
 
@@ -716,19 +716,19 @@ ALSO_KONK:
 
                     lngLenQQ = lngLenQQ - 1
 
-                    intSYMB_BIT = intSYMB_BIT + MaxInt(lngLenQQ, lngIYmax)
+                    intPos = intPos + MaxInt(lngLenQQ, lngIYmax)
 
-                    If intSYMB_BIT > 0 And intSYMB_BIT <= Len(mstrRESULT) Then
+                    If intPos > 0 And intPos <= Len(mstrRESULT) Then
 
                         ' Only the first error is kept visible. Marks before it are cleared.
-                        If intSYMB_BIT > 1 Then Mid(mstrRESULT, 1, intSYMB_BIT - 1) = Space(intSYMB_BIT - 1) 'clear the whole before spaces
-                        Mid(mstrRESULT, intSYMB_BIT, 1) = "x"                                               'a first symbol's unmatched
+                        If intPos > 1 Then Mid(mstrRESULT, 1, intPos - 1) = Space(intPos - 1) 'clear the whole before spaces
+                        Mid(mstrRESULT, intPos, 1) = "x"                                               'a first symbol's unmatched
 
                     End If
 
                     ' The error lies past the typed text, meaning the answer is too short, so one
                     ' x is appended.
-                    If intSYMB_BIT > Len(mstrRESULT) Then
+                    If intPos > Len(mstrRESULT) Then
                         mstrRESULT = mstrRESULT & "x"
                     End If
 
@@ -736,7 +736,7 @@ ALSO_KONK:
 
                 End If
 
-            Loop While intSYMB_BIT <= lngLen
+            Loop While intPos <= lngLen
 
             vIFillIn.mstrSpChMark = mstrRESULT
 
