@@ -38,7 +38,7 @@ Partial Friend Class frmUnit
         Dim strTmp As String
         Dim strLV As String
         Dim strLH As String
-        Dim intTmp As Boolean
+        Dim blnTmp As Boolean
         Dim strDirec As String
 
         '- Vokabeln zuordnen, Matrix erzeugen
@@ -77,12 +77,12 @@ Partial Friend Class frmUnit
         strSubAV = ""
         intBi = 0
         Do
-            intTmp = False
+            blnTmp = False
             ' "[lin" also matches other tags that start that way. Those move the search on but add
             ' no pattern character. The loop ends at the first miss or at the phrase part.
             intBi = InStr(intBi + 1, strNAV, "[lin")
             If intBi > 0 And intBi < intPhri Then
-                intTmp = True
+                blnTmp = True
                 If StrContainsAt(strNAV, intBi, "[lin]") Or StrContainsAt(strNAV, intBi, "[lin.f]") Then
 
                     If veintBlock = clsAbf.menuBlock.Wrd Then
@@ -118,7 +118,7 @@ Partial Friend Class frmUnit
                     End If
                 End If
             End If
-        Loop Until Not intTmp
+        Loop Until Not blnTmp
         ' Every "f" becomes "2" if any word of the question is already asked as "3", otherwise
         ' "3". A form is therefore asked only when no base word is, so the same word is never
         ' asked twice.
@@ -133,10 +133,10 @@ Partial Friend Class frmUnit
             strSubAS = ""
             intBi = 0
             Do
-                intTmp = False
+                blnTmp = False
                 intBi = InStr(intBi + 1, strNAS, "[lin")
                 If intBi > 0 And intBi < intPhrj Then
-                    intTmp = True
+                    blnTmp = True
                     If StrContainsAt(strNAS, intBi, "[lin]") Or StrContainsAt(strNAS, intBi, "[lin.f]") Then
                         If veintBlock = clsAbf.menuBlock.Wrd Then
                             If StrContainsAt(strNAS, intBi, "[lin.f]") Then
@@ -153,7 +153,7 @@ Partial Friend Class frmUnit
                         End If
                     End If
                 End If
-            Loop Until Not intTmp
+            Loop Until Not blnTmp
             ' strLV still holds the question's choice from above. The answer keeps "2" only if the
             ' question had a "3" and the answer has one too. Otherwise its forms are asked, so "f"
             ' turns into "3".
@@ -174,10 +174,10 @@ Partial Friend Class frmUnit
         ' The phrase scan starts after "[phr]" and runs to the end of the text.
         intBi = intPhri
         Do
-            intTmp = False
+            blnTmp = False
             intBi = InStr(intBi + 1, strNAV, "[lin")
             If intBi > 0 Then
-                intTmp = True
+                blnTmp = True
                 If StrContainsAt(strNAV, intBi, "[lin]") Or StrContainsAt(strNAV, intBi, "[lin.f]") Then
                     If veintBlock = clsAbf.menuBlock.Phr Then
                         If meintCurCont = clsAbf.menuCont.Translation Then
@@ -209,7 +209,7 @@ Partial Friend Class frmUnit
                     End If
                 End If
             End If
-        Loop Until Not intTmp
+        Loop Until Not blnTmp
         ' Same rule as for words, but judged only on the phrase question, independent of the word
         ' patterns.
         strLV = IIfStr(InStr(strSubFV, "3") > 0, "2", "3")
@@ -224,10 +224,10 @@ Partial Friend Class frmUnit
             strSubFS = ""
             intBi = intPhrj
             Do
-                intTmp = False
+                blnTmp = False
                 intBi = InStr(intBi + 1, strNAS, "[lin")
                 If intBi > 0 Then
-                    intTmp = True
+                    blnTmp = True
                     If StrContainsAt(strNAS, intBi, "[lin]") Or StrContainsAt(strNAS, intBi, "[lin.f]") Then
                         If veintBlock = clsAbf.menuBlock.Phr Then
                             If StrContainsAt(strNAS, intBi, "[lin.f]") Then
@@ -244,7 +244,7 @@ Partial Friend Class frmUnit
                         End If
                     End If
                 End If
-            Loop Until Not intTmp
+            Loop Until Not blnTmp
             strLV = IIfStr(strLV = "2" And InStr(strSubFS, "3") > 0, "2", "3")
             intBi = 0
             Do
