@@ -1441,7 +1441,7 @@ Friend Class clsTextImport
 
         Dim intPos0 As Integer
 
-        Dim strSepPos As Integer
+        Dim intSepPos As Integer
         Dim strSep1 As String
         Dim strTempPart As String
         Dim strSepNew As String
@@ -1450,16 +1450,16 @@ Friend Class clsTextImport
 
         intPos0 = 1
 
-        strSepPos = 1
+        intSepPos = 1
         strSep1 = ""
         ' Numbering at the beginning of the first line gets no [par] mark.
-        StartVTextSepNum(rstsCurText, strSepPos, strSep1, True)
-        If strSepPos > 1 Then
+        StartVTextSepNum(rstsCurText, intSepPos, strSep1, True)
+        If intSepPos > 1 Then
             ssty = New clsStyStringBuilder
             ssty.AppendTag("[sep]")
             ssty.AppendText(strSep1, mintSTY_IND_SEP)
             ssty.AppendTag("[/sep]" & vstrIPreSty)
-            rstsCurText.ReplaceAt(intPos0, strSepPos - intPos0, ssty)
+            rstsCurText.ReplaceAt(intPos0, intSepPos - intPos0, ssty)
             intPos0 += ssty.Length
         End If
 
@@ -1508,13 +1508,13 @@ Friend Class clsTextImport
             '--- ok, there is a sep at actual text position ---
 
             strTempPart = ""
-            strSepPos = intPos0 + strSep1.Length
+            intSepPos = intPos0 + strSep1.Length
             ' Separators that follow one another form a single run. For example, "; " directly
             ' followed by "[tab]" gives the run "; [tab]".
-            Do While StrContainsAt(rstsCurText.Text, strSepPos, mstrMainTextSeps, True, strTempPart)
+            Do While StrContainsAt(rstsCurText.Text, intSepPos, mstrMainTextSeps, True, strTempPart)
                 If String.IsNullOrEmpty(strTempPart) Then Exit Do
-                strSepPos += strTempPart.Length 'so ist strSepPos immer pos nach sep
-                strSep1 = Mid(rstsCurText.Text, intPos0, strSepPos - intPos0)
+                intSepPos += strTempPart.Length 'so ist intSepPos immer pos nach sep
+                strSep1 = Mid(rstsCurText.Text, intPos0, intSepPos - intPos0)
             Loop
             ' Paragraph and tab separators pass through placeholder characters, so a "[par]"
             ' or "[tab]" already written cannot be matched again by a later user separator.
@@ -1534,7 +1534,7 @@ Friend Class clsTextImport
             strSep1 = SReplace(strSep1, mchrTAB_TEMP, "[tab]", False)
 
             ' Numbering right after a separator joins the separator run.
-            StartVTextSepNum(rstsCurText, strSepPos, strSep1, False)
+            StartVTextSepNum(rstsCurText, intSepPos, strSep1, False)
 
             ssty = New clsStyStringBuilder
             ssty.AppendTag("[/lin]" & _
@@ -1542,7 +1542,7 @@ Friend Class clsTextImport
               "  [lin][sep]")
             ssty.AppendText(strSep1, mintSTY_IND_SEP)
             ssty.AppendTag("[/sep]" & vstrIPreSty)
-            rstsCurText.ReplaceAt(intPos0, strSepPos - intPos0, ssty)
+            rstsCurText.ReplaceAt(intPos0, intSepPos - intPos0, ssty)
             ' Moves past the inserted markup so the search continues after it.
             intPos0 += ssty.Length
         Loop While intPos0 <> 0
