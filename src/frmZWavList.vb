@@ -75,7 +75,7 @@ Friend Class frmZWavList
 
 	Private Sub cmdStart_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdStart.Click
 
-        Dim ch2, intCh As String
+        Dim ch2, strCh As String
 		
 		Dim strRecord As String = ""
 
@@ -87,7 +87,7 @@ Friend Class frmZWavList
 		FixedLenStrInit(strRecord, 256)
 		FixedLenStrInit(strDat, 28)
 
-        intCh = vbCrLf
+        strCh = vbCrLf
 
 		Dim intAllocated As Integer
 		Dim intNVoc As Integer
@@ -179,9 +179,9 @@ Friend Class frmZWavList
             Do
                 FileGet(intFileNumSrc, strRecord)
                 str = str & strRecord
-                If EOF(intFileNumSrc) AndAlso str <> "" AndAlso Not str.EndsWith(intCh) Then str = str & intCh
+                If EOF(intFileNumSrc) AndAlso str <> "" AndAlso Not str.EndsWith(strCh) Then str = str & strCh
                 Do
-                    pos = InStr(str, intCh)
+                    pos = InStr(str, strCh)
                     If pos > 0 Then
                         ch2 = Microsoft.VisualBasic.Left(str, pos - 1)
                         ' The 2 skips the CR and LF. Text after the last separator stays in str
