@@ -596,17 +596,17 @@ Friend Class clsExcel
 
         If vblnIsFirstOfVLin Then
             rintAddCount += 1
-            Dim intAddCountStr As String = mstrFOOTNOTE_BR1 & DataStr(rintAddCount) & mstrFOOTNOTE_BR2
-            vstbCell.Append(mstrSPACE_CORRECT & intAddCountStr)
+            Dim strAddCount As String = mstrFOOTNOTE_BR1 & DataStr(rintAddCount) & mstrFOOTNOTE_BR2
+            vstbCell.Append(mstrSPACE_CORRECT & strAddCount)
             ' The counter runs per language and per words or phrases, so each add cell starts at
             ' (1).
             If rintAddCount > 1 Then
                 vstbCellMedAndAdd.Append(mstrFOOTNOTE_SEP)
             End If
-            vstbCellMedAndAdd.Append(intAddCountStr & mstrSPACE_CORRECT)
+            vstbCellMedAndAdd.Append(strAddCount & mstrSPACE_CORRECT)
             ' A number that already appears in the line's own text would make the footnote
             ' ambiguous.
-            If InStr(vVLin.mstrText, intAddCountStr) > 0 Then
+            If InStr(vVLin.mstrText, strAddCount) > 0 Then
                 UnexpectedCase("")
             End If
         Else
