@@ -702,7 +702,7 @@ Partial Friend Class clsVP
                     Optional ByVal vsngDpiFacX As Single = 1, Optional ByVal vsngDpiFacY As Single = 1)
 
         Dim intScaleAdd0 As Integer
-        Dim intScaleAdd0Found As Boolean
+        Dim blnScaleAdd0Found As Boolean
         Dim intPrePrin As Integer
         Dim intRedWidth As Integer
 
@@ -731,7 +731,7 @@ Partial Friend Class clsVP
                 LayoutLoadImages()
             End If
 
-            intScaleAdd0Found = False
+            blnScaleAdd0Found = False
 
             ' With no pre-print elements there is nothing to lay out, and the result is
             ' unsuccessful.
@@ -775,7 +775,7 @@ Partial Friend Class clsVP
                         ' ending at 300 of 400 px gives 0.25.
                         sngExx = MinMaxSng(1 - intPrinYEndTopInRed / vintHigh, 0.0!, 1.0!)
                         vintScaleMin = mintScaleAdd
-                        intScaleAdd0Found = True
+                        blnScaleAdd0Found = True
                         intScaleAdd0 = mintScaleAdd
                     End If
                 ElseIf mintScaleAdd <= vintScaleMin Then
@@ -799,7 +799,7 @@ Partial Friend Class clsVP
                 ' The bounds have met and a fitting scale is known, so that scale is reused. On
                 ' the next pass it fits again and mintScaleAdd >= vintScaleMax, which ends the
                 ' loop with LayoutResult(True).
-                If (vintScaleMax = vintScaleMin) And intScaleAdd0Found Then
+                If (vintScaleMax = vintScaleMin) And blnScaleAdd0Found Then
                     mintScaleAdd = intScaleAdd0
                 Else
                     ' Next guess scales linearly between the bounds by sngExx and rounds to
@@ -807,7 +807,7 @@ Partial Friend Class clsVP
                     ' Int(6.4 + 0.5) = 6. If rounding lands on a lower bound already known to fit,
                     ' the next line steps one above it so the loop does not retry that scale.
                     mintScaleAdd = vintScaleMin + Int(sngExx * (vintScaleMax - vintScaleMin) + 0.5)
-                    If mintScaleAdd = vintScaleMin And intScaleAdd0Found Then
+                    If mintScaleAdd = vintScaleMin And blnScaleAdd0Found Then
                         mintScaleAdd = vintScaleMin + 1
                     End If
                 End If
