@@ -2027,8 +2027,8 @@ DoKreisrand:
         Dim y As Integer
         Dim intPos As Integer
         '----------------------------------------
-        Dim strPosSpa() As Short
-        Dim strPosPos() As Short
+        Dim shoPosSpa() As Short
+        Dim shoPosPos() As Short
         Dim strLine As String = ""
         Dim strText As String
         '----------------------------------------
@@ -2095,11 +2095,11 @@ DoKreisrand:
         '-----
         INPUT(vintNFile, intPosNumber)
         If intPosNumber > 0 Then
-            ReDim strPosPos(intPosNumber)
-            ReDim strPosSpa(intPosNumber)
+            ReDim shoPosPos(intPosNumber)
+            ReDim shoPosSpa(intPosNumber)
             For intPosIndex2 = 1 To intPosNumber
-                INPUT(vintNFile, strPosPos(intPosIndex2))
-                INPUT(vintNFile, strPosSpa(intPosIndex2))
+                INPUT(vintNFile, shoPosPos(intPosIndex2))
+                INPUT(vintNFile, shoPosSpa(intPosIndex2))
             Next intPosIndex2
         End If
         '-----
