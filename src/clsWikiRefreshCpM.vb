@@ -273,7 +273,7 @@ Friend Class clsWikiRefreshCpM
 
                 strWTCode = clsWiki.Export(Index3, Names3, Wiki.mblnAllowExternalLink)
 
-                Page3 = UploadPage(bgw, _
+                Page3 = UploadPage(bgw, strbError, _
                                    API, _
                                    Title(3), _
                                    strWTCode, _
@@ -345,7 +345,7 @@ no3:
 
             strWTCode = clsWiki.Export(Index2, Names2, Wiki.mblnAllowExternalLink)
 
-            Page2 = UploadPage(bgw, _
+            Page2 = UploadPage(bgw, strbError, _
                                API, _
                                Title(2), _
                                strWTCode, _
@@ -408,7 +408,7 @@ no1:
 
         strWTCode = clsWiki.Export(Index1, Names1, Wiki.mblnAllowExternalLink)
 
-        Page1 = UploadPage(bgw, _
+        Page1 = UploadPage(bgw, strbError, _
                            API, _
                            clsWikiPageNames.PageNameIndex1(), _
                            strWTCode, _
@@ -454,9 +454,11 @@ no2:
 
     ''' <summary>
     ''' Posts the page text with the given edit token and the revision it was based on; progress
-    ''' during the post is reported through bgw with vstrStatusBase.
+    ''' during the post is reported through bgw with vstrStatusBase. A post that gets no answer or an
+    ''' error status from the server is reported as an error of the run.
     ''' </summary>
     Private Shared Function UploadPage(ByVal bgw As BackgroundWorker, _
+                                       ByVal vstbError As StringBuilder, _
                                        ByVal vAPI As clsWikiApi, _
                                        ByVal vstrPageName As String, _
                                        ByVal vstrWTPageText As String, _
@@ -481,6 +483,7 @@ no2:
                                         bgw, _
                                         0, _
                                         vstrStatusBase)
+        If Not (Ex Is Nothing) Then ReportError(Tx("~1: ~2", vstrStatusBase, Ex.Message), vstbError, bgw)
 
         Return P
     End Function

@@ -326,6 +326,29 @@ Public Class WebTests
                          End Sub)
     End Sub
 
+    ' The click rate refresh reports an index page whose upload fails on the network (here the
+    ' connection goes when the native-language index is to be saved) instead of no errors.
+    <Fact>
+    Public Sub WikiClickRateRefreshReportsAFailedUpload()
+        WithUploadedFile(Sub(wiki)
+                             Dim proxy As Net.IWebProxy = Net.WebRequest.DefaultWebProxy
+                             Dim bgw As New ComponentModel.BackgroundWorker With {.WorkerReportsProgress = True}
+                             AddHandler bgw.ProgressChanged, Sub(s, a)
+                                                                 Dim state As clsWikiUploadBgwUserState = TryCast(a.UserState, clsWikiUploadBgwUserState)
+                                                                 If state IsNot Nothing AndAlso state.mstrText.StartsWith("Muttersprachen-Index") AndAlso state.mstrText.Contains("aktualisieren") Then
+                                                                     Net.WebRequest.DefaultWebProxy = New Net.WebProxy("http://127.0.0.1:1")
+                                                                 End If
+                                                             End Sub
+                             Dim e As New ComponentModel.DoWorkEventArgs(gWikiRefs.RefOfURL(wiki.mVF.mstrWikiBaseURL, False))
+                             Try
+                                 clsWikiRefreshCpM.bgwRefreshCpM_DoWork(bgw, e)
+                             Finally
+                                 Net.WebRequest.DefaultWebProxy = proxy
+                             End Try
+                             Assert.Contains("Muttersprachen-Index", DirectCast(e.Result, clsWikiRefreshCpMResult).mstrMessage)
+                         End Sub)
+    End Sub
+
     ' The premium link of the URL configuration opens its redirect page in the browser.
     <Fact>
     Public Sub PremiumDownloadLinkOpensTheRedirectPage()
