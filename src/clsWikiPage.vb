@@ -641,7 +641,7 @@ NextLoop:
 
                     'Die Stelle ist nur ein gültiger Trenner, falls die Anzahl der Anführungsstriche
                     'davor gerade ist:
-                    If InstrCount(strSoftwareAttrs, """", 1, iSep - 1, False) Mod 2 = 0 Then
+                    If InstrCount(strSoftwareAttrs, """", 1, iSep, False) Mod 2 = 0 Then
                         'Gültiger Trenner:
                         Exit Do
                     End If

@@ -294,6 +294,17 @@ Public Class WebTests
                          End Sub)
     End Sub
 
+    ' The settings that the page keeps in its Software row, such as the file's signature, are
+    ' taken into the refreshed file.
+    <Fact>
+    Public Sub WikiRefreshTakesInTheSettingsOfTheSoftwareRow()
+        WithUploadedFile(Sub(wiki)
+                             Dim vf As clsVF = RefreshedAfterEdit(wiki, Function(t) t.Replace("| Hund", "| Hündin"), "Hündin")
+                             Dim strPage As String = New clsWikiApi(wiki.mVF.mstrWikiBaseURL).LastRevisionInfo(wiki.mVF.mstrWikiPageName, Nothing, True).mstrWTContent
+                             Assert.Contains("Signature=""" & vf.mstrTrainFile & """", strPage)
+                         End Sub)
+    End Sub
+
     ' After a redirect the refreshed file is moved to the folder and name of the final page;
     ' when that is the path it already has, the file stays.
     <Fact>
