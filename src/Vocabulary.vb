@@ -394,7 +394,7 @@ Partial Friend Class clsVF
     ''' nur nach einem StyHelpCheckUpStys-Aufruf, der Änderungen
     ''' macht, auszuführen. Allerdings ist jetzt vielleicht unbedenklich,
     ''' daß das vor jedem Speichern gemacht wird.)</summary>
-	Friend Sub CalcTrainCont()
+	Friend Sub CalcTrainCont(Optional ByVal vblnAllow1To2 As Boolean = True, Optional ByVal vblnAllow2To1 As Boolean = True)
 		Dim row As System.Data.DataRow
         Dim ctnCalc As clsTrainCont
 
@@ -419,6 +419,10 @@ Partial Friend Class clsVF
 		For Each row In mdtabVoc.Rows
             ctnCalc.Calc(Me(row), VEntry2(row))
         Next row
+
+        ' A direction that is not allowed is taken out only after every entry has been seen.
+        If Not vblnAllow1To2 Then ctnCalc.Disallow1To2()
+        If Not vblnAllow2To1 Then ctnCalc.Disallow2To1()
 		
         mstrTrainCont = ctnCalc.ToStringV()
 

@@ -2312,8 +2312,8 @@ Friend Class clsWiki
             lPage.Dispose()
         Else
             ' lOpt goes to ImportInfo before ImportVocCont receives it, so whatever ImportInfo
-            ' sets on it applies to the entries. Categories are imported before the entries and
-            ' written after them.
+            ' sets on it applies to the entries (and its directions to the training content).
+            ' Categories are imported before the entries and written after them.
             lPage.ImportInfo(vVF,
                             lLog,
                             lOpt,
@@ -2326,7 +2326,8 @@ Friend Class clsWiki
                                lLog)
             lPage.Dispose()
             ImportCalcTrainCont(vVF,
-                                lLog)
+                                lLog,
+                                lOpt)
             vVF.mdtmDateTimeChanged = Now
             vVF.mdtmDateTimeChangedIndex = Now
         End If
@@ -2338,8 +2339,9 @@ Friend Class clsWiki
     End Function
 
     Private Shared Sub ImportCalcTrainCont(ByVal vVF As clsVF,
-                                           ByVal vLog As clsWikiLog)
-        vVF.CalcTrainCont()
+                                           ByVal vLog As clsWikiLog,
+                                           ByVal vOpt As clsWikiOpt)
+        vVF.CalcTrainCont(vOpt.mblnAllowDirection1To2, vOpt.mblnAllowDirection2To1)
         ' mstrTrainTypes becomes ten "1" characters followed by ten "0" characters.
         vVF.mstrTrainTypes = New String("1"c,
                                         10) _

@@ -3,6 +3,8 @@ Imports System.IO
 Friend Class clsWikiOpt
     Friend mblnUseDefaultStyFInWrd As Boolean
     Friend mblnSeparateWrdByPar As Boolean
+    Friend mblnAllowDirection1To2 As Boolean = True
+    Friend mblnAllowDirection2To1 As Boolean = True
     'File Version 11.18 only: inserted
     Friend Sub New(vblnUseDefaultStyFInWrd As Boolean, vblnSeparateWrdByPar As Boolean, Optional vdicTemplate As Dictionary(Of String, String) = Nothing)
         mblnUseDefaultStyFInWrd = vblnUseDefaultStyFInWrd

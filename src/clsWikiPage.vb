@@ -794,6 +794,12 @@ NextLoop:
                             udtLang1, udtLang2, _
                             False, strSig_Signature)
 
+            ' The learning directions of the Software row: the default one is set here, the
+            ' allowed ones take effect when the training content is calculated after the entries.
+            If blnStdDir1To2 Then vVF.ResetUnitOpt(True)
+            vOpt.mblnAllowDirection1To2 = blnAllow1To2
+            vOpt.mblnAllowDirection2To1 = blnAllow2To1
+
 
             'Allgemeine Eigenschaften setzen:
             '#############################################################################

@@ -305,6 +305,20 @@ Public Class WebTests
                          End Sub)
     End Sub
 
+    ' The learning directions of the page's Software row are taken into the refreshed file: a
+    ' direction it does not allow and the default direction.
+    <Fact>
+    Public Sub WikiRefreshTakesInTheLearningDirections()
+        WithUploadedFile(Sub(wiki)
+                             Assert.True(wiki.mVF.AllowDirection2To1)
+                             Assert.False(wiki.mVF.DefaultDirection1To2)
+                             Dim vf As clsVF = RefreshedAfterEdit(wiki, Function(t) t.Replace("AllowDirection2To1=""YES""", "AllowDirection2To1=""NO""").Replace("DefaultDirection1To2=""NO""", "DefaultDirection1To2=""YES"""), "Richtungen")
+                             Assert.True(vf.AllowDirection1To2)
+                             Assert.False(vf.AllowDirection2To1)
+                             Assert.True(vf.DefaultDirection1To2)
+                         End Sub)
+    End Sub
+
     ' After a redirect the refreshed file is moved to the folder and name of the final page;
     ' when that is the path it already has, the file stays.
     <Fact>
