@@ -342,10 +342,12 @@ Friend Class clsDownloadManager
                     End If
                 End If
             Case clsDownloadManagerFile.menuStatus.S3_Downloaded
-                vFile.meintStatus = clsDownloadManagerFile.menuStatus.S4_Evaluated
-                ' The HasNew flags are raised only when this entry is part of the leading run of
-                ' finished entries. Assigning 1 to a Boolean gives True.
+                ' The entry is evaluated, and the HasNew flags raised, only when it is part of the
+                ' leading run of finished entries. One that finished ahead of an earlier entry
+                ' stays S3_Downloaded until a later pass reaches it. Assigning 1 to a Boolean
+                ' gives True.
                 If vblnFirstNotLoadedLoaded Then
+                    vFile.meintStatus = clsDownloadManagerFile.menuStatus.S4_Evaluated
                     mintIFile = vi
                     mblnHasNewFiles = 1
                     Select Case vFile.meintType

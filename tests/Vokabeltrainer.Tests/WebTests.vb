@@ -110,6 +110,52 @@ Public Class WebTests
         Assert.Equal("Hund - dog", File.ReadAllText(Path.Combine(strDest, "Englisch", "Tiere.vt4")))
     End Sub
 
+    ' A data pack that the download manager loads while an earlier entry is still loading is
+    ' reported as new once that entry is done, here when the earlier entry fails.
+    <Fact>
+    Public Sub DownloadManagerReportsAPackLoadedAheadOfAnEarlierEntry()
+        WebServer.Start()
+        Dim strVF As String = Path.Combine(gUser.TempPath, "Farben.vt4")
+        File.WriteAllText(strVF, "rot - red")
+        Dim pack As New clsDataPack
+        pack.CompressAndAdd(strVF, Path.Combine("Englisch", "Farben.vt4"), 40050, 40050, clsDataPackFile.menuFileType.VF)
+        pack.Create(WebServer.SiteFile("v5/download/farben.lvx"), False, 40050)
+        ' The earlier entry comes from a server of its own, reached directly, that answers only
+        ' when the test lets it.
+        Dim lst As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        lst.Start()
+        Dim proxy As Net.IWebProxy = Net.WebRequest.DefaultWebProxy
+        Try
+            Net.WebRequest.DefaultWebProxy = New Net.WebProxy(DirectCast(proxy, Net.WebProxy).Address, True)
+            Dim strDest As String = Path.Combine(gUser.TempPath, "dest2")
+            Dim man As New clsDownloadManager(2)
+            man.AddFile("127.0.0.1:" & CType(lst.LocalEndpoint, Net.IPEndPoint).Port & "/late.txt", Path.Combine(gUser.TempPath, "late.txt"), "late")
+            man.AddVFDataPack(clsURL.DownloadRoot & "v5/download/farben.lvx", Path.Combine(gUser.TempPath, "DownloadComp2.tmp"), strDest, "Englisch - Farben")
+            For i As Integer = 1 To 40
+                man.Tick()
+                System.Windows.Forms.Application.DoEvents()
+                Threading.Thread.Sleep(50)
+            Next
+            Assert.True(File.Exists(Path.Combine(strDest, "Englisch", "Farben.vt4")))
+            Assert.False(man.Done)
+            Using cli As Net.Sockets.TcpClient = lst.AcceptTcpClient()
+                Dim bytes() As Byte = Text.Encoding.ASCII.GetBytes("HTTP/1.1 404 Not Found" & vbCrLf & "Content-Length: 0" & vbCrLf & "Connection: close" & vbCrLf & vbCrLf)
+                cli.GetStream().Write(bytes, 0, bytes.Length)
+            End Using
+            For i As Integer = 1 To 200
+                man.Tick()
+                System.Windows.Forms.Application.DoEvents()
+                If man.Done Then Exit For
+                Threading.Thread.Sleep(50)
+            Next
+            Assert.True(man.Done)
+            Assert.True(man.HasNewVFFiles)
+        Finally
+            Net.WebRequest.DefaultWebProxy = proxy
+            lst.Stop()
+        End Try
+    End Sub
+
     ' The update check reads the update information of the edition and suggests the newest
     ' update that suits it; entries whose address check fails are dropped.
     <Fact>
