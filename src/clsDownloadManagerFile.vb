@@ -447,8 +447,10 @@ Friend Class clsDownloadManagerFile
 
     Friend ReadOnly Property ResultIsValid() As Boolean
         Get
+            ' A job that was ignored, cancelled or has not finished has no result.
+            If meintStatus <> menuStatus.S3_Downloaded And meintStatus <> menuStatus.S4_Evaluated Then Return False
             Select Case meintType
-                ' Files count as valid only with a size above 0. Index pages only need page info.
+                ' Files count as valid only with a size above 0. Index pages need page info.
                 Case menuType.File, menuType.VFDataPack, menuType.WikiVF : Return (mlngFileLen > 0)
                 Case menuType.WikiIndex1, menuType.WikiIndex2, menuType.WikiIndex3 : Return (mWikiPageInfo IsNot Nothing)
                 ' Nothing converts to False for this Boolean result.

@@ -156,6 +156,21 @@ Public Class WebTests
         End Try
     End Sub
 
+    ' An index page that the wiki returns without a revision leaves its download job ignored,
+    ' with no valid result.
+    <Fact>
+    Public Sub WikiIndexPageWithoutRevisionGivesNoResult()
+        WebServer.Start()
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "..", "stubs", "LearnwordsWeb", "site", "www.learnwords.example", "v5", clsURL.WikiRefsFile),
+                  WebServer.SiteFile("v5/" & clsURL.WikiRefsFile), True)
+        Assert.True(clsWikiRefs.Download(True))
+        Dim job As New clsDownloadManagerFile(New clsDownloadManager(1), gWikiRefs.RefOfURL(clsURL.DownloadRoot & "wiki/", False), New clsWikiIndex1Item With {.mstrIndex2Link = "DEU:Nirgends:Index"})
+        job.Download()
+        Assert.Equal(clsDownloadManagerFile.menuStatus.S0_Ignore, job.meintStatus)
+        Assert.NotNull(job.mWikiPageInfo)
+        Assert.False(job.ResultIsValid)
+    End Sub
+
     ' The update check reads the update information of the edition and suggests the newest
     ' update that suits it; entries whose address check fails are dropped.
     <Fact>
