@@ -403,7 +403,7 @@ Friend Class frmConvertVT1
             Input(vintNFile, strDum)
         Next intLernsystem
 
-        For intLernsystem = 0 To 9
+        For intLernsystem = 0 To 4
             Input(vintNFile, intDum)
         Next intLernsystem
         For intLernsystem = 0 To 2
