@@ -21,10 +21,12 @@ Friend Class clsChapDirFlags
         mintNFlag = 0
         Dim astrPathFiles() As String
         astrPathFiles = gInstallInfo.Files(veintType, True, True, False, Nothing, False, False, True, False)
-        ' When the second flag set has no files, the first set is used instead.
+        ' When the second flag set has no files, the first set is used instead, and its file names
+        ' are read with the first set's base name.
         If (IsNothing(astrPathFiles) OrElse (astrPathFiles.GetLength(0) = 0)) _
             And (veintType = clsFile.menuType.DirFlag2_) _
             Then
+            veintType = clsFile.menuType.DirFlag_
             astrPathFiles = gInstallInfo.Files(clsFile.menuType.DirFlag_, True, True, False, Nothing, False, False, True, False)
         End If
         
@@ -36,7 +38,7 @@ Friend Class clsChapDirFlags
             Dim strPathFile As String
             '
             For Each strPathFile In astrPathFiles
-                ChapDirFlag = New clsChapDirFlag(strPathFile, clsFile.menuType.DirFlag_)
+                ChapDirFlag = New clsChapDirFlag(strPathFile, veintType)
                 If ChapDirFlag.IsValid Then
                     mFlag(mintNFlag) = ChapDirFlag
                     mintNFlag = mintNFlag + 1

@@ -106,6 +106,22 @@ Public Class FileTests
         Assert.Equal(0, sel.Count)
     End Sub
 
+    ' A flag of the second flag set is read with that set's own base name, so its language
+    ' is found.
+    <Fact>
+    Public Sub SecondFlagSetFindsItsLanguage()
+        ProgramFixture.Start()
+        Dim strPath As String = gInstallInfo.Path(clsFile.menuLocation.Common, clsFile.menuFolder.Data_Pic, Nothing)
+        CreateDirTree(strPath, False)
+        Dim strFile As String = PathAndFile(strPath, "DirFlag2_deu.bmp")
+        mstrFiles.Add(strFile)
+        Using bmp As New Drawing.Bitmap(4, 4)
+            bmp.Save(strFile, Drawing.Imaging.ImageFormat.Bmp)
+        End Using
+        Dim flags As New clsChapDirFlags(clsFile.menuType.DirFlag2_)
+        Assert.NotNull(flags.Flag(New clsISOLang("deu")))
+    End Sub
+
     ''' <summary>Types the text into the grid's cell as its user does: the cell made current and its edit begun.</summary>
     Private Shared Sub TypeIntoCell(ByVal vdgv As DataGridView, ByVal vstrColumn As String, ByVal vintRow As Integer, ByVal vstrText As String)
         vdgv.CurrentCell = vdgv(vstrColumn, vintRow)
