@@ -563,7 +563,7 @@ Partial Friend Class clsWinOpt
 		mstr(78) = mstrMCEdMediaColls
 		mstr(79) = mstrAuLiLang
 		mstr(80) = mstrAuLiVFile
-		mstr(81) = mstrAuMaLang
+		mstr(84) = mstrAuMaLang
 		mstr(81) = mstrConv3DirMain
 		mstr(82) = mstrConv3DirVoc
 		mstr(83) = mstrConv3Accounts
