@@ -575,7 +575,7 @@ Partial Friend Class clsWinOpt
         mstrMCEdMediaColls = mstr(78)
         mstrAuLiLang = mstr(79)
         mstrAuLiVFile = mstr(80)
-        mstrAuMaLang = mstr(81)
+        mstrAuMaLang = mstr(84)
         mstrConv3DirMain = mstr(81)
         mstrConv3DirVoc = mstr(82)
         mstrConv3Accounts = mstr(83)

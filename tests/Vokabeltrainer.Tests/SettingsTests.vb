@@ -38,6 +38,21 @@ Public Class SettingsTests
         Assert.Equal(Not blnOld, gOptionsOpt.mblnMusicSession)
     End Sub
 
+    ' The media manager's language and the third conversion's main folder are both kept.
+    <Fact>
+    Public Sub WindowOptionsKeepLanguageAndConversionFolder()
+        ProgramFixture.LoginNewUser("g1wo")
+        Dim opt As New clsWinOpt
+        opt.SetPrefs()
+        opt.mstrAuMaLang = "eng"
+        opt.mstrConv3DirMain = "C:\VT3"
+        Assert.Equal(0, opt.Save(gInstallInfo, clsFile.menuLocation.Personal, gUser))
+        Dim loaded As New clsWinOpt
+        Assert.Equal(0, loaded.Load(gInstallInfo, gUser))
+        Assert.Equal("eng", loaded.mstrAuMaLang)
+        Assert.Equal("C:\VT3", loaded.mstrConv3DirMain)
+    End Sub
+
     ' A colour scheme saved by frmColors and chosen by the user colours the main window.
     <Fact>
     Public Sub ChosenColourSchemeColoursTheMainWindow()
