@@ -463,8 +463,6 @@ Friend Class clsSmartAudioOpt
       Call mSeqSystem.Save(stwTemp)
       Save = 0
     Catch ex1 As Exception
-      ' A failed write also resets the in-memory settings to defaults.
-      Call SetPrefs()
       ex.Exception(ex1)
     Finally
       Call SecureClose(stwTemp, filTemp)

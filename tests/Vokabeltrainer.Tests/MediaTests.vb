@@ -279,6 +279,21 @@ Public Class MediaTests
         act.SaveVFOptAndDispose(True)
     End Sub
 
+    ' A save of Smart Audio's settings that fails (here the name is taken by a folder) keeps
+    ' the sequences the user made.
+    <Fact>
+    Public Sub SmartAudio_FailedSaveKeepsTheSequences()
+        ProgramFixture.LoginNewUser("g1sa")
+        Dim opt As New clsSmartAudioOpt(Nothing)
+        opt.SetPrefs()
+        Dim seqs As clsSmartAudioSeqs = opt.mSeqSystem.mSeqsWrd1
+        Dim seq As New clsSmartAudioSeq(seqs, "1212")
+        seqs.mSeq(1) = seq
+        Dim strTaken As String = NewFolder("SmartAudio.se4")
+        Assert.Equal(-1, ProgramFixture.ClosingMessages(Function() opt.Save(strTaken)))
+        Assert.Same(seq, opt.mSeqSystem.mSeqsWrd1.mSeq(1))
+    End Sub
+
     ' Smart Audio's background music leaves out a tune that cannot be read; with no tune
     ' left the background is made without music.
     <Fact>
