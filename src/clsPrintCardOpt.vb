@@ -313,9 +313,7 @@ Friend Class clsPrintCardOpt
     End Function
 
     Friend Shadows Function Save(ByVal vstrPathFile As String) As Integer
-        ' If saving fails, the in-memory settings are reset to defaults.
         If MyBase.Save(vstrPathFile) = 0 Then Return 0
-        SetPrefs()
         Return -1
     End Function
 

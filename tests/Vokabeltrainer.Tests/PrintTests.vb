@@ -107,6 +107,20 @@ Public Class PrintTests
         Assert.Contains("5", card.DocumentName(act, sel))
     End Sub
 
+    ' A save of the flash cards' settings that fails (the name is taken by a folder) keeps
+    ' the orientation the user chose.
+    <Fact>
+    Public Sub FlashCardSettingsKeptWhenSaveFails()
+        ProgramFixture.LoginNewUser("g1pc")
+        Dim opt As New clsPrintCardOpt
+        opt.SetPrefs()
+        opt.blnLandscape = True
+        Dim strTaken As String = IO.Path.Combine(gUser.TempPath, "PrintCard.se4")
+        IO.Directory.CreateDirectory(strTaken)
+        Assert.Equal(-1, ProgramFixture.ClosingMessages(Function() opt.Save(strTaken)))
+        Assert.True(opt.blnLandscape)
+    End Sub
+
     ''' <summary>Text rows: lines with dark pixels between x0 and x1, 5 pixels apart or more.</summary>
     Friend Shared Function Rows(ByVal vbmp As Bitmap, ByVal vintX0 As Integer, ByVal vintX1 As Integer) As Integer
         Dim intLastInk As Integer = -10
