@@ -226,7 +226,7 @@ Friend Class clsPrintCardOpt
         SetCbo(frm.cboBackCont, mintVocIndexBack)
         SetChk(frm.chkOnlyPrintable, mblnOnlyPrintable)
         SetChk(frm.chkLeaveBlank, mblnLeaveBlank)
-        frm.chkLeaveBlank.Visible = Not mblnLeaveBlank
+        frm.chkLeaveBlank.Visible = Not mblnOnlyPrintable
         SetChk(frm.chkUpsideDown, mblnUpsideDown)
 
         ' Assigning to itself goes through the setter so the form picks up the orientation.

@@ -121,6 +121,24 @@ Public Class PrintTests
         Assert.True(opt.blnLandscape)
     End Sub
 
+    ' Settings loaded with "leave the lower row blank" switched on still show that box, so
+    ' it can be switched off again.
+    <Fact>
+    Public Sub FlashCardLeaveBlankStaysSwitchable()
+        ProgramFixture.LoginNewUser("g1lb")
+        Dim opt As New clsPrintCardOpt
+        opt.SetPrefs()
+        opt.mblnOnlyPrintable = False
+        opt.mblnLeaveBlank = True
+        Using frm As New Windows.Forms.Form, uct As New uctPrintCard
+            frm.Controls.Add(uct)
+            frm.Show()
+            opt.SetToFrm(uct)
+            uct.tabPrintCard.SelectedTab = uct.tpgLayout
+            Assert.True(uct.chkLeaveBlank.Visible)
+        End Using
+    End Sub
+
     ''' <summary>Text rows: lines with dark pixels between x0 and x1, 5 pixels apart or more.</summary>
     Friend Shared Function Rows(ByVal vbmp As Bitmap, ByVal vintX0 As Integer, ByVal vintX1 As Integer) As Integer
         Dim intLastInk As Integer = -10
