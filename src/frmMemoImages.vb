@@ -36,7 +36,7 @@ Partial Friend Class frmMemoImages
         ' Combo2-Liste aufladen:
         CboFill(cboBlocks, Ty("Einzeln#Blöcke mit 2 x 2 gleichen#Blöcke mit 3 x 3 gleichen#Blöcke mit 4 x 4 gleichen#Blöcke mit 5 x 5 gleichen§02376§"), 0)
         ' The list is emptied before filling, so list indexes are exactly the numbers stored in
-        ' mintWmfLIQ/mintWmfLIA and in the WmfChoice strings.
+        ' mintWmfLIQ/mintWmfLIA, and one below those in the WmfChoice strings.
         lstWmfs.Items.Clear() ' ausdrücklich gegen Aufbewahren! sonst keine Kontrolle über lst-Index-lin.
         ToolTip1.SetToolTip(lstWmfs, "") ' löscht den Popuptxt der Titelzeile dann
         gPicColls.mPicCollMem.SortedCommentToLst(lstWmfs) ' und lstAuf.
@@ -147,8 +147,8 @@ Partial Friend Class frmMemoImages
         If mintShowWmf < 0 Then Exit Sub
         With mWmfs
             If .mshoNForQ > 0 Then
-                ' Only the last filled slot is removed; it is zeroed so the WmfChoiceQ getter
-                ' writes 0 for it.
+                ' Only the last filled slot is removed and zeroed; the WmfChoiceQ getter writes 0
+                ' for every slot above the count.
                 .mintWmfLIQ(.mshoNForQ) = 0 ' hier wird in LI -> LF
                 With picForQ(.mshoNForQ) : .Visible = False : .Image = Nothing : End With
                 .mshoNForQ -= 1S
@@ -170,10 +170,11 @@ Partial Friend Class frmMemoImages
     Friend Property WmfChoiceQ() As String ' Summary of all Q-filenames set by LoadObMoved
         Get
             Dim strWmfs As String = ""
-            ' The string always has six fields, each followed by "/". Slots above mshoNForQ are
-            ' written as 0, so two pictures give two numbers followed by four zeros.
+            ' The string always has six fields, each followed by "/". Each list index is written
+            ' one higher and slots above mshoNForQ as 0, so two pictures give two numbers followed
+            ' by four zeros.
             For shoN As Integer = 1 To 6 'n.so: cMemo.mshoNForQ
-                strWmfs = strWmfs & DataStr(IIfInt(shoN > mWmfs.mshoNForQ, 0, mWmfs.mintWmfLIQ(shoN))) & "/"
+                strWmfs = strWmfs & DataStr(IIfInt(shoN > mWmfs.mshoNForQ, 0, mWmfs.mintWmfLIQ(shoN) + 1)) & "/"
             Next
             Return strWmfs
         End Get
@@ -185,9 +186,9 @@ Partial Friend Class frmMemoImages
                 ' Reading stops at the first field that is 0 or not a number, so any fields after
                 ' it are ignored.
                 intN = DataInt(NextStr(value, "/"), 0)
-                ' A picture is added only if selecting that list index succeeded; a number beyond
-                ' the list is skipped.
-                If intN > 0 Then SetLst(lstWmfs, intN) : If lstWmfs.SelectedIndex >= 0 Then cmdWmf_0_Click(cmdWmf_0, New System.EventArgs)
+                ' A picture is added only if selecting that list index (one below the number)
+                ' succeeded; a number beyond the list is skipped.
+                If intN > 0 Then SetLst(lstWmfs, intN - 1) : If lstWmfs.SelectedIndex >= 0 Then cmdWmf_0_Click(cmdWmf_0, New System.EventArgs)
             Loop Until intN = 0
         End Set
     End Property
@@ -195,7 +196,7 @@ Partial Friend Class frmMemoImages
         Get
             Dim strWmfs As String = ""
             For shoN As Integer = 1 To 6
-                strWmfs = strWmfs & DataStr(IIfInt(shoN > mWmfs.mshoNForA, 0, mWmfs.mintWmfLIA(shoN))) & "/"
+                strWmfs = strWmfs & DataStr(IIfInt(shoN > mWmfs.mshoNForA, 0, mWmfs.mintWmfLIA(shoN) + 1)) & "/"
             Next
             Return strWmfs
         End Get
@@ -207,7 +208,7 @@ Partial Friend Class frmMemoImages
             Do
                 intN = DataInt(NextStr(value, "/"), 0)
                 ' Reading and adding follow the same rules as in WmfChoiceQ.
-                If intN > 0 Then SetLst(lstWmfs, intN) : If lstWmfs.SelectedIndex >= 0 Then cmdWmf_1_Click(cmdWmf_1, New System.EventArgs)
+                If intN > 0 Then SetLst(lstWmfs, intN - 1) : If lstWmfs.SelectedIndex >= 0 Then cmdWmf_1_Click(cmdWmf_1, New System.EventArgs)
             Loop Until intN = 0
         End Set
     End Property

@@ -243,6 +243,38 @@ Public Class UnitMenuTests
         Assert.Equal({intUnit + 1, intPoints + intMemo}, {saved.mStatOfMode(0).mintUnit, saved.mStatOfMode(0).mintPoints})
     End Sub
 
+    ' A memo card picture chosen from the top of frmMemoImages' list is still chosen when
+    ' the choice is saved and restored.
+    <Fact>
+    Public Sub MemoImageFromTheTopOfTheListIsRestored()
+        ProgramFixture.LoginNewUser("g1mi")
+        Dim strMrg As String = gInstallInfo.File(clsFile.menuLocation.Installed, clsFile.menuType.Merge_Mem, Nothing, False).PathFile
+        CreateDirTree(strMrg, True)
+        Dim bytPng() As Byte
+        Using bmp As New Drawing.Bitmap(4, 4), mst As New IO.MemoryStream
+            bmp.Save(mst, Drawing.Imaging.ImageFormat.Png)
+            bytPng = mst.ToArray
+        End Using
+        Using bwr As New IO.BinaryWriter(IO.File.Create(strMrg), gencIO)
+            bwr.Write(1) : bwr.Write(2)
+            For Each strName As String In {"a", "b"}
+                bwr.Write(strName & ".png") : bwr.Write(strName) : bwr.Write(4) : bwr.Write(4) : bwr.Write(bytPng.Length) : bwr.Write(bytPng)
+            Next
+        End Using
+        Try
+            gPicColls.Load(gInstallInfo)
+            Using frm As New frmMemoImages, frmBack As New frmMemoImages
+                frm.lstWmfs.SelectedIndex = 0
+                Click(frm.cmdWmf_0)
+                frmBack.WmfChoiceQ = frm.WmfChoiceQ
+                Assert.Equal(1S, frmBack.Wmfs.ImageCountForQ)
+            End Using
+        Finally
+            IO.File.Delete(strMrg)
+            gPicColls.Load(gInstallInfo)
+        End Try
+    End Sub
+
     ' Superlearning presents the entries by itself, one after the other.
     <Fact>
     Public Sub SuperlearningUnit_MovesOnByItself()
