@@ -684,8 +684,7 @@ Friend Class clsFileList
             strDescription = mstrSettingsDescription
         End If
 
-        ' ImportText and ExportText share frmTextFile. PrintSearch has no case here and returns
-        ' -1.
+        ' ImportText and ExportText share frmTextFile, PrintCross and PrintSearch frmPrintCross.
         Select Case meintType
 
             Case menuType.PrintCard _
@@ -698,7 +697,7 @@ Friend Class clsFileList
                     modForms.frmPrintList.LoadSettings(genuVersion.V5, vstrPathFile,
                                               strDescription)
 
-            Case menuType.PrintCross _
+            Case menuType.PrintCross, menuType.PrintSearch _
                 : LoadSettings = _
                     modForms.frmPrintCross.LoadSettings(genuVersion.V5, vstrPathFile,
                                                strDescription)
@@ -860,7 +859,7 @@ Friend Class clsFileList
                 Case menuType.PrintList _
                     : intResult = modForms.frmPrintList.SaveSettings(strResultPathFile)
 
-                Case menuType.PrintCross _
+                Case menuType.PrintCross, menuType.PrintSearch _
                     : intResult = modForms.frmPrintCross.SaveSettings(strResultPathFile)
 
                 Case menuType.PrintDoc_Results _

@@ -139,6 +139,17 @@ Public Class PrintTests
         End Using
     End Sub
 
+    ' The search puzzle's settings are saved under the name typed in, as the crossword's are.
+    <Fact>
+    Public Sub SearchPuzzleSettingsAreSaved()
+        ProgramFixture.LoginNewUser("g1ps")
+        Dim cmdSave As New Windows.Forms.Button
+        Dim fl As New clsFileList(New Windows.Forms.ToolTip, New Windows.Forms.ListBox, New Windows.Forms.Button, New Windows.Forms.Button, cmdSave, New Windows.Forms.TextBox With {.Text = "Puzzle"})
+        fl.Initialize(clsFileList.menuType.PrintSearch, gUser, gWinOpt)
+        UnitMenuTests.Click(cmdSave)
+        Assert.True(IO.File.Exists(PathAndFile(fl.Path(clsFile.menuLocation.Personal), fl.FilePrefix & "Puzzle" & fl.FileSuffix)))
+    End Sub
+
     ''' <summary>Text rows: lines with dark pixels between x0 and x1, 5 pixels apart or more.</summary>
     Friend Shared Function Rows(ByVal vbmp As Bitmap, ByVal vintX0 As Integer, ByVal vintX1 As Integer) As Integer
         Dim intLastInk As Integer = -10
