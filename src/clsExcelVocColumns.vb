@@ -1977,7 +1977,11 @@ Friend Class clsExcelVocColumns
         End If
 
         If Not String.IsNullOrEmpty(astrPrefixes(lngHelp)) Then
-          vVF.PrefixesLang1 = astrPrefixes(lngHelp)
+          If lngHelp = 1 Then
+            vVF.PrefixesLang1 = astrPrefixes(lngHelp)
+          Else
+            vVF.PrefixesLang2 = astrPrefixes(lngHelp)
+          End If
         End If
       Next
 

@@ -357,6 +357,30 @@ Public Class FileTests
         Assert.Equal(2, act.mVF.mintNVoc)
     End Sub
 
+    ''' <summary>
+    ''' The Info sheet of the Excel import, as clsExcel.Import hands it on for a new file: each
+    ''' language gets the prefixes of its own key.
+    ''' </summary>
+    <Fact>
+    Public Sub ExcelInfoSheetSetsThePrefixesOfEachLanguage()
+        ProgramFixture.LoginNewUser("pc")
+        Dim cols As New clsExcelVocColumns
+        cols.mdtabInfo = New DataTable
+        cols.mdcolInfoKey = cols.mdtabInfo.Columns.Add("(KEY)")
+        cols.mdcolInfoValue = cols.mdtabInfo.Columns.Add("(VALUE)")
+        For Each astr As String() In {New String() {"File", "Files Excel"}, New String() {"Folder", "Englisch"}, New String() {"TargetGroup", "Deutsch"},
+                                      New String() {"Language1", "Englisch"}, New String() {"Language2", "Deutsch"},
+                                      New String() {"PrefixesLanguage1", "to;a"}, New String() {"PrefixesLanguage2", "der;die"}}
+            cols.mdtabInfo.Rows.Add(astr)
+        Next
+        Dim vf As New clsVF
+        Dim strFile As String = gUser.NewTempPathFile(gstrSUFFIX_VT(genuVersion.V5))
+        mstrFiles.Add(strFile)
+        cols.ImportInfo(vf, strFile, New clsToolsLog, New clsExcelOpt(True, True, False, True, True, True, clsVF.menuSpecialSettings.None, Nothing), "", gLangInfos)
+        Assert.Equal("to;a", vf.PrefixesLang1)
+        Assert.Equal("der;die", vf.PrefixesLang2)
+    End Sub
+
     Private Shared Function TextFileFields() As clsTextFileFields
         Return DirectCast(GetType(uctTextFile).GetField("mFields", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frmTextFile), clsTextFileFields)
     End Function
