@@ -91,10 +91,11 @@ Friend Class clsPrintCrossQuestions
 
             Call CalcSearchSort(vOpt, vCAbfs, vAbfs)
 
-            ' With nothing left to search, a message is shown and the counters below are not
-            ' reset.
+            ' With nothing left to search, a message is shown and the job is cancelled; the
+            ' counters below are not reset.
             If mintNSearchSort = 0 Then
                 MsgBoxWithProgramTitle(Ty("Es werden keine Begriffe mehr gesucht!§05432§"), MsgBoxStyle.OkOnly)
+                e.Cancel = True
                 Exit Sub
             End If
         Else

@@ -250,6 +250,16 @@ Public Class PrintTests
         Assert.InRange(intNSearch, 1, 5)
         Assert.True(Ink(pageField, New Rectangle(0, 0, pageField.Width, pageField.Height \ 2)) > 100)
         Assert.Equal(intNSearch, Rows(pageQuest, 0, pageQuest.Width))
+        ' Every word found, the clues of the words still to find (the first filter) are none: the
+        ' message is shown and the job is cancelled.
+        frmCrossword.mCAbfs.CopyPosToCPos()
+        opt.mintSearchText = 1
+        Dim ePrint As New PrintEventArgs
+        ProgramFixture.ClosingMessages(Function()
+                                           quest.BeginPrint(Nothing, ePrint, opt, unit, frmCrossword.mField, frmCrossword.mCAbfs, unit.mAbfs)
+                                           Return 0
+                                       End Function)
+        Assert.True(ePrint.Cancel)
     End Sub
 
     ' OK in the printer settings keeps the non-printable margins for the user; where the
