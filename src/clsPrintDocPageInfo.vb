@@ -41,9 +41,9 @@ Public Class clsPrintDocPageInfo
     mdblPixPerCmX = e.Graphics.DpiX / mdblCM_PER_INCH
     mdblPixPerCmY = e.Graphics.DpiY / mdblCM_PER_INCH
     
-    'get page info:
+    'get page info, upright like the printable area (the page bounds are already turned in landscape):
     
-    rect = e.PageBounds
+    rect = New Rectangle(0, 0, e.PageSettings.PaperSize.Width, e.PageSettings.PaperSize.Height)
     mintPageWidth_px = CInt(rect.Width * msngDpiFacX)
     mintPageHeight_px = CInt(rect.Height * msngDpiFacY)
     

@@ -262,6 +262,19 @@ Public Class PrintTests
         Assert.True(ePrint.Cancel)
     End Sub
 
+    ' A landscape page: the page bounds come turned (as Windows gives them), the printable area
+    ' upright; the page info turns both alike, so the printable area lies inside the page.
+    <Fact>
+    Public Sub LandscapePageInfoHoldsItsPrintableArea()
+        If Not HasPrinter() Then Return
+        Dim ps As New PageSettings With {.Landscape = True}
+        Using bmp As New Bitmap(100, 100), g As Graphics = Graphics.FromImage(bmp)
+            Dim info As New clsPrintDocPageInfo(New PrintPageEventArgs(g, Rectangle.Empty, New Rectangle(0, 0, ps.PaperSize.Height, ps.PaperSize.Width), ps))
+            Assert.True(info.mintPageWidth_px > info.mintPageHeight_px)
+            Assert.True(info.mintPrintableWidth_px < info.mintPageWidth_px)
+        End Using
+    End Sub
+
     ' OK in the printer settings keeps the non-printable margins for the user; where the
     ' printer gives no printable area (Mono), the paper less those margins stands for it, and a
     ' printed page starts at its corner.
