@@ -441,10 +441,11 @@ Friend Class clsPrintCrossQuestions
             End If
 
             mintIPage = mintIPage + 1
-            ' More pages follow while the printed clues plus the already entered ones are fewer
-            ' than the total. Example: 12 entered, 20 printed, 40 total gives 32 < 40, so another
-            ' page. Preview always stops after one page.
-            e.HasMorePages = mintIVoc + vCAbfs.mintToEnter < vAbfs.Count And Not vblnForPreview
+            ' More pages follow while fewer clues are printed than are listed: the mintNSearchSort
+            ' clues of a word search, or a crossword's clues not already entered. Example: 12
+            ' entered, 20 printed, 40 total gives 20 < 28, so another page. Preview always stops
+            ' after one page.
+            e.HasMorePages = mintIVoc < IIfInt(vUnitOpt.meintTrainType = genuTT.Search, mintNSearchSort, vAbfs.Count - vCAbfs.mintToEnter) And Not vblnForPreview
         Catch ex As Exception
             MousePointerDefault()
             ErrorMsg(genuErrorLevel.Medium, ex, "", Ty("Fehler{{error}} beim Drucken§05440§"))

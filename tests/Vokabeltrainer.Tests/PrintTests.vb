@@ -224,17 +224,7 @@ Public Class PrintTests
         If Not HasPrinter() Then Return
         Dim sel As clsSelection = Nothing
         Dim act As clsAct = NewAct(mFiles, "Print Tiere", sel)
-        ' The unit as frmUnit hands it on: each entry asked from the first language to the second.
-        Dim unit As New clsUnitOpt With {.meintTrainType = genuTT.Search, .meintPuzzleFieldForm = clsCrossField.menuType.Square,
-                                         .mintPuzzleFieldSizeX = 12, .mintPuzzleFieldSizeY = 12, .mblnPuzzleCapitals = True}
-        For i As Integer = 1 To sel.Count
-            Dim abf As clsAbf = unit.mAbfs.AddNew
-            abf.mintVocID = sel.mItem(i).mintVocID
-            abf.meintDirec = clsAbf.menuDirec.Lang1ToLang2
-            abf.mstrQVocMx = "2" : abf.mstrAVocMx = "3"
-        Next
-        frmCrossword.mCAbfs.Create(act.mVF, unit)
-        frmCrossword.mField.Calculate(Nothing, act, unit, frmCrossword.mCAbfs, 1, 0, 0, 1)
+        Dim unit As clsUnitOpt = WordSearch(act, sel)
         Dim opt As New clsPrintCrossOpt
         opt.SetPrefs()
         Dim field As New clsPrintCrossField
@@ -273,6 +263,47 @@ Public Class PrintTests
             Assert.True(info.mintPageWidth_px > info.mintPageHeight_px)
             Assert.True(info.mintPrintableWidth_px < info.mintPageWidth_px)
         End Using
+    End Sub
+
+    ''' <summary>
+    ''' A word search of the selected entries as frmCrosswordCreate makes it (one attempt), the unit
+    ''' as frmUnit hands it on: each entry asked from the first language to the second.
+    ''' </summary>
+    Private Shared Function WordSearch(ByVal vAct As clsAct, ByVal vSelection As clsSelection) As clsUnitOpt
+        Dim unit As New clsUnitOpt With {.meintTrainType = genuTT.Search, .meintPuzzleFieldForm = clsCrossField.menuType.Square,
+                                         .mintPuzzleFieldSizeX = 12, .mintPuzzleFieldSizeY = 12, .mblnPuzzleCapitals = True}
+        For i As Integer = 1 To vSelection.Count
+            Dim abf As clsAbf = unit.mAbfs.AddNew
+            abf.mintVocID = vSelection.mItem(i).mintVocID
+            abf.meintDirec = clsAbf.menuDirec.Lang1ToLang2
+            abf.mstrQVocMx = "2" : abf.mstrAVocMx = "3"
+        Next
+        frmCrossword.mCAbfs.Create(vAct.mVF, unit)
+        frmCrossword.mField.Calculate(Nothing, vAct, unit, frmCrossword.mCAbfs, 1, 0, 0, 1)
+        Return unit
+    End Function
+
+    ' Ten entries leave some words in the field (four to six); all of them found but the
+    ' last, the print (not the preview) of the clues still to find, in one column, is one page.
+    <Fact>
+    Public Sub WordSearchPrintOfTheWordsLeftToFindEndsWithThem()
+        If Not HasPrinter() Then Return
+        Dim sel As clsSelection = Nothing
+        Dim act As clsAct = NewAct(mFiles, "Print Tiere", sel, {"dog|Hund", "cat|Katze", "horse|Pferd", "bird|Vogel", "fish|Fisch",
+                                                                 "cow|Kuh", "mouse|Maus", "duck|Ente", "goat|Ziege", "sheep|Schaf"})
+        Dim unit As clsUnitOpt = WordSearch(act, sel)
+        Assert.InRange(unit.mAbfs.Count - frmCrossword.mCAbfs.mintToEnter, 3, 10)
+        frmCrossword.mCAbfs.CopyPosToCPos()
+        frmCrossword.mCAbfs.mCAbf(frmCrossword.mCAbfs.Count).ClearCPos()
+        Dim opt As New clsPrintCrossOpt
+        opt.SetPrefs()
+        opt.mintSearchText = 1
+        opt.mintCols = 1
+        Dim quest As New clsPrintCrossQuestions
+        quest.Initialize(act.mVF, gOptionsOpt, gColors, gUser)
+        Assert.Single(Pages(Sub(s, e) quest.BeginPrint(s, e, opt, unit, frmCrossword.mField, frmCrossword.mCAbfs, unit.mAbfs),
+                            Sub(s, e) quest.PrintPage(s, e, opt, unit, gOptionsOpt, act.mVF, frmCrossword.mField, frmCrossword.mCAbfs, unit.mAbfs, gPrinter, False, Nothing, Nothing, gColors),
+                            Sub(s, e) quest.QueryPageSettings(s, e, opt)))
     End Sub
 
     ' OK in the printer settings keeps the non-printable margins for the user; where the
