@@ -136,7 +136,7 @@ Friend Class clsCompileMediaOpt
 	End Sub
 	
 	''' <summary>
-	''' Defaults. Also used to reset the options after a failed Save, Load or FromStringV.
+	''' Defaults. Also used to reset the options after a failed Load or FromStringV.
 	''' </summary>
 	Friend Sub SetPrefs() 
 		
@@ -259,12 +259,9 @@ Friend Class clsCompileMediaOpt
 	
 	Friend Function Save(ByVal vstrPathFile As String) As Integer
 		
-		' On failure the options are reset to the SetPrefs defaults, so the current choices are
-		' lost from memory.
 		If MyBase.Save(vstrPathFile) <> 0 Then
 			
 			'Fehler aufgetreten:
-			Call SetPrefs
 			Save = -1
 			
 		Else

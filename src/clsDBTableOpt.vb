@@ -111,14 +111,12 @@ Friend Class clsDBTableOpt
     End Sub
 
     ''' <summary>
-    ''' Returns 0 when the base save returns 0. On any other result the fields are reset to their
-    ''' defaults and -1 is returned.
+    ''' Returns 0 when the base save returns 0, otherwise -1.
     ''' </summary>
     Friend Overloads Function Save(ByVal vstrPathFile As String) As Integer
 
         If MyBase.Save(vstrPathFile) = 0 Then Return 0
 
-        SetPrefs()
         Return -1
 
     End Function

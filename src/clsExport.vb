@@ -176,10 +176,9 @@ Friend Class clsExportDBOpt
         frm.mblnChanging = False
     End Sub
     Friend Overloads Function Save(ByVal vstrPathFile As String) As Integer
-        ' Returns 0 on success. On failure the settings fall back to defaults and -1 is returned.
+        ' Returns 0 on success, -1 on failure.
         If MyBase.Save(vstrPathFile) = 0 Then Return 0
 
-        SetPrefs()
         Return -1
     End Function
     Friend Overloads Function Load(ByVal veintVersion As genuVersion, ByVal vstrPathFile As String) As Integer
@@ -367,7 +366,6 @@ Friend Class clsExportSwapOpt
     Friend Overloads Function Save(ByVal vstrPathFile As String) As Integer
         If MyBase.Save(vstrPathFile) = 0 Then Return 0
 
-        SetPrefs()
         Return -1
     End Function
 

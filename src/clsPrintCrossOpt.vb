@@ -347,14 +347,12 @@ Friend Class clsPrintCrossOpt : Inherits clsOpt
 
     End Sub
     ''' <summary>
-    ''' A failed save resets every option to its default, so the current settings are lost from this
-    ''' object.
+    ''' Returns 0 on success and -1 on a failed save, which leaves the options as they are.
     ''' </summary>
     Friend Shadows Function Save(ByVal vstrPathFile As String) As Integer
         If MyBase.Save(vstrPathFile) = 0 Then
             Save = 0
         Else
-            SetPrefs()
             Save = -1
         End If
 

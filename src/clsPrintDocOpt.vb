@@ -255,14 +255,13 @@ Friend Class clsPrintDocOpt
   End Sub
   
   ''' <summary>
-  ''' On a failed save the options are reset to defaults and -1 is returned.
+  ''' On a failed save the options are kept and -1 is returned.
   ''' </summary>
   Friend Shadows Function Save(ByVal vstrPathFile As String) As Int32
     
     If MyBase.Save(vstrPathFile) = 0 Then
       Return 0
     Else
-      SetPrefs()
       Return -1
     End If
   

@@ -582,13 +582,12 @@ Friend Class clsPrintListOpt
     End Function
 
     ''' <summary>
-    ''' A failed save also resets the settings to defaults.
+    ''' A failed save keeps the settings and returns -1.
     ''' </summary>
     Friend Function Save(ByVal vstrPathFile As String) As Integer
         If MyBase.Save(vstrPathFile) = 0 Then
             Return 0
         Else
-            SetPrefs(Nothing)
             Return -1
         End If
     End Function

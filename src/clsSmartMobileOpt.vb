@@ -482,7 +482,7 @@ Friend Class clsSmartMobileOpt
     ''' <summary>
     ''' Returns 0 on success and -1 on any exception. Writes through clsSecureSave as three
     ''' lines: identifier, version and the encoded settings. On failure the in-memory settings
-    ''' are reset to defaults.
+    ''' are kept.
     ''' </summary>
     Friend Shadows Function Save(vstrPathFile As String) As Integer
 
@@ -506,7 +506,6 @@ Friend Class clsSmartMobileOpt
 
             Save = 0
         Catch ex As Exception
-            SetPrefs()
             sec.Exception(ex)
         Finally
             SecureClose(srText, fio)

@@ -105,7 +105,7 @@ Friend Class clsTextExportOpt
     End Sub
     ''' <summary>
     ''' Default values. Loads call this first, so any value a file lacks keeps its default; failed
-    ''' loads and saves call it again to reset.
+    ''' loads call it again to reset.
     ''' </summary>
     Friend Sub SetPrefs()
         mblnGapMark = False
@@ -362,14 +362,12 @@ Friend Class clsTextExportOpt
         End Try
     End Function
     ''' <summary>
-    ''' Returns 0 on success. On failure the options are reset to defaults, so unsaved choices in
-    ''' memory are lost.
+    ''' Returns 0 on success. On failure the options in memory are kept and -1 is returned.
     ''' </summary>
     Friend Overloads Function Save(ByVal vstrPathFile As String) As Integer
         If MyBase.Save(vstrPathFile) = 0 Then
             Return 0
         Else
-            SetPrefs()
             Return -1
         End If
     End Function

@@ -688,10 +688,8 @@ Friend Class clsTextImportOpt
 
         Save = MyBase.Save(vstrPathFile)
 
-        ' Any nonzero base result resets all fields to defaults and returns -1, so the
-        ' settings held in memory are lost after a failed save.
+        ' Any nonzero base result returns -1; the settings held in memory are kept.
         If Save <> 0 Then
-            Call SetPrefs()
             Save = -1
         End If
 

@@ -114,13 +114,11 @@ Friend Class clsWavCutOpt : Inherits clsOpt
         frm.mTxtGateCloseEnd.FromInt(mintGateCloseEnd_ms, True)
     End Sub
     ''' <summary>
-    ''' Returns 0 when the base save returns 0. Any other result resets the settings to the defaults
-    ''' and returns -1.
+    ''' Returns 0 when the base save returns 0. Any other result returns -1.
     ''' </summary>
     Friend Overloads Function Save(ByVal vstrPathFile As String) As Integer
         '-Aufwand: 0 PT (all code, init2version, verion2array and array2init functions, adding is covered by clsWavCmd)
         If MyBase.Save(vstrPathFile) = 0 Then Exit Function
-        SetPrefs()
         Return -1
     End Function
     Friend Overloads Function Load(ByVal veintVersion As modMain.genuVersion, ByVal vstrPathFile As String) As Integer

@@ -92,4 +92,31 @@ Public Class SettingsTests
         End Using
     End Sub
 
+    ' A failed save of a job's settings (the name is taken by a folder) keeps the settings made.
+    <Fact>
+    Public Sub FailedSettingsSaveKeepsTheSettings()
+        ProgramFixture.LoginNewUser("g6fs")
+        Dim strTaken As String = Path.Combine(gUser.TempPath, "Taken.dt4")
+        Directory.CreateDirectory(strTaken)
+        Dim dbt As New clsDBTableOpt, exd As New clsExportDBOpt, exs As New clsExportSwapOpt, crs As New clsPrintCrossOpt
+        Dim doc As New clsPrintDocOpt, lst As New clsPrintListOpt, mob As New clsSmartMobileOpt(Nothing), txe As New clsTextExportOpt
+        Dim txi As New clsTextImportOpt, cmp As New clsCompileMediaOpt, cut As New clsWavCutOpt, cnv As New clsWavConvertOpt
+        dbt.SetPrefs() : exd.SetPrefs() : exs.SetPrefs() : crs.SetPrefs() : doc.SetPrefs() : lst.SetPrefs()
+        mob.SetPrefs() : txe.SetPrefs() : txi.SetPrefs() : cmp.SetPrefs() : cut.SetPrefs() : cnv.SetPrefs()
+        dbt.mstrFileDescription = "mine" : exd.mstrFileDescription = "mine" : exs.mstrF1DestFileName = "mine"
+        crs.mstrFileDescription = "mine" : doc.mstrFileDescription = "mine" : lst.mstrFileDescription = "mine"
+        mob.mstrFileDescription = "mine" : txe.mstrFileDescription = "mine" : txi.mstrFileDescription = "mine"
+        cmp.mstrFileDescription = "mine" : cut.mintGateCloseWidth_ms = 7 : cnv.mintCompIntervalMin_ms = 7
+        For Each fncSave As Func(Of Integer) In {Function() dbt.Save(strTaken), Function() exd.Save(strTaken), Function() exs.Save(strTaken),
+                Function() crs.Save(strTaken), Function() doc.Save(strTaken), Function() lst.Save(strTaken), Function() mob.Save(strTaken),
+                Function() txe.Save(strTaken), Function() txi.Save(strTaken), Function() cmp.Save(strTaken), Function() cut.Save(strTaken),
+                Function() cnv.Save(strTaken)}
+            Assert.Equal(-1, ProgramFixture.ClosingMessages(fncSave))
+        Next
+        Assert.Equal({"mine", "mine", "mine", "mine", "mine", "mine", "mine", "mine", "mine", "mine", "7", "7"},
+                     {dbt.mstrFileDescription, exd.mstrFileDescription, exs.mstrF1DestFileName, crs.mstrFileDescription,
+                      doc.mstrFileDescription, lst.mstrFileDescription, mob.mstrFileDescription, txe.mstrFileDescription,
+                      txi.mstrFileDescription, cmp.mstrFileDescription, CStr(cut.mintGateCloseWidth_ms), CStr(cnv.mintCompIntervalMin_ms)})
+    End Sub
+
 End Class
