@@ -857,9 +857,10 @@ Friend Class frmAudioCut
     End Sub
 
     ''' <summary>
-    ''' This handler is also bound to FormClosing, so it runs in addition to frmZWavCut_FormClosing.
+    ''' Not bound to FormClosing: frmZWavCut_FormClosing alone answers a user's close, so the
+    ''' cancel path runs once.
     ''' </summary>
-    Private Sub frmHint_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmHint_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
         If UserIsClosing(Me, e) Then
             Call mmuFileCancel_Click(mmuFileCancel, New System.EventArgs())
 

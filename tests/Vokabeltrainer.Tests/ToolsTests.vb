@@ -191,4 +191,28 @@ Public Class ToolsTests
         End Try
     End Sub
 
+    ' Closing the cutting window with unsaved links asks once whether to end it; the box,
+    ' closed unanswered, keeps the window and its links.
+    <Fact>
+    Public Sub AudioCut_CloseWithUnsavedLinksAsksOnce()
+        Dim frm As New frmAudioCut
+        Dim strTexts As New List(Of String)
+        ' The first showing finds no recording and hides the window; the second only shows it.
+        ProgramFixture.ClosingMessages(Function()
+                                           frm.Show()
+                                           Return True
+                                       End Function)
+        frm.Show()
+        frm.AudioListChanged()
+        ProgramFixture.ClosingMessages(Function()
+                                           frm.Close()
+                                           Return True
+                                       End Function, strTexts)
+        Dim blnVisible As Boolean = frm.Visible
+        frm.Hide()
+        frm.Dispose()
+        Assert.Equal(1, strTexts.Count)
+        Assert.True(blnVisible)
+    End Sub
+
 End Class
