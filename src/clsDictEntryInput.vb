@@ -20,7 +20,7 @@ Friend Class clsDictEntryInput
         Dim vstrLin As String
         Dim vstrGrenz1() As String
 
-        ' Exceptions are swallowed, and a failure leaves the entry unwritten without notice.
+        ' A failure leaves the entry unwritten and is shown with the program's error message.
         Try
 
             vBuild = New clsEntryBuilder( _
@@ -60,6 +60,7 @@ NextLang:
             vBuild.Dispose()
 
         Catch ex As Exception
+            Call ErrorMsg(genuErrorLevel.High, ex)
         End Try
 
     End Sub

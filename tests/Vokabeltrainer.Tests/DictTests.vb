@@ -116,6 +116,21 @@ Public Class DictTests
         Assert.Equal("my [sty 1][gap0]house[/gap] is your [gap1]house[/gap]", vEntry.mVLin(1).mstrText)
     End Sub
 
+    ' Typed input that cannot be written (here the destination holds no file) is told with the
+    ' program's error message, not dropped without a word.
+    <Fact>
+    Public Sub TypedInputThatCannotBeWrittenIsReported()
+        ProgramFixture.LoginNewUser("gd")
+        Dim newEntry As New clsDictNewEntry(Nothing)
+        Dim strTexts As New List(Of String)
+        ProgramFixture.ClosingMessages(Function()
+                                           Call New clsDictEntryInput("zebra", "Zebra").EnterToVoc(New clsDictOpt, newEntry, New clsAct(gUser), gUser)
+                                           Return True
+                                       End Function, strTexts)
+        Assert.False(newEntry.mblnEntryAddedToVF)
+        Assert.Single(strTexts)
+    End Sub
+
     <Fact>
     Public Sub LooksUpInFolderFiles()
         Dim act As clsAct = NewVF("DictFind")
