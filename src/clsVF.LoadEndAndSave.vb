@@ -508,10 +508,11 @@ Partial Friend Class clsVF
             If blnOverwrite Then
                 SetWriteAccess(veintVFLocation, strPathFile, vblnOverrideWriteAccessDenial)
             End If
-            ' Any failure before this point is swallowed and leaves mblnModified unchanged, so the
-            ' data still counts as modified.
+            ' Any failure before this point is shown with ErrorMsg and leaves mblnModified
+            ' unchanged, so the data still counts as modified.
             mblnModified = False
         Catch ex As Exception
+            ErrorMsg(genuErrorLevel.High, ex, PathAndFile(vstrVFPath, vstrVFFile))
         End Try
     End Sub
 

@@ -50,6 +50,22 @@ Public Class FileTests
         Return act
     End Function
 
+    ' A save that fails (here of a file object that never held a file) is told with the
+    ' program's error message, and nothing is written.
+    <Fact>
+    Public Sub FailedSaveIsReported()
+        ProgramFixture.LoginNewUser("pc")
+        Dim strFile As String = PathAndFile(gUser.TempPath, WithSuffixVTCur("Files NoSave"))
+        mstrFiles.Add(strFile)
+        Dim strTexts As New List(Of String)
+        ProgramFixture.ClosingMessages(Function()
+                                           Call New clsVF().SaveFile(clsFile.menuLocation.Personal, strFile, gUser)
+                                           Return True
+                                       End Function, strTexts)
+        Assert.Single(strTexts)
+        Assert.False(IO.File.Exists(strFile))
+    End Sub
+
     ''' <summary>The file as it is on disk (loaded without the messages of a load for the screen).</summary>
     Friend Shared Function Reopen(ByVal vAct As clsAct) As clsVF
         Dim vf As New clsVF
