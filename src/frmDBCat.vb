@@ -1630,6 +1630,7 @@ Friend Class frmDBCat
 
         Catch e
 
+            modMain.ErrorMsg(modMain.genuErrorLevel.Medium, e, "", "")
             mdrowDest = Nothing
             mdrowNew = Nothing
 

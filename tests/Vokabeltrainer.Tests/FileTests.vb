@@ -286,6 +286,30 @@ Public Class FileTests
         frmDBEdit.mmuOK_Click(Nothing, Nothing)
     End Sub
 
+    ''' <summary>
+    ''' A category write that fails (a row's source names an ID above the table's highest, a
+    ''' data error) is told with the program's error message, and the table is left as it was.
+    ''' </summary>
+    <Fact>
+    Public Sub EditorCategoryWriteThatFailsIsReported()
+        Dim sel As clsSelection = Nothing
+        Dim act As clsAct = PrintTests.NewAct(Me, "Files CatFail", sel)
+        act.mVF.NewTable("Lektion", genuFT.SelRef, clsVF.menuCatVis.Show, clsVF.menuCatVis.Show, True, act.mOpt)
+        act.mVF.NewTableEntries("Lektion", "Lektion 1|Lektion 2")
+        ProgramFixture.ClosingMessages(Function()
+                                           gfrmFrame.mmuEditVoc_Click(Nothing, Nothing)
+                                           Return True
+                                       End Function)
+        Assert.Equal(1, Answering(Sub() frmDBEdit.mmuCatEdit_Click(Nothing, Nothing),
+                                  Sub(f)
+                                      DirectCast(f, frmDBCat).dgvCat("Source", 0).Value = "99/1/"
+                                      GetType(frmDBCat).GetMethod("WriteCat", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, Nothing)
+                                      f.Hide() : f.DialogResult = DialogResult.Cancel
+                                  End Sub))
+        Assert.Equal(2, act.mVF.mdset.Tables("Lektion").Rows.Count)
+        frmDBEdit.mmuOK_Click(Nothing, Nothing)
+    End Sub
+
     ''' <summary>A formatted paste leaves the caret after the pasted text: "Maus" pasted, then "efalle" typed.</summary>
     <Fact>
     Public Sub FormattedPasteLeavesCaretAfterText()
