@@ -98,7 +98,11 @@ Partial Friend Class frmSmartAudioPreview
         Call BTFActivated(Me, genuForm.SmartAudioPreview)
     End Sub
 
-    Private Sub Form_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Shown
+    ' Shown is not raised again when the hidden form is shown anew (.NET raises it at the first
+    ' showing only, Mono not after a close by the close box), so the preview is made whenever the
+    ' form becomes visible, as each CallShow makes it.
+    Private Sub Form_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.VisibleChanged
+        If Not Me.Visible Then Exit Sub
         Call BTFShown(Me, genuForm.SmartAudioPreview)
         Call MousePointerDefault()
         ' A new collector is made on every showing, so the list holds only the steps of this run

@@ -294,6 +294,34 @@ Public Class MediaTests
         Assert.Same(seq, opt.mSeqSystem.mSeqsWrd1.mSeq(1))
     End Sub
 
+    ' The Smart Audio preview, closed by its close box and called again for other entries (here
+    ' none), lists what the new call yields and not the first call's list.
+    <Fact>
+    Public Sub SmartAudioPreview_SecondCallListsItsOwnEntries()
+        Dim act As clsAct = OpenTiere("fp")
+        AttachMedia(act, genuMT.Aud, NewWav(Path.Combine(gUser.TempPath, "haus.wav"), 0.1F, 0.5F), "house")
+        Dim sel As clsSelection = OutputFrameFor(act, clsTaskOutput.menuType.SmartAudio)
+        Dim uct As uctSmartAudio = modForms.frmSmartAudio
+        uct.CallShow(act)
+        uct.mOpt.GetFromFrm(uct)
+        Dim SmAud As New clsSmartAudio
+        SmAud.GetFromFrm(uct, gLearnSystems, act.mVF)
+        Assert.True(ProgramFixture.ClosingMessages(Function() SmAud.IsValid(uct, False)))
+        Dim frm As frmSmartAudioPreview = Global.Vokabeltrainer.My.MyProject.Forms.frmSmartAudioPreview
+        Dim intCounts As New List(Of Integer)
+        FrameTests.Answering(Sub() frm.CallShow(act, sel, SmAud), New Dictionary(Of String, Action(Of Form)) From {{"frmSmartAudioPreview", Sub(f)
+                                                                                                                                        intCounts.Add(frm.lvwSmartAudio.Items.Count)
+                                                                                                                                        f.Close()
+                                                                                                                                    End Sub}})
+        FrameTests.Answering(Sub() frm.CallShow(act, New clsSelection, SmAud), New Dictionary(Of String, Action(Of Form)) From {{"frmSmartAudioPreview", Sub(f)
+                                                                                                                                                     intCounts.Add(frm.lvwSmartAudio.Items.Count)
+                                                                                                                                                     frm.cmdCancel.PerformClick()
+                                                                                                                                                 End Sub}})
+        Assert.True(intCounts(0) > 0)
+        Assert.Equal(0, intCounts(1))
+        act.SaveVFOptAndDispose(True)
+    End Sub
+
     ' Smart Audio's background music leaves out a tune that cannot be read; with no tune
     ' left the background is made without music.
     <Fact>
