@@ -151,7 +151,11 @@ Friend Class frmSmartMobilePreview
         BTFActivated(Me, genuForm.SmartMobilePreview)
     End Sub
 
-    Private Sub Form_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Shown
+    ' Shown is not raised again when the hidden form is shown anew (.NET raises it at the first
+    ' showing only, Mono not after a close by the close box), so the preview is made whenever the
+    ' form becomes visible, as each CallShow makes it.
+    Private Sub Form_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.VisibleChanged
+        If Not Me.Visible Then Exit Sub
 
         BTFShown(Me, genuForm.SmartMobilePreview)
 

@@ -368,6 +368,40 @@ Public Class MediaTests
         act.SaveVFOptAndDispose(True)
     End Sub
 
+    ' The Smart Mobile preview, closed by its close box and called again, makes its pictures
+    ' anew and does not stay at its waiting title.
+    <Fact>
+    Public Sub SmartMobilePreview_SecondCallMakesItsPictures()
+        Dim act As clsAct = OpenTiere("fq")
+        Dim sel As clsSelection = OutputFrameFor(act, clsTaskOutput.menuType.SmartMobile)
+        Dim uct As uctSmartMobile = modForms.frmSmartMobile
+        uct.CallShow(act)
+        Dim frm As frmSmartMobilePreview = Global.Vokabeltrainer.My.MyProject.Forms.frmSmartMobilePreview
+        Dim strTitles As New List(Of String)
+        For i As Integer = 1 To 2
+            Dim intTicks As Integer = 0
+            Using tmr As New Timer With {.Interval = 100}
+                ' The preview pumps messages while it makes its pictures, so it is waited for (five
+                ' seconds at most).
+                AddHandler tmr.Tick, Sub()
+                                         intTicks += 1
+                                         If Not frm.Visible OrElse (Not frm.lblTitle.Text.StartsWith("Bildfolge") AndAlso intTicks < 50) Then Return
+                                         tmr.Stop()
+                                         strTitles.Add(frm.lblTitle.Text)
+                                         frm.Close()
+                                     End Sub
+                tmr.Start()
+                ProgramFixture.ClosingMessages(Function()
+                                                   uct.ShowPreview(sel)
+                                                   Return True
+                                               End Function)
+            End Using
+        Next
+        Assert.StartsWith("Bildfolge", strTitles(0))
+        Assert.Equal(strTitles(0), strTitles(1))
+        act.SaveVFOptAndDispose(True)
+    End Sub
+
     ' The media collection for the file collects the media of its entries into a new
     ' collection and writes the file again under the new suffix.
     <Fact>
