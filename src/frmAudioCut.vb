@@ -227,7 +227,11 @@ Friend Class frmAudioCut
         Call BTFActivated(Me, genuForm.AudioCut)
     End Sub
 
-    Private Sub Form_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Shown
+    ' Shown is not raised again when the hidden form is shown anew (.NET raises it at the first
+    ' showing only, Mono not after a close by the close box), so the recording is read whenever
+    ' the form becomes visible, as each CallShow makes it.
+    Private Sub Form_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.VisibleChanged
+        If Not Me.Visible Then Exit Sub
         Call BTFShown(Me, genuForm.AudioCut)
 
         Try

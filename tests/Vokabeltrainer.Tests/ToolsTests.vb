@@ -191,26 +191,66 @@ Public Class ToolsTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Opens the cutting window on a recording and an empty speaker list, as the audio
+    ''' production's Cut opens it, and runs vact (which ends the window) once the recording is read.
+    ''' </summary>
+    Private Shared Sub WithCutWindow(ByVal vact As Action(Of frmAudioCut))
+        Dim strPath As String = Path.Combine(gUser.TempPath, "Cut")
+        Directory.CreateDirectory(strPath)
+        Dim strWav As String = MediaTests.NewWav(Path.Combine(strPath, "cut.wav"), 0.3F, 0.3F)
+        Dim strList As String = Path.Combine(strPath, "cut" & gstrSUFFIX_DT(genuVersion.V5))
+        Dim lang As New clsLanguage("Englisch", gLangInfos)
+        Call New clsAudioList(lang, strList).Save()
+        Dim frm As frmAudioCut = Global.Vokabeltrainer.My.MyProject.Forms.frmAudioCut
+        Dim intTicks As Integer = 0
+        Try
+            Using tmr As New Timer With {.Interval = 100}
+                ' The window pumps messages while it reads, so it is waited for (five seconds at most).
+                AddHandler tmr.Tick, Sub()
+                                         intTicks += 1
+                                         If Not frm.Visible OrElse (Not frm.mmuViewPeak.Enabled AndAlso intTicks < 50) Then Return
+                                         tmr.Stop()
+                                         vact(frm)
+                                     End Sub
+                tmr.Start()
+                frm.CallShow(strWav, strList, clsFile.menuLocation.Common, lang, False)
+            End Using
+        Finally
+            Directory.Delete(strPath, True)
+        End Try
+    End Sub
+
+    ' The cutting window, closed by its close box and opened again, reads its recording anew.
+    <Fact>
+    Public Sub AudioCut_OpenedAgainAfterCloseBoxReadsTheRecording()
+        Dim wavs As New List(Of Object)
+        For i As Integer = 1 To 2
+            WithCutWindow(Sub(frm)
+                              wavs.Add(GetType(frmAudioCut).GetField("mWavFileMain", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frm))
+                              frm.Close()
+                          End Sub)
+        Next
+        Assert.NotNull(wavs(0))
+        Assert.NotSame(wavs(0), wavs(1))
+    End Sub
+
     ' Closing the cutting window with unsaved links asks once whether to end it; the box,
     ' closed unanswered, keeps the window and its links.
     <Fact>
     Public Sub AudioCut_CloseWithUnsavedLinksAsksOnce()
-        Dim frm As New frmAudioCut
         Dim strTexts As New List(Of String)
-        ' The first showing finds no recording and hides the window; the second only shows it.
-        ProgramFixture.ClosingMessages(Function()
-                                           frm.Show()
-                                           Return True
-                                       End Function)
-        frm.Show()
-        frm.AudioListChanged()
-        ProgramFixture.ClosingMessages(Function()
-                                           frm.Close()
-                                           Return True
-                                       End Function, strTexts)
-        Dim blnVisible As Boolean = frm.Visible
-        frm.Hide()
-        frm.Dispose()
+        Dim blnVisible As Boolean
+        WithCutWindow(Sub(frm)
+                          frm.AudioListChanged()
+                          ProgramFixture.ClosingMessages(Function()
+                                                             frm.Close()
+                                                             Return True
+                                                         End Function, strTexts)
+                          blnVisible = frm.Visible
+                          frm.AudioListIsUnchanged(True)
+                          frm.Close()
+                      End Sub)
         Assert.Equal(1, strTexts.Count)
         Assert.True(blnVisible)
     End Sub
