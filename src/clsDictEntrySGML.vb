@@ -179,7 +179,7 @@ Friend Class clsDictEntrySGML
 		Dim objSenseH As clsDictEntrySGMLSense
 		Dim strText As String
 
-		' Any exception ends the pass without a message; entries already stored remain.
+		' Any exception ends the pass and is shown with ErrorMsg; entries already stored remain.
 		Try
 
 			vNewEntry.PartClear(1)
@@ -296,7 +296,7 @@ Friend Class clsDictEntrySGML
 			End If
 
 		Catch ex As Exception
-
+			ErrorMsg(genuErrorLevel.High, ex)
 		End Try
 	End Sub
 

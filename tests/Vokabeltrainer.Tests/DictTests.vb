@@ -116,19 +116,24 @@ Public Class DictTests
         Assert.Equal("my [sty 1][gap0]house[/gap] is your [gap1]house[/gap]", vEntry.mVLin(1).mstrText)
     End Sub
 
-    ' Typed input that cannot be written (here the destination holds no file) is told with the
-    ' program's error message, not dropped without a word.
+    ' An entry that cannot be written (here the destination holds no file), typed or taken from
+    ' an SGML dictionary, is told with the program's error message, not dropped without a word.
     <Fact>
-    Public Sub TypedInputThatCannotBeWrittenIsReported()
+    Public Sub EntryThatCannotBeWrittenIsReported()
         ProgramFixture.LoginNewUser("gd")
-        Dim newEntry As New clsDictNewEntry(Nothing)
-        Dim strTexts As New List(Of String)
-        ProgramFixture.ClosingMessages(Function()
-                                           Call New clsDictEntryInput("zebra", "Zebra").EnterToVoc(New clsDictOpt, newEntry, New clsAct(gUser), gUser)
-                                           Return True
-                                       End Function, strTexts)
-        Assert.False(newEntry.mblnEntryAddedToVF)
-        Assert.Single(strTexts)
+        Dim sgml As New clsDictEntrySGML
+        sgml.GetFromSGML("", "<entry><lemma.grp><lemma>bank</lemma></lemma.grp><sense.grp><sense.a.grp><trans>Bank</trans></sense.a.grp></sense.grp></entry>", clsDicts.menuDataType.SGML)
+        For Each enter As Action(Of clsDictNewEntry) In {Sub(n) Call New clsDictEntryInput("zebra", "Zebra").EnterToVoc(New clsDictOpt, n, New clsAct(gUser), gUser),
+                                                        Sub(n) sgml.EnterToVoc(Nothing, New clsDictOpt, n, New clsAct(gUser), gUser)}
+            Dim newEntry As New clsDictNewEntry(Nothing)
+            Dim strTexts As New List(Of String)
+            ProgramFixture.ClosingMessages(Function()
+                                               enter(newEntry)
+                                               Return True
+                                           End Function, strTexts)
+            Assert.False(newEntry.mblnEntryAddedToVF)
+            Assert.Single(strTexts)
+        Next
     End Sub
 
     <Fact>
