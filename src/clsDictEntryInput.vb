@@ -36,7 +36,7 @@ Friend Class clsDictEntryInput
                 vblnFirstRow = True
                 For Each vstrLin In vstrGrenz1
 
-                    If String.IsNullOrEmpty(vstrLin) Then GoTo NextRow
+                    If String.IsNullOrEmpty(vstrLin) Then Continue For
 
                     If vblnFirstRow Then
                         vBuild.AddLin(vLang, _
@@ -47,8 +47,8 @@ Friend Class clsDictEntryInput
                             clsAbf.menuBlock.Phr, clsVLin.menuType.Normal, _
                             "[par]", Trim(vstrLin))
                     End If
-' Blank lines also clear vblnFirstRow, so after a leading blank line every later line becomes a
-' phrase.
+' Blank lines are skipped before this and leave vblnFirstRow as it is, so the first written line
+' is the word even after a leading blank line.
 NextRow:
                     vblnFirstRow = False
 

@@ -136,6 +136,20 @@ Public Class DictTests
         Next
     End Sub
 
+    ' Typed input that begins with a blank line still takes its first written line as the word.
+    <Fact>
+    Public Sub TypedInputAfterBlankLineKeepsItsWord()
+        Dim act As clsAct = NewVF("DictBlank")
+        Dim frm As frmDict = Dict(act)
+        Search(frm, "Yak")
+        frm.tabEnterToVoc.SelectedTab = frm.tpgEnterToVocInput
+        frm.txtEnterLang1.Text = vbCrLf & "zebra" & vbCrLf & "the zebra runs"
+        frm.txtEnterLang2.Text = "Zebra"
+        frm.cmdEnterToVoc.PerformClick()
+        frm.Close()
+        Assert.Contains("[wrd]" & vbCrLf & "  [lin]zebra[/lin]", act.mVF(act.mVF.mdtabVoc.Rows(0)))
+    End Sub
+
     <Fact>
     Public Sub LooksUpInFolderFiles()
         Dim act As clsAct = NewVF("DictFind")
