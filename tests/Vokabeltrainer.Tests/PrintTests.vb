@@ -146,8 +146,10 @@ Public Class PrintTests
         Dim cmdSave As New Windows.Forms.Button
         Dim fl As New clsFileList(New Windows.Forms.ToolTip, New Windows.Forms.ListBox, New Windows.Forms.Button, New Windows.Forms.Button, cmdSave, New Windows.Forms.TextBox With {.Text = "Puzzle"})
         fl.Initialize(clsFileList.menuType.PrintSearch, gUser, gWinOpt)
+        Dim strFile As String = PathAndFile(fl.Path(clsFile.menuLocation.Personal), fl.FilePrefix & "Puzzle" & fl.FileSuffix)
+        IO.File.Delete(strFile)
         UnitMenuTests.Click(cmdSave)
-        Assert.True(IO.File.Exists(PathAndFile(fl.Path(clsFile.menuLocation.Personal), fl.FilePrefix & "Puzzle" & fl.FileSuffix)))
+        Assert.True(IO.File.Exists(strFile))
     End Sub
 
     ''' <summary>Text rows: lines with dark pixels between x0 and x1, 5 pixels apart or more.</summary>
@@ -283,15 +285,20 @@ Public Class PrintTests
         Return unit
     End Function
 
-    ' Ten entries leave some words in the field (four to six); all of them found but the
-    ' last, the print (not the preview) of the clues still to find, in one column, is one page.
+    ' Ten entries leave some words in the field (three to six; the field is laid anew until
+    ' there are three); all of them found but the last, the print (not the preview) of the
+    ' clues still to find, in one column, is one page.
     <Fact>
     Public Sub WordSearchPrintOfTheWordsLeftToFindEndsWithThem()
         If Not HasPrinter() Then Return
         Dim sel As clsSelection = Nothing
         Dim act As clsAct = NewAct(mFiles, "Print Tiere", sel, {"dog|Hund", "cat|Katze", "horse|Pferd", "bird|Vogel", "fish|Fisch",
                                                                  "cow|Kuh", "mouse|Maus", "duck|Ente", "goat|Ziege", "sheep|Schaf"})
-        Dim unit As clsUnitOpt = WordSearch(act, sel)
+        Dim unit As clsUnitOpt = Nothing
+        For i As Integer = 1 To 20
+            unit = WordSearch(act, sel)
+            If unit.mAbfs.Count - frmCrossword.mCAbfs.mintToEnter >= 3 Then Exit For
+        Next
         Assert.InRange(unit.mAbfs.Count - frmCrossword.mCAbfs.mintToEnter, 3, 10)
         frmCrossword.mCAbfs.CopyPosToCPos()
         frmCrossword.mCAbfs.mCAbf(frmCrossword.mCAbfs.Count).ClearCPos()

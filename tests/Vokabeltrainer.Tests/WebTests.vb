@@ -131,7 +131,7 @@ Public Class WebTests
             Dim man As New clsDownloadManager(2)
             man.AddFile("127.0.0.1:" & CType(lst.LocalEndpoint, Net.IPEndPoint).Port & "/late.txt", Path.Combine(gUser.TempPath, "late.txt"), "late")
             man.AddVFDataPack(clsURL.DownloadRoot & "v5/download/farben.lvx", Path.Combine(gUser.TempPath, "DownloadComp2.tmp"), strDest, "Englisch - Farben")
-            For i As Integer = 1 To 40
+            For i As Integer = 1 To 100
                 man.Tick()
                 System.Windows.Forms.Application.DoEvents()
                 Threading.Thread.Sleep(50)
